@@ -1,0 +1,63 @@
+Partial Class frmFinancialOptions
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lbl2 As System.Windows.Forms.Label
+    Friend WithEvents cmd0 As System.Windows.Forms.Button
+    Friend WithEvents cmd2 As System.Windows.Forms.Button
+    Friend WithEvents cmd1 As System.Windows.Forms.Button
+    Friend WithEvents lbl1 As System.Windows.Forms.Label
+    Friend WithEvents lblNum0 As System.Windows.Forms.Label
+    Friend WithEvents txt9 As System.Windows.Forms.TextBox
+    Friend WithEvents txt8 As System.Windows.Forms.TextBox
+    Friend WithEvents Fbd0 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents NumUpDwn0 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumUpDwn2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumUpDwn1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lkp2 As System.Windows.Forms.Label
+    Friend WithEvents lkp5 As System.Windows.Forms.Label
+    Friend WithEvents lkp4 As System.Windows.Forms.Label
+    Friend WithEvents lkp3 As System.Windows.Forms.Label
+    Friend WithEvents lbl41 As System.Windows.Forms.Label
+    Friend WithEvents tabc2 As System.Windows.Forms.TabControl
+    Friend WithEvents tbp7 As System.Windows.Forms.TabPage
+    Friend WithEvents chk3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk0 As System.Windows.Forms.CheckBox
+    Friend WithEvents txt0 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl0 As System.Windows.Forms.Label
+    Friend WithEvents tbp8 As System.Windows.Forms.TabPage
+    Friend WithEvents tbp9 As System.Windows.Forms.TabPage
+    Friend WithEvents grp17 As System.Windows.Forms.GroupBox
+    Friend WithEvents lbl48 As System.Windows.Forms.Label
+    Friend WithEvents lbl47 As System.Windows.Forms.Label
+    Friend WithEvents txt35 As System.Windows.Forms.TextBox
+    Friend WithEvents txt34 As System.Windows.Forms.TextBox
+    Friend WithEvents chk11 As System.Windows.Forms.CheckBox
+    Friend WithEvents grp16 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk13 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk12 As System.Windows.Forms.CheckBox
+    Friend WithEvents txt32 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl46 As System.Windows.Forms.Label
+    Friend WithEvents chk10 As System.Windows.Forms.CheckBox
+    Friend WithEvents pan0 As System.Windows.Forms.Panel
+    Friend WithEvents grp18 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt36 As System.Windows.Forms.TextBox
+    Friend WithEvents lkpInfo3 As System.Windows.Forms.Label
+    Friend WithEvents lkpInfo2 As System.Windows.Forms.Label
+    Friend WithEvents txt33 As System.Windows.Forms.TextBox
+    Friend WithEvents lkp6 As System.Windows.Forms.Button
+    Friend WithEvents lkpInfo1 As System.Windows.Forms.Label
+    Friend WithEvents lbl50 As System.Windows.Forms.Label
+    Friend WithEvents lbl49 As System.Windows.Forms.Label
+    Friend WithEvents grp19 As System.Windows.Forms.GroupBox
+    Friend WithEvents lkp9 As System.Windows.Forms.Button
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents txt39 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl53 As System.Windows.Forms.Label
+    Friend WithEvents lkp8 As System.Windows.Forms.Button
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents txt38 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl52 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmRecording
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mskS1 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lbl23 As System.Windows.Forms.Label
+    Friend WithEvents lkp3 As System.Windows.Forms.Button
+    Friend WithEvents mskS0 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lbl19 As System.Windows.Forms.Label
+    Friend WithEvents lkp2 As System.Windows.Forms.Button
+    Friend WithEvents lbl14 As System.Windows.Forms.Label
+    Friend WithEvents txtS7 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl18 As System.Windows.Forms.Label
+    Friend WithEvents txtS6 As System.Windows.Forms.TextBox
+    Friend WithEvents cmd2 As System.Windows.Forms.Button
+    Friend WithEvents grp3 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmd3 As System.Windows.Forms.Button
+    Friend WithEvents exp0 As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents pnl As System.Windows.Forms.Panel
+    Friend WithEvents btn4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn7 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn8 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn9 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn10 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn11 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tss5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn14 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn12 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tss6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tss1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn13 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tss3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tss4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn15 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents btn15_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn15_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn15_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn15_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn15_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents lblBlankMask As System.Windows.Forms.Label
+    Friend WithEvents lst5 As System.Windows.Forms.ListBox
+    Friend WithEvents lst4 As System.Windows.Forms.ListBox
+    Friend WithEvents lst3 As System.Windows.Forms.ListBox
+    Friend WithEvents lst2 As System.Windows.Forms.ListBox
+    Friend WithEvents cmd12 As System.Windows.Forms.Button
+    Friend WithEvents lblTNr As System.Windows.Forms.Label
+    Friend WithEvents lblVoucher As System.Windows.Forms.Label
+    Friend WithEvents lblAmounts1 As System.Windows.Forms.Label
+    Friend WithEvents lblAmounts As System.Windows.Forms.Label
+    Friend WithEvents ChkSingleBooking As System.Windows.Forms.CheckBox
+    Friend WithEvents chkEditSplit As System.Windows.Forms.CheckBox
+    Friend WithEvents chkVATCalc As CheckBox
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmRecording
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lst1 As System.Windows.Forms.ListBox
+    Friend WithEvents lst6 As System.Windows.Forms.ListBox
+    Friend WithEvents lblFlag0 As System.Windows.Forms.Label
+    Friend WithEvents lblFlag1 As System.Windows.Forms.Label
+    Friend WithEvents lblMode As System.Windows.Forms.Label
+    Friend WithEvents lblVAT0 As System.Windows.Forms.Label
+    Friend WithEvents lblVAT1 As System.Windows.Forms.Label
+    Friend WithEvents lblVAT2 As System.Windows.Forms.Label
+    Friend WithEvents lblVAT3 As System.Windows.Forms.Label
+    Friend WithEvents ChkSingleOpen As System.Windows.Forms.CheckBox
+    Friend WithEvents lblOption As System.Windows.Forms.Label
+    Friend WithEvents chkSingleAllDel As CheckBox
+    Friend WithEvents tss0 As ToolStripSeparator
+    Friend WithEvents btn16 As ToolStripButton
+    Friend WithEvents cmd0 As Button
+    Friend WithEvents cmd1 As Button
+    Friend WithEvents tss2 As ToolStripSeparator
+    Friend WithEvents txtSearch As TextBox
+    Friend WithEvents tmr As Timer
+    Friend WithEvents mnu As ContextMenuStrip
+    Friend WithEvents mnu5 As ToolStripMenuItem
+    Friend WithEvents mnu6 As ToolStripMenuItem
+    Friend WithEvents mnu7 As ToolStripMenuItem
+    Friend WithEvents mnu8 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents mnu9 As ToolStripMenuItem
+    Friend WithEvents superToolTip As DevComponents.DotNetBar.SuperTooltip
+    Friend WithEvents pnl1 As System.Windows.Forms.Panel
+    Friend WithEvents cmdT As Button
+    Friend WithEvents lbl25 As Label
+    Friend WithEvents txtS10 As TextBox
+    Friend WithEvents lblValS0 As Label
+    Friend WithEvents grp As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents pic As PictureBox
+    Friend WithEvents lblFirstDebit As Label
+    Friend WithEvents lblFirstCredit As Label
+    Friend WithEvents lblFirstBalance As Label
+    Friend WithEvents chk1 As CheckBox
+    Friend WithEvents chk0 As CheckBox
+    Friend WithEvents pnl2 As Panel
+    Friend WithEvents grd0 As DataGridView
+    Friend WithEvents exp1 As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents exp2 As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents mnu0 As ToolStripMenuItem
+    Friend WithEvents mnu1 As ToolStripMenuItem
+    Friend WithEvents mnu2 As ToolStripMenuItem
+    Friend WithEvents mnu3 As ToolStripMenuItem
+    Friend WithEvents mnu4 As ToolStripMenuItem
+    Friend WithEvents lbl28 As Label
+    Friend WithEvents txtS14 As TextBox
+    Friend WithEvents lbl29 As Label
+End Class

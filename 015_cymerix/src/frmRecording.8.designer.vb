@@ -1,0 +1,56 @@
+Partial Class frmRecording
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lbl32 As System.Windows.Forms.Label
+    Friend WithEvents lbl40 As System.Windows.Forms.Label
+    Friend WithEvents lbl39 As System.Windows.Forms.Label
+    Friend WithEvents lbl38 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label14 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label19 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label18 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label17 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label16 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label15 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label10 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label11 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label13 As System.Windows.Forms.Label
+    Friend WithEvents SB_Label12 As System.Windows.Forms.Label
+    Friend WithEvents lblSequence As System.Windows.Forms.Label
+    Friend WithEvents btn15_5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grd2 As System.Windows.Forms.DataGridView
+    Friend WithEvents msk4 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lbl50 As System.Windows.Forms.Label
+    Friend WithEvents lkp12 As System.Windows.Forms.Button
+    Friend WithEvents cmd13 As System.Windows.Forms.Button
+    Friend WithEvents msk5 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtSB10 As System.Windows.Forms.TextBox
+    Friend WithEvents lkp13 As System.Windows.Forms.Button
+    Friend WithEvents lbl51 As System.Windows.Forms.Label
+    Friend WithEvents lbl52 As System.Windows.Forms.Label
+    Friend WithEvents lbl53 As System.Windows.Forms.Label
+    Friend WithEvents lbl54 As System.Windows.Forms.Label
+    Friend WithEvents lbl56 As System.Windows.Forms.Label
+    Friend WithEvents lbl55 As System.Windows.Forms.Label
+    Friend WithEvents lbl57 As System.Windows.Forms.Label
+    Friend WithEvents pnl5 As System.Windows.Forms.Panel
+    Friend WithEvents cbo6 As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl58 As System.Windows.Forms.Label
+    Friend WithEvents mnu10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lkp15 As System.Windows.Forms.Button
+    Friend WithEvents lkp14 As System.Windows.Forms.Button
+    Friend WithEvents lbl60 As System.Windows.Forms.Label
+    Friend WithEvents lbl59 As System.Windows.Forms.Label
+    Friend WithEvents lbl61 As System.Windows.Forms.Label
+    Friend WithEvents lbl63 As System.Windows.Forms.Label
+    Friend WithEvents lbl62 As System.Windows.Forms.Label
+    Friend WithEvents btn18 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents chk10 As System.Windows.Forms.CheckBox
+    Friend WithEvents txtR14 As System.Windows.Forms.TextBox
+    Friend WithEvents vsBookText As System.Windows.Forms.VScrollBar
+    Friend WithEvents lstTrans As System.Windows.Forms.ListBox
+    Friend WithEvents btn19 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdSupVouch As System.Windows.Forms.Button
+    Friend WithEvents cbo7 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbo8 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbo9 As System.Windows.Forms.ComboBox
+End Class
