@@ -201,5 +201,13 @@ namespace CrystalEnterpriseControlsLib {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(31)]
         public virtual extern void Refresh([In] [MarshalAs(UnmanagedType.Interface)] CrystalInfoStoreLib.InfoObject pObj = null);
+        
+        public virtual extern event _InfoTreeEvents_InfoObjectSelectEventHandler InfoObjectSelect;
+        
+        public virtual extern event _InfoTreeEvents_DblClickEventHandler DblClick;
+        
+        public virtual extern event _InfoTreeEvents_MouseDownEventHandler MouseDown;
+        
+        public virtual extern event _InfoTreeEvents_MouseUpEventHandler MouseUp;
     }
 }

@@ -29,5 +29,9 @@ namespace CrystalEnterpriseControlsLib {
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [DispId(30)]
         public virtual extern void MoveUp();
+        
+        public virtual extern event _ISObjectListEvents_InfoObjectSelectEventHandler InfoObjectSelect;
+        
+        public virtual extern event _ISObjectListEvents_InfoObjectOpenEventHandler InfoObjectOpen;
     }
 }
