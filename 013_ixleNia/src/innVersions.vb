@@ -228,4 +228,10 @@ Public Class innVersions
 
     Property g_bAgedOPList As Boolean
 
+    Property bFinancialLite As Boolean
+
+    Property g_bElvomex As Boolean
+
+    Property g_bGL1ModOK As Boolean
+
 End Class
