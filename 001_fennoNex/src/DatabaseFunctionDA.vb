@@ -321,7 +321,7 @@ Public Class DatabaseFunctionDA
         Catch ex As Exception
         End Try
 
-        Return DB.ExecuteNonQuerySP(sWhatSQL, cmdParms)
+        Return DB.ExecuteSP(sWhatSQL, cmdParms)
 
     End Function
     Public Sub ExecuteSQL(ByVal nWhat As Integer, ByVal sWhatSQL As String)

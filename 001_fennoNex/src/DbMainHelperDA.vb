@@ -53,7 +53,7 @@ Public Class DbMainHelperDA
 			Case Providers.Odbc
 				Factory = "System.Data.Odbc"
 			Case Providers.OleDb
-				Factory = "System.Data.OleDb"
+				Factory = "JetOleDb"
 			Case Providers.SqlClient
 				Factory = "System.Data.SqlClient"
 			Case Providers.OracleClient

@@ -55,7 +55,7 @@ Public Class DbResHelperDA
                 Return "System.Data.Odbc"
 
             Case fennoNex.DbResHelperDA.Providers.OleDb
-                Return "System.Data.OleDb"
+                Return "JetOleDb"
 
             Case fennoNex.DbResHelperDA.Providers.SqlClient
                 Return "System.Data.SqlClient"

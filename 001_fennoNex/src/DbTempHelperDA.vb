@@ -57,7 +57,7 @@ Public Class DbTempHelperDA
             Case Providers.Odbc
                 Return "System.Data.Odbc"
             Case Providers.OleDb
-                Return "System.Data.OleDb"
+                Return "JetOleDb"
             Case Providers.SqlClient
                 Return "System.Data.SqlClient"
             Case Providers.OracleClient

@@ -60,7 +60,7 @@ Public Class DbCompanyHelperDA
             Case Providers.Odbc
                 Return "System.Data.Odbc"
             Case Providers.OleDb
-                Return "System.Data.OleDb"
+                Return "JetOleDb"
             Case Providers.SqlClient
                 Return "System.Data.SqlClient"
             Case Providers.OracleClient
@@ -610,6 +610,17 @@ Public Class DBCompanyToolDA
 
     Public Function ExecuteSP(ByVal sSQL As String, ByVal cmdParms() As DbParameter) As Integer
         Return DB.ExecuteNonQuerySP(CommandType.StoredProcedure, sSQL, cmdParms)
+    End Function
+
+    ''' <summary>
+    ''' True when a query on the table runs; any error, such as a missing table, gives False.
+    ''' </summary>
+    Public Function TableExists(ByVal sTable As String) As Boolean
+        Try
+            DB.ExecuteDataSet(CommandType.Text, "SELECT TOP 1 * FROM [" & sTable & "]")
+            Return True
+        Catch ex As Exception
+        End Try
     End Function
 
 End Class

@@ -11,6 +11,31 @@ Imports melraNo
 ''' construction, existence checks and record validation.
 ''' </summary>
 Public Class DatabaseFunctionBL
+    ' Database slots (nWhat) and engine numbers (nDatabase) as the callers name them.
+    Public Const DB_MAIN As Integer = 0
+    Public Const DB_COMPANY As Integer = 1
+    Public Const lta_Ledger As Integer = DB_COMPANY
+    Public Const DATABASE_ACCESS As Integer = 0
+    Public Const DATABASE_SQLSERVER As Integer = 1
+
+    Public Enum DATABASE_TYPE
+        ACCESS = DATABASE_ACCESS
+    End Enum
+
+    Public Enum DatabaseType
+        FA = DB_COMPANY
+    End Enum
+
+    Public Enum DF_dataBase
+        DatabaseParty = DB_MAIN
+        DatabaseBooks = DB_COMPANY
+    End Enum
+
+    ' Upgrade steps are numbered from 0.
+    Public Enum TABLE_STRUCTURE
+        TS1 = 0
+    End Enum
+
     ''' <summary>
     ''' Set only by the constructor. 1 selects the sysobjects queries in TableExists and
     ''' StoredProExists; any other value uses a SELECT probe instead.
