@@ -376,6 +376,7 @@ Public Class DateFunctions
         Try
 
             sInfo = Space(LOCALE_USER_DEFAULT)
+            If lLCType = &HE Then Return Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator ' LOCALE_SDECIMAL (kernel32 is not there under Mono)
 
             ' Unlike ReturnUserLocaleInfo, this reads the system default locale, not the
             ' user's.

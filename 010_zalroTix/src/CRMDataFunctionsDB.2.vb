@@ -437,7 +437,7 @@ Partial Public Class CRMDataFunctionsDB
 
                     ' The company-specific label takes precedence over both the language file and
                     ' the English default.
-                    sName = GetLabel5(g_lCompanyNr, "frmObjectDetails", sLbl)
+                    sName = g_DataFunctionsDB.GetLabel5(g_lCompanyNr, "frmObjectDetails", sLbl)
 
                     If sName = "" Then
                         ' The language file is keyed by the internal field name, not by the "lbl"

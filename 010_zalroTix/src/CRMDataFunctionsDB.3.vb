@@ -7,6 +7,8 @@ Partial Public Class CRMDataFunctionsDB
     ''' the built-in default caption is returned instead.
     ''' </summary>
     Dim c_INI As fenmeTia.INIManager 'class for handling of the INI-Files
+    Dim c_Mess As calsaVel.Messages 'class for the message texts
+    Dim g_DataFunctionsDB As quanoNex.DataFunctionsDB 'class holding the label lookup GetLabel5
     ''' <summary>
     ''' Company number passed to GetLabel5 on every caption lookup.
     ''' </summary>
@@ -318,7 +320,7 @@ Partial Public Class CRMDataFunctionsDB
             ' An empty control name means sOrigName was not in the table above.
             If sCaptionControl <> "" Then
                 'first look in the language lib
-                sCaptionValue = GetLabel5(g_lCompanyNr, "Address Details", sKey)
+                sCaptionValue = g_DataFunctionsDB.GetLabel5(g_lCompanyNr, "Address Details", sKey)
 
                 'ev found in Language-Files
                 If sCaptionValue.ToString.Length > 0 Then

@@ -810,7 +810,7 @@ Partial Public Class CRMDataFunctionsDB
             If Not sLabel = "" Then
                 ' The company-specific label comes first and is keyed by form "frmObjectDetails"
                 ' plus sLangField. A non-empty value here wins over the language file.
-                sLabel5Key = GetLabel5(g_lCompanyNr, "frmObjectDetails", sLangField)
+                sLabel5Key = g_DataFunctionsDB.GetLabel5(g_lCompanyNr, "frmObjectDetails", sLangField)
                 ' If sLabel5Key were Nothing, ToString would throw, and the Catch would return the
                 ' English default.
                 If sLabel5Key.ToString.Length <= 0 Then

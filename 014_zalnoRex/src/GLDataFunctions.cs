@@ -112,7 +112,7 @@ namespace zalnoRex
 				string sAcct = (sWhat ?? "").Replace("'", "''");
 				// The account is compared against all four account columns, and only rows with
 				// book code 0 are counted.
-				sSQL = "SELECT Count(MLK005.Krevoucher) AS Total " + "From MLK005 " + "WHERE (((MLK005.Kreacctnum1)='" + sAcct + " ') AND " + "((MLK005.Krebookcode)=0)) OR " + "(((MLK005.Kreacctnum2)='" + sAcct + "') AND " + "((MLK005.Krebookcode)=0)) OR " + "(((MLK005.Kreacctnum3)='" + sAcct + "') AND " + "((MLK005.Krebookcode)=0)) OR" + "(((MLK005.Kreacctnum4)='" + sAcct + "') AND " + "((MLK005.Krebookcode)=0));";
+				sSQL = "SELECT Count(MLK005.Krevoucher) AS Total " + "From MLK005 " + "WHERE (((MLK005.Kreacctnum1)='" + sAcct + "') AND " + "((MLK005.Krebookcode)=0)) OR " + "(((MLK005.Kreacctnum2)='" + sAcct + "') AND " + "((MLK005.Krebookcode)=0)) OR " + "(((MLK005.Kreacctnum3)='" + sAcct + "') AND " + "((MLK005.Krebookcode)=0)) OR" + "(((MLK005.Kreacctnum4)='" + sAcct + "') AND " + "((MLK005.Krebookcode)=0));";
 				
 				Information.Err().Number = 0;
                 rs = BLLDF.ExecuteDataTable(1, sSQL).DefaultView;
@@ -148,7 +148,7 @@ namespace zalnoRex
 				string sAcct = (sWhat ?? "").Replace("'", "''");
 				// The query has the same form as the one in ValAPDel, but against the MLD005
 				// columns.
-				sSQL = "SELECT Count(MLD005.Debvoucher) AS Total " + "From MLD005 " + "WHERE (((MLD005.Debacctnum1)='" + sAcct + " ') AND " + "((MLD005.Debbookcode)=0)) OR " + "(((MLD005.Debacctnum2)='" + sAcct + "') AND " + "((MLD005.Debbookcode)=0)) OR " + "(((MLD005.Debacctnum3)='" + sAcct + "') AND " + "((MLD005.Debbookcode)=0)) OR" + "(((MLD005.Debacctnum4)='" + sAcct + "') AND " + "((MLD005.Debbookcode)=0));";
+				sSQL = "SELECT Count(MLD005.Debvoucher) AS Total " + "From MLD005 " + "WHERE (((MLD005.Debacctnum1)='" + sAcct + "') AND " + "((MLD005.Debbookcode)=0)) OR " + "(((MLD005.Debacctnum2)='" + sAcct + "') AND " + "((MLD005.Debbookcode)=0)) OR " + "(((MLD005.Debacctnum3)='" + sAcct + "') AND " + "((MLD005.Debbookcode)=0)) OR" + "(((MLD005.Debacctnum4)='" + sAcct + "') AND " + "((MLD005.Debbookcode)=0));";
 				
 				Information.Err().Number = 0;
                 rs = BLLDF.ExecuteDataTable(1, sSQL).DefaultView;

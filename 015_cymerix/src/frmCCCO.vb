@@ -10,14 +10,14 @@ Public Class frmCCCO
     ''' Starts on the shared g_CCCO object, so a save writes straight into it unless CostInfo
     ''' supplies another object first.
     ''' </summary>
-    Private m_CCClass As CCCOClass.inntactCCCO = g_CCCO
+    Private m_CCClass As CCCOClass.mivelorCCCO = g_CCCO
     Private m_bValidFlag As Boolean
 
-    Public Property CostInfo() As CCCOClass.inntactCCCO
+    Public Property CostInfo() As CCCOClass.mivelorCCCO
         Get
             Return m_CCClass
         End Get
-        Set(ByVal value As CCCOClass.inntactCCCO)
+        Set(ByVal value As CCCOClass.mivelorCCCO)
             m_CCClass = value
         End Set
     End Property

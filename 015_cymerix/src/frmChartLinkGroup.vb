@@ -116,7 +116,7 @@ Public Class frmChartLinkGroup
             lst1.Items.Clear()
 
             sSelected = "SELECT * FROM [Chart of Accounts] where Kind = 4 and Category = 2 ORDER BY Code;"
-            avGL = BLLDF.ExecuteDataTable(DatabaseType.INNTACT, sSelected).DefaultView
+            avGL = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSelected).DefaultView
             If avGL.Count > 0 Then
                 ' CShort limits the loop to 32,768 rows. One more row makes the conversion throw
                 ' OverflowException, which the Catch swallows, leaving the list empty.
@@ -246,7 +246,7 @@ Public Class frmChartLinkGroup
                                 arrWhere(li).Value = " = '" & Replace(sSelected, "'", "''") & "'"
 
 
-                                BLLDF.UpdateData(innTact.DatabaseType.INNTACT, arrField, "Chart of Accounts", arrWhere)
+                                BLLDF.UpdateData(DatabaseFunctionBL.DB_COMPANY, arrField, "Chart of Accounts", arrWhere)
 
                                 sDesc = Trim(Format(UtAdoGL(0).Item("Description").ToString, "{0}"))
                                 sCode = Trim(Format(UtAdoGL(0).Item("Code").ToString, "{0}"))
@@ -324,7 +324,7 @@ Public Class frmChartLinkGroup
                     ' literal.
                     arrWhere(li).Value = " = '" & Replace(sCode, "'", "''") & "'"
 
-                    BLLDF.UpdateData(innTact.DatabaseType.INNTACT, arrField, "Chart of Accounts", arrWhere)
+                    BLLDF.UpdateData(DatabaseFunctionBL.DB_COMPANY, arrField, "Chart of Accounts", arrWhere)
 
                 Next i
 
@@ -362,7 +362,7 @@ Public Class frmChartLinkGroup
 
             lst0.Items.Clear()
             sSelected = "SELECT * FROM [Chart of Accounts] where Kind = 4 and Category = 2 ORDER BY Code;"
-            avGL = BLLDF.ExecuteDataTable(DatabaseType.INNTACT, sSelected).DefaultView
+            avGL = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSelected).DefaultView
             If avGL.Count > 0 Then
                 ' Same 32,768-row limit as in RemoveALLGroup.
                 For nIndex = 0 To CShort(avGL.Count - 1)
@@ -532,7 +532,7 @@ Public Class frmChartLinkGroup
 
             lst1.Items.Clear()
             sSelected = "SELECT * FROM [Chart of Accounts] where Kind = 4 and Category = 2 ORDER BY Code;"
-            avGL = BLLDF.ExecuteDataTable(DatabaseType.INNTACT, sSelected).DefaultView
+            avGL = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSelected).DefaultView
             If avGL.Count > 0 Then
                 ' Same 32,768-row limit as in RemoveALLGroup.
                 For nIndex = 0 To CShort(avGL.Count - 1)
@@ -790,7 +790,7 @@ Public Class frmChartLinkGroup
 
                 ' The row is unlinked here, before the lists change. If a later step throws, the
                 ' database already holds the change while the lists still show the old state.
-                BLLDF.UpdateData(innTact.DatabaseType.INNTACT, arrField, "Chart of Accounts", arrWhere)
+                BLLDF.UpdateData(DatabaseFunctionBL.DB_COMPANY, arrField, "Chart of Accounts", arrWhere)
 
 
                 lst1.Items.Add(lst0.Text)

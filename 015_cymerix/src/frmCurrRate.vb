@@ -187,21 +187,21 @@ Public Class frmCurrRate
                     'DataAccess
                 Case CStr(2)
                     sVersion = "7.80.20.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sVersion, 0, 0) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sVersion, 0, 0) Then
                         If g_DataEx.IsItOkayToEnter("MLF010", CStr(-2), bMango) Then AddData() Else Close()
                     Else
                         Close()
                     End If
                 Case CStr(3)
                     sVersion = "7.80.20.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sVersion, -1, 0) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sVersion, -1, 0) Then
                         EditData()
                     Else
                         Close()
                     End If
                 Case CStr(4)
                     sVersion = "7.80.20.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sVersion, 0, 0) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sVersion, 0, 0) Then
                         ' DefaultButton2 makes No the default, so pressing Enter does not delete.
                         nStyle = MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2
                         Beep()
@@ -224,7 +224,7 @@ Public Class frmCurrRate
                     Me.Close()
                 Case CStr(6)
                     sVersion = "7.80.20.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sVersion, 0, 0) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sVersion, 0, 0) Then
                         SaveData()
                     End If
             End Select

@@ -59,7 +59,7 @@ Partial Public Class frmFinancialOptions
       sKey = "5.40.03.000" 'ESR Options
       ' chkLoad is only ever set here, never cleared; without the access right or entry permission
       ' it keeps its current state.
-      If g_DataEx.AccessRight(g_lUserNr, sKey, -1, 0) Then
+      If g_DataEx.AccessRight(globalvars.g_lUserNr, sKey, -1, 0) Then
         bFlag = g_DataEx.IsItOkayToEnter("frmESROptions", "-1", bMango)
         If bFlag Then
           chkLoad.Checked = True
@@ -119,7 +119,7 @@ Partial Public Class frmFinancialOptions
       sData = Trim(profile.ReadProfileString("A/P Default", "PaymentAccount", ""))
       If Not (sData = "") Then
         txt4.Text = sData
-        bResult = ShowAccountNr(txt4, lkpInfo0, sData, True, 1, g_sCompanyCurrency, 2)
+        bResult = ShowAccountNr(txt4, lkpInfo0, sData, True, 1, globalvars.g_sCompanyCurrency, 2)
         If g_bCCCOFlag Then
           If bResult Then
             sData = Trim(profile.ReadProfileString("A/P Default", "PaymentAccount", ""))

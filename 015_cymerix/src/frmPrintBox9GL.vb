@@ -94,7 +94,7 @@ Public Class frmPrintBox9GL
                             End If
 
 
-                            rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                            rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
                             ' More than twelve accounts are split into several report runs.
                             ' (rsChart.Count - 1) / 12 is floating division, rounded to the
                             ' nearest whole number when stored in nCount. The ladder below then
@@ -144,7 +144,7 @@ Public Class frmPrintBox9GL
                                 End If
 
 
-                                rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                                rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
                                 If rsChart.Count - 1 > 11 Then
 
                                     nCount = (rsChart.Count - 1) / 12
@@ -185,7 +185,7 @@ Public Class frmPrintBox9GL
                                 End If
 
 
-                                rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                                rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 
                                 ' With no matching accounts, nothing is run and no message is
                                 ' shown. Ten or fewer go through the single
@@ -277,7 +277,7 @@ Public Class frmPrintBox9GL
             End If
 
 
-            rsCalc1 = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+            rsCalc1 = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 
             '************* Select Cost Sharing Details ************************
             If rsCalc1.Count > 0 Then
@@ -310,7 +310,7 @@ Public Class frmPrintBox9GL
                         ' CostSharing rows link a target account (CodeNr) to this pre-cost-center
                         ' through its Nr.
                         sSQL = "SELECT * FROM CostSharing WHERE ((CodeNrLink) = " & sCode_CalcCCCO & ") ORDER BY CodeNr;"
-                        rsCalc2 = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                        rsCalc2 = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 
 
                         If rsCalc2.Count <> 0 Then
@@ -692,7 +692,7 @@ Public Class frmPrintBox9GL
             ' A ## table is a SQL Server global temporary table, visible to every connection. "A"
             ' is appended to the name until it is free, so a table still held by another session
             ' is not reused.
-            Do While BLLDF.TableExists(fennoNex.innGlobal.ProviderTypes.inntact, sTable1) = True
+            Do While BLLDF.TableExists(melraNo.innGlobal.ProviderTypes.inntact, sTable1) = True
                 sTable1 = sTable1 & "A"
             Loop
 
@@ -754,7 +754,7 @@ Public Class frmPrintBox9GL
                             Else
                                 sSQL = "SELECT [Chart of Accounts].Nr, [Chart of Accounts].Code, [Chart of Accounts].Description, [Chart of Accounts].ReportDesc, [Chart of Accounts].preCC From [Chart of Accounts] Where ((([Chart of Accounts].Category) = " & Format(nCat, "") & ") And (([Chart of Accounts].Kind) = 4) ) ORDER BY [Chart of Accounts].Code;"
                             End If
-                            rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                            rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
                             If rsChart.Count > 0 Then
                                 ' The nStart value selects a run window. 0 or 1 covers positions 0
                                 ' to 11, 2 covers 12 to 23, and so on up to 6, which covers 60 to
@@ -817,7 +817,7 @@ Public Class frmPrintBox9GL
 
                             End If
 
-                            rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                            rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 
 
                             ' Here nTotal_Rows counts category 3 accounts and serves as a column
@@ -835,7 +835,7 @@ Public Class frmPrintBox9GL
 
                             End If
 
-                            rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                            rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 
                             If rsChart.Count > 0 Then
                                 nTotal_Rows_PreCC = rsChart.Count
@@ -1184,7 +1184,7 @@ Public Class frmPrintBox9GL
                 sAmount_Pre = "SELECT (SUM(CASE WHEN [" & sTable1 & "].SumOfSumOfBkgamountDebit <> 0 THEN [" & sTable1 & "].SumOfSumOfBkgamountDebit ELSE 0 END) - SUM(" & sAmount & ")) AS Amount FROM [" & sTable1 & "] "
             End If
 
-            rsAllTurnOver = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sAmount_Pre).DefaultView
+            rsAllTurnOver = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sAmount_Pre).DefaultView
 
             sGetTurnOver = g_DataFunctions.GetValue(rsAllTurnOver.Item(0).Item("Amount").ToString, False)
             CreateSQL1_9 = CDbl(sGetTurnOver)
@@ -1235,12 +1235,12 @@ Public Class frmPrintBox9GL
 
             ' The table names are fixed, so leftovers from an earlier run are deleted first.
             ' SELECT ... INTO fails when the target table already exists.
-            If BLLDF.TableExists(fennoNex.innGlobal.ProviderTypes.inntact, "TempCCCOCode") = True Then
-                BLLDF.DeleteTable(fennoNex.innGlobal.ProviderTypes.inntact, "TempCCCOCode")
+            If BLLDF.TableExists(melraNo.innGlobal.ProviderTypes.inntact, "TempCCCOCode") = True Then
+                BLLDF.DeleteTable(melraNo.innGlobal.ProviderTypes.inntact, "TempCCCOCode")
             End If
 
-            If BLLDF.TableExists(fennoNex.innGlobal.ProviderTypes.inntact, "TempCCCOCode1") = True Then
-                BLLDF.DeleteTable(fennoNex.innGlobal.ProviderTypes.inntact, "TempCCCOCode1")
+            If BLLDF.TableExists(melraNo.innGlobal.ProviderTypes.inntact, "TempCCCOCode1") = True Then
+                BLLDF.DeleteTable(melraNo.innGlobal.ProviderTypes.inntact, "TempCCCOCode1")
             End If
 
             If bIncludeTrial = True Then
@@ -1270,7 +1270,7 @@ Public Class frmPrintBox9GL
                             sSQL = "SELECT [Chart of Accounts].Nr, [Chart of Accounts].Code, [Chart of Accounts].Description, [Chart of Accounts].ReportDesc, [Chart of Accounts].preCC From [Chart of Accounts] Where ((([Chart of Accounts].Category) = " & Format(nCat, "") & ") And (([Chart of Accounts].Kind) = 4) ) ORDER BY [Chart of Accounts].Code;"
                         End If
 
-                        rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                        rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
                         If rsChart.Count > 0 Then
                             If nStart = 1 Or nStart = 0 Then
                                 nCounter = 0
@@ -1327,7 +1327,7 @@ Public Class frmPrintBox9GL
 
                         End If
 
-                        rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                        rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 
 
                         If rsChart.Count > 0 Then
@@ -1343,7 +1343,7 @@ Public Class frmPrintBox9GL
 
                         End If
 
-                        rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+                        rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 
                         If rsChart.Count > 0 Then
                             nTotal_Rows_PreCC = rsChart.Count
@@ -1780,7 +1780,7 @@ Public Class frmPrintBox9GL
                 sAmount = "CASE WHEN [" & sTable1 & "].SumOfSumOfBkgamountCredit <> 0 THEN [" & sTable1 & "].SumOfSumOfBkgamountCredit ELSE 0 END"
             End If
             sAmount_Pre = "SELECT (SUM(" & sTable & ") - SUM(" & sAmount & ")) AS Amount FROM [" & sTable1 & "] "
-            rsAllTurnOver = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sAmount_Pre).DefaultView
+            rsAllTurnOver = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sAmount_Pre).DefaultView
 
             sGetTurnOver = g_DataFunctions.GetValue(rsAllTurnOver.Item(0).Item("Amount").ToString, False)
             CreateSQL_9 = CDbl(sGetTurnOver)
@@ -1863,7 +1863,7 @@ Public Class frmPrintBox9GL
 				sSQL = "SELECT [Chart of Accounts].Nr, [Chart of Accounts].Code From [Chart of Accounts] Where ((([Chart of Accounts].Category) = " & Format(nCat, "") & ") And (([Chart of Accounts].Kind) = 4) ) ORDER BY [Chart of Accounts].Code;"
 			End If
 
-			rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+			rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 			If rsChart.Count > 0 Then
 
 				For nLoopCount = 0 To rsChart.Count - 1
@@ -1903,7 +1903,7 @@ Public Class frmPrintBox9GL
 				sSQL = "SELECT [Chart of Accounts].Nr, [Chart of Accounts].Code From [Chart of Accounts] Where ((([Chart of Accounts].Category) = " & Format(nCat, "") & ") And (([Chart of Accounts].Kind) = 4) ) ORDER BY [Chart of Accounts].Code;"
 			End If
 
-			rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+			rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 			If rsChart.Count > 0 Then
 
 				For nLoopCount = 0 To rsChart.Count - 1
@@ -1943,7 +1943,7 @@ Public Class frmPrintBox9GL
                 sSQL = "SELECT [Chart of Accounts].Nr, [Chart of Accounts].Code From [Chart of Accounts] Where ((([Chart of Accounts].Category) = " & Format(nCat, "") & ") And (([Chart of Accounts].Kind) = 4) AND ([Chart of Accounts].preCC <> 0)) ORDER BY [Chart of Accounts].Code;"
 			End If
 
-			rsChart = BLLDF.ExecuteDataTable(fennoNex.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
+			rsChart = BLLDF.ExecuteDataTable(melraNo.innGlobal.ProviderTypes.inntact, sSQL).DefaultView
 			If rsChart.Count > 0 Then
 
 				For nLoopCount = 0 To rsChart.Count - 1
@@ -2239,7 +2239,7 @@ Public Class frmPrintBox9GL
 						Owritesh.SetSQLFields("CalcValue30", sCodePre, 1)
 						arrField = Owritesh.GetSQLFields
 						
-						BLLDF.AddData(fennoNex.innGlobal.ProviderTypes.inntact, arrField, sDBMatrixCalc1)
+						BLLDF.AddData(melraNo.innGlobal.ProviderTypes.inntact, arrField, sDBMatrixCalc1)
 						
 					Case 1
 						OwriteCalc1 = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
@@ -2256,7 +2256,7 @@ Public Class frmPrintBox9GL
 						ReDim Preserve arrWhere(nCount)
 						arrWhere(nCount).Name = "CalcValue12"
 						arrWhere(nCount).Value = " = '" & sCodePre & "'"
-						BLLDF.UpdateData(fennoNex.innGlobal.ProviderTypes.inntact, arrField, sDBMatrixCalc1, arrWhere)
+						BLLDF.UpdateData(melraNo.innGlobal.ProviderTypes.inntact, arrField, sDBMatrixCalc1, arrWhere)
 
 				End Select
 			End If

@@ -373,7 +373,7 @@ Partial Public Class frmRecording
                     Me.Cursor = Cursors.Default
                 Case 10 ' UPDATE DATA 
                     sFunctionNr = "7.11.01.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sFunctionNr, 0, 0) = True Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sFunctionNr, 0, 0) = True Then
                         If SB_ValidateBalance() = True Then
                             ' Update and Add both drop the last grid row first. An empty grid
                             ' is left as it is.
@@ -410,7 +410,7 @@ Partial Public Class frmRecording
                     ChkSingleOpen.Checked = False
                 Case 4 ' Add
                     sFunctionNr = "7.11.01.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sFunctionNr, 0, 0) = True Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sFunctionNr, 0, 0) = True Then
 
                         If cbo5.Visible = True Then
                             If F.Length(cbo5.Text) <= 0 Then
@@ -458,7 +458,7 @@ Partial Public Class frmRecording
                     End If
                 Case 3 ' Delete
                     sFunctionNr = "7.11.01.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sFunctionNr, 0, 0) = True Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sFunctionNr, 0, 0) = True Then
                         SB_DelData()
                         ' Focus returns to cbo9 only while lines remain.
                         If bBlankRowPresent = False Then
@@ -564,7 +564,7 @@ Partial Public Class frmRecording
             ' currency.
             For nCount = CShort(0) To CShort(6)
                 CType(pnl5.Controls("SB_Label1" & nCount.ToString), Label).Tag = "0"
-                CType(pnl5.Controls("SB_Label1" & nCount.ToString), Label).Text = g_DataFunctionsDB.ReturnFormattedNum4(CType(pnl5.Controls("SB_Label1" & nCount.ToString), Label).Tag, g_sCompanyCurrency)
+                CType(pnl5.Controls("SB_Label1" & nCount.ToString), Label).Text = g_DataFunctionsDB.ReturnFormattedNum4(CType(pnl5.Controls("SB_Label1" & nCount.ToString), Label).Tag, globalvars.g_sCompanyCurrency)
             Next
             bBlankRowPresent = True
 

@@ -541,12 +541,12 @@ Partial Public Class frmRecording
 
             If globalVarsGL.g_nActYearCurrent = True Then
                 mdate = globalVarsGL.g_dActCalStart
-                sTo = DaysInMonth(mdate.Year, cbo6.SelectedIndex + 1)
+                sTo = Date.DaysInMonth(mdate.Year, cbo6.SelectedIndex + 1)
                 mdate = globalVarsGL.g_dActCalStart
                 PostToRevenue = DateSerial(mdate.Year, cbo6.SelectedIndex + 1, CInt(sTo))
             Else
                 mdate = globalVarsGL.g_dPrevCalStart
-                sTo = DaysInMonth(mdate.Year, cbo6.SelectedIndex + 1)
+                sTo = Date.DaysInMonth(mdate.Year, cbo6.SelectedIndex + 1)
                 mdate = globalVarsGL.g_dPrevCalStart
                 PostToRevenue = DateSerial(mdate.Year, cbo6.SelectedIndex + 1, CInt(sTo))
             End If

@@ -135,9 +135,9 @@ Partial Public Class frmRecording
                         ' The credit wins whenever it is nonzero, so a row with both sides set
                         ' shows only the credit.
                         If dCredits <> 0 Then
-                            idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dCredits, g_sCompanyCurrency))
+                            idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dCredits, globalvars.g_sCompanyCurrency))
                         Else
-                            idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dDebits, g_sCompanyCurrency))
+                            idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dDebits, globalvars.g_sCompanyCurrency))
                         End If
 
                         ' Column 8 takes the adjusted amount as it is when VAT is included, and
@@ -147,18 +147,18 @@ Partial Public Class frmRecording
                         If oRow("BkgVATIncl") Then
                             If dCredits <> 0 Then
                                 dAmount = dCredits
-                                idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                                idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                             Else
                                 dAmount = dDebits
-                                idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                                idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                             End If
                         Else
                             If dCredits <> 0 Then
                                 dAmount = dCredits + g_DataFunctions.GetValue(oRow("BkgVATBase").ToString)
-                                idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                                idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                             Else
                                 dAmount = dDebits + g_DataFunctions.GetValue(oRow("BkgVATBase").ToString)
-                                idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                                idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                             End If
                         End If
 
@@ -180,7 +180,7 @@ Partial Public Class frmRecording
                         ' carries a VAT code.
                         If F.Length(Format(oRow("BkgVATCode").ToString, "{0}")) > 0 And bIsDiv = False Then
                             idxArray.Add(12, Format(oRow("BkgVATCode").ToString, "{0}"))
-                            idxArray.Add(13, g_DataFunctionsDB.ReturnFormattedNum4(F.GVal(Format(oRow("BkgVATBase").ToString, "{0}")), g_sCompanyCurrency))
+                            idxArray.Add(13, g_DataFunctionsDB.ReturnFormattedNum4(F.GVal(Format(oRow("BkgVATBase").ToString, "{0}")), globalvars.g_sCompanyCurrency))
                         Else
                             idxArray.Add(12, "")
                             idxArray.Add(13, "")
@@ -298,34 +298,34 @@ Partial Public Class frmRecording
 
                         If Not bIsDiv Then
                             If dCredits <> 0 Then
-                                idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dCredits, g_sCompanyCurrency))
+                                idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dCredits, globalvars.g_sCompanyCurrency))
                             Else
-                                idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dDebits, g_sCompanyCurrency))
+                                idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dDebits, globalvars.g_sCompanyCurrency))
                             End If
                         Else
-                            idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(g_DataFunctions.GetValue(txt4.Text.ToString), g_sCompanyCurrency))
+                            idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(g_DataFunctions.GetValue(txt4.Text.ToString), globalvars.g_sCompanyCurrency))
                         End If
 
                         If Not bIsDiv Then
                             If oRow("BkgVATIncl") Then
                                 If dCredits <> 0 Then
                                     dAmount = dCredits
-                                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                                 Else
                                     dAmount = dDebits
-                                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                                 End If
                             Else
                                 If dCredits <> 0 Then
                                     dAmount = dCredits + g_DataFunctions.GetValue(oRow("BkgVATBase").ToString)
-                                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                                 Else
                                     dAmount = dDebits + g_DataFunctions.GetValue(oRow("BkgVATBase").ToString)
-                                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                                 End If
                             End If
                         Else
-                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmountDebit, g_sCompanyCurrency))
+                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmountDebit, globalvars.g_sCompanyCurrency))
                         End If
 
 
@@ -342,7 +342,7 @@ Partial Public Class frmRecording
 
                         If F.Length(Format(oRow("BkgVATCode").ToString, "{0}")) > 0 And bIsDiv = False Then
                             idxArray.Add(12, Format(oRow("BkgVATCode").ToString, "{0}"))
-                            idxArray.Add(13, g_DataFunctionsDB.ReturnFormattedNum4(F.GVal(Format(oRow("BkgVATBase").ToString, "{0}")), g_sCompanyCurrency))
+                            idxArray.Add(13, g_DataFunctionsDB.ReturnFormattedNum4(F.GVal(Format(oRow("BkgVATBase").ToString, "{0}")), globalvars.g_sCompanyCurrency))
                         Else
                             idxArray.Add(12, "")
                             idxArray.Add(13, "")
@@ -444,34 +444,34 @@ Partial Public Class frmRecording
 
                 If Not bIsDiv Then
                     If dCredits <> 0 Then
-                        idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dCredits, g_sCompanyCurrency))
+                        idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dCredits, globalvars.g_sCompanyCurrency))
                     Else
-                        idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dDebits, g_sCompanyCurrency))
+                        idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(dDebits, globalvars.g_sCompanyCurrency))
                     End If
                 Else
-                    idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(g_DataFunctions.GetValue(txt4.Text.ToString), g_sCompanyCurrency))
+                    idxArray.Add(7, g_DataFunctionsDB.ReturnFormattedNum4(g_DataFunctions.GetValue(txt4.Text.ToString), globalvars.g_sCompanyCurrency))
                 End If
 
                 If Not bIsDiv Then
                     If srVatIncl Then
                         If dCredits <> 0 Then
                             dAmount = dCredits
-                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                         Else
                             dAmount = dDebits
-                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                         End If
                     Else
                         If dCredits <> 0 Then
                             dAmount = dCredits + g_DataFunctions.GetValue(srVatBase.ToString)
-                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                         Else
                             dAmount = dDebits + g_DataFunctions.GetValue(srVatBase.ToString)
-                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, g_sCompanyCurrency))
+                            idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmount, globalvars.g_sCompanyCurrency))
                         End If
                     End If
                 Else
-                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmountDebit, g_sCompanyCurrency))
+                    idxArray.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(dAmountDebit, globalvars.g_sCompanyCurrency))
                 End If
 
                 sCurr = srFCCode
@@ -490,7 +490,7 @@ Partial Public Class frmRecording
                 ' An unset srVatCode blanks the VAT columns in the same way.
                 If Len(srVatCode) > 0 And bIsDiv = False Then
                     idxArray.Add(12, Format(srVatCode.ToString, "{0}"))
-                    idxArray.Add(13, g_DataFunctionsDB.ReturnFormattedNum4(F.GVal(Format(srVatBase.ToString, "{0}")), g_sCompanyCurrency))
+                    idxArray.Add(13, g_DataFunctionsDB.ReturnFormattedNum4(F.GVal(Format(srVatBase.ToString, "{0}")), globalvars.g_sCompanyCurrency))
                 Else
                     idxArray.Add(12, "")
                     idxArray.Add(13, "")

@@ -208,12 +208,12 @@ Partial Public Class frmSingleBooking
                     ' The running VAT totals grow only outside the mode-3 VAT-inclusive case, so
                     ' loading the same row twice counts its VAT twice.
                     m_uvSBook.DebitVAT = m_uvSBook.DebitVAT + g_DataFunctions.GetValue(drvTemp("BkgVATBase").ToString, False)
-                    Label18.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.DebitVAT, g_sCompanyCurrency)
+                    Label18.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.DebitVAT, globalvars.g_sCompanyCurrency)
                     dblAmount = g_DataFunctions.GetValue(drvTemp("BkgAmountDebit").ToString, False)
                 End If
 
-                aHashIn.Add(2, g_DataFunctionsDB.ReturnFormattedNum4(dblAmount, g_sCompanyCurrency))
-                aHashIn.Add(3, g_DataFunctionsDB.ReturnFormattedNum4(0, g_sCompanyCurrency))
+                aHashIn.Add(2, g_DataFunctionsDB.ReturnFormattedNum4(dblAmount, globalvars.g_sCompanyCurrency))
+                aHashIn.Add(3, g_DataFunctionsDB.ReturnFormattedNum4(0, globalvars.g_sCompanyCurrency))
 
             Else
                 ' This mirrors the debit branch. Here an empty side means an ordinary credit line,
@@ -226,12 +226,12 @@ Partial Public Class frmSingleBooking
                     End If
                 Else
                     m_uvSBook.CreditVAT = m_uvSBook.CreditVAT + g_DataFunctions.GetValue(drvTemp("BkgVATBase").ToString, False)
-                    Label19.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.CreditVAT, g_sCompanyCurrency)
+                    Label19.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.CreditVAT, globalvars.g_sCompanyCurrency)
                     dblAmount = g_DataFunctions.GetValue(drvTemp("BkgAmountCredit").ToString, False)
                 End If
 
-                aHashIn.Add(2, g_DataFunctionsDB.ReturnFormattedNum4(0, g_sCompanyCurrency))
-                aHashIn.Add(3, g_DataFunctionsDB.ReturnFormattedNum4(dblAmount, g_sCompanyCurrency))
+                aHashIn.Add(2, g_DataFunctionsDB.ReturnFormattedNum4(0, globalvars.g_sCompanyCurrency))
+                aHashIn.Add(3, g_DataFunctionsDB.ReturnFormattedNum4(dblAmount, globalvars.g_sCompanyCurrency))
 
             End If
 
@@ -280,7 +280,7 @@ Partial Public Class frmSingleBooking
             ' filled.
             If nWhatMode = 3 Then
                 aHashIn.Add(7, Format(drvTemp("BkgVATCode").ToString, "{0}"))
-                aHashIn.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(g_DataFunctions.GetValue(Format(drvTemp("BkgVATBase").ToString, "{0}"), False), g_sCompanyCurrency))
+                aHashIn.Add(8, g_DataFunctionsDB.ReturnFormattedNum4(g_DataFunctions.GetValue(Format(drvTemp("BkgVATBase").ToString, "{0}"), False), globalvars.g_sCompanyCurrency))
                 aHashIn.Add(9, Format(drvTemp("BkgCC").ToString, "{0}"))
                 aHashIn.Add(10, Format(drvTemp("BkgCo").ToString, "{0}"))
                 aHashIn.Add(11, GetVATAcct(Format(drvTemp("BkgVATCode").ToString, "{0}")))
@@ -296,7 +296,7 @@ Partial Public Class frmSingleBooking
             End If
 
             aHashIn.Add(13, sSide)
-            aHashIn.Add(14, g_DataFunctionsDB.ReturnFormattedNum4(nFCSum, g_sCompanyCurrency))
+            aHashIn.Add(14, g_DataFunctionsDB.ReturnFormattedNum4(nFCSum, globalvars.g_sCompanyCurrency))
             ' Column 15 keeps the voucher sequence as the row key.
             aHashIn.Add(15, F.GVal(Format(drvTemp("BkgVouchseq").ToString, "{0}")))
 
@@ -333,7 +333,7 @@ Partial Public Class frmSingleBooking
                 ' Tag is set first because the displayed text is formatted from Tag.
                 CType(Me.Controls("Label1" & nCount), Label).Tag = "0"
 
-                CType(Me.Controls("Label1" & nCount), Label).Text = g_DataFunctionsDB.ReturnFormattedNum4(CDbl(CType(Me.Controls("Label1" & nCount), Label).Tag), g_sCompanyCurrency)
+                CType(Me.Controls("Label1" & nCount), Label).Text = g_DataFunctionsDB.ReturnFormattedNum4(CDbl(CType(Me.Controls("Label1" & nCount), Label).Tag), globalvars.g_sCompanyCurrency)
             Next
 
             bBlankRowPresent = True

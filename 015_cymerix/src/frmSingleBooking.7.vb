@@ -30,10 +30,10 @@ Partial Public Class frmSingleBooking
             txt1.Text = Trim(grd.SelectedCells.Item(1).Value.ToString) 'Description
             ' A grid row carries either a debit or a credit. A non-zero debit wins, and
             ' otherwise the credit goes to txt3.
-            If g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(2).Value.ToString, g_sCompanyCurrency) <> 0 Then
-                txt2.Text = Format(g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(2).Value.ToString, g_sCompanyCurrency), "Standard")
+            If g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(2).Value.ToString, globalvars.g_sCompanyCurrency) <> 0 Then
+                txt2.Text = Format(g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(2).Value.ToString, globalvars.g_sCompanyCurrency), "Standard")
             Else
-                txt3.Text = Format(g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(3).Value.ToString, g_sCompanyCurrency), "Standard")
+                txt3.Text = Format(g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(3).Value.ToString, globalvars.g_sCompanyCurrency), "Standard")
 
             End If
 
@@ -61,7 +61,7 @@ Partial Public Class frmSingleBooking
                         End If
                     End If
                 End If
-                txt6.Text = Format(g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(8).Value.ToString, g_sCompanyCurrency), "Standard")
+                txt6.Text = Format(g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(8).Value.ToString, globalvars.g_sCompanyCurrency), "Standard")
             Else
                 bVATFlag = False
             End If
@@ -77,7 +77,7 @@ Partial Public Class frmSingleBooking
             txt9.Text = Format(grd.SelectedCells.Item(10).Value.ToString, "{0}")
 
             m_sSide = Trim(grd.SelectedCells.Item(13).Value.ToString)
-            m_dVATFC = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(14).Value.ToString, g_sCompanyCurrency)
+            m_dVATFC = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(14).Value.ToString, globalvars.g_sCompanyCurrency)
             lblSequence.Text = grd.SelectedCells.Item(15).Value.ToString
             ' Mode 0 reads the amounts, side and VAT FC just loaded into the entry fields and
             ' takes this line back out of the totals. It must run after those fields are
@@ -199,11 +199,11 @@ Partial Public Class frmSingleBooking
                     End If
                 Case 2 'Remove the selected grid line
                     m_sSide = Trim(grd.SelectedCells.Item(13).Value.ToString)
-                    dDebit = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(2).Value.ToString, g_sCompanyCurrency)
-                    dCredit = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(3).Value.ToString, g_sCompanyCurrency)
+                    dDebit = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(2).Value.ToString, globalvars.g_sCompanyCurrency)
+                    dCredit = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(3).Value.ToString, globalvars.g_sCompanyCurrency)
                     sCurr = grd.SelectedCells.Item(4).Value.ToString
                     dFC = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(6).Value.ToString, sCurr)
-                    m_dVATFC = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(14).Value.ToString, g_sCompanyCurrency)
+                    m_dVATFC = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(14).Value.ToString, globalvars.g_sCompanyCurrency)
                     If bVATFlag Then
                         If Not bVATIncl Then
                             dFC += m_dVATFC
@@ -211,7 +211,7 @@ Partial Public Class frmSingleBooking
                             dFC += m_dVATFC
                         End If
                     End If
-                    dVAT = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(8).Value.ToString, g_sCompanyCurrency)
+                    dVAT = g_DataFunctionsDB.GetValue3(grd.SelectedCells.Item(8).Value.ToString, globalvars.g_sCompanyCurrency)
                     If bVATFlag And bVATIncl Then
                         If m_sSide = "S" Then
                             dDebit += dVAT
@@ -248,27 +248,27 @@ Partial Public Class frmSingleBooking
                     End If
             End Select
 
-            Label10.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.Debit, g_sCompanyCurrency)
-            Label11.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.Credit, g_sCompanyCurrency)
-            Label18.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.DebitVAT, g_sCompanyCurrency)
-            Label19.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.CreditVAT, g_sCompanyCurrency)
+            Label10.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.Debit, globalvars.g_sCompanyCurrency)
+            Label11.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.Credit, globalvars.g_sCompanyCurrency)
+            Label18.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.DebitVAT, globalvars.g_sCompanyCurrency)
+            Label19.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.CreditVAT, globalvars.g_sCompanyCurrency)
             ' Both differences are kept, with opposite signs. For example, Debit 100 and
             ' Credit 80 give DebitDf -20 and CreditDf 20.
             m_uvSBook.DebitDf = Val(m_uvSBook.Credit) - Val(m_uvSBook.Debit)
             m_uvSBook.CreditDf = Val(m_uvSBook.Debit) - Val(m_uvSBook.Credit)
             If m_uvSBook.DebitDf <> 0 Then
-                Label12.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.DebitDf, g_sCompanyCurrency)
-                Label13.Text = g_DataFunctionsDB.ReturnFormattedNum4(0, g_sCompanyCurrency)
+                Label12.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.DebitDf, globalvars.g_sCompanyCurrency)
+                Label13.Text = g_DataFunctionsDB.ReturnFormattedNum4(0, globalvars.g_sCompanyCurrency)
             Else
-                Label13.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.CreditDf, g_sCompanyCurrency)
-                Label12.Text = g_DataFunctionsDB.ReturnFormattedNum4(0, g_sCompanyCurrency)
+                Label13.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.CreditDf, globalvars.g_sCompanyCurrency)
+                Label12.Text = g_DataFunctionsDB.ReturnFormattedNum4(0, globalvars.g_sCompanyCurrency)
             End If
             ' Foreign currency totals are kept only for accounts that allow FC and only when a
             ' currency is known. That currency comes from the entry combo or, in mode 2, from
             ' the grid row. The FC totals are rounded with the company currency rules.
             If bAcctAllowFC1 And (F.Length(cbo1.Text) > 0 Or F.Length(sCurr) <> 0) Then
-                m_uvSBook.DebitFC = g_DataFunctionsDB.ReturnRoundedNum(m_uvSBook.DebitFC, g_sCompanyCurrency)
-                m_uvSBook.CreditFC = g_DataFunctionsDB.ReturnRoundedNum(m_uvSBook.CreditFC, g_sCompanyCurrency)
+                m_uvSBook.DebitFC = g_DataFunctionsDB.ReturnRoundedNum(m_uvSBook.DebitFC, globalvars.g_sCompanyCurrency)
+                m_uvSBook.CreditFC = g_DataFunctionsDB.ReturnRoundedNum(m_uvSBook.CreditFC, globalvars.g_sCompanyCurrency)
                 m_uvSBook.FCDf = m_uvSBook.DebitFC - m_uvSBook.CreditFC
                 Label16.Text = g_DataFunctionsDB.ReturnFormattedNum4(m_uvSBook.FCDf, cbo1.Text)
                 If F.Length(cbo1.Text) > 0 Then CheckFCCode()
@@ -338,16 +338,16 @@ Partial Public Class frmSingleBooking
 
                 Case 1 'Close
                     sSecurity = "7.11.01.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sSecurity, 0, 0) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sSecurity, 0, 0) Then
                         If ValidateBalance() = True Then CloseForm()
                     End If
                 Case 2 'Add
                     sSecurity = "7.11.01.000"
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sSecurity, 0, 0) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sSecurity, 0, 0) Then
 
                         If cbo1.Visible And F.Length(cbo1.Text) <= 0 And cbo1.Enabled = True Then
                         End If
-                        If bFCFlag = True Then
+                        If globalVarsGL.bFCFlag = True Then
                             ' An exchange rate is fetched only when the currency differs from
                             ' the one last used. bUpdate is True during GetExchRate unless
                             ' sRate is "Edit". It is always left False afterwards, which also
@@ -378,7 +378,7 @@ Partial Public Class frmSingleBooking
                     End If
                 Case 3 'Delete
                     sSecurity = "7.11.01.000"      'Already Exsited in left panel delete button
-                    If g_DataEx.AccessRight(F.GVal(g_lUserNr.ToString), sSecurity, 0, 0) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sSecurity, 0, 0) Then
                         DelData()
                         If Not bBlankRowPresent Then txt0.Focus()
                     End If

@@ -29,7 +29,7 @@ Module modDeclares
     Public g_DateFunctions As quanoNex.DateFunctions = Nothing
     Public g_DataFunctions As quanoNex.DataFunctions = Nothing
     Public g_DataFunctionsDB As quanoNex.DataFunctionsDB = Nothing
-    Public g_CCCO As CCCOClass.inntactCCCO = Nothing
+    Public g_CCCO As CCCOClass.mivelorCCCO = Nothing
     Public g_Messages As calsaVel.Messages = Nothing
     Public Factory As Short
     Public globalvarsAR As New zenraRo.ARGlobalVars

@@ -68,6 +68,7 @@ Partial Friend Module modGLReportFunctions
         Dim nPreCCID As Short
         Dim nPosition As Short
         Dim nSubTypeId As Short
+        Dim nTempType As Short = 7 'GL module, as the other GL reports pass to CreateTemporaryTable
         Dim i, j, nIndex8 As Short
         Dim nIndex As Integer
         Dim dTempView As DataTable

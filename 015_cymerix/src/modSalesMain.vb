@@ -1496,7 +1496,7 @@ Module modSalesMain
             g_DataEx = New DataExclussion(globalvars.g_bLngFileOK, globalvars.g_sMessLngFile, BLLDF)
 
             g_DataEx.SetAppTitle = globalvars.g_sAppTitle
-            g_CCCO = New CCCOClass.inntactCCCO(BLLDF)
+            g_CCCO = New CCCOClass.mivelorCCCO(BLLDF)
 
             ' Created again after the company is open. SetCompanyCurrency must follow, or the
             ' value is lost with the old instance.
