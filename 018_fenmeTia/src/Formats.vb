@@ -81,14 +81,14 @@ Public Class Formats
     ''' <summary>
     ''' Left part of the text of a value; Nothing and DBNull give "".
     ''' </summary>
-    Public Function Left(ByVal vWhat As Object, ByVal nLength As Integer) As String
+    Public Shared Function Left(ByVal vWhat As Object, ByVal nLength As Integer) As String
         Return Strings.Left(ToText(vWhat), nLength)
     End Function
 
     ''' <summary>
     ''' Right part of the text of a value; Nothing and DBNull give "".
     ''' </summary>
-    Public Function Right(ByVal vWhat As Object, ByVal nLength As Integer) As String
+    Public Shared Function Right(ByVal vWhat As Object, ByVal nLength As Integer) As String
         Return Strings.Right(ToText(vWhat), nLength)
     End Function
 

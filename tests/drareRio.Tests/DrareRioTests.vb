@@ -1,0 +1,43 @@
+Imports vallaTro
+Imports Xunit
+
+' The order library: the check digits and VESR number of the payment slip, and the customer name lookup on a Jet file.
+Public Class DrareRioTests
+    Private ReadOnly ODF As New drareRio.OrderDataFunctions
+
+    <Fact>
+    Public Sub CheckDigitMod10SkipsNonDigits()
+        Assert.Equal(7S, ODF.ReturnCheckDigit("21000000000313947143000901"))
+        Assert.Equal(9S, ODF.ReturnCheckDigit("01-12345-"))
+        Assert.Equal(0S, ODF.ReturnCheckDigit(""))
+    End Sub
+
+    <Fact>
+    Public Sub CheckDigitMod11()
+        Assert.Equal(6S, ODF.ReturnCheckDigit11("123"))
+        Assert.Equal(6S, ODF.ReturnCheckDigit11("1-2 3"))
+        Assert.Equal(5S, ODF.ReturnCheckDigit11("12345678"))
+        Assert.Equal(0S, ODF.ReturnCheckDigit11("0"))
+    End Sub
+
+    <Fact>
+    Public Sub PrepareVESRNrPadsGroups()
+        Assert.Equal("010123456", ODF.PrepareVESRNr("01-12345-6"))
+        Assert.Equal("010002345", ODF.PrepareVESRNr("1-234-5"))
+        Assert.Equal("300987650", ODF.PrepareVESRNr("30-98765-"))
+    End Sub
+
+    <Fact>
+    Public Sub CustomerNameFollowsAddress()
+        Dim BL As New DatabaseFunctionBL(0)
+        BL.InitDB(1, 2, "", IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb"), "", "", False)
+        For Each s As String In {"CREATE TABLE MLC001 (Cusnum LONG, Cusadnum LONG)", "CREATE TABLE MLA001 (Adrnum LONG, Adrname TEXT(50))",
+                                 "INSERT INTO MLC001 VALUES (7, 70)", "INSERT INTO MLC001 VALUES (8, 80)", "INSERT INTO MLA001 VALUES (70, 'Meier AG')"}
+            BL.ExecuteSQL(1, s)
+        Next
+        Dim db As New drareRio.OrderDataFunctionsDB(BL)
+        Assert.Equal("Meier AG", db.GetCustomerName(7))
+        Assert.Equal("", db.GetCustomerName(8))
+        Assert.Equal("", db.GetCustomerName(9))
+    End Sub
+End Class
