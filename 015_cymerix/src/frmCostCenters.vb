@@ -68,7 +68,7 @@ Public Class frmCostCenters
         '**********************************************************************************************************
 
         Try
-            If g_bLngFileOK Then ShowLabelsGL(Me)
+            If globalvars.g_bLngFileOK Then ShowLabelsGL(Me)
 
         Catch ex As Exception
         End Try
@@ -203,7 +203,7 @@ Public Class frmCostCenters
 
             ' When the module flag is off, the grid keeps whatever it showed before, not even
             ' cleared.
-            If g_bGL1ModOK = False Then Exit Sub
+            If globalvars.g_bGL1ModOK = False Then Exit Sub
 
             Dim sSQL As String = CreateSQL()
             Dim dt As DataTable
@@ -291,7 +291,7 @@ Public Class frmCostCenters
                     ' "grd0_col" & index. For example, the section is "frmCostCentersAP" and the
                     ' key is "grd0_col1" for Description. An empty entry falls back to the
                     ' built-in name.
-                    sCol = ReadProfileString(Me.Name, "grd0_col" & iCol, g_sGLFrmLngFile)
+                    sCol = ReadProfileString(Me.Name, "grd0_col" & iCol, globalVarsGL.g_sGLFrmLngFile)
                     If sCol = "" Then sCol = arrGrdCol(iCol).ColumnName
                     ' Name must stay equal to the data field, since LoadTable looks up the cell by
                     ' the name "Code".

@@ -119,7 +119,7 @@ Partial Public Class frmCostStatementMatrix
                 End If
             End If
 
-            rsData3 = BLLDF.ExecuteDataTable(enumTypeConnection.NonEntity, sSQL).DefaultView
+            rsData3 = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
             ' nEnd keeps the end of the previous page and nCountVariable is the page size, so each
             ' call shows the next block of accounts. With nEnd = 0, nCountVariable = 10 and 25
             ' accounts, successive calls show 0-9, 10-19 and then 20-24.
@@ -184,7 +184,7 @@ Partial Public Class frmCostStatementMatrix
 
                     'case the CostSharing table contains the cost
                     sSQL = "SELECT * FROM CostSharing WHERE ((CodeNrLink) = " & sCodeNr & ")" & " ORDER BY CodeNr;"
-                    rsData = BLLDF.ExecuteDataTable(enumTypeConnection.NonEntity, sSQL).DefaultView
+                    rsData = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
                     'If there is a cost
                     If rsData.Count <> 0 Then
                         ' grd1 gets exactly one row per account, here or in the Else branch, so it
@@ -320,7 +320,7 @@ Partial Public Class frmCostStatementMatrix
             End If
 
 
-            rsNew = BLLDF.ExecuteDataTable(enumTypeConnection.NonEntity, sSQL).DefaultView
+            rsNew = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
 
             If rsNew.Count > 0 Then
                 For nRow = 0 To rsNew.Count - 1
@@ -403,7 +403,7 @@ Partial Public Class frmCostStatementMatrix
                             arrWhere(y).Value = " = " & sValue 'this code
                             arrWhere(y).Value = " = '" & sValue & "'"
 
-                            BLLDF.UpdateData(enumTypeConnection.NonEntity, arrField, sDBMatrix, arrWhere) 'the Chart of Account table
+                            BLLDF.UpdateData(DatabaseFunctionBL.DB_COMPANY, arrField, sDBMatrix, arrWhere) 'the Chart of Account table
                         End If
                     Catch ex As Exception
 
@@ -441,7 +441,7 @@ Partial Public Class frmCostStatementMatrix
                     & " And (([Chart of Accounts].Kind) = 4) ) ORDER BY [Chart of Accounts].Code;"
             End If
 
-            rsNew = BLLDF.ExecuteDataTable(enumTypeConnection.NonEntity, sSQL).DefaultView
+            rsNew = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
 
             If rsNew.Count > 0 Then
                 For nCol = 0 To rsNew.Count - 1

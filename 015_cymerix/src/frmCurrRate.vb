@@ -48,7 +48,7 @@ Public Class frmCurrRate
             LoadcboTable0()                 'Load Currency Items
             LoadcboTable1()                 'Load Currency Group Items
             lblCount.Text = CStr(lst.Items.Count)
-            If g_bLngFileOK Then ShowLabelsGL(Me)
+            If globalvars.g_bLngFileOK Then ShowLabelsGL(Me)
             ' The caller chooses the start mode: cmd_shClick = 0 opens in add mode, and any other
             ' value edits the record whose Nr is in sNr. Both must be set before the form loads.
             If cmd_shClick = 0 Then : cmd_Click(cmd2, e)
@@ -140,7 +140,7 @@ Public Class frmCurrRate
             ' a date.
             lblBlankMask.Text = msk0.Text
             ' The box is limited to the length of the global date format string.
-            msk0.MaxLength = CInt(F.Length(g_sDateFormat))
+            msk0.MaxLength = CInt(F.Length(globalvars.g_sDateFormat))
         Catch ex As Exception
         End Try
     End Sub
@@ -205,7 +205,7 @@ Public Class frmCurrRate
                         ' DefaultButton2 makes No the default, so pressing Enter does not delete.
                         nStyle = MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2
                         Beep()
-                        nReply = MsgBox(g_Messages.ShowMessage(6), nStyle, g_sAppTitle)
+                        nReply = MsgBox(g_Messages.ShowMessage(6), nStyle, globalvars.g_sAppTitle)
                         If nReply = MsgBoxResult.Yes Then DelData()
                     Else
                         Close()
@@ -271,7 +271,7 @@ Public Class frmCurrRate
         End Try
     End Sub
     Private Sub SaveData1()
-        Dim cls As New CreateutField(g_nDatabaseType, g_sDateFormat)
+        Dim cls As New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
         Dim nrcd, i As Short
         Dim sTable As String, sStr As String
         Dim sCurCode, sCurExchCode, sCurGroup, sCurExchDate As String
@@ -298,7 +298,7 @@ Public Class frmCurrRate
                 cls.SetSQLFields("CurExchGrp", CStr(sCurGroup), FieldTypes.CharField)
                 cls.SetSQLFields("CurExchDate", CStr(CDate(msk0.Text)), FieldTypes.DateField)
                 cls.SetSQLFields("Date Entered", CStr(Today), FieldTypes.DateField)
-                cls.SetSQLFields("Entered By", APP_SIGN, FieldTypes.CharField)
+                cls.SetSQLFields("Entered By", globalVarsGL.APP_SIGN, FieldTypes.CharField)
                 arrField = cls.GetSQLFields()
                 BLLDF.AddData(1, arrField, "MLF010")
             Else
@@ -309,7 +309,7 @@ Public Class frmCurrRate
                 If oADataView.Count <> 0 Then
                     i = CShort(oADataView(0)("Nr"))
                     cls.SetSQLFields("Date Updated", Now.ToShortDateString, FieldTypes.DateField)
-                    cls.SetSQLFields("Updated By", APP_SIGN, FieldTypes.CharField)
+                    cls.SetSQLFields("Updated By", globalVarsGL.APP_SIGN, FieldTypes.CharField)
                     arrField = cls.GetSQLFields()
                     ReDim arrWhere(0)
                     arrWhere(0).Name = "Nr"
@@ -321,7 +321,7 @@ Public Class frmCurrRate
                     cls.SetSQLFields("CurExchGrp", CStr(sCurGroup), FieldTypes.CharField)
                     cls.SetSQLFields("CurExchDate", CStr(CDate(msk0.Text)), FieldTypes.DateField)
                     cls.SetSQLFields("Date Entered", CStr(Today), FieldTypes.DateField)
-                    cls.SetSQLFields("Entered By", APP_SIGN, FieldTypes.CharField)
+                    cls.SetSQLFields("Entered By", globalVarsGL.APP_SIGN, FieldTypes.CharField)
                     arrField = cls.GetSQLFields()
                     BLLDF.AddData(1, arrField, "MLF010")
                 End If
@@ -565,7 +565,7 @@ Public Class frmCurrRate
                     If g_DataEx.IsItOkayToEnter("MLF010", sRecord, bMango) Then
                         cbo0.Text = Format(oADataView(0)("CurExchCode").ToString, "{0}")
                         cbo1.Text = Format(oADataView(0)("CurExchGrp").ToString, "{0}")
-                        msk0.Text = Format(oADataView(0)("CurExchDate"), g_sDateFormat)
+                        msk0.Text = Format(oADataView(0)("CurExchDate"), globalvars.g_sDateFormat)
                         txt0.Text = Format(oADataView(0)("CurExchRate").ToString, "{0}")
                         If oADataView(0)("CurExchActive") = True Then chk0.Checked = True Else chk0.Checked = False
                         lblOption.Tag = "0"
@@ -622,7 +622,7 @@ Public Class frmCurrRate
         Try
             cbo0.SelectedIndex = 0
             cbo1.SelectedIndex = 0
-            msk0.Text = Format(Now, g_sDateFormat)
+            msk0.Text = Format(Now, globalvars.g_sDateFormat)
             txt0.Text = ""
             chk0.Checked = True
             ' Setting the combo indexes and the two texts above fires their change handlers, which

@@ -75,7 +75,7 @@ Partial Public Class frmFinancialOptions
       '------------------------------------------------------------------------------------ A/P Options:
       g_PageCounterAP = F.GVal(profile.ReadProfileString("A/P Options", "ListPage", ""))
       txt3.Text = Format(g_PageCounterAP, "00")
-      sHelp = Trim(CStr(g_lCompanyNr))
+      sHelp = Trim(CStr(globalvars.g_lCompanyNr))
       '     Use voucher date:
       sData = F.GVal(profile.ReadProfileString("A/P Options", "Use Voucher Date", ""))
       If sData = "-1" Then
@@ -120,7 +120,7 @@ Partial Public Class frmFinancialOptions
       If Not (sData = "") Then
         txt4.Text = sData
         bResult = ShowAccountNr(txt4, lkpInfo0, sData, True, 1, globalvars.g_sCompanyCurrency, 2)
-        If g_bCCCOFlag Then
+        If globalvars.g_bCCCOFlag Then
           If bResult Then
             sData = Trim(profile.ReadProfileString("A/P Default", "PaymentAccount", ""))
             ' Cleared first so values from an earlier call do not remain when one of the lookups
@@ -149,18 +149,18 @@ Partial Public Class frmFinancialOptions
 
       '------------------------------------------------------------------------------------ G/L Options:
       ShowCountersAP()
-      g_PageCounterGL = F.GVal(profile.ReadProfileString("G/L Options", "ListPage", ""))
+      globalvars.g_PageCounterGL = F.GVal(profile.ReadProfileString("G/L Options", "ListPage", ""))
       '      Ensure that the G/L Reports get a number:
-      g_PageCounterGL = Format(g_PageCounterGL, "00")
+      globalvars.g_PageCounterGL = Format(globalvars.g_PageCounterGL, "00")
       ' A missing or zero G/L list page is saved as 10 and read back, so the G/L reports always
       ' have a page number.
-      If g_PageCounterGL = 0 Then
+      If globalvars.g_PageCounterGL = 0 Then
         Call profile.SaveProfileString("G/L Options", "Listpage", Format(10, "00"), "")
-        g_PageCounterGL = F.GVal(profile.ReadProfileString("G/L Options", "ListPage", ""))
+        globalvars.g_PageCounterGL = F.GVal(profile.ReadProfileString("G/L Options", "ListPage", ""))
       End If
       '     Start the G/L options:
       sData = g_DataFunctionsDB.GetCTF("CNTR10", "1")
-      txt5.Text = g_PageCounterGL
+      txt5.Text = globalvars.g_PageCounterGL
       txt6.Text = sData
       '     Use voucher date:
       sData = profile.ReadProfileString("G/L Options", "Use Voucher Date", "")

@@ -91,7 +91,7 @@ Public Class frmPrintBox1PH
 
         Try
 
-            If g_bLngFileOK = True Then Call ShowLabelsGL(Me)
+            If globalvars.g_bLngFileOK = True Then Call ShowLabelsGL(Me)
 
             ' Replaces the designer's date mask so the month field takes a two-digit month, a dot
             ' and a four-digit year.
@@ -128,12 +128,12 @@ Public Class frmPrintBox1PH
 
         Try
 
-            If g_nActYearCurrent = True Then
-                dStart = g_dActCalStart
-                dEnd = g_dActCalEnd
+            If globalVarsGL.g_nActYearCurrent = True Then
+                dStart = globalVarsGL.g_dActCalStart
+                dEnd = globalVarsGL.g_dActCalEnd
             Else
-                dStart = g_dPrevCalStart
-                dEnd = g_dPrevCalEnd
+                dStart = globalVarsGL.g_dPrevCalStart
+                dEnd = globalVarsGL.g_dPrevCalEnd
             End If
 
             ' Keeps the year of the chosen calendar but takes the month and day from today.
@@ -141,8 +141,8 @@ Public Class frmPrintBox1PH
             dStart = DateSerial(dStart.Year, Now.Month, SetDates_PH(Now))
             dEnd = DateSerial(dEnd.Year, Now.Month, SetDates_PH(Now))
 
-            msk0.Text = VB.Format(dStart, g_sDateFormat)
-            msk1.Text = VB.Format(dEnd, g_sDateFormat)
+            msk0.Text = VB.Format(dStart, globalvars.g_sDateFormat)
+            msk1.Text = VB.Format(dEnd, globalvars.g_sDateFormat)
 
         Catch ex As Exception
         End Try

@@ -30,7 +30,7 @@ Partial Public Class frmPrintBox3GL
 
             sTempPath = Trim$(profile.ReadProfileString("Path Settings", "LLTempPath", ""))
             ' An empty or blank temp path setting falls back to the application folder.
-            If F.Length(sTempPath.Trim) <= 0 Then sTempPath = g_sAppPath
+            If F.Length(sTempPath.Trim) <= 0 Then sTempPath = globalvars.g_sAppPath
 
             ' A new engine is created on every call and disposed in Finally, so g_ListLabel must
             ' not be used after this sub returns.
@@ -58,7 +58,7 @@ Partial Public Class frmPrintBox3GL
             'Does the Project Exist?
             bPrintLogo = GetLLReportFlagGL(7, nKey)
             If Not File.Exists(sFile) Then
-                MsgBox(g_Messages.ShowMessage(330), MsgBoxStyle.Critical, g_sAppTitle)
+                MsgBox(g_Messages.ShowMessage(330), MsgBoxStyle.Critical, globalvars.g_sAppTitle)
 
                 Exit Sub
             End If
@@ -68,22 +68,22 @@ Partial Public Class frmPrintBox3GL
 
             Select Case nIndex
                 Case 0
-                    g_ListLabel.Core.LlPrintWithBoxStart(combit.ListLabel17.LlProject.Card, sFile, combit.ListLabel17.LlPrintMode.Preview, combit.ListLabel17.LlBoxType.NormalMeter, frmWhat.Handle, g_Messages.ShowMessage(nBase + 122))
+                    g_ListLabel.Core.LlPrintWithBoxStart(combit.ListLabel17.LlProject.Card, sFile, combit.ListLabel17.LlPrintMode.Preview, combit.ListLabel17.LlBoxType.NormalMeter, frmWhat.Handle, g_Messages.ShowMessage(globalvars.nBase + 122))
                     bPreview = True
                 Case 1
-                    g_ListLabel.Core.LlPrintWithBoxStart(combit.ListLabel17.LlProject.Card, sFile, combit.ListLabel17.LlPrintMode.Normal, combit.ListLabel17.LlBoxType.NormalMeter, frmWhat.Handle, g_Messages.ShowMessage(nBase + 123))
+                    g_ListLabel.Core.LlPrintWithBoxStart(combit.ListLabel17.LlProject.Card, sFile, combit.ListLabel17.LlPrintMode.Normal, combit.ListLabel17.LlBoxType.NormalMeter, frmWhat.Handle, g_Messages.ShowMessage(globalvars.nBase + 123))
                     bPreview = False
                 Case 3
-                    g_ListLabel.Core.LlPrintWithBoxStart(combit.ListLabel17.LlProject.Card, sFile, combit.ListLabel17.LlPrintMode.Export, combit.ListLabel17.LlBoxType.NormalMeter, frmWhat.Handle, g_Messages.ShowMessage(nBase + 392))
+                    g_ListLabel.Core.LlPrintWithBoxStart(combit.ListLabel17.LlProject.Card, sFile, combit.ListLabel17.LlPrintMode.Export, combit.ListLabel17.LlBoxType.NormalMeter, frmWhat.Handle, g_Messages.ShowMessage(globalvars.nBase + 392))
                     ' These are set before LlPrintOptionsDialog so that the dialog opens with
                     ' them.
                     g_ListLabel.Core.LlPrintSetOption(combit.ListLabel17.LlPrintOption.Copies, -32768)
                     g_ListLabel.Core.LlPrintSetOption(combit.ListLabel17.LlPrintOption.StartPage, -32768)
                     g_ListLabel.Core.LlPrintSetOption(CType(13, combit.ListLabel17.LlPrintOption), 4)
-                    g_ListLabel.Core.LlPrintOptionsDialog(frmWhat.Handle, g_Messages.ShowMessage(nBase + 392))
+                    g_ListLabel.Core.LlPrintOptionsDialog(frmWhat.Handle, g_Messages.ShowMessage(globalvars.nBase + 392))
                 Case 4
-                    g_ListLabel.Core.LlPrintWithBoxStart(combit.ListLabel17.LlProject.Card, sFile, combit.ListLabel17.LlPrintMode.Normal, combit.ListLabel17.LlBoxType.NormalMeter, frmWhat.Handle, g_Messages.ShowMessage(nBase + 123))
-                    g_ListLabel.Core.LlPrintOptionsDialog(frmWhat.Handle, g_Messages.ShowMessage(nBase + 123))
+                    g_ListLabel.Core.LlPrintWithBoxStart(combit.ListLabel17.LlProject.Card, sFile, combit.ListLabel17.LlPrintMode.Normal, combit.ListLabel17.LlBoxType.NormalMeter, frmWhat.Handle, g_Messages.ShowMessage(globalvars.nBase + 123))
+                    g_ListLabel.Core.LlPrintOptionsDialog(frmWhat.Handle, g_Messages.ShowMessage(globalvars.nBase + 123))
                     bPreview = False
             End Select
 
@@ -170,7 +170,7 @@ Partial Public Class frmPrintBox3GL
                         sSQL = "SELECT DISTINCTROW [Report Names].* "
                         sSQL = sSQL & "From [Report Names] "
                         sSQL = sSQL & "WHERE (([Report Names].[Module]=" & nModule & ")"
-                        sSQL = sSQL & " AND ([Report Names].[Report]=" & Format$(REPORT_TYPE_NUM, "") & ")"
+                        sSQL = sSQL & " AND ([Report Names].[Report]=" & Format$(globalVarsGL.REPORT_TYPE_NUM, "") & ")"
                         sSQL = sSQL & " AND ([Report Names].[Key]=" & Format$(nKey, "") & "));"
                         dv = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
 
@@ -190,7 +190,7 @@ Partial Public Class frmPrintBox3GL
                                     sPath = sPath + "\"
                                 End If
                             Else
-                                sPath = sLLPath
+                                sPath = globalvars.sLLPath
                                 If Not F.Right(sPath, 1) = "\" Then
                                     sPath = sPath + "\"
                                 End If
@@ -207,7 +207,7 @@ Partial Public Class frmPrintBox3GL
                     Else
                         sSQL = "SELECT [Report Names].* From [Report Names] "
                         sSQL = sSQL & "WHERE ([Report Names].Module = " & nModule & ") "
-                        sSQL = sSQL & "AND ([Report Names].Report = " & Format$(REPORT_TYPE_NUM, "") & ")"
+                        sSQL = sSQL & "AND ([Report Names].Report = " & Format$(globalVarsGL.REPORT_TYPE_NUM, "") & ")"
                         sSQL = sSQL & "AND ([Report Names].[Key] = " & Format$(nKey, "") & ");"
                         dv = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
 
@@ -224,7 +224,7 @@ Partial Public Class frmPrintBox3GL
                                     sPath = sPath + "\"
                                 End If
                             Else
-                                sPath = sLLPath
+                                sPath = globalvars.sLLPath
                                 If Not F.Right(sPath, 1) = "\" Then
                                     sPath = sPath + "\"
                                 End If
@@ -260,7 +260,7 @@ Partial Public Class frmPrintBox3GL
 
                 LoadCompanyArraysGL()
                 LoadVATStatementVariables()
-                LoadDummyData(REPORT_TYPE_NUM)
+                LoadDummyData(globalVarsGL.REPORT_TYPE_NUM)
 
                 nCount = dvSet.Count
 
@@ -277,7 +277,7 @@ Partial Public Class frmPrintBox3GL
                 i = 0
 
                 For nYear = 1 To nEnd
-                    LoadDummyData(REPORT_TYPE_NUM)
+                    LoadDummyData(globalVarsGL.REPORT_TYPE_NUM)
                     LoadVATStatementVariables()
 
                     nOrderBy = 0
@@ -322,7 +322,7 @@ Partial Public Class frmPrintBox3GL
 
             ' Runs even after a failure, so the temp tables are always dropped. The name is the
             ' company number followed by "7", e.g. company 12 gives "127".
-            g_DataFunctionsDB.DeleteTempTables(g_lCompanyNr.ToString & "7")
+            g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
 
         End Try
 

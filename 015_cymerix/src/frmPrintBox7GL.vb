@@ -29,7 +29,7 @@ Public Class frmPrintBox7GL
 
             GetTemplate()
 
-            If (g_bLngFileOK = True) Then
+            If (globalvars.g_bLngFileOK = True) Then
                 ShowLabelsGL(Me)
             End If
 
@@ -174,12 +174,12 @@ Public Class frmPrintBox7GL
         Dim sPrevYear As String
 
         Try
-            If (g_nActYearCurrent = True) Then
-                sActYear = g_sActYear
-                sPrevYear = g_sPrevYear
+            If (globalVarsGL.g_nActYearCurrent = True) Then
+                sActYear = globalVarsGL.g_sActYear
+                sPrevYear = globalVarsGL.g_sPrevYear
             Else
-                sActYear = g_sPrevYear
-                sPrevYear = g_sPrevPrevYear
+                sActYear = globalVarsGL.g_sPrevYear
+                sPrevYear = globalVarsGL.g_sPrevPrevYear
             End If
 
 
@@ -221,12 +221,12 @@ Public Class frmPrintBox7GL
         Dim sSQL As String
 
         Try
-            If (g_nActYearCurrent = True) Then
-                sActYear = g_sActYear
-                sPrevYear = g_sPrevYear
+            If (globalVarsGL.g_nActYearCurrent = True) Then
+                sActYear = globalVarsGL.g_sActYear
+                sPrevYear = globalVarsGL.g_sPrevYear
             Else
-                sActYear = g_sPrevYear
-                sPrevYear = g_sPrevPrevYear
+                sActYear = globalVarsGL.g_sPrevYear
+                sPrevYear = globalVarsGL.g_sPrevPrevYear
             End If
 
             Try
@@ -308,15 +308,15 @@ Public Class frmPrintBox7GL
             cbo0.Items.Clear()
 
             ' A Date never assigned converts to 0, so the list then starts at the current year.
-            If g_dPrevCalStart.ToOADate <> 0 Then
-                nYear = CDbl(F.GVal(Format(g_dPrevCalStart, "yyyy")))
-                sYear = g_sPrevYear.ToString
+            If globalVarsGL.g_dPrevCalStart.ToOADate <> 0 Then
+                nYear = CDbl(F.GVal(Format(globalVarsGL.g_dPrevCalStart, "yyyy")))
+                sYear = globalVarsGL.g_sPrevYear.ToString
             Else
-                nYear = CDbl(F.GVal(Format(g_dActCalStart, "yyyy")))
-                sYear = g_nActYearCurrent
+                nYear = CDbl(F.GVal(Format(globalVarsGL.g_dActCalStart, "yyyy")))
+                sYear = globalVarsGL.g_nActYearCurrent
             End If
 
-            While nYear <= CDbl(F.GVal(Format(g_dActCalEnd, "yyyy")))
+            While nYear <= CDbl(F.GVal(Format(globalVarsGL.g_dActCalEnd, "yyyy")))
                 cbo0.Items.Add(CStr(nYear))
                 nYear += 1
             End While

@@ -101,16 +101,16 @@ Public Class frmPrintBox8GL
             ' then "##Temp tblVAT3A", then "##Temp tblVAT3AA". The name contains a space, which is
             ' why every statement wraps it in square brackets.
             sTempTableName = "##Temp tblVAT3"
-            While BLLDF.TableExists(SQLConnTypes.CompanyConn, sTempTableName)
+            While BLLDF.TableExists(DatabaseFunctionBL.DB_COMPANY, sTempTableName)
                 sTempTableName = sTempTableName & "A"  'Add A to the name until the name be unique
             End While
             m_tblVAT3 = sTempTableName
             sSQL = "DROP TABLE [" & sTempTableName & "]"
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             ' creating temp table
             sSQL = "CREATE TABLE [" & sTempTableName & "] (BkgVATCode nvarchar(255), BkgVATIncl BIT, Vattext nvarchar(30), BkgamountDebit FLOAT, BkgamountCredit FLOAT, BkgVATBase FLOAT, Vatnumvat nvarchar(10), Vattype nvarchar(1), VATKZ nvarchar(10), Bkgvoucher INT, Bkgvouchseq INT, BkgText nvarchar(255), Bkgvoudate DATETIME, Bkgvatpercent FLOAT, BkgOrigin INT, [Entered By] nvarchar(255), BkgVatpUsed FLOAT);"
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
             ' INSERT ... SELECT matches columns by position, not by name. This list and the SELECT
             ' list below must stay in the same order and agree with the CREATE TABLE above.
             sSQL = "INSERT INTO [" & sTempTableName & "]("
@@ -149,7 +149,7 @@ Public Class frmPrintBox8GL
             End If
             ' Only booking lines with a VAT sequence number above zero are taken.
             sSQL = sSQL & "((Bkgvouseqvat)>0));"
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
         Catch ex As Exception
         Finally
             GetMWStSQLswiss = sSQL
@@ -280,8 +280,8 @@ Public Class frmPrintBox8GL
         Dim bRet As Boolean
 
         Try
-            If BLLDF.TableExists(SQLConnTypes.CompanyConn, "MLGCodesF") Then
-                bRet = FindADORecord(0, SQLConnTypes.CompanyConn, rs1, "MLGCodesF", "", "", "", False)
+            If BLLDF.TableExists(DatabaseFunctionBL.DB_COMPANY, "MLGCodesF") Then
+                bRet = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, rs1, "MLGCodesF", "", "", "", False)
                 If rs1.Count > 0 Then
                     chk1.Checked = False
                     lkp2.Enabled = True
@@ -291,8 +291,8 @@ Public Class frmPrintBox8GL
                 End If
             End If
 
-            If BLLDF.TableExists(SQLConnTypes.CompanyConn, "MLGAccountsF") Then
-                bRet = FindADORecord(0, SQLConnTypes.CompanyConn, rs2, "MLGAccountsF", "", "", "", False)
+            If BLLDF.TableExists(DatabaseFunctionBL.DB_COMPANY, "MLGAccountsF") Then
+                bRet = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, rs2, "MLGAccountsF", "", "", "", False)
                 If rs2.Count > 0 Then
                     chk3.Checked = False
                     lkp3.Enabled = True
@@ -660,7 +660,7 @@ Public Class frmPrintBox8GL
                 sSQL = sSQL & "((Bkgentrydate) Between CONVERT(DATETIME,'" & (dtStartDate) & "',101) AND CONVERT(DATETIME,'" & (dtEndDate) & "',101)) "
             End If
             sSQL = sSQL & ");"
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
         Catch ex As Exception
         Finally
             GetMWStSQL = True
@@ -712,7 +712,7 @@ Public Class frmPrintBox8GL
                 sSQL = sSQL & "((Bkgentrydate) Between CONVERT(DATETIME,'" & (dtStartDate) & "',101) AND CONVERT(DATETIME,'" & (dtEndDate) & "',101)) "
             End If
             sSQL = sSQL & ");"
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
         Catch ex As Exception
         Finally
             GetMWStSQL_Fixed = True
@@ -759,7 +759,7 @@ Public Class frmPrintBox8GL
                 sSQL = sSQL & "((Bkgentrydate) Between CONVERT(DATETIME,'" & (dtStartDate) & "',101) AND CONVERT(DATETIME,'" & (dtEndDate) & "',101)) AND "
             End If
             sSQL = sSQL & "((Bkgvouseqvat)>0));"
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
         Catch ex As Exception
         Finally
             GetMWStSQLSub = True
@@ -860,13 +860,13 @@ Public Class frmPrintBox8GL
             End If
             sSQL = sSQL & "((" & sTableName & ".Bkgvouseqvat)>0));"
             Err.Number = 0
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             ' macht multi user probleme..
             If Err.Number = 0 Then
                 sSQL = "DELETE " & sTempName & ".* FROM " & sTempName & ";"
                 Err.Number = 0
-                BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "INSERT INTO " & sTempName & " ( BkgVATCode, BkgVATIncl, Vattext, BkgamountDebit, BkgamountCredit, BkgVATBase, Vatnumvat, Vattype, VATKZ, Bkgvoucher, Bkgvouchseq, BkgText, Bkgvoudate, Bkgvatpercent, BkgOrigin, [Entered By], BkgVatpUsed, Bkgacctnum ) "
                 sSQL = sSQL & "SELECT DISTINCTROW " & sTableName & ".BkgVATCode, " & sTableName & ".BkgVATIncl, MLG004.Vattext, " & sTableName & ".BkgamountDebit, " & sTableName & ".BkgamountCredit, " & sTableName & ".BkgVATBase, MLG004.Vatnumvat, MLG004.Vattype, MLG004.VATKZ, " & sTableName & ".Bkgvoucher, " & sTableName & ".Bkgvouchseq, " & sTableName & ".BkgText, " & sTableName & ".Bkgvoudate, " & sTableName & ".Bkgvatpercent, " & sTableName & ".BkgOrigin, " & sTableName & ".[Entered By], " & sTableName & ".BkgVatpUsed, " & sTableName & ".Bkgacctnum FROM " & sTableName & " INNER JOIN MLG004 ON " & sTableName & ".BkgVATCode = MLG004.Vatcat WHERE ("
@@ -881,7 +881,7 @@ Public Class frmPrintBox8GL
                 End If
                 sSQL = sSQL & "((" & sTableName & ".Bkgvouseqvat)>0));"
                 Err.Number = 0
-                BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
             End If
 
             CreateMWStSQLSub = True
@@ -931,13 +931,13 @@ Public Class frmPrintBox8GL
             End If
             sSQL = sSQL & ");"
             Err.Number = 0
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             ' multi user probleme mit temp table..
             If Err.Number = 0 Then
                 sSQL = "DELETE " & sTempName & ".* FROM " & sTempName & ";"
                 Err.Number = 0
-                BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "INSERT INTO " & sTempName & " ( BkgVATCode, BkgVATIncl, BkgamountDebit, BkgamountCredit, BkgVATBase, Bkgvoucher, Bkgvouchseq, BkgText, Bkgvoudate, Bkgvatpercent, BkgOrigin, [Entered By], BkgVatpUsed, Bkgacctnum ) "
                 sSQL = sSQL & "SELECT DISTINCTROW " & sTableName & ".BkgVATCode, " & sTableName & ".BkgVATIncl, " & sTableName & ".BkgamountDebit, " & sTableName & ".BkgamountCredit, " & sTableName & ".BkgVATBase, " & sTableName & ".Bkgvoucher, " & sTableName & ".Bkgvouchseq, " & sTableName & ".BkgText, " & sTableName & ".Bkgvoudate, " & sTableName & ".Bkgvatpercent, " & sTableName & ".BkgOrigin, " & sTableName & ".[Entered By], " & sTableName & ".BkgVatpUsed, " & sTableName & ".Bkgacctnum FROM " & sTableName & " WHERE ("
@@ -951,7 +951,7 @@ Public Class frmPrintBox8GL
                 End If
                 sSQL = sSQL & ");"
                 Err.Number = 0
-                BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
             End If
 
             CreateMWStSQL = True
@@ -1005,13 +1005,13 @@ Public Class frmPrintBox8GL
             End If
             sSQL = sSQL & ");"
             Err.Number = 0
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             ' multi user probleme mit temp table..
             If Err.Number = 0 Then
                 sSQL = "DELETE " & sTempName & ".* FROM " & sTempName & ";"
                 Err.Number = 0
-                BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "INSERT INTO " & sTempName & " ( Bkgentrydate, BkgVATCode, BkgVATIncl, BkgamountDebit, BkgamountCredit, BkgVATBase, Bkgvoucher, Bkgvouchseq, BkgText, Bkgvoudate, Bkgvatpercent, BkgOrigin, [Entered By], BkgVatpUsed, Bkgacctnum ) "
                 sSQL = sSQL & "SELECT DISTINCTROW " & sTableName & ".Bkgentrydate, " & sTableName & ".BkgVATCode, " & sTableName & ".BkgVATIncl, " & sTableName & ".BkgamountDebit, " & sTableName & ".BkgamountCredit, " & sTableName & ".BkgVATBase, " & sTableName & ".Bkgvoucher, " & sTableName & ".Bkgvouchseq, " & sTableName & ".BkgText, " & sTableName & ".Bkgvoudate, " & sTableName & ".Bkgvatpercent, " & sTableName & ".BkgOrigin, " & sTableName & ".[Entered By], " & sTableName & ".BkgVatpUsed, " & sTableName & ".Bkgacctnum FROM " & sTableName & " WHERE ("
@@ -1025,7 +1025,7 @@ Public Class frmPrintBox8GL
                 End If
                 sSQL = sSQL & ");"
                 Err.Number = 0
-                BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
             End If
 
             CreateMWStSQL_Fixed = True
@@ -1070,13 +1070,13 @@ Public Class frmPrintBox8GL
             End If
             sSQL = sSQL & "((" & sTableName & ".Bkgvouseqvat)>0));"
             Err.Number = 0
-            BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             ' multi user probleme mit temp table..
             If Err.Number = 0 Then
                 sSQL = "DELETE " & sTempName & ".* FROM " & sTempName & ";"
                 Err.Number = 0
-                BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "INSERT INTO " & sTempName & " ( BkgVATCode, BkgVATIncl, Vattext, BkgamountDebit, BkgamountCredit, BkgVATBase, Vatnumvat, Vattype, VATKZ, Bkgvoucher, Bkgvouchseq, BkgText, Bkgvoudate, Bkgvatpercent, BkgOrigin, [Entered By], BkgVatpUsed, Bkgacctnum ) "
                 sSQL = sSQL & "SELECT DISTINCTROW " & sTableName & ".BkgVATCode, " & sTableName & ".BkgVATIncl, MLG004.Vattext, " & sTableName & ".BkgamountDebit, " & sTableName & ".BkgamountCredit, " & sTableName & ".BkgVATBase, MLG004.Vatnumvat, MLG004.Vattype, MLG004.VATKZ, " & sTableName & ".Bkgvoucher, " & sTableName & ".Bkgvouchseq, " & sTableName & ".BkgText, " & sTableName & ".Bkgvoudate, " & sTableName & ".Bkgvatpercent, " & sTableName & ".BkgOrigin, " & sTableName & ".[Entered By], " & sTableName & ".BkgVatpUsed, " & sTableName & ".Bkgacctnum FROM " & sTableName & " INNER JOIN MLG004 ON " & sTableName & ".BkgVATCode = MLG004.Vatcat WHERE ("
@@ -1088,7 +1088,7 @@ Public Class frmPrintBox8GL
                 End If
                 sSQL = sSQL & ");"
                 Err.Number = 0
-                BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
             End If
 
             CreateMWStSQL_ShowNoVAT = True
@@ -1132,30 +1132,30 @@ Public Class frmPrintBox8GL
                 globalVarsGL.g_sTempTableVAT = CreateTemporaryTable("MLGAccounts", 7, "")
                 If g_nDatabaseType = 0 Then
                     sSQL = "DELETE DISTINCTROW " & globalVarsGL.g_sTempTableVAT & ".* FROM " & globalVarsGL.g_sTempTableVAT & ";"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                     sSQL = "DELETE DISTINCTROW MLGAccountsF.* FROM MLGAccountsF;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 Else
                     sSQL = "DELETE From " & globalVarsGL.g_sTempTableVAT & " ;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                     sSQL = "DELETE From MLGAccountsF;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 End If
             Else
                 If g_nDatabaseType = 0 Then
                     sSQL = "DELETE DISTINCTROW " & globalVarsGL.g_sTempTableVAT & ".* FROM " & globalVarsGL.g_sTempTableVAT & ";"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                     sSQL = "DELETE DISTINCTROW MLGAccountsF.* FROM MLGAccountsF;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 Else
                     sSQL = "DELETE  From " & globalVarsGL.g_sTempTableVAT & " ;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                     sSQL = "DELETE  From MLGAccountsF;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 End If
             End If
 
-            bRet = FindADORecord(0, SQLConnTypes.CompanyConn, rs, "MLG001", "", "", "", False)
+            bRet = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, rs, "MLG001", "", "", "", False)
             ' rscount and i are Short, so more than 32,767 rows throws here. The Catch then
             ' returns False, with both tables already emptied.
             rscount = rs.Count
@@ -1166,8 +1166,8 @@ Public Class frmPrintBox8GL
                     oField.SetSQLFields("Chanum", Format(rs(i)("Chanum").ToString, "{0}"), SQLFieldTypes.String)
                     oField.SetSQLFields("Chatext", Format(rs(i)("Chatext").ToString, "{0}"), SQLFieldTypes.String)
                     arrField = oField.GetSQLFields
-                    BLLDF.AddData(SQLConnTypes.CompanyConn, arrField, globalVarsGL.g_sTempTableVAT)
-                    BLLDF.AddData(SQLConnTypes.CompanyConn, arrField, "MLGAccountsF")
+                    BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, globalVarsGL.g_sTempTableVAT)
+                    BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, "MLGAccountsF")
                     arrField = Nothing
                 Next i
             End If
@@ -1196,30 +1196,30 @@ Public Class frmPrintBox8GL
                 globalVarsGL.g_sTempTableVATCodes = CreateTemporaryTable("MLGCodes", 7, "")
                 If g_nDatabaseType = 0 Then
                     sSQL = "DELETE DISTINCTROW " & globalVarsGL.g_sTempTableVATCodes & ".* FROM " & globalVarsGL.g_sTempTableVATCodes & ";"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                     sSQL = "DELETE DISTINCTROW MLGCodesF.* FROM MLGCodesF;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 Else
                     sSQL = "DELETE From " & globalVarsGL.g_sTempTableVATCodes & " ;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                     sSQL = "DELETE From MLGCodesF;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 End If
             Else
                 If g_nDatabaseType = 0 Then
                     sSQL = "DELETE DISTINCTROW " & globalVarsGL.g_sTempTableVATCodes & ".* FROM " & globalVarsGL.g_sTempTableVATCodes & ";"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                     sSQL = "DELETE DISTINCTROW MLGCodesF.* FROM MLGCodesF;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 Else
                     sSQL = "DELETE From " & globalVarsGL.g_sTempTableVATCodes & " ;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                     sSQL = "DELETE From MLGCodesF ;"
-                    BLLDF.ExecuteSQL(SQLConnTypes.CompanyConn, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 End If
             End If
 
-            bRet = FindADORecord(0, SQLConnTypes.CompanyConn, rs, "MLG004", "", "", "", False)
+            bRet = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, rs, "MLG004", "", "", "", False)
             rscount = rs.Count
 
             If rscount > 0 Then
@@ -1228,8 +1228,8 @@ Public Class frmPrintBox8GL
                     oField.SetSQLFields("VatCat", Format(rs(i)("VatCat").ToString, "{0}"), SQLFieldTypes.String)
                     oField.SetSQLFields("Vattext", Format(rs(i)("Vattext").ToString, "{0}"), SQLFieldTypes.String)
                     arrField = oField.GetSQLFields
-                    BLLDF.AddData(SQLConnTypes.CompanyConn, arrField, globalVarsGL.g_sTempTableVATCodes)
-                    BLLDF.AddData(SQLConnTypes.CompanyConn, arrField, "MLGCodesF")
+                    BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, globalVarsGL.g_sTempTableVATCodes)
+                    BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, "MLGCodesF")
                     arrField = Nothing
                 Next i
             End If

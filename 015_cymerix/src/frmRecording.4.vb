@@ -35,7 +35,7 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "Book-Date"
             arrGrdCol(arrididx).ColumnDatafield = "Bkgentrydate"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
 
             ' The index must be raised before every ReDim. If a step is skipped, the next block
@@ -46,7 +46,7 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "Debit Acct."
             arrGrdCol(arrididx).ColumnDatafield = "BkgAcctNum"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
 
             arrididx = arrididx + 1
@@ -56,7 +56,7 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "Credit Acct."
             arrGrdCol(arrididx).ColumnDatafield = "BkgAcctNumOpp"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
 
             arrididx = arrididx + 1
@@ -65,7 +65,7 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "Voucher"
             arrGrdCol(arrididx).ColumnDatafield = "BkgVoucher"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
 
             arrididx = arrididx + 1
@@ -75,21 +75,21 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "Grp."
             arrGrdCol(arrididx).ColumnDatafield = "BkgVouchergr"
             arrGrdCol(arrididx).ColumnWidth = 50
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Vouch. Date"
             arrGrdCol(arrididx).ColumnDatafield = "BkgVouDate"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Booking Text"
             arrGrdCol(arrididx).ColumnDatafield = "BkgText"
             arrGrdCol(arrididx).ColumnWidth = 200
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
@@ -98,14 +98,14 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "Amount"
             arrGrdCol(arrididx).ColumnDatafield = "BkgAmount"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Amount incl. VAT"
             arrGrdCol(arrididx).ColumnDatafield = "BkgAmountVAT"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
 
             arrididx = arrididx + 1
@@ -113,28 +113,28 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "FC-Code"
             arrGrdCol(arrididx).ColumnDatafield = "BkgFCCode"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Exch.Rate"
             arrGrdCol(arrididx).ColumnDatafield = "BkgExchRate"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "FC-Amount"
             arrGrdCol(arrididx).ColumnDatafield = "BkgFCAmount"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "VAT-Code"
             arrGrdCol(arrididx).ColumnDatafield = "BkgVATCode"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignCenter
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleCenter
 
 
             arrididx = arrididx + 1
@@ -142,14 +142,14 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "VAT-Amount"
             arrGrdCol(arrididx).ColumnDatafield = "BkgVATBase"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Mode"
             arrGrdCol(arrididx).ColumnDatafield = "Mode"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
 
             arrididx = arrididx + 1
@@ -159,14 +159,14 @@ Partial Public Class frmRecording
             ' column reads a field named "Key" instead.
             arrGrdCol(arrididx).ColumnDatafield = "BkgVouchseq"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "TNr"
             arrGrdCol(arrididx).ColumnDatafield = "BkgTranNr"
             arrGrdCol(arrididx).ColumnWidth = 80
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
@@ -175,7 +175,7 @@ Partial Public Class frmRecording
             ' the Bkg-prefixed fields, these names must match a column named with a space.
             arrGrdCol(arrididx).ColumnDatafield = "Date Entered"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
@@ -184,35 +184,35 @@ Partial Public Class frmRecording
             ' The two user-name columns are the widest at 250. Together they take 500 of the 2570
             ' total width of this layout.
             arrGrdCol(arrididx).ColumnWidth = 250
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Date Updated"
             arrGrdCol(arrididx).ColumnDatafield = "Date Updated"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Updated By"
             arrGrdCol(arrididx).ColumnDatafield = "Updated By"
             arrGrdCol(arrididx).ColumnWidth = 250
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Cost Center"
             arrGrdCol(arrididx).ColumnDatafield = "BkgCC"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
             arrGrdCol(arrididx).ColumnName = "Cost Object"
             arrGrdCol(arrididx).ColumnDatafield = "BkgCO"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             arrididx = arrididx + 1
             ReDim Preserve arrGrdCol(arrididx)
@@ -221,7 +221,7 @@ Partial Public Class frmRecording
             arrGrdCol(arrididx).ColumnName = "Supplier Voucher"
             arrGrdCol(arrididx).ColumnDatafield = "BkgSupVoucherNr"
             arrGrdCol(arrididx).ColumnWidth = 100
-            arrGrdCol(arrididx).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(arrididx).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
 
         Catch ex As System.Exception
@@ -253,7 +253,7 @@ Partial Public Class frmRecording
             arrGrdCol(intArrIndex).ColumnName = "Account"
             arrGrdCol(intArrIndex).ColumnDatafield = "Account"
             arrGrdCol(intArrIndex).ColumnWidth = 80
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             intArrIndex = intArrIndex + 1
 
@@ -262,7 +262,7 @@ Partial Public Class frmRecording
             arrGrdCol(intArrIndex).ColumnName = "Bookingtext"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgText"
             arrGrdCol(intArrIndex).ColumnWidth = 150
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
@@ -271,63 +271,63 @@ Partial Public Class frmRecording
             arrGrdCol(intArrIndex).ColumnName = "Debit Amt."
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgDebit"
             arrGrdCol(intArrIndex).ColumnWidth = 120
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "Credit Amt."
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgCredit"
             arrGrdCol(intArrIndex).ColumnWidth = 120
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "FC-Code"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgFCCode"
             arrGrdCol(intArrIndex).ColumnWidth = 50
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "Exch. Rate"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgExchRate"
             arrGrdCol(intArrIndex).ColumnWidth = 100
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "FC-Amount"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgFCAmount"
             arrGrdCol(intArrIndex).ColumnWidth = 120
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "VAT-Code"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgVATCode"
             arrGrdCol(intArrIndex).ColumnWidth = 100
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignCenter
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleCenter
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "VAT-Amount"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgVATBase"
             arrGrdCol(intArrIndex).ColumnWidth = 80
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignRight
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleRight
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "Cost Center"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgCC"
             arrGrdCol(intArrIndex).ColumnWidth = 100
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "Cost Object"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgCO"
             arrGrdCol(intArrIndex).ColumnWidth = 100
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             ' The widths of this layout add up to 1520. Adding a column widens the total by its
             ' ColumnWidth.
@@ -336,28 +336,28 @@ Partial Public Class frmRecording
             arrGrdCol(intArrIndex).ColumnName = "VAT-Account"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgVATAccount"
             arrGrdCol(intArrIndex).ColumnWidth = 80
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "VAT-Percent"
             arrGrdCol(intArrIndex).ColumnDatafield = "BkgVATPercent"
             arrGrdCol(intArrIndex).ColumnWidth = 80
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "Side"
             arrGrdCol(intArrIndex).ColumnDatafield = "Side"
             arrGrdCol(intArrIndex).ColumnWidth = 80
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
             arrGrdCol(intArrIndex).ColumnName = "FC VAT"
             arrGrdCol(intArrIndex).ColumnDatafield = "FCVAT"
             arrGrdCol(intArrIndex).ColumnWidth = 80
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
             intArrIndex = intArrIndex + 1
             ReDim Preserve arrGrdCol(intArrIndex)
@@ -365,7 +365,7 @@ Partial Public Class frmRecording
             arrGrdCol(intArrIndex).ColumnName = "Key"
             arrGrdCol(intArrIndex).ColumnDatafield = "Key"
             arrGrdCol(intArrIndex).ColumnWidth = 80
-            arrGrdCol(intArrIndex).ColumnAlignment = GridAlignmentConstants.gridAlignLeft
+            arrGrdCol(intArrIndex).ColumnAlignment = DataGridViewContentAlignment.MiddleLeft
 
         Catch ex As System.Exception
 

@@ -82,7 +82,7 @@ Partial Public Class frmRecording
                             If CType(tabc2.Controls("tbp5").Controls("lstSB" & nWhichList.ToString), ListBox).Tag = "0" Then
                                 txtSB0.Text = Format(oData.Item(0).Item("Chanum").ToString, "{0}")
                                 cbo9.Text = txtSB0.Text
-                                If Not g_bCCCOFlag Then
+                                If Not globalvars.g_bCCCOFlag Then
                                     Try
                                         lbl61.Text = Format(oData.Item(0).Item("Chatext").ToString, "{0}")
                                     Catch ex As Exception

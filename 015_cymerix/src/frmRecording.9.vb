@@ -61,7 +61,7 @@ Partial Public Class frmRecording
                     If Not bUpdateRecord Then
                         'REgular recording
                         bIsDiv = False
-                        idxArray.Add(0, Format(oRow("Bkgentrydate"), g_sDateFormat))
+                        idxArray.Add(0, Format(oRow("Bkgentrydate"), globalvars.g_sDateFormat))
                         ' When nDebitDiv or nCreditDiv is above 1, that side is split. Its account
                         ' shows "DIV" and its amount comes from the caller's argument instead of
                         ' the row.
@@ -126,7 +126,7 @@ Partial Public Class frmRecording
                         ' Any failure while formatting the voucher date leaves column 5 blank
                         ' instead of dropping the row.
                         Try
-                            idxArray.Add(5, Format(oRow("BkgVouDate"), g_sDateFormat))
+                            idxArray.Add(5, Format(oRow("BkgVouDate"), globalvars.g_sDateFormat))
                         Catch ex As Exception
                             idxArray.Add(5, "")
                         End Try
@@ -196,7 +196,7 @@ Partial Public Class frmRecording
                         ' blank.
                         If Not IsDBNull(oRow("Date Entered")) Then
                             sUser = ColumnOrigin(0, Format(oRow("Entered By").ToString, "{0}"))
-                            idxArray.Add(17, Format(oRow("Date Entered"), g_sDateFormat))
+                            idxArray.Add(17, Format(oRow("Date Entered"), globalvars.g_sDateFormat))
                             idxArray.Add(NUM_GRID_COLS, sUser)
                         Else
                             idxArray.Add(17, "")
@@ -205,7 +205,7 @@ Partial Public Class frmRecording
 
                         If Not IsDBNull(oRow("Date Updated")) Then
                             sCUser = ColumnOrigin(1, Format(oRow("Updated By").ToString, "{0}"))
-                            idxArray.Add(19, Format(oRow("Date Updated"), g_sDateFormat))
+                            idxArray.Add(19, Format(oRow("Date Updated"), globalvars.g_sDateFormat))
                             idxArray.Add(20, sCUser)
                         Else
                             idxArray.Add(19, "")
@@ -241,7 +241,7 @@ Partial Public Class frmRecording
                         End Try
                     Else
                         'Update record by text boxes (original values)
-                        idxArray.Add(0, Format(oRow("Bkgentrydate"), g_sDateFormat))
+                        idxArray.Add(0, Format(oRow("Bkgentrydate"), globalvars.g_sDateFormat))
 
                         ' The dAmountDebit argument is replaced by the amount box. On this path it
                         ' only feeds column 8 of split entries, so for those rows columns 7 and 8
@@ -290,7 +290,7 @@ Partial Public Class frmRecording
 
                         idxArray.Add(4, Format(oRow("BkgVouchergr").ToString, "{0}"))
                         Try
-                            idxArray.Add(5, Format(oRow("BkgVouDate"), g_sDateFormat))
+                            idxArray.Add(5, Format(oRow("BkgVouDate"), globalvars.g_sDateFormat))
                         Catch ex As Exception
                             idxArray.Add(5, "")
                         End Try
@@ -354,7 +354,7 @@ Partial Public Class frmRecording
 
                         idxArray.Add(16, F.GVal(Format(oRow("BkgTranNr").ToString, "{0}")))
 
-                        idxArray.Add(17, Format(oRow("Date Entered"), g_sDateFormat))
+                        idxArray.Add(17, Format(oRow("Date Entered"), globalvars.g_sDateFormat))
 
                         sUser = ColumnOrigin(0, Format(oRow("Entered By").ToString, "{0}"))
                         idxArray.Add(NUM_GRID_COLS, sUser)
@@ -363,7 +363,7 @@ Partial Public Class frmRecording
                             idxArray.Add(19, "")
                             idxArray.Add(20, "")
                         Else
-                            idxArray.Add(19, Format(oRow("Date Updated"), g_sDateFormat))
+                            idxArray.Add(19, Format(oRow("Date Updated"), globalvars.g_sDateFormat))
 
                             sCUser = ColumnOrigin(1, Format(oRow("Updated By").ToString, "{0}"))
                             idxArray.Add(20, sCUser)
@@ -394,7 +394,7 @@ Partial Public Class frmRecording
                     oRow = Nothing
                 End If
             Else
-                idxArray.Add(0, Format(srEntryDate, g_sDateFormat))
+                idxArray.Add(0, Format(srEntryDate, globalvars.g_sDateFormat))
                 dAmountDebit = g_DataFunctions.GetValue(txt4.Text.ToString)
                 If txt0.Text = "DIV" Or txt1.Text = "DIV" Then
                     bIsDiv = True
@@ -436,7 +436,7 @@ Partial Public Class frmRecording
                 idxArray.Add(3, Format(srVoucher.ToString, "{0}"))
                 idxArray.Add(4, Format(srVouchergr.ToString, "{0}"))
                 Try
-                    idxArray.Add(5, Format(srVoudate, g_sDateFormat))
+                    idxArray.Add(5, Format(srVoudate, globalvars.g_sDateFormat))
                 Catch ex As Exception
                     idxArray.Add(5, "")
                 End Try
@@ -501,7 +501,7 @@ Partial Public Class frmRecording
                 idxArray.Add(15, F.GVal(Format(srVouchseq.ToString, "{0}")))
 
                 idxArray.Add(16, F.GVal(Format(srTranNr.ToString, "{0}")))
-                idxArray.Add(17, Format(srDateEntered, g_sDateFormat))
+                idxArray.Add(17, Format(srDateEntered, globalvars.g_sDateFormat))
                 'Set EnteredBy as grid column
                 sUser = ColumnOrigin(0, srEnteredBy)
                 idxArray.Add(NUM_GRID_COLS, sUser)
@@ -510,7 +510,7 @@ Partial Public Class frmRecording
                     idxArray.Add(19, "")
                     idxArray.Add(20, "")
                 Else
-                    idxArray.Add(19, Format(srDateUpdated, g_sDateFormat))
+                    idxArray.Add(19, Format(srDateUpdated, globalvars.g_sDateFormat))
                     sCUser = ColumnOrigin(1, srUpdatedBy)
                     idxArray.Add(20, sCUser)
                 End If
@@ -568,7 +568,7 @@ Partial Public Class frmRecording
                 ' A last row whose first cell holds message nBase3 + 98 stays at the bottom. New
                 ' rows go in just above it, or at the end when there is no such row.
                 If Not bUpdate Then
-                    If grd0.Rows(grd0.Rows.Count - 1).Cells(0).Value.ToString = g_Messages.ShowMessage(nBase3 + 98) Then
+                    If grd0.Rows(grd0.Rows.Count - 1).Cells(0).Value.ToString = g_Messages.ShowMessage(globalvars.nBase3 + 98) Then
                         gridrow = grd0.Rows.Count - 1
                     Else
                         gridrow = grd0.Rows.Count

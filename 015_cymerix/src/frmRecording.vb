@@ -68,8 +68,6 @@ Partial Public Class frmRecording
     Dim bBlankRowPresent As Boolean
     Dim bInitGrid As Boolean
     Dim bUpdate As Boolean         'True when editing a record
-    Dim bAcctValid2 As Boolean           '  True if the account number is in the Accounts table.
-    Dim bAcctAllowFC2 As Boolean         ' True if the account is allowed for foreign currency transactions.
     Dim bIgnoreKey As Boolean
     Dim bChangedIndex As Boolean
     Dim bExchange As Boolean

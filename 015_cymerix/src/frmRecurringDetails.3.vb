@@ -152,7 +152,7 @@ Partial Public Class frmRecurringDetails
 		Try
 			' The inactive flag is tested as non-zero on SQL Server and as -1 on other databases;
 			' rows come sorted by entry date.
-			If g_nDatabaseType = GalsavioServerTypes.MSSqlServer Then
+			If g_nDatabaseType = eDatabaseType.SQLServer Then
 				s1 = "Select RecurBookStanding.* From RecurBookStanding"
 				s1 = s1 & " where ((RecurBookStanding.RecurNr =" & CLng(Val(sNr)) & ")) "
 				s1 = s1 & " AND ((RecurBookStanding.BkgInactive <> 0)) order by RecurBookStanding.BkgEntryDate"
@@ -389,7 +389,7 @@ Partial Public Class frmRecurringDetails
 					' Existing inactive-flagged standing entries of this recurring number are
 					' removed before they are built anew, then the grid is reloaded.
 					If p_auth Then
-						If g_nDatabaseType = GalsavioServerTypes.MSAccess Then
+						If g_nDatabaseType = eDatabaseType.Access Then
 							sSQL = "DELETE RecurBookStanding.* FROM RecurBookStanding "
 							sSQL = sSQL & "WHERE (RecurBookStanding.RecurNr = " & CLng(Val(txt2.Text)) & ")"
 							sSQL = sSQL & " AND ((RecurBookStanding.BkgInactive = true)) "

@@ -393,7 +393,7 @@ ShowErr:
 
         On Error GoTo UpdateErr
         blnFound = FindADORecord(0, 1, madoCtf, "MLCTF", "Code", "CNTR10", "", False)
-        Dim dt As New CreateutField(g_nDatabaseType, g_sDateFormat)
+        Dim dt As New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
         sNextCTF = "CNTR10"
         If madoCtf.Count > 0 Then
             g_DataFunctionsDB.SaveCTF("CNTR10", F.GVal(Format(madoCtf(0).Item("Text").ToString, "{0}")) + 1)
@@ -522,7 +522,7 @@ GetGLBookingsErr:
             For i = 0 To (madoMLG001.Count - 1)
                 ' A fresh CreateutField per account keeps fields from earlier rows out of the
                 ' insert.
-                dt = New CreateutField(g_nDatabaseType, g_sDateFormat)
+                dt = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                 sChartCo = Format(madoMLG001(i).Item("Chanum").ToString, "{0}")
                 sChartGr = Format(madoMLG001(i).Item("Chagroup").ToString, "{0}")
                 ' The level values are reset per account, so missing lookups give empty strings
@@ -640,7 +640,7 @@ UpdateMLG001Err:
         madoTempTable = BLLDF.ExecuteDataTable(1, sSQLCommand).DefaultView
         If madoTempTable.Count > 0 Then
             For nCount = 0 To madoTempTable.Count - 1
-                dt = New CreateutField(g_nDatabaseType, g_sDateFormat)
+                dt = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                 ' first check if G/L account already found
                 dt.SetSQLFields("ChgCode", madoTempTable(nCount).Item("Code").ToString, 1)
                 dt.SetSQLFields("Chgtext", madoTempTable(nCount).Item("Description").ToString, 1)
@@ -693,7 +693,7 @@ UpdateMLG001Err:
         madoTempTable = BLLDF.ExecuteDataTable(1, sSQLCommand).DefaultView
         If madoTempTable.Count > 0 Then
             For nCount = 0 To madoTempTable.Count - 1
-                dt = New CreateutField(g_nDatabaseType, g_sDateFormat)
+                dt = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                 ' first check if G/L account already found
                 dt.SetSQLFields("ChgCode", madoTempTable(nCount).Item("Code").ToString, 1)
                 dt.SetSQLFields("Chgtext", madoTempTable(nCount).Item("Description").ToString, 1)

@@ -777,9 +777,9 @@ Module modSFunctions
                                   ByVal nDB As Short, _
                                   ByRef dDataView As DataView, _
                                   ByVal sName As String, _
-                                  ByVal sFields As String, _
-                                  ByVal sValues As String, _
-                                  ByVal sOrder As String, _
+                                  Optional ByVal sFields As String = "", _
+                                  Optional ByVal sValues As String = "", _
+                                  Optional ByVal sOrder As String = "", _
                                   Optional ByVal bSPValue As Boolean = False) As Boolean
 
         Dim i As Short
