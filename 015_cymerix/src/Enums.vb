@@ -87,3 +87,34 @@ End Enum
 Public Enum ADOQueryType
     OR4ID = 0
 End Enum
+
+''' <summary>
+''' GLR report numbers of GetReportFilename and LoadReportArrays* in BookYearEnd_SQL, as in
+''' BookYearEnd_Access.
+''' </summary>
+Public Enum eReportPath
+    rptYearend1 = 1
+    rptYearend2 = 2
+    rptGLJournal = 3
+    rptRLedger = 24
+End Enum
+
+''' <summary>
+''' g_nLangNr in the year-end unbalanced report: 1 loads the English arrays, 4 LoadReportArrays1,
+''' as in the sibling reports.
+''' </summary>
+Public Enum eLanguage
+    ENGLISH_INTL = 1
+    FRENCH = 2
+    SPANISH = 3
+    SWEDISH = 4
+    GERMAN = 5
+    ESTONIAN = 6
+End Enum
+
+''' <summary>
+''' sReportVars rows of the GL report titles: the unbalanced-vouchers title (as in ShowUnbalanced).
+''' </summary>
+Public Enum eGLVarsMonthly
+    YEBalance_rep = 63
+End Enum

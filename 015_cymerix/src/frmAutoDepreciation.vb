@@ -436,7 +436,7 @@ Public Class frmAutoDepreciation
             ' On SQL Server the bookings come from the GL_Autodepreciation stored procedure with
             ' typed parameters. On every other database type they are built from the # date
             ' literals.
-            If g_nDatabaseType = DataAccess.enmDatabaseType.SQLServer Then
+            If g_nDatabaseType = eDatabaseType.SQLServer Then
                 Dim dBDate As System.DateTime = CDate(msk0.Text)
                 Dim dVDate As System.DateTime = CDate(msk1.Text)
 

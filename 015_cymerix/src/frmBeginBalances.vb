@@ -385,7 +385,7 @@ Public Class frmBeginBalances
             stNumber = Trim(txt1.Text)
 
             nDBType = g_nDatabaseType
-            If nDBType = melraNo.IndexDatabase.SqlServer Then
+            If nDBType = eDatabaseType.SQLServer Then
                 sCommand = "SELECT * " & _
                           "FROM dbo.MLG005 " & _
                           "Where Bkgvouchseq<0"

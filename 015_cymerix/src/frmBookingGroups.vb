@@ -94,7 +94,7 @@ Public Class frmBookingGroups
 
             sqlStatement = sqlStatement + "Order BY GroupCode"
 
-            data = BLLDF.ExecuteDataTable(BLLDataFunctions.CommandType.Text, sqlStatement).DefaultView
+            data = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sqlStatement).DefaultView
             If data.Count = 0 Then
                 Exit Sub
             End If
@@ -296,13 +296,13 @@ Public Class frmBookingGroups
                 uField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)
                 uField.SetSQLFields("Entered By", globalVarsGL.APP_SIGN, 1)
                 arrField = uField.GetSQLFields()
-                BLLDF.AddData(BLLDataFunctions.DataSource.Miscellaneous, arrField, "BookingGroups")
+                BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, "BookingGroups")
             Else
                 'Check if already exists before executing update
                 sql = "SELECT [BookingGroups].* "
                 sql = sql + "FROM [BookingGroups] "
                 sql = sql + "WHERE (([GroupCode]='" & F.CheckForQuote((Trim(whereclause))) & "')) "
-                data = BLLDF.ExecuteDataTable(BLLDataFunctions.CommandType.Text, sql).DefaultView
+                data = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sql).DefaultView
                 If data.Count <> 0 Then
                     uField.SetSQLFields("GroupCode", Trim(txt0.Text), 1)
                     uField.SetSQLFields("Date Updated", Now.ToShortDateString, 2)
@@ -317,13 +317,13 @@ Public Class frmBookingGroups
                     arrWhere(j).Name = "GroupCode"
                     arrWhere(j).Value = "='" & F.CheckForQuote(whereclause) & "'"
 
-                    BLLDF.UpdateData(BLLDataFunctions.DataSource.Miscellaneous, arrField, "BookingGroups", arrWhere)
+                    BLLDF.UpdateData(DatabaseFunctionBL.DB_COMPANY, arrField, "BookingGroups", arrWhere)
                 Else
                     uField.SetSQLFields("GroupCode", Trim(txt0.Text), 1)
                     uField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)
                     uField.SetSQLFields("Entered By", globalVarsGL.APP_SIGN, 1)
                     arrField = uField.GetSQLFields()
-                    BLLDF.AddData(BLLDataFunctions.DataSource.Miscellaneous, arrField, "BookingGroups")
+                    BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, "BookingGroups")
                 End If
             End If
 
@@ -366,7 +366,7 @@ Public Class frmBookingGroups
             sql = sql + "FROM [BookingGroups] "
             sql = sql + "WHERE (([GroupCode]='" & F.CheckForQuote((Trim(txt0.Text))) & "')) "
             sql = sql + "Order BY GroupCode"
-            data = BLLDF.ExecuteDataTable(BLLDataFunctions.CommandType.Text, sql).DefaultView
+            data = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sql).DefaultView
             ' A duplicate code is rejected only when adding. When editing, the row found is the
             ' record itself.
             If data.Count <> 0 Then
@@ -475,14 +475,14 @@ Public Class frmBookingGroups
                     sqlStatement = sqlStatement + "FROM [BookingGroups] "
                     sqlStatement = sqlStatement + "WHERE (([GroupCode]='" & F.CheckForQuote(Trim(Text)) & "')) "
 
-                    data = BLLDF.ExecuteDataTable(BLLDataFunctions.CommandType.Text, sqlStatement).DefaultView
+                    data = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sqlStatement).DefaultView
                     If data.Count <> 0 Then
                         x = 0
                         ReDim arrWhere(x)
                         arrWhere(x).Name = "GroupCode"
                         arrWhere(x).Value = "='" & F.CheckForQuote(Trim(Text)) & "'"
 
-                        BLLDF.DeleteData(BLLDataFunctions.DataSource.Miscellaneous, "BookingGroups", arrWhere)
+                        BLLDF.DeleteData(DatabaseFunctionBL.DB_COMPANY, "BookingGroups", arrWhere)
                     End If
                     ' The list entry is removed even when the table row was already gone.
                     lst.Items.RemoveAt(SelectedRow)
@@ -537,7 +537,7 @@ Public Class frmBookingGroups
                     sql = sql + "WHERE (([GroupCode]='" & F.CheckForQuote((Trim(str))) & "')) "
                     sql = sql + "Order BY GroupCode"
 
-                    data = BLLDF.ExecuteDataTable(BLLDataFunctions.CommandType.Text, sql).DefaultView
+                    data = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sql).DefaultView
                     If data.Count <> 0 Then
                         txt0.Text = Format(data(0).Item("GroupCode").ToString(), "{0}")
                         txt1.Text = Format(data(0).Item("GroupText").ToString(), "{0}") ' Booking Text

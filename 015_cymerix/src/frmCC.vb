@@ -58,7 +58,7 @@ Public Class frmCC
 
             sSQL = "SELECT [Chart of Accounts].Nr, [Chart of Accounts].Code, [Chart of Accounts].Description From [Chart of Accounts] WHERE ((([Chart of Accounts].Category)=3) AND (([Chart of Accounts].Kind)=4));"
 
-            oView = BLLDF.ExecuteDataTable(ItemTypeCode.eChartAccounts, sSQL).DefaultView
+            oView = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
 
             If oView.Count <> 0 Then
                 For tIndex = 0 To oView.Count - 1

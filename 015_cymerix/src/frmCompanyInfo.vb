@@ -37,8 +37,8 @@ Public Class frmCompanyInfo
 
             ' The key is the selected company number converted to an integer and then to text.
             CDCrit = FindADORecord( _
-                        teADO.teADOUse, _
-                        teADO.teADOIndex, _
+                        ADOQueryType.OR4ID, _
+                        DatabaseFunctionBL.DB_MAIN, _
                         adoMTable, _
                         "MLB001", _
                         "Cpynum", _

@@ -291,7 +291,7 @@ Public Class frmCostCenters
                     ' "grd0_col" & index. For example, the section is "frmCostCentersAP" and the
                     ' key is "grd0_col1" for Description. An empty entry falls back to the
                     ' built-in name.
-                    sCol = ReadProfileString(Me.Name, "grd0_col" & iCol, globalVarsGL.g_sGLFrmLngFile)
+                    sCol = profile.ReadProfileString(Me.Name, "grd0_col" & iCol, globalVarsGL.g_sGLFrmLngFile)
                     If sCol = "" Then sCol = arrGrdCol(iCol).ColumnName
                     ' Name must stay equal to the data field, since LoadTable looks up the cell by
                     ' the name "Code".

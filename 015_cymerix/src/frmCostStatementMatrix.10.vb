@@ -368,29 +368,29 @@ Partial Public Class frmCostStatementMatrix
                         If nRow < 12 Then
                             Select Case nRow
                                 Case 0
-                                    utFields.SetSQLFields("PercentAmount1", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount1", sVariable, eFType.NumberFieldType)
                                 Case 1
-                                    utFields.SetSQLFields("PercentAmount2", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount2", sVariable, eFType.NumberFieldType)
                                 Case 2
-                                    utFields.SetSQLFields("PercentAmount3", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount3", sVariable, eFType.NumberFieldType)
                                 Case 3
-                                    utFields.SetSQLFields("PercentAmount4", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount4", sVariable, eFType.NumberFieldType)
                                 Case 4
-                                    utFields.SetSQLFields("PercentAmount5", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount5", sVariable, eFType.NumberFieldType)
                                 Case 5
-                                    utFields.SetSQLFields("PercentAmount6", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount6", sVariable, eFType.NumberFieldType)
                                 Case 6
-                                    utFields.SetSQLFields("PercentAmount7", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount7", sVariable, eFType.NumberFieldType)
                                 Case 7
-                                    utFields.SetSQLFields("PercentAmount8", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount8", sVariable, eFType.NumberFieldType)
                                 Case 8
-                                    utFields.SetSQLFields("PercentAmount9", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount9", sVariable, eFType.NumberFieldType)
                                 Case 9
-                                    utFields.SetSQLFields("PercentAmount10", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount10", sVariable, eFType.NumberFieldType)
                                 Case 10
-                                    utFields.SetSQLFields("PercentAmount11", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount11", sVariable, eFType.NumberFieldType)
                                 Case 11
-                                    utFields.SetSQLFields("PercentAmount12", sVariable, quanoNex.utlTypeOfField.FLong)
+                                    utFields.SetSQLFields("PercentAmount12", sVariable, eFType.NumberFieldType)
                             End Select
 
                             arrField = utFields.GetSQLFields

@@ -30,7 +30,7 @@ Partial Public Class frmCostStatementMatrix
         Try
             dataStyle.Font = New Font(grd0.Font, FontStyle.Underline)
             dataStyle.ForeColor = Color.Blue
-            If g_nDatabaseType = CCAFunctions.eDataBaseType.SQLServer Then
+            If g_nDatabaseType = eDatabaseType.SQLServer Then
 
                 sSstr = "SELECT Nr, Code, Description, preCC, ReportDesc, CalcMethod  " & _
                         "FROM dbo.[Chart of Accounts] " & _
@@ -125,7 +125,7 @@ Partial Public Class frmCostStatementMatrix
                                         lNrLink = CInt(sNr)
                                         If bCalcMethod = True Then
                                             sTransaction1 = ReturnCode(lCC, 0)
-                                            If g_nDatabaseType = CCAFunctions.eDataBaseType.SQLServer Then
+                                            If g_nDatabaseType = eDatabaseType.SQLServer Then
                                                 sSstr = "SELECT * FROM dbo.[Chart of Accounts] " & _
                                                         "Where (((Category) = " & nImbNr & ") AND ((Kind) = 1) And ((preCC) = 0)) " & _
                                                         "ORDER BY Code"
@@ -260,7 +260,7 @@ Partial Public Class frmCostStatementMatrix
         Try
             dataStyle.Font = New Font(grd0.Font, FontStyle.Underline)
             dataStyle.ForeColor = Color.Blue
-            If g_nDatabaseType = CCAFunctions.eDataBaseType.SQLServer Then
+            If g_nDatabaseType = eDatabaseType.SQLServer Then
                 sSstr = "SELECT Nr, Code, Description, preCC, ReportDesc, CalcMethod FROM dbo.[Chart of Accounts] " & _
                       "Where (((Category) = " & nWhatType & ") AND ((Kind) = 4) And ((PreCC) <> 0)) " & _
                       "ORDER BY Code"

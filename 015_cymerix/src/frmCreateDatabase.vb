@@ -879,14 +879,15 @@ NewCatalog:
             BLLDF.InitDB(1, Factory, globalvars.g_sServer, sCatalog, globalvars.g_sLoginName, globalvars.g_sPassword, globalvars.g_bWindowsAuthentication)
 
             Dim dcType As DbCompanyHelperDA
-            Dim connNew As OleDb.OleDbConnection = Nothing
+            Dim connNew As System.Data.Common.DbConnection = Nothing
 
             dcType = New DbCompanyHelperDA
-            connNew = New OleDb.OleDbConnection(dcType.ConnectionString)
+            connNew = System.Data.Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection()
+            connNew.ConnectionString = dcType.ConnectionString
 
             connNew.Open()
             ' The column schema is read once here and filtered per table at the insert step.
-            dt = connNew.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Columns, Nothing)
+            dt = connNew.GetSchema("Columns")
 
             BLLDF.InitDB(1, Factory, globalvars.g_sServer, sWhatCatalog, globalvars.g_sLoginName, globalvars.g_sPassword, globalvars.g_bWindowsAuthentication)
 

@@ -43,7 +43,7 @@ Public Class frmDefaultATC
             ' updating does not empty it.
             If grd0.RowCount > 0 Then
                 ' Access needs the DELETE * form. The other databases take DELETE FROM.
-                If g_nDatabaseType = CLng(DatabaseTypes.MSAccess) Then
+                If g_nDatabaseType = eDatabaseType.Access Then
                     s_SQLStatement = "DELETE * FROM " & m_sTable & " "
                 Else
                     s_SQLStatement = "DELETE FROM " & m_sTable & " "
@@ -239,7 +239,7 @@ Public Class frmDefaultATC
                     ' June filter ends the range on July 1.
                     dEndBalAsOf = DateSerial(dDateFilter.Year, dDateFilter.Month, CInt(SetDates_PH(Now)))
 
-                    If g_nDatabaseType = DatabaseTypes.MSSQLServer Then
+                    If g_nDatabaseType = eDatabaseType.SQLServer Then
                         sBeginBalBalDate = Format$(DateTime.Parse(dBeginBalAsOf), globalvars.g_sDateFormat)
                         sEndBalBalDate = Format$(DateTime.Parse(dEndBalAsOf), globalvars.g_sDateFormat)
                     Else

@@ -522,6 +522,173 @@ Partial Public Class frmFinancialOptions
 
         End Try
     End Function
+    Private Function ValidateDataAP() As Boolean
+        Try
+            If Not ValidateCodesAP(True) Then Exit Function
+            ValidateDataAP = True
+            Exit Function
+        Catch ep As Exception
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Checks the page of the module that Setinfo takes from m_index: 0 A/R, 1 A/P, 3 Salary. The
+    ''' G/L page has no codes to check.
+    ''' </summary>
+    Private Function ValidateData() As Boolean
+        Select Case m_index
+            Case 0
+                ValidateData = ValidateDataAR()
+            Case 1
+                ValidateData = ValidateDataAP()
+            Case 3
+                ValidateData = ValidateDataSal()
+            Case Else
+                ValidateData = True
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Saves the A/R pages under the keys DisplayOptions and DisplayDataAR read them from: the
+    ''' options to the profile, the counters, and the MLC001 defaults (module 5) to Defaults.
+    ''' </summary>
+    Private Function SaveData1AR() As Boolean
+        Dim i As Integer, nType As Short, bFound As Boolean
+        Dim sHelp As String = "", sColumn As String = "", sValue As String = ""
+        Dim dvCode As DataView, utTemp As CreateutField
+        Dim sFields() As String = {"Cusacctn1", "Cusacctn2", "Cuscond", "Cusboni", "Cusvatcat", "Cusabc", "Cuscurrency"}
+
+        Try
+            If Not g_DataEx.AccessRight(globalvars.g_lUserNr, GetAccessRights(5, "frmOptions"), 0, 0) Then Exit Function
+            g_PageCounterAR = F.GVal(txt0.Text)
+            profile.SaveProfileString("A/R Options", "ListPage", Format(g_PageCounterAR, "00"), "")
+            profile.SaveProfileString("A/R Options", "Warning Message", IIf(chk0.Checked, "1", "0"), "")
+            profile.SaveProfileString("A/R Options", "Uncheck 3checkboxes", IIf(chk3.Checked, "1", "0"), "")
+            profile.SaveProfileString("A/R Options", "Use Voucher Date", IIf(chk1.Checked, "-1", "0"), "")
+            profile.SaveProfileString("Grids", "frmDocsLink", IIf(chk2.Checked, "1", "0"), "")
+            SaveCounters()
+
+            For i = 0 To 20
+                Select Case i
+                    Case 0 To 16
+                        ' Cusacctn1 in txt63 to Cuscomm10 in txt79, as DisplayDataAR reads them.
+                        sHelp = If(i < 7, sFields(i), "Cuscomm" & Format(i - 6, ""))
+                        sColumn = "Text Value" : nType = 1
+                        sValue = Trim(tbp10.Controls("txt" & CStr(i + 63)).Text)
+                    Case 17
+                        sHelp = "Cusremind" : sColumn = "Boolean Value" : nType = 3
+                        sValue = chk45.Checked
+                    Case 18, 19
+                        ' Cuspricecat from cbo7 and Cusdisccat from cbo8; the first item stands for 1.
+                        sHelp = IIf(i = 18, "Cuspricecat", "Cusdisccat") : sColumn = "Numeric Value" : nType = 0
+                        sValue = CType(tbp10.Controls("cbo" & CStr(i - 11)), ComboBox).SelectedIndex + 1
+                    Case 20
+                        sHelp = "Cuscredit" : sColumn = "Numeric Value" : nType = 0
+                        sValue = Str(g_DataFunctions.GetValue(txt80.Text, False))
+                End Select
+
+                dvCode = New DataView
+                bFound = FindADORecord(0, 1, dvCode, "Defaults", "Module;Table;Field", "1;5;2;MLC001;2;" & sHelp, "", False)
+                utTemp = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
+                If Not bFound Then
+                    utTemp.SetSQLFields("Module", "5", 0)
+                    utTemp.SetSQLFields("Table", "MLC001", 1)
+                    utTemp.SetSQLFields("Field", sHelp, 1)
+                End If
+                utTemp.SetSQLFields(sColumn, sValue, nType)
+                arrField = utTemp.GetSQLFields
+                If bFound Then
+                    ReDim arrWhere(0)
+                    arrWhere(0).Name = "Nr"
+                    arrWhere(0).Value = " = " & dvCode(0)("Nr").ToString
+                    BLLDF.UpdateData(1, arrField, "Defaults", arrWhere)
+                Else
+                    BLLDF.AddData(1, arrField, "Defaults")
+                End If
+            Next i
+
+            cmd0.Enabled = False
+            SaveData1AR = True
+        Catch ep As Exception
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Saves the A/P pages under the keys DisplayOptions and DisplayDataAP read them from: the
+    ''' options and the payment account to the profile, the counters, and the MLS001 defaults
+    ''' (module 6) to Defaults.
+    ''' </summary>
+    Private Function SaveData1AP() As Boolean
+        Dim i As Integer, nType As Short, bFound As Boolean
+        Dim sHelp As String = "", sColumn As String = "", sValue As String = ""
+        Dim dvCode As DataView, utTemp As CreateutField
+        Dim sFields() As String = {"Supacctn1", "Supacctn2", "Supcond", "Supvatcat", "Supcurrency"}
+
+        Try
+            If Not g_DataEx.AccessRight(globalvars.g_lUserNr, GetAccessRights(6, "frmOptions"), 0, 0) Then Exit Function
+            g_PageCounterAP = F.GVal(txt3.Text)
+            profile.SaveProfileString("A/P Options", "ListPage", Format(g_PageCounterAP, "00"), "")
+            profile.SaveProfileString("A/P Options", "Use Voucher Date", IIf(chk4.Checked, "-1", "0"), "")
+            profile.SaveProfileString("A/P Options", "Warning Message", IIf(chk6.Checked, "1", "0"), "")
+            profile.SaveProfileString("A/P Options", "Uncheck 3checkboxes", IIf(chk7.Checked, "1", "0"), "")
+            profile.SaveProfileString("Grids", "frmDocsLinkAP", IIf(chk5.Checked, "1", "0"), "")
+            ' ChargesIBAN 0 to 3 stand for opt3, opt0, opt1 and opt2.
+            profile.SaveProfileString("A/P Options", "ChargesIBAN", IIf(opt0.Checked, "1", IIf(opt1.Checked, "2", IIf(opt2.Checked, "3", "0"))), "")
+            profile.SaveProfileString("A/P Default", "PaymentAccount", Trim(txt4.Text), "")
+            If globalvars.g_bCCCOFlag Then
+                sHelp = Trim(CStr(globalvars.g_lCompanyNr))
+                profile.SaveProfileString("A/P Default", sHelp & "C1", m_ccTemp.CCAccount, "")
+                profile.SaveProfileString("A/P Default", sHelp & "O1", m_ccTemp.COAccount, "")
+            End If
+            SaveCountersAP()
+
+            For i = 0 To 17
+                Select Case i
+                    Case 0 To 4, 7 To 14
+                        ' Supacctn1 to Supcurrency in txt46 to txt50 and the comments shown in txt53 to
+                        ' txt60, as DisplayDataAP reads them.
+                        sHelp = If(i < 5, sFields(i), "Supcomm" & Format(i - 4, ""))
+                        sColumn = "Text Value" : nType = 1
+                        sValue = Trim(tbp12.Controls("txt" & CStr(i + 46)).Text)
+                    Case 5, 6
+                        ' txt51 and txt52 hold the credit line and minimum order, saved below.
+                        Continue For
+                    Case 15
+                        sHelp = "Supdtaenabled" : sColumn = "Boolean Value" : nType = 3
+                        sValue = chk44.Checked
+                    Case 16, 17
+                        sHelp = IIf(i = 16, "Supcreditline", "Supminorder") : sColumn = "Numeric Value" : nType = 0
+                        sValue = Str(g_DataFunctions.GetValue(tbp12.Controls("txt" & CStr(i + 35)).Text, False))
+                End Select
+
+                dvCode = New DataView
+                bFound = FindADORecord(0, 1, dvCode, "Defaults", "Module;Table;Field", "1;6;2;MLS001;2;" & sHelp, "", False)
+                utTemp = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
+                If Not bFound Then
+                    utTemp.SetSQLFields("Module", "6", 0)
+                    utTemp.SetSQLFields("Table", "MLS001", 1)
+                    utTemp.SetSQLFields("Field", sHelp, 1)
+                End If
+                utTemp.SetSQLFields(sColumn, sValue, nType)
+                arrField = utTemp.GetSQLFields
+                If bFound Then
+                    ReDim arrWhere(0)
+                    arrWhere(0).Name = "Nr"
+                    arrWhere(0).Value = " = " & dvCode(0)("Nr").ToString
+                    BLLDF.UpdateData(1, arrField, "Defaults", arrWhere)
+                Else
+                    BLLDF.AddData(1, arrField, "Defaults")
+                End If
+            Next i
+
+            cmd0.Enabled = False
+            SaveData1AP = True
+        Catch ep As Exception
+
+        End Try
+    End Function
     Private Sub CloseForm()
         Dim nStyle, nAns As Short
         Dim bCancel As Boolean

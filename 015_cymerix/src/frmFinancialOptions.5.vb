@@ -563,6 +563,7 @@ Partial Public Class frmFinancialOptions
  txt24.KeyPress,
  txt25.KeyPress,
  txt28.KeyPress,
+ txt30.KeyPress,
  txt17.KeyPress
 
         Try
@@ -581,6 +582,20 @@ Partial Public Class frmFinancialOptions
         ' F4 opens the same lookup as lkp1.
         If e.KeyCode = System.Windows.Forms.Keys.F4 Then
             lkp1_Click(sender, e)
+        End If
+    End Sub
+    Private Sub txt1_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txt1.KeyDown, txt2.KeyDown, txt4.KeyDown
+        ' F4 runs the button beside the box: cmd2 and cmd3 browse for the report paths, lkp0 looks
+        ' up the payment account.
+        If e.KeyCode = System.Windows.Forms.Keys.F4 Then
+            Select Case F.GVal(CType(sender, TextBox).Name)
+                Case 1
+                    cmd0_Click(cmd2, e)
+                Case 2
+                    cmd0_Click(cmd3, e)
+                Case 4
+                    lkp0_Click(lkp0, e)
+            End Select
         End If
     End Sub
     '-=========================================================================================================================================
@@ -605,6 +620,7 @@ Partial Public Class frmFinancialOptions
  txt27.TextChanged,
  txt29.TextChanged,
  txt30.TextChanged,
+ txt0.TextChanged, txt1.TextChanged, txt2.TextChanged, txt3.TextChanged, txt40.TextChanged, txt41.TextChanged, txt42.TextChanged, txt43.TextChanged, txt81.TextChanged, txt82.TextChanged, txt83.TextChanged, txt84.TextChanged,
  txt17.TextChanged
 
         Try

@@ -65,7 +65,7 @@ Partial Public Class frmFinancialOptions
                 BLLDF.AddData(1, arrField, "Salary Info")
             Else
                 'Check first to see if there is an existing record
-                bTempFound = FindADORecord(0, eQueryType.FindOne, dvTemp, "Salary Info", "Year", CStr(iYear))
+                bTempFound = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, dvTemp, "Salary Info", "Year", CStr(iYear))
                 If bTempFound Then
                     Erase arrWhere
                     iTempNumber = 0
@@ -193,7 +193,7 @@ Partial Public Class frmFinancialOptions
                 cbo0.Focus()
                 Exit Function
             End If
-            bTempFound = FindADORecord(0, eQueryType.FindOne, dvTemp, "Salary Info", "Year", CStr(iYear))
+            bTempFound = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, dvTemp, "Salary Info", "Year", CStr(iYear))
             If bTempFound Then
                 bNewFlag = False
             Else
@@ -242,7 +242,7 @@ Partial Public Class frmFinancialOptions
                     End If
                     If IsNumeric(nID) Then
                         If F.GVal(nID) <> 0 Then
-                            bTempFound = FindADORecord(0, eQueryType.FindOne, dvTemp, "Salary Types", "Code", CStr(nID))
+                            bTempFound = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, dvTemp, "Salary Types", "Code", CStr(nID))
                             If bTempFound Then
                                 'must NOT be a period!
                                 TempType = F.GVal(dvTemp.Item(0)("Type").ToString)
@@ -468,13 +468,13 @@ trouble:
         End Try
     End Function
 
-    Private Sub txt61_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txt4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt4.TextChanged
         Dim dvTemp As New DataView
         Dim bTempFound As Boolean
         Try
             ' The account is looked up with a "::" prefix before the typed number. cmd0 is enabled
             ' whether or not the lookup finds a row or throws.
-            bTempFound = FindADORecord(0, eQueryType.FindOne, dvTemp, "MLG001", "Chanum", "::" & txt4.Text)
+            bTempFound = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, dvTemp, "MLG001", "Chanum", "::" & txt4.Text)
             If bTempFound Then
                 lkpInfo0.Text = dvTemp.Item(0)("Chatext").ToString
             End If
@@ -548,9 +548,9 @@ trouble:
                     sExemptedAcc = Trim(txt4.Text)
                     sTempAcc = LookUpAccounts(sExemptedAcc, "1234", Trim(lblCurrency.Text), 2)
                     If sTempAcc <> "" Then
-                        bTemp = ShowAccountNr(txt4, lkpInfo0, sTempAcc, True, 1, Trim(lblCurrency.Text))
+                        bTemp = ShowAccountNr(txt4, lkpInfo0, sTempAcc, True, 1, Trim(lblCurrency.Text), 2)
                         If bTemp Then
-                            bTemp = GetAccountInfo(sTempAcc)
+                            bTemp = GetAccountInfo(sTempAcc, 0)
                         End If
                     End If
                 Case 1

@@ -248,7 +248,8 @@ Partial Public Class frmFinancialOptions
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub opt0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt0.CheckedChanged, opt1.CheckedChanged, opt2.CheckedChanged, opt9.CheckedChanged, opt10.CheckedChanged, opt11.CheckedChanged, opt12.CheckedChanged, opt4.CheckedChanged
+    Private Sub opt0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt0.CheckedChanged, opt1.CheckedChanged, opt2.CheckedChanged, opt9.CheckedChanged, opt10.CheckedChanged, opt11.CheckedChanged, opt12.CheckedChanged, opt4.CheckedChanged,
+ chk0.CheckedChanged, chk1.CheckedChanged, chk2.CheckedChanged, chk3.CheckedChanged, chk4.CheckedChanged, chk5.CheckedChanged, chk6.CheckedChanged, chk7.CheckedChanged, chk14.CheckedChanged, chk21.CheckedChanged, chk53.CheckedChanged, chk54.CheckedChanged, chk57.CheckedChanged
         Try
             cmd0.Enabled = True
         Catch ex As Exception
@@ -351,11 +352,11 @@ Partial Public Class frmFinancialOptions
             If blnFound Then
                 Str = Trim(txt32.Text)
                 strBESR = CInt(chk12.Checked)
-                utfield.SetSQLFields("CpyEnableESR", True, DatabaseDataType.RDOBoolean)
-                utfield.SetSQLFields("Cpyvesrnr", Str, DatabaseDataType.RDOText)
-                utfield.SetSQLFields("Cpybesr", strBESR, DatabaseDataType.RDOBoolean)
+                utfield.SetSQLFields("CpyEnableESR", True, eFType.BooleanFieldType)
+                utfield.SetSQLFields("Cpyvesrnr", Str, eFType.CharFieldType)
+                utfield.SetSQLFields("Cpybesr", strBESR, eFType.BooleanFieldType)
 
-                utfield.SetSQLFields("Cpyvesr5digit", chk11.Checked, DatabaseDataType.RDOBoolean)
+                utfield.SetSQLFields("Cpyvesr5digit", chk11.Checked, eFType.BooleanFieldType)
 
                 ' CInt(True) is -1, so this holds exactly when chk12 is checked. When it is
                 ' unchecked, CpyTNNr and CpyBankBC keep their stored values.
@@ -363,7 +364,7 @@ Partial Public Class frmFinancialOptions
                     utfield.SetSQLFields("CpyTNNr", F.GVal(txt33.Text), 0)
                     utfield.SetSQLFields("CpyBankBC", txt36.Text, 1)
                 End If
-                utfield.SetSQLFields("CpyESRP", chk13.Checked, DatabaseDataType.RDOBoolean)
+                utfield.SetSQLFields("CpyESRP", chk13.Checked, eFType.BooleanFieldType)
 
                 arrField = Nothing
                 arrField = utfield.GetSQLFields
@@ -500,7 +501,7 @@ Partial Public Class frmFinancialOptions
 
                 ' Only the enable flag is cleared. The participant number, counters and accounts
                 ' stay stored, and DisplayPassed still shows them.
-                utfield.SetSQLFields("CpyEnableESR", False, DatabaseDataType.RDOBoolean)
+                utfield.SetSQLFields("CpyEnableESR", False, eFType.BooleanFieldType)
 
                 arrField = Nothing
                 arrField = utfield.GetSQLFields

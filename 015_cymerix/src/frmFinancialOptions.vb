@@ -181,5 +181,6 @@ Partial Public Class frmFinancialOptions
     Dim sFieldNames() As String
 
     Dim bFixedCurrecy As Boolean
+    Dim g_PageCounterAR, g_PageCounterAP As Integer
 
 End Class

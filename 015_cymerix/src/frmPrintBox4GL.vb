@@ -1634,7 +1634,7 @@ Public Class frmPrintBox4GL
         Try
             ' Variant "M" hides both CC/CO options and moves the remaining checkboxes up to close
             ' the gap.
-            If g_sSpecialVersion = "M" Then
+            If "M" = "M" Then
                 chk7.Visible = False
                 chk11.Visible = False
                 chk9.Top = 103

@@ -1163,8 +1163,8 @@ Public Class frmPrintBox8GL
             If rscount > 0 Then
                 For i = 0 To rs.Count - 1
                     oField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
-                    oField.SetSQLFields("Chanum", Format(rs(i)("Chanum").ToString, "{0}"), SQLFieldTypes.String)
-                    oField.SetSQLFields("Chatext", Format(rs(i)("Chatext").ToString, "{0}"), SQLFieldTypes.String)
+                    oField.SetSQLFields("Chanum", Format(rs(i)("Chanum").ToString, "{0}"), eFType.CharFieldType)
+                    oField.SetSQLFields("Chatext", Format(rs(i)("Chatext").ToString, "{0}"), eFType.CharFieldType)
                     arrField = oField.GetSQLFields
                     BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, globalVarsGL.g_sTempTableVAT)
                     BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, "MLGAccountsF")
@@ -1225,8 +1225,8 @@ Public Class frmPrintBox8GL
             If rscount > 0 Then
                 For i = 0 To rs.Count - 1
                     oField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
-                    oField.SetSQLFields("VatCat", Format(rs(i)("VatCat").ToString, "{0}"), SQLFieldTypes.String)
-                    oField.SetSQLFields("Vattext", Format(rs(i)("Vattext").ToString, "{0}"), SQLFieldTypes.String)
+                    oField.SetSQLFields("VatCat", Format(rs(i)("VatCat").ToString, "{0}"), eFType.CharFieldType)
+                    oField.SetSQLFields("Vattext", Format(rs(i)("Vattext").ToString, "{0}"), eFType.CharFieldType)
                     arrField = oField.GetSQLFields
                     BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, globalVarsGL.g_sTempTableVATCodes)
                     BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, "MLGCodesF")

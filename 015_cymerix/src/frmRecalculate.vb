@@ -98,9 +98,9 @@ Public Class frmRecalculate
                     ' so the recalculation still runs.
                     Try
                         Select Case g_nDatabaseType
-                            Case ServerType.MS_Access
+                            Case eDatabaseType.Access
                                 FixTrialBooking()
-                            Case ServerType.SQL_Server
+                            Case eDatabaseType.SQLServer
                                
                         End Select
                     Catch ex As Exception
@@ -206,7 +206,7 @@ Public Class frmRecalculate
             dtCheck = BLLDF.ExecuteDataTable(1, sQuery).DefaultView
             If dtCheck.Count > 0 Then
                 Select Case g_nDatabaseType
-                    Case ServerType.SQL_Server
+                    Case eDatabaseType.SQLServer
 
                         sTable = "##MLG005_FixTrial"
                         If Not BLLDF.TableExists(1, sTable) Then

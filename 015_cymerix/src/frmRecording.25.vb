@@ -89,7 +89,7 @@ Partial Public Class frmRecording
 
 
             Dim sTempSQL As String = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & lVoucher & " Order By BkgVouchseq;"
-            dvOrigin = BLLDF.ExecuteDataTable(enumDatabases.Live, sTempSQL).DefaultView
+            dvOrigin = BLLDF.ExecuteDataTable(1, sTempSQL).DefaultView
 
             If dvOrigin.Count <> 0 Then
                 upper = dvOrigin.Count - 1
@@ -327,7 +327,7 @@ Partial Public Class frmRecording
                         ReDim Preserve arrWhere(1) : arrWhere(1).Name = "Bkgvoucher" : arrWhere(1).Value = " = " & lVoucher
                         ReDim Preserve arrWhere(2) : arrWhere(2).Name = "Bkgvouchseq" : arrWhere(2).Value = " = " & CStr(cCount)
                         sTempSQL = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & lVoucher & " AND Bkgvouchseq = " & CStr(cCount) & " Order By BkgVouchseq;"
-                        If BLLDF.UpdateDataWithValidation(enumDatabases.Live, arrField, m_sTable, arrWhere, sTempSQL) Then
+                        If BLLDF.UpdateDataWithValidation(1, arrField, m_sTable, arrWhere, sTempSQL) Then
                         End If
                         'load insert the voucher for vat (vat amountes only)
                         'is there any vatcode
@@ -378,7 +378,7 @@ Partial Public Class frmRecording
 
                                 arrField = Nothing
                                 arrField = results1.GetSQLFields()
-                                BLLDF.AddData(enumDatabases.Live, arrField, "MLG005T")
+                                BLLDF.AddData(1, arrField, "MLG005T")
                             Else
                                 results1.SetSQLFields("Bkgvouchergr", VB.Trim(Format(cbo0.Text.ToString, "{0}")), 1)
                                 results1.SetSQLFields("Bkgvoucher", VB.Trim(Format(txt2.Text.ToString, "{0}")), 0)
@@ -420,7 +420,7 @@ Partial Public Class frmRecording
                                 sUtValue = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & lVoucher & " AND Bkgvouchseq = " & seq & " "
                                 arrField = Nothing
                                 arrField = results1.GetSQLFields()
-                                If BLLDF.UpdateDataWithValidation(enumDatabases.Live, arrField, "MLG005T", arrWhere, sUtValue) Then
+                                If BLLDF.UpdateDataWithValidation(1, arrField, "MLG005T", arrWhere, sUtValue) Then
                                 End If
                             End If
                         End If

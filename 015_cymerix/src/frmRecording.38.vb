@@ -447,7 +447,7 @@ Partial Public Class frmRecording
             sCO1 = Trim(CType(Me.pnl3.Controls.Item("txtR" & nWhatText.ToString), System.Windows.Forms.TextBox).Text)
             ' An empty field passes; a non-empty code must exist in the chart of accounts.
             If F.Length(sCO1) > 0 Then
-                Count = FindADORecord(ADOTable.ChartOfAccounts, ADOField.Code, dv, "Chart of Accounts", "Code", "::" & sCO1, "", False)
+                Count = FindADORecord(0, 1, dv, "Chart of Accounts", "Code", "::" & sCO1, "", False)
                 ' If FindADORecord leaves dv as Nothing, this throws and the Catch returns False
                 ' without a message.
                 If dv.Count > 0 Then
@@ -512,7 +512,7 @@ Partial Public Class frmRecording
             sCC1 = Trim(CType(Me.pnl3.Controls.Item("txtR" & nWhatText.ToString), System.Windows.Forms.TextBox).Text)
             ' An empty field passes; a non-empty code must exist in the chart of accounts.
             If F.Length(sCC1) > 0 Then
-                Count = FindADORecord(ADOTable.ChartOfAccounts, ADOField.Code, dv, "Chart of Accounts", "Code", "::" & sCC1, "", False)
+                Count = FindADORecord(0, 1, dv, "Chart of Accounts", "Code", "::" & sCC1, "", False)
                 If dv.Count > 0 Then
                     nCat = F.GVal(Format(dv.Item(0)("Category").ToString, "{0}"))
                     nKind = F.GVal(Format(dv.Item(0)("Kind").ToString, "{0}"))

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports System.Windows.Forms.DialogResult
+Imports DialogResult = System.Windows.Forms.DialogResult
 Imports DevComponents.DotNetBar
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.ReportSource

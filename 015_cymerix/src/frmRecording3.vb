@@ -42,7 +42,7 @@ Partial Public Class frmRecording
                     ' When the account in txtR9 allows cost sharing, txtR10 is cleared and locked.
                     ' Clearing txtR9 unlocks txtR10.
                     If txtR9.Text <> "" Then
-                        bAllowed = CheckCostSharing(ReturnNr_ChartOfAccounts(txtR9.Text))
+                        bAllowed = CheckCostSharing(ReturnNr_ChartOfAccounts(txtR9.Text, 0))
                         If bAllowed Then
                             txtR10.Enabled = False
                             txtR10.Text = ""
@@ -57,7 +57,7 @@ Partial Public Class frmRecording
                     ' sharing.
                     If txtR10.Text <> "" Then
                         If txtR9.Text <> "" Then
-                            bAllowed = CheckCostSharing(ReturnNr_ChartOfAccounts(txtR9.Text))
+                            bAllowed = CheckCostSharing(ReturnNr_ChartOfAccounts(txtR9.Text, 0))
                             If bAllowed Then
                                 txtR9.Enabled = False
                             Else
@@ -72,7 +72,7 @@ Partial Public Class frmRecording
                 Case 11
                     ' This pair follows the same cost-sharing rule as txtR9 and txtR10.
                     If txtR11.Text <> "" Then
-                        bAllowed = CheckCostSharing(ReturnNr_ChartOfAccounts(txtR11.Text))
+                        bAllowed = CheckCostSharing(ReturnNr_ChartOfAccounts(txtR11.Text, 0))
                         If bAllowed Then
                             txtR12.Enabled = False
                             txtR12.Text = ""
@@ -85,7 +85,7 @@ Partial Public Class frmRecording
                 Case 12
                     If txtR12.Text <> "" Then
                         If txtR11.Text <> "" Then
-                            bAllowed = CheckCostSharing(ReturnNr_ChartOfAccounts(txtR11.Text))
+                            bAllowed = CheckCostSharing(ReturnNr_ChartOfAccounts(txtR11.Text, 0))
                             If bAllowed Then
                                 txtR11.Enabled = False
                             Else
@@ -353,7 +353,7 @@ Partial Public Class frmRecording
                         bFlagDIV = True
                     End If
                 Else
-                    If bOk Then ReadDIVAccount(Index)
+                    If bOk Then ReadDIVAccount(Index, False)
                     If F.Length(pnl3.Controls(("txtR" & Index)).Text) > 0 Then
                         If bOk Then
                             Beep()

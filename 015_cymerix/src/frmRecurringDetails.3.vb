@@ -162,7 +162,7 @@ Partial Public Class frmRecurringDetails
 				s1 = s1 & " AND ((RecurBookStanding.BkgInactive = -1 )) order by RecurBookStanding.BkgEntryDate"
 			End If
 			
-			dt = BLLDF.ExecuteDataTable(g_Standard.ENUM_TARGET_DB.Kernel, s1).DefaultView
+			dt = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, s1).DefaultView
 			
 			For i = 0 To dt.Count - 1
 				td = dt(i)
@@ -290,7 +290,7 @@ Partial Public Class frmRecurringDetails
 					
 				Case 2 'Neu
 					sCulture = "7.80.10.000"
-					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture))
+					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture, 0, 0))
 					If p_auth Then
 						' "-2" is the lock key for a new record; if the lock is refused the form
 						' closes.
@@ -312,7 +312,7 @@ Partial Public Class frmRecurringDetails
 					
 				Case 3 'Ändern
 					sCulture = "7.80.10.000"
-					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture))
+					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture, 0, 0))
 					If p_auth Then
 						Me.Width = 1024
 						Call EditData()
@@ -325,7 +325,7 @@ Partial Public Class frmRecurringDetails
 					
 				Case 4 'Löschen
 					sCulture = "7.80.10.000"
-					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture))
+					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture, 0, 0))
 					If p_auth Then
 						' 292 is Yes/No buttons (4) plus question icon (32) plus second button as
 						' default (256), so Enter answers No.
@@ -358,21 +358,21 @@ Partial Public Class frmRecurringDetails
 					
 				Case 6
 					sCulture = "7.80.10.000"
-					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture))
+					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture, 0, 0))
 					If p_auth Then
 						Call SaveData()
 					End If
 					
 				Case 7
 					sCulture = "7.80.10.000"
-					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture))
+					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture, 0, 0))
 					If p_auth Then
 						Call SaveDataRecur()
 						Call LoadTable()
 					End If
 				Case 8
 					sCulture = "7.80.10.000"
-					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture))
+					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture, 0, 0))
 					If p_auth Then
 						nDefault = 292
 						Beep()
@@ -385,7 +385,7 @@ Partial Public Class frmRecurringDetails
 					End If
 				Case 9
 					sCulture = "7.80.10.000"
-					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture))
+					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture, 0, 0))
 					' Existing inactive-flagged standing entries of this recurring number are
 					' removed before they are built anew, then the grid is reloaded.
 					If p_auth Then
@@ -398,7 +398,7 @@ Partial Public Class frmRecurringDetails
 							sSQL = sSQL & "WHERE (RecurBookStanding.RecurNr = " & CLng(Val(txt2.Text)) & ")"
 							sSQL = sSQL & " AND ((RecurBookStanding.BkgInactive <> 0)) "
 						End If
-						Call BLLDF.ExecuteSQL(g_Standard.ENUM_TARGET_DB.Kernel, sSQL)
+						Call BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 						Call SaveDataRecur()
 						Call LoadTable()
 					End If

@@ -336,7 +336,7 @@ Public Class frmRepDet
             sSearch = sSearch & "AND (([Report Names].[Module] = " & _
             nMod & ")) "
 
-            lAllEvent = BLLDF.ExecuteDataTable(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, sSearch).DefaultView
+            lAllEvent = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSearch).DefaultView
             ' A matching name blocks the save only in mode 1. In other modes an existing row with
             ' this name is accepted, so an edited entry can keep its own name.
             If lAllEvent.Count > 0 Then
@@ -471,7 +471,7 @@ Public Class frmRepDet
 
                 nBound = nIndex
 
-                BLLDF.AddData(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, _
+                BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, _
                               arrField, sWhat)
 
                 ShowRecord(nBound, Trim(txt0.Text), sWhat, nMod)
@@ -496,7 +496,7 @@ Public Class frmRepDet
                 sSearch = sSearch & "AND (([" & sWhat & "].[Report] = " & nBound & ")) "
                 sSearch = sSearch & "AND (([" & sWhat & "].[Key] = " & lKey & ")) "
 
-                lAllEvent = BLLDF.ExecuteDataTable(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, sSearch).DefaultView
+                lAllEvent = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSearch).DefaultView
                 If lAllEvent.Count > 0 Then
 
                     lAllEvent = Nothing
@@ -519,7 +519,7 @@ Public Class frmRepDet
                     arrField = Nothing
                     arrField = oClass.GetSQLFields
 
-                    BLLDF.UpdateData(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, arrField, sWhat, arrWhere)
+                    BLLDF.UpdateData(DatabaseFunctionBL.DB_COMPANY, arrField, sWhat, arrWhere)
 
                     ' The existing grid row is updated in place with the same column layout
                     ' ShowRecord uses. Column 4, the default mark, is left untouched.
@@ -533,7 +533,7 @@ Public Class frmRepDet
 
                 Else
 
-                    If BLLDF.AddDataWithValidation(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, _
+                    If BLLDF.AddDataWithValidation(DatabaseFunctionBL.DB_COMPANY, _
                                                     arrField, sWhat, sSearch) Then
 
                         ShowRecord(nBound, Trim(txt0.Text), sWhat, nMod)
@@ -577,7 +577,7 @@ Public Class frmRepDet
             sFinal = sFinal & "AND (([" & sWhat & "].[Report] = " & nRpt & ")) "
             sFinal = sFinal & "AND (([" & sWhat & "].[Name] = '" & F.CheckForQuote(sName) & "')) "
 
-            lData = BLLDF.ExecuteDataTable(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, sFinal).DefaultView
+            lData = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sFinal).DefaultView
 
             ' The new row's Key is read back by module, report and name to fill grid column 6. If
             ' no row is found, the cell stays empty.
@@ -638,14 +638,14 @@ Public Class frmRepDet
                 sSQL = sSQL & "WHERE (([Report Names 1].[Module] = " & nMod & ")) "
                 sSQL = sSQL & "AND (([Report Names 1].[Report] = " & nWhatRpt & ")) "
 
-                BLLDF.ExecuteSQL(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "UPDATE [Report Names 1] SET [Report Names 1].[Default]=1 "
                 sSQL = sSQL & "WHERE (([Report Names 1].[Module] = " & nMod & ")) "
                 sSQL = sSQL & "AND (([Report Names 1].[Report] = " & nWhatRpt & ")) "
                 sSQL = sSQL & "AND (([Report Names 1].[Key] = " & lKey & ")) "
 
-                BLLDF.ExecuteSQL(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             Else
 
@@ -653,14 +653,14 @@ Public Class frmRepDet
                 sSQL = sSQL & "WHERE (([Report Names].[Module] = " & nMod & ")) "
                 sSQL = sSQL & "AND (([Report Names].[Report] = " & nWhatRpt & ")) "
 
-                BLLDF.ExecuteSQL(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "UPDATE [Report Names] SET [Report Names].[Default]=1 "
                 sSQL = sSQL & "WHERE (([Report Names].[Module] = " & nMod & ")) "
                 sSQL = sSQL & "AND (([Report Names].[Report] = " & nWhatRpt & ")) "
                 sSQL = sSQL & "AND (([Report Names].[Key] = " & lKey & ")) "
 
-                BLLDF.ExecuteSQL(DataFunctionsBusinessLogic.DatabaseType.DATABASE_BANK_MANAGER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             End If
 

@@ -141,7 +141,7 @@ Partial Public Class frmSingleBookingTemp
             Do
                 ' The boxes are found by the names "txt0" and "txt1", so renaming those controls
                 ' breaks this lookup.
-                bFound = FindADORecord(enumSearchBasis.BYPOSITION, 1, dv, "MLG001", "Chanum", "::" + grp0.Controls("txt" + CStr(i)).Text, "", False)
+                bFound = FindADORecord(0, 1, dv, "MLG001", "Chanum", "::" + grp0.Controls("txt" + CStr(i)).Text, "", False)
                 If dv.Count > 0 Then
                     ' An account with no valid date in LockedUntil passes the check.
                     If IsDate(dv(0).Item("LockedUntil")) Then
@@ -225,7 +225,7 @@ Partial Public Class frmSingleBookingTemp
             If bWhat Then bLocked = (stype = "-1") Else bLocked = False
             sFind = Trim(txt9.Text)
             If F.Length(sFind) > 0 Then
-                bFound = FindADORecord(enumSearchBasis.BYPOSITION, 1, dv, dv_sTable, "Code", "::" + sFind, "", False)
+                bFound = FindADORecord(0, 1, dv, dv_sTable, "Code", "::" + sFind, "", False)
                 If dv.Count > 0 Then
                     nCategory = F.GVal(Format(dv(0).Item("Category").ToString, "{0}"))
                     nKind = F.GVal(Format(dv(0).Item("Kind").ToString, "{0}"))
@@ -278,7 +278,7 @@ Partial Public Class frmSingleBookingTemp
             If bWhat Then bLocked = (stype = "-1") Else bLocked = False
             sFind = Trim(txt8.Text)
             If F.Length(sFind) > 0 Then
-                bFound = FindADORecord(enumSearchBasis.BYPOSITION, 1, dv, dv_sTable, "Code", "::" + sFind, "", False)
+                bFound = FindADORecord(0, 1, dv, dv_sTable, "Code", "::" + sFind, "", False)
                 If dv.Count > 0 Then
                     nCategory = F.GVal(Format(dv(0).Item("Category").ToString, "{0}"))
                     nKind = F.GVal(Format(dv(0).Item("Kind").ToString, "{0}"))
@@ -372,7 +372,7 @@ Partial Public Class frmSingleBookingTemp
         Dim dv As DataView = Nothing
         Dim bFound As Boolean
         Try
-            bFound = FindADORecord(enumSearchBasis.BYPOSITION, 1, dv, "MLG001", "Chanum", "::" & Trim(txt0.Text), "", False)
+            bFound = FindADORecord(0, 1, dv, "MLG001", "Chanum", "::" & Trim(txt0.Text), "", False)
             ' An empty txt0 is also searched, and it fails here when no account has a blank
             ' number.
             ValidateAccount = dv.Count <> 0

@@ -125,20 +125,20 @@ Public Class frmSortlist
                     Me.Close()
                 Case 1
                     sRight = "7.16.00.000" ' add item
-                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sRight) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sRight, 0, 0) Then
                         globalVarsGL.g_bAddRecord2 = True
                         AddData()
                     End If
                 Case 2
                     sRight = "7.16.00.000" ' edit item
-                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sRight, -1) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sRight, -1, 0) Then
                         globalVarsGL.g_bAddRecord2 = False
                         EditData()
                     End If
 
                 Case 3
                     sRight = "7.16.00.000" ' delete item
-                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sRight) Then
+                    If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sRight, 0, 0) Then
                         If F.Length(lst.Text) > 0 Then
                             If Messages(6) Then
                                 DelData()

@@ -115,7 +115,7 @@ Public Class frmStandardText
 			sSQL = "SELECT [Nr],[Description] "
 			sSQL = sSQL & "FROM [StandardText] "
 			sSQL = sSQL & "ORDER BY [Description] "
-			myData = BLLDF.ExecuteDataTable(DataBase.General, sSQL).DefaultView
+			myData = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
 			If myData.Count Then
 				For lRecordCount = 0 To myData.Count - 1
 					' The 300 spaces push Nr out of sight in the list box. DelData splits on the
@@ -307,7 +307,7 @@ Public Class frmStandardText
 		    ' lblOption.Tag is "1" only after AddData. EditData sets it to "0".
 		    If action2 = 1 Then 'New
 			    arrField = SQLQ.GetSQLFields()
-			    BLLDF.AddData(DataBase.General, arrField, "StandardText")
+			    BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, "StandardText")
 		    Else
 			    bOK = FindADORecord(0, 1, MyData, "StandardText", "Nr", CStr(lCode), "", False)
 			    If MyData.Count Then
@@ -317,10 +317,10 @@ Public Class frmStandardText
                     ReDim Preserve arrWhere(lRecordCount)
                     arrWhere(lRecordCount).Name = "Nr"
                     arrWhere(lRecordCount).Value = " = " & CStr(lCode)
-                    BLLDF.UpdateData(DataBase.General, arrField, "StandardText", arrWhere)
+                    BLLDF.UpdateData(DatabaseFunctionBL.DB_COMPANY, arrField, "StandardText", arrWhere)
 			    Else
 				    arrField = SQLQ.GetSQLFields()
-				    BLLDF.AddData(DataBase.General, arrField, "StandardText")
+				    BLLDF.AddData(DatabaseFunctionBL.DB_COMPANY, arrField, "StandardText")
 			    End If
 		    End If
 		
@@ -453,7 +453,7 @@ Public Class frmStandardText
                         ReDim arrWhere(lRecordCount)
                         arrWhere(lRecordCount).Name = "Nr"
                         arrWhere(lRecordCount).Value = " = " & CStr(lCode)
-                        BLLDF.DeleteData(DataBase.General, "StandardText", arrWhere)
+                        BLLDF.DeleteData(DatabaseFunctionBL.DB_COMPANY, "StandardText", arrWhere)
                     End If
                     ' The list entry is removed even when the record was not found in the
                     ' database.

@@ -350,8 +350,8 @@ Module modCCGL
                     If intX = MsgBoxResult.Yes Then
                         ' BkgVATFixed is reset in both MLG005 and MLG005T so the two tables agree.
                         ' This runs only after an explicit Yes.
-                        BLLDF.ExecuteSQL(g_enumDatabases.Market, "UPDATE DISTINCTROW MLG005 SET MLG005.BkgVATFixed = False;")
-                        BLLDF.ExecuteSQL(g_enumDatabases.Market, "UPDATE DISTINCTROW MLG005T SET MLG005T.BkgVATFixed = False;")
+                        BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, "UPDATE DISTINCTROW MLG005 SET MLG005.BkgVATFixed = False;")
+                        BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, "UPDATE DISTINCTROW MLG005T SET MLG005T.BkgVATFixed = False;")
                         MsgBox(g_Messages.ShowMessage(580), MsgBoxStyle.OkOnly, globalvars.g_sAppTitle)
                     End If
                 End If
@@ -783,8 +783,8 @@ Module modCCGL
                         Beep()
                         intX = MsgBox(g_Messages.ShowMessage(374), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.Question, globalvars.g_sAppTitle)
                         If intX = MsgBoxResult.Yes Then
-                            BLLDF.ExecuteSQL(g_enumDatabases.Market, "UPDATE DISTINCTROW MLG005 SET MLG005.BkgVATFixed = False;")
-                            BLLDF.ExecuteSQL(g_enumDatabases.Market, "UPDATE DISTINCTROW MLG005T SET MLG005T.BkgVATFixed = False;")
+                            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, "UPDATE DISTINCTROW MLG005 SET MLG005.BkgVATFixed = False;")
+                            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, "UPDATE DISTINCTROW MLG005T SET MLG005T.BkgVATFixed = False;")
                         End If
                     End If
             End Select

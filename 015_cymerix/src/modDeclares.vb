@@ -50,6 +50,7 @@ Module modDeclares
     Public Const CHECK_MODULES As System.String = "7"
     Public g_bAccountInfo As Boolean
     Public g_nNo_allowed As Integer
+    Public g_sHostURL As String
     Public Const inntactAccess As String = "M"
 
     Public Declare Function LockWindowUpdate Lib "user32" (ByVal hwndLock As Long) As Long

@@ -206,7 +206,7 @@ Module modGLFunctions
     Public Function GetBalanceA(ByVal sWhatAccount As String) As Double
         Try
             Select Case g_nDatabaseType
-                Case DatabaseType.SQLServer
+                Case eDatabaseType.SQLServer
                     GetBalanceA = GetBalanceA_SQL(sWhatAccount)
                 Case Else
                     GetBalanceA = GetBalanceA_Access(sWhatAccount)
@@ -378,7 +378,7 @@ Module modGLFunctions
             End If
 
             Select Case g_nDatabaseType
-                Case DatabaseType.SQLServer
+                Case eDatabaseType.SQLServer
                     ' SQL Server compares BkgTranNr as a number, while the Access query passes it
                     ' as quoted text.
                     sSQL = "SELECT Count(BkgTranNr) AS Total FROM dbo.vw_GL_MLG005wT Where BkgTranNr = " & CStr(nResult)
@@ -392,7 +392,7 @@ Module modGLFunctions
             retValue = F.GVal(Format$(rsTrans(0).Item("Total").ToString, "{0}")) > 0
             If retValue Then
                 Select Case g_nDatabaseType
-                    Case DatabaseType.SQLServer
+                    Case eDatabaseType.SQLServer
                         sSQL = "SELECT Max(BkgTranNr) AS Total FROM dbo.vw_GL_MLG005wT"
                     Case Else
                         sSQL = "SELECT Max(BkgTranNr) AS Total FROM QMLG005wT"
@@ -421,7 +421,7 @@ Module modGLFunctions
 
 
         Try
-            If g_nDatabaseType = DatabaseType.SQLServer Then
+            If g_nDatabaseType = eDatabaseType.SQLServer Then
                 retValue = FindADORecord(1, 1, rsCounter, "GL_NextTransactionNr", "", "Transaction Nr", "", False)
 
                 If rsCounter.Count <> 0 Then
@@ -1036,7 +1036,7 @@ Module modGLFunctions
     Public Function GetBalance(ByVal sWhatAccount As String) As Double
         Try
             Select Case g_nDatabaseType
-                Case DatabaseType.SQLServer
+                Case eDatabaseType.SQLServer
                     GetBalance = GetBalance_SQL(sWhatAccount)
                 Case Else
                     GetBalance = GetBalance_Access(sWhatAccount)
@@ -1293,14 +1293,14 @@ Module modGLFunctions
             If Year1 = Year2 Then
                 If frmRecalculate.chk0.Checked Then
                     Select Case g_nDatabaseType
-                        Case DatabaseType.SQLServer
+                        Case eDatabaseType.SQLServer
                             RecalcMLG010_SQL_PrevPrev(dStartDate, dEndDate, Year1)
                         Case Else
                             RecalcMLG010_Access_PrevPrev(dStartDate, dEndDate, Year1)
                     End Select
                 Else
                     Select Case g_nDatabaseType
-                        Case DatabaseType.SQLServer
+                        Case eDatabaseType.SQLServer
                             If Year1 = globalVarsGL.g_sPrevYear Or Year1 = globalVarsGL.g_sActYear Then
                                 RecalcMLG010_SQL_PrevPrev(dStartDate, dEndDate, Year1)
                             Else
@@ -1317,8 +1317,8 @@ Module modGLFunctions
                 ' Returns True even if the called routine reported an error, because those
                 ' routines handle their own errors.
                 RecalcMLG010 = True
-            ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-            ElseIf g_nDatabaseType = DatabaseType.Access Then
+            ElseIf g_nDatabaseType = eDatabaseType.SQLServer Then
+            ElseIf g_nDatabaseType = eDatabaseType.Access Then
                 rsMLG010 = Nothing
                 sStart = "#" & Format$(dStartDate, "MM\/dd\/yyyy") & "#"
                 sEnd = "#" & Format$(dEndDate, "MM\/dd\/yyyy") & "#"

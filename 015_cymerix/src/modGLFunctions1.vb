@@ -73,7 +73,7 @@ Partial Module modGLFunctions1
 
                     sSelectSQL += ";"
 
-                    BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSelectSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSelectSQL)
                 Else
                     ' The transfer added rows, so the same rows are removed from the provisional
                     ' table MLG005T, only up to the until date.
@@ -86,7 +86,7 @@ Partial Module modGLFunctions1
                     sSelectSQL += "(MLG005T.Bkgvoucher = " & sTblNameO & ".Bkgvoucher)"
                     sSelectSQL += " WHERE MLG005T.BkgEntryDate <= " & sCompareBkgDateUntil
                     sSelectSQL += ";"
-                    BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSelectSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSelectSQL)
                     If g_nDatabaseType = 0 Then
                         ' Balances are rebuilt only on Access, from 1 January of the until-date
                         ' year to the until date.
@@ -171,7 +171,7 @@ Partial Module modGLFunctions1
                     ' dropped first. The error when it is absent is ignored.
                     sSQL = "DROP TABLE dbo.tmpTransfer"
 
-                    BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSQL)
+                    BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 Catch ex As Exception
                 End Try
@@ -184,7 +184,7 @@ Partial Module modGLFunctions1
 
                 ' Dropped for the same reason, so each run replaces the backup and only the latest
                 ' run's originals are kept.
-                BLLDF.DeleteTable(g_enumDBType.ClientDB, "[" & sTblNameBK & "]")
+                BLLDF.DeleteTable(DatabaseFunctionBL.DB_COMPANY, "[" & sTblNameBK & "]")
             Catch ex As Exception
 
             End Try
@@ -218,7 +218,7 @@ Partial Module modGLFunctions1
             End If
             sSQL &= ";"
 
-            BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
             '=========save original
             Try
                 ' Same filter as the temp copy, so the backup holds the same rows. A failure here
@@ -251,7 +251,7 @@ Partial Module modGLFunctions1
                 End If
                 sSQL &= ";"
 
-                BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             Catch ex As Exception
 
@@ -284,12 +284,12 @@ Partial Module modGLFunctions1
             End If
 
             sSQL &= ";"
-            dsFound = BLLDF.ExecuteDataTable(g_enumDBType.ClientDB, sSQL).DefaultView
+            dsFound = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
             ' With no rows in the window the restore branch runs instead.
             If dsFound.Count <> 0 Then
                 ' MLG005 row count before the insert, compared afterwards to tell whether anything
                 ' was added.
-                b_ExistTable = FindADORecord(0, enumDatabase.ClientDB, DsMLG010, "MLG005", "Chanum", "", "", False)
+                b_ExistTable = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, DsMLG010, "MLG005", "Chanum", "", "", False)
                 nOrigNumRecs = DsMLG010.Count
 
                 Try
@@ -302,7 +302,7 @@ Partial Module modGLFunctions1
                     ' The insert column list comes from the temp table's own columns, so every one
                     ' of them must also exist in MLG005. Example: columns Bkgvoucher and Bkgtext
                     ' give "[Bkgvoucher], [Bkgtext]".
-                    dt = BLLDF.ExecuteDataTable(g_enumDBType.ClientDB, sSQL)
+                    dt = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                     If dt.Columns.Count > 0 Then
                         For i = 0 To dt.Columns.Count - 1
@@ -332,7 +332,7 @@ Partial Module modGLFunctions1
 
                         End If
 
-                        BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSQL)
+                        BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                     End If
 
@@ -341,7 +341,7 @@ Partial Module modGLFunctions1
 
                 End Try
 
-                b_ExistTable = FindADORecord(0, enumDatabase.ClientDB, DsMLG010, "MLG005", "Chanum", "", "", False)
+                b_ExistTable = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, DsMLG010, "MLG005", "Chanum", "", "", False)
                 nTotNumRecs = DsMLG010.Count
                 ' A failed or empty insert leaves the count unchanged, which counts as no
                 ' transfer.
@@ -359,11 +359,11 @@ Partial Module modGLFunctions1
                 sSQL &= "WHERE MLG010.ChanumYearperiod = '" & sCurrentAcctYear & "' "
 
                 sSQL &= ";"
-                dsNumRecs = BLLDF.ExecuteDataTable(g_enumDBType.ClientDB, sSQL).DefaultView
+                dsNumRecs = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
                 If dsNumRecs.Count <> 0 Then
                     bFlagCancel = False
                 Else
-                    If BLLDF.TableExists(g_enumDBType.ClientDB, sTableNameTempMLG005) = True Then
+                    If BLLDF.TableExists(DatabaseFunctionBL.DB_COMPANY, sTableNameTempMLG005) = True Then
                         bFlagCancel = False
                     Else
                         bFlagCancel = True
@@ -415,7 +415,7 @@ Partial Module modGLFunctions1
             sSQL &= "Between #" & Format(dStartDate, "MM\/dd\/yyyy") & "# And #" & Format(dEndDate, "MM\/dd\/yyyy") & "#) AND "
             sSQL &= "(MLG005.Bkgvoucher<> 0));"
 
-            BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             ' Rows with voucher 0 are always booked to month period 1, whatever their entry date.
             sSQL = "INSERT INTO " & sFirstTempTable & " ( Bkgvouchergr, Bkgvoucher, Bkgvouchseq, Bkgentrydate,"
@@ -431,14 +431,14 @@ Partial Module modGLFunctions1
             sSQL &= """1"" AS ChanumMonthPeriod "
             sSQL &= "FROM MLG005 WHERE ((MLG005.Bkgentrydate Between #" & Format(dStartDate, "MM\/dd\/yyyy")
             sSQL &= "# And #" & Format(dEndDate, "MM\/dd\/yyyy") & "#) AND (MLG005.Bkgvoucher = 0));"
-            BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             ' The whole year is deleted before the insert, so a rerun replaces the balances
             ' instead of doubling them.
             sSQL = "DELETE DISTINCTROW MLG010.* "
             sSQL &= "FROM MLG010 "
             sSQL &= "WHERE ((MLG010.ChanumYearperiod=""" & g_sCalYear & """));"
-            BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
             ' One row per account, year and month, holding the summed debit and credit.
             sSQL = "INSERT INTO MLG010 ( Chanum, ChanumYearperiod, ChanumMonthperiod, CharbalDebit, "
@@ -455,7 +455,7 @@ Partial Module modGLFunctions1
             sSQL &= "" & sFirstTempTable & ".ChanumMonthPeriod, #" & Format(Now, "MM\/dd\/yyyy") & "#,"""
             sSQL &= globalVarsGL.APP_SIGN & """,#" & Format(Now, "MM\/dd\/yyyy") & "#,""" & globalVarsGL.APP_SIGN & """;"
 
-            BLLDF.ExecuteSQL(g_enumDBType.ClientDB, sSQL)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
         Catch Ex As Exception
             With ErrorStruct
                 .nErrorCode = Err.Number
@@ -543,7 +543,7 @@ Partial Module modGLFunctions1
             'execute
             Try
                 ' A failure of the procedure is ignored, and the balances are still rebuilt.
-                BLLDF.ExecuteStoredProcedureData(g_enumDBType.ClientDB, sArchiveProcedureName, aryParameters)
+                BLLDF.ExecuteStoredProcedureData(DatabaseFunctionBL.DB_COMPANY, sArchiveProcedureName, aryParameters)
 
             Catch ex As Exception
 
@@ -555,7 +555,7 @@ Partial Module modGLFunctions1
             Dim sSearchEntry As String = String.Empty
             sSearchEntry = "Select TOP 1 Bkgentrydate from MLG005 Order by Bkgentrydate ASC"
 
-            dirSearchEntry = BLLDF.ExecuteDataTable(g_enumDBType.ClientDB, sSearchEntry).DefaultView
+            dirSearchEntry = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSearchEntry).DefaultView
 
 
             ' Taken before dEndDate is reassigned below, so the loop stops at the year of the

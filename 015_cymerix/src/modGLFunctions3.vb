@@ -404,8 +404,8 @@ Friend Module modGLFunctions3
                 ' both counted from the year start. With start 01.01.2021 and dToDate 31.12.2021,
                 ' DateDiff gives 11, so nStartMonth is 12. Math.Abs keeps the count positive even
                 ' for a date before the start.
-                nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dEndOfPrevYear, dToDate, 1, 1)) + 1
-                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dEndOfPrevYear, dFromDate, 1, 1)) + 1
+                nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dEndOfPrevYear, dToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
+                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dEndOfPrevYear, dFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                 sLastYear = Year(dEndOfPrevYear)
                 If bIncome Then
                     ' sFromDate enters the SQL only when bIncome is true. Balance queries filter
@@ -418,12 +418,12 @@ Friend Module modGLFunctions3
                 If globalVarsGL.g_nActYearCurrent Then
                     ' Year start 01.07.2023 and dToDate 31.03.2024 give 8 months, so nStartMonth
                     ' is 9: March is period 9 of that fiscal year.
-                    nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dActCalStart, dToDate, 1, 1)) + 1
-                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dActCalStart, dFromDate, 1, 1)) + 1
+                    nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dActCalStart, dToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
+                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dActCalStart, dFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                     sLastYear = globalVarsGL.g_sActYear
                 Else
-                    nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dToDate, 1, 1)) + 1
-                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dFromDate, 1, 1)) + 1
+                    nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
+                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                     sLastYear = globalVarsGL.g_sPrevYear
                 End If
                 If bIncome Then
@@ -716,8 +716,8 @@ Friend Module modGLFunctions3
             If dToDate < globalVarsGL.g_dPrevCalStart Then
                 dEndOfPrevYear = dToDate.AddMonths(-12)
                 dEndOfPrevYear = dEndOfPrevYear.AddDays(1)
-                nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dEndOfPrevYear, dToDate, 1, 1)) + 1
-                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dEndOfPrevYear, dFromDate, 1, 1)) + 1
+                nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dEndOfPrevYear, dToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
+                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dEndOfPrevYear, dFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                 If bIncome Then
                     sLastYear = Year(dEndOfPrevYear)
                 Else
@@ -730,12 +730,12 @@ Friend Module modGLFunctions3
                 End If
             Else
                 If globalVarsGL.g_nActYearCurrent Then
-                    nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dActCalStart, dToDate, 1, 1)) + 1
-                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dActCalStart, dFromDate, 1, 1)) + 1
+                    nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dActCalStart, dToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
+                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dActCalStart, dFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                     sLastYear = globalVarsGL.g_sActYear
                 Else
-                    nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dToDate, 1, 1)) + 1
-                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dFromDate, 1, 1)) + 1
+                    nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
+                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                     sLastYear = globalVarsGL.g_sPrevYear
                 End If
                 ' As in the Access version, sFromDate reaches the SQL only for income reports.
@@ -841,11 +841,11 @@ Friend Module modGLFunctions3
             sTempPY = globalVarsGL.g_sPrevYear
             ' Period of dtWhatToDate counted from the previous year's start. Start 01.01.2023 and
             ' 30.04.2023 give 4.
-            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dtWhatToDate, 1, 1)) + 1
+            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dtWhatToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
             If bWhatIncome Then
                 ' The arguments run the other way round, but Math.Abs makes the order irrelevant.
                 ' A from-date of 01.03.2023 gives 2 + 1 = 3.
-                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dtWhatFromDate, globalVarsGL.g_dPrevCalStart, 1, 1)) + 1
+                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dtWhatFromDate, globalVarsGL.g_dPrevCalStart, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                 sFromDate = Format(dtWhatFromDate, "MM\/dd\/yyyy")
             Else
                 sFromDate = Format(globalVarsGL.g_dPrevCalStart, "MM\/dd\/yyyy")
@@ -950,15 +950,15 @@ Friend Module modGLFunctions3
             ' counts from 01.01.2022 and gives 4. If dtWhatToDate's year is later than
             ' g_dPrevCalStart's, neither branch runs and nStartMonth stays 0.
             If globalVarsGL.g_dPrevCalStart.Year = dtWhatToDate.Year Then
-                nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dtWhatToDate, 1, 1)) + 1
+                nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dtWhatToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
             ElseIf globalVarsGL.g_dPrevCalStart.Year > dtWhatToDate.Year Then
-                nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart.AddYears(-1), dtWhatToDate, 1, 1)) + 1
+                nStartMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart.AddYears(-1), dtWhatToDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
             End If
             If bWhatIncome Then
                 If globalVarsGL.g_dPrevCalStart.Year = dtWhatToDate.Year Then
-                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dtWhatFromDate, globalVarsGL.g_dPrevCalStart, 1, 1)) + 1
+                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dtWhatFromDate, globalVarsGL.g_dPrevCalStart, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                 ElseIf globalVarsGL.g_dPrevCalStart.Year > dtWhatToDate.Year Then
-                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dtWhatFromDate, globalVarsGL.g_dPrevCalStart.AddYears(-1), 1, 1)) + 1
+                    nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dtWhatFromDate, globalVarsGL.g_dPrevCalStart.AddYears(-1), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
                 End If
                 sFromDate = Format(dtWhatFromDate, "MM\/dd\/yyyy")
             Else
@@ -1074,7 +1074,7 @@ Friend Module modGLFunctions3
                 dToDate = dWhatToDate
                 dFromDate = dWhatFromDate
 
-                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dWhatFromDate, 1, 1))
+                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, globalVarsGL.g_dPrevCalStart, dWhatFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1))
                 dCutOffPPY = dFromDate
                 sFromDate = Format(dCutOffPPY, "MM\/dd\/yyyy")
             Else
@@ -1084,7 +1084,7 @@ Friend Module modGLFunctions3
                 dFromDate = DateAdd(DateInterval.Month, globalVarsGL.g_nPrevPeriods * -1, dToDate)
                 dFromDate = Date.FromOADate(dFromDate.ToOADate + 1)
             End If
-            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dWhatToDate, globalVarsGL.g_dPrevCalStart, 1, 1)) + 1
+            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dWhatToDate, globalVarsGL.g_dPrevCalStart, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
             Try
                 dtNew = DateAdd(DateInterval.Month, nStartMonth, dFromDate)
                 dCutOffPPY = Date.FromOADate(dtNew.ToOADate - 1)
@@ -1142,7 +1142,7 @@ Friend Module modGLFunctions3
                 dToDate = dWhatToDate.AddYears(-1)
                 dFromDate = dWhatFromDate.AddYears(-1)
 
-                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dFromDate, dWhatFromDate, 1, 1))
+                nLastMonth = Math.Abs(DateDiff(DateInterval.Month, dFromDate, dWhatFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1))
                 dCutOffPPY = dFromDate
                 sFromDate = Format(dCutOffPPY, "MM\/dd\/yyyy")
             Else
@@ -1150,7 +1150,7 @@ Friend Module modGLFunctions3
                 dFromDate = DateAdd(DateInterval.Month, globalVarsGL.g_nPrevPeriods * -1, dToDate)
                 dFromDate = Date.FromOADate(dFromDate.ToOADate + 1)
             End If
-            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dWhatToDate, globalVarsGL.g_dPrevCalStart, 1, 1)) + 1
+            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dWhatToDate, globalVarsGL.g_dPrevCalStart, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
             Try
                 dtNew = DateAdd(DateInterval.Month, nStartMonth, dFromDate)
                 dCutOffPPY = Date.FromOADate(dtNew.ToOADate - 1)
@@ -1211,7 +1211,7 @@ Friend Module modGLFunctions3
                 dFromDate = Date.FromOADate(dFromDate.ToOADate + 1)
                 sFromDate = Format(dFromDate, "MM\/dd\/yyyy")
             End If
-            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dWhatToDate, dFromDate, 1, 1)) + 1
+            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dWhatToDate, dFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
             Try
                 dtWhatFromDatePY = DateAdd(DateInterval.Month, nStartMonth, dFromDate)
                 dtWhatToDatePY = Date.FromOADate(dtWhatFromDatePY.ToOADate - 1)
@@ -1287,7 +1287,7 @@ Friend Module modGLFunctions3
                 dFromDate = Date.FromOADate(dFromDate.ToOADate + 1)
                 sFromDate = Format(dFromDate, "MM\/dd\/yyyy")
             End If
-            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dWhatToDate, dFromDate, 1, 1)) + 1
+            nStartMonth = Math.Abs(DateDiff(DateInterval.Month, dWhatToDate, dFromDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
             Try
                 dtWhatFromDatePY = DateAdd(DateInterval.Month, nStartMonth, dFromDate)
                 dtWhatToDatePY = Date.FromOADate(dtWhatFromDatePY.ToOADate - 1)

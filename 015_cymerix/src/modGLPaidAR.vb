@@ -17,7 +17,7 @@ Module modGLPaidAR
         Dim bResult As Boolean
         Try
             ' If table not exist then leave function
-            If BLLDF.TableExists(eMango2kDatabase, "MLG005T") = False Then Exit Function
+            If BLLDF.TableExists(DatabaseFunctionBL.DB_COMPANY, "MLG005T") = False Then Exit Function
 
             ' Correct from temp table
             bResult = Step1()
@@ -84,7 +84,7 @@ Module modGLPaidAR
                          "'ARPRO') AND ((MLG005T_1.[Entered By])='ARPRO'));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             ' If ExecuteSQL throws, the Catch leaves Step1 at its default False, and that stops
             ' the chain.
@@ -118,7 +118,7 @@ Module modGLPaidAR
                          "'ARPRO') AND ((MLG005_1.[Entered By])='ARPRO'));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step2 = (Err.Number = 0)
 
@@ -150,7 +150,7 @@ Module modGLPaidAR
                         "'ARPRO') AND ((MLG005T.[Entered By])='ARPRO'));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step3 = (Err.Number = 0)
 
@@ -178,7 +178,7 @@ Module modGLPaidAR
                          "((MLG005T.BkgVATPaid)=0) AND ((MLG005T.BkgOrigin)=0));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step4 = (Err.Number = 0)
 
@@ -204,7 +204,7 @@ Module modGLPaidAR
                          "((MLG005.BkgVATPaid)=0) AND ((MLG005.BkgOrigin)=0));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step5 = (Err.Number = 0)
 
@@ -234,7 +234,7 @@ Module modGLPaidAR
                          "AND ((MLG005T.BkgOrigin)=0));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step6 = (Err.Number = 0)
 
@@ -261,7 +261,7 @@ Module modGLPaidAR
                          "AND ((MLG005.BkgOrigin)=0));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step7 = (Err.Number = 0)
         Catch ex As Exception
@@ -288,7 +288,7 @@ Module modGLPaidAR
                          "((MLD005.Debcusnum) Is Null));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step8 = (Err.Number = 0)
 
@@ -315,7 +315,7 @@ Module modGLPaidAR
                          "((MLD005.Debcusnum) Is Null));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step9 = (Err.Number = 0)
 
@@ -343,7 +343,7 @@ Module modGLPaidAR
                          "GROUP BY MLG005T.BkgTranNr;)) AND ((MLG005T.BkgVATPaid)=0));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step10 = (Err.Number = 0)
 
@@ -369,7 +369,7 @@ Module modGLPaidAR
                          "GROUP BY MLG005.BkgTranNr;)) AND ((MLG005.BkgVATPaid)=0));"
             End If
 
-            BLLDF.ExecuteSQL(eMango2kDatabase, strSql)
+            BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, strSql)
 
             Step11 = (Err.Number = 0)
 

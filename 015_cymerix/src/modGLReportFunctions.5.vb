@@ -1,5 +1,9 @@
 Partial Module modGLReportFunctions
 
+    ' g_nLangNr language numbers and bPreview output codes, as the callers pass them.
+    Private Const EN As Short = 1, DN As Short = 2, GR As Short = 3, SW As Short = 4, FR As Short = 5, SP As Short = 6
+    Private Const PREVIEW As Short = 1, PRINT_REP As Short = 2, EXPORT_TO_DISK As Short = 3, SHOW_PRINT_DLG As Short = 4
+
     ''' <summary>
     ''' Builds the unbalanced-vouchers report and sends it to the output chosen by bPreview. nExport
     ''' picks the file format for EXPORT_TO_DISK and sExFile is the path without extension. If
@@ -175,24 +179,24 @@ Partial Module modGLReportFunctions
         Try
             ' The SQL Server path works on ## global temp tables. Every other database type gets
             ' per-company temp tables whose names come back from CreateTemporaryTable.
-            If modDeclares.g_nDatabaseType = SQL_SERVER Then
+            If modDeclares.g_nDatabaseType = eDatabaseType.SQLServer Then
                 ' SELECT ... INTO fails when the target table already exists, so tables left by an
                 ' earlier run are dropped first.
                 sAltDB = "dbo.vw_GL_MLG005wT"
                 sSQL = "DROP TABLE [##Unbal1] "
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "DROP TABLE [##Unbal2] "
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "DROP TABLE [##Unbal3] "
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 ' Step 1 sums debit and credit per voucher and transaction number from MLG005T and
                 ' tags each row with Source 0. Voucher number 0 is left out.
                 sSQL = "SELECT DISTINCT MLG005T.Bkgvoucher, Sum(MLG005T.BkgamountDebit) AS SumOfBkgamountDebit, Sum(MLG005T.BkgamountCredit) AS SumOfBkgamountCredit, MLG005T.BkgTranNr, 0 AS Source INTO [##Unbal1] " & _
                 "From MLG005T GROUP BY MLG005T.Bkgvoucher, MLG005T.BkgTranNr Having (((MLG005T.Bkgvoucher) <> 0)) ORDER BY MLG005T.Bkgvoucher, MLG005T.BkgTranNr;"
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 ' The same sums from MLG005 are appended with Source 1. A voucher found in both
                 ' tables gives two rows, and each is tested for balance on its own.
@@ -200,23 +204,23 @@ Partial Module modGLReportFunctions
                     "SELECT DISTINCT Bkgvoucher, Sum(BkgamountDebit) AS SumOfBkgamountDebit, Sum(BkgamountCredit) AS SumOfBkgamountCredit, BkgTranNr, 1 From MLG005 " & _
                     "GROUP BY Bkgvoucher, BkgTranNr Having (((Bkgvoucher) <> 0))" & _
                     "ORDER BY Bkgvoucher, BkgTranNr;"
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 ' SUM over only NULL values is NULL. NULL minus anything stays NULL and would fail
                 ' the filter in step 3, so NULL sums are set to 0 first. Example: debit 100.00 and
                 ' credit NULL becomes 100.00 and 0, so the voucher is kept.
                 sSQL = "UPDATE [##Unbal1] SET [##Unbal1].SumOfBkgamountDebit = 0 WHERE ((([##Unbal1].SumOfBkgamountDebit) Is Null));"
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "UPDATE [##Unbal1] SET [##Unbal1].SumOfBkgamountCredit = 0 WHERE ((([##Unbal1].SumOfBkgamountCredit) Is Null));"
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 ' Step 3 keeps only vouchers that are off by at least one cent. Example: 100.00
                 ' against 99.99 gives 0.01 and is kept. 100.004 against 100.00 gives 0.004 and is
                 ' dropped.
                 sSQL = "SELECT * INTO [##Unbal2] FROM [##Unbal1] " & _
                 "Where(((Abs(([SumOfBkgamountDebit] - [SumOfBkgamountCredit]))) >= 0.01)) ORDER BY Bkgvoucher "
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 ' Step 4 joins the unbalanced keys back to vw_GL_MLG005wT to get the individual
                 ' booking lines. Source is copied from the matched key row.
@@ -234,7 +238,7 @@ Partial Module modGLReportFunctions
                 "[##Unbal2].Source " & _
                 "INTO [##Unbal3]" & _
                 "FROM [##Unbal2] INNER JOIN vw_GL_MLG005wT ON ([##Unbal2].BkgTranNr = vw_GL_MLG005wT.BkgTranNr) AND ([##Unbal2].Bkgvoucher = vw_GL_MLG005wT.Bkgvoucher);"
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 ' Lines with no account, no BkgCC and no BkgCO are added whether or not their
                 ' voucher balances. This step has no Bkgvoucher <> 0 filter.
@@ -253,7 +257,7 @@ Partial Module modGLReportFunctions
                     "0 AS Source " & _
                     "FROM MLG005T " & _
                     "WHERE (len(MLG005T.Bkgacctnum)=0 OR MLG005T.Bkgacctnum is null ) AND (len(MLG005T.BkgCC)=0 OR MLG005T.BkgCC is null ) AND (len(MLG005T.BkgCO)=0 OR MLG005T.BkgCO is null );"
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 ' This is the same rule for MLG005, tagged with Source 1.
                 sSQL = "INSERT INTO [##Unbal3] " & _
@@ -271,12 +275,12 @@ Partial Module modGLReportFunctions
                     "1 AS Source " & _
                     "FROM MLG005 " & _
                     "WHERE (len(MLG005.Bkgacctnum)=0 OR MLG005.Bkgacctnum is null ) AND (len(MLG005.BkgCC)=0 OR MLG005.BkgCC is null ) AND (len(MLG005.BkgCO)=0 OR MLG005.BkgCO is null );"
-                BLLDF.ExecuteSQL(SQL_SERVER, sSQL)
+                BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "SELECT * FROM [##Unbal3]"
                 ' Only UB1 is filled on this path. UB2 keeps the empty view created above, so the
                 ' count test below rests on UB1 alone.
-                UB1 = BLLDF.ExecuteDataTable(SQL_SERVER, sSQL).DefaultView
+                UB1 = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
 
             Else
 
@@ -291,8 +295,8 @@ Partial Module modGLReportFunctions
 
                 Dim bFound1, bFound2 As Boolean
                 ' The literal names "Unbal2" and "Unbal3" are passed here, not _UB2 and _UB3.
-                bFound1 = FindADORecord(0, SQL_SERVER, UB1, "Unbal2", "", "", "", False)
-                bFound2 = FindADORecord(0, SQL_SERVER, UB2, "Unbal3", "", "", "", False)
+                bFound1 = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, UB1, "Unbal2", "", "", "", False)
+                bFound2 = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, UB2, "Unbal3", "", "", "", False)
 
             End If
 
@@ -379,12 +383,12 @@ Partial Module modGLReportFunctions
                 ' On SQL Server this reads [##Unbal3]. Otherwise it reads the generated table name
                 ' in _UB3.
                 tb3 = New DataTable
-                If modDeclares.g_nDatabaseType = SQL_SERVER Then
+                If modDeclares.g_nDatabaseType = eDatabaseType.SQLServer Then
                     sSQL = "SELECT * FROM [##Unbal3]"
-                    tb3 = BLLDF.ExecuteDataTable(SQL_SERVER, sSQL)
+                    tb3 = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 Else
                     sSQL = "SELECT * FROM " & _UB3 & ""
-                    tb3 = BLLDF.ExecuteDataTable(SQL_SERVER, sSQL)
+                    tb3 = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 End If
 
                 ' The name must match a table in GLXSD. With MissingSchemaAction.Ignore, tables
@@ -743,7 +747,7 @@ Partial Module modGLReportFunctions
             End If
 
             Select Case modDeclares.g_nDatabaseType
-                Case SQL_SERVER
+                Case eDatabaseType.SQLServer
                     ' On SQL Server, CreateJournalSQL returns SQL text that is executed below.
                     ' Otherwise the journal is written into a generated temp table, whose name is
                     ' kept in sAltDB.
@@ -837,9 +841,9 @@ Partial Module modGLReportFunctions
 
 
             Try
-                If modDeclares.g_nDatabaseType = SQL_SERVER Then
+                If modDeclares.g_nDatabaseType = eDatabaseType.SQLServer Then
                     sSQL = sAltDB
-                    tb3 = BLLDF.ExecuteDataTable(SQL_SERVER, sSQL)
+                    tb3 = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 Else
                     ' opt0 orders by entry date only on this path. On SQL Server the row order is
@@ -849,7 +853,7 @@ Partial Module modGLReportFunctions
                     Else
                         sSQL = "Select * from " & sAltDB & ""
                     End If
-                    tb3 = BLLDF.ExecuteDataTable(SQL_SERVER, sSQL)
+                    tb3 = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 End If
 
@@ -868,7 +872,7 @@ Partial Module modGLReportFunctions
                 tb3 = New DataTable
                 ' MLG004 is loaded in full as a second report table.
                 sSQL = "Select * from " & "MLG004" & ""
-                tb3 = BLLDF.ExecuteDataTable(SQL_SERVER, sSQL)
+                tb3 = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL)
                 tb3.TableName = "MLG004"
                 ggrXSD.Merge(tb3, True, MissingSchemaAction.Ignore)
 

@@ -8,6 +8,7 @@ Imports quanoNex.ReadutField
 Imports System.Data.SqlClient
 Imports fennoNex.BLLimplementationDF
 Module modGLReportsFunctions1
+    Private Const LOCALE_SDECIMAL As Short = &HE
     Sub LoadReportArrays1()
         Try
             ' Slot 0 stays unused. Entries 1 to 9 pair each report variable with the company field

@@ -1976,7 +1976,7 @@ Module modSFunctions
     Private Function SetBitDefault(ByRef dtColumn As DataTable) As Boolean
         SetBitDefault = False
 
-        Dim conSchema As OleDbConnection = Nothing
+        Dim conSchema As Common.DbConnection = Nothing
 
         Dim s As Short
         Dim i As Short
@@ -1987,7 +1987,7 @@ Module modSFunctions
         Dim GL As Object = Nothing
         Dim myRow As DataRow() = Nothing
         Try
-            conSchema = New OleDbConnection(dbCompanyHelperDA.ConnectionString)
+            conSchema = Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection() : conSchema.ConnectionString = dbCompanyHelperDA.ConnectionString
             conSchema.Open()
 
             ' The query with an empty table name supplies a table with the schema's column layout.
@@ -2080,7 +2080,7 @@ Module modSFunctions
         Dim i As Short
         Dim jj As Short
         Dim ii As Short
-        Dim conSchema As OleDbConnection = Nothing
+        Dim conSchema As Common.DbConnection = Nothing
         Dim dbCompanyHelperDA As New DbCompanyHelperDA
         Dim dttTempIndexes As DataTable
         Dim dbHelperDAO As New DbMainHelperDA
@@ -2088,7 +2088,7 @@ Module modSFunctions
         ProcessSchema = False
 
         Try
-            conSchema = New OleDbConnection(dbCompanyHelperDA.ConnectionString)
+            conSchema = Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection() : conSchema.ConnectionString = dbCompanyHelperDA.ConnectionString
             conSchema.Open()
 
             ' Each Load routine fills the shared arrTable, so it must run right before the loop
@@ -2131,7 +2131,7 @@ Module modSFunctions
             conSchema.Close()
 
             'load Main Tables
-            conSchema = New OleDbConnection(dbHelperDAO.ConnectionString)
+            conSchema = Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection() : conSchema.ConnectionString = dbHelperDAO.ConnectionString
             ' The main database is reached through DbMainHelperDA, on a connection separate from
             ' the company one.
             conSchema.Open()

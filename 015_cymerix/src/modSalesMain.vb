@@ -1406,7 +1406,7 @@ Module modSalesMain
         Dim bRet As Boolean
 
         Dim oDAConnection As fennoNex.DbCompanyHelperDA = New fennoNex.DbCompanyHelperDA()
-        Dim sc As OleDbConnection = Nothing
+        Dim sc As Common.DbConnection = Nothing
 
         Dim sCross As String = String.Empty
         Dim sLanguages() As String
@@ -1417,7 +1417,7 @@ Module modSalesMain
 
             ' Opened on the company connection for the whole initialisation and closed in Finally
             ' on every path. If Open throws, every step below is skipped.
-            sc = New OleDbConnection(oDAConnection.ConnectionString)
+            sc = Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection() : sc.ConnectionString = oDAConnection.ConnectionString
 
             sc.Open()
 

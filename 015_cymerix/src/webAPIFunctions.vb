@@ -181,7 +181,7 @@ Public Class WebBridge
         ' bypass the proxy.
         If webVar.g_sProxy <> "" Then
             webVar.g_sError = "Error encountered while applying proxy."
-            pxy = New System.Net.WebProxy(webVar.g_sProxy, webVar.g_sPort)
+            pxy = New System.Net.WebProxy(webVar.g_sProxy, CInt(webVar.g_sPort))
             webVar.g_sError = ""
             pxy.BypassProxyOnLocal = True
             If webVar.g_sUsername <> "" Then
@@ -299,7 +299,7 @@ Public Class WebBridge1
 
         If webVar.g_sProxy <> "" Then
             webVar.g_sError = "Error encountered while applying proxy."
-            pxy = New System.Net.WebProxy(webVar.g_sProxy, webVar.g_sPort)
+            pxy = New System.Net.WebProxy(webVar.g_sProxy, CInt(webVar.g_sPort))
             webVar.g_sError = ""
             pxy.BypassProxyOnLocal = True
             If webVar.g_sUsername <> "" Then

@@ -6,6 +6,66 @@ Namespace GLXSDTableAdapters
     Partial Public Class MLB001TableAdapter
         Inherits Global.System.ComponentModel.Component
         
+        Private _adapter As Global.System.Data.Common.DbDataAdapter
+        
+        Private _connection As Global.System.Data.Common.DbConnection
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private ReadOnly Property Adapter() As Global.System.Data.Common.DbDataAdapter
+            Get
+                If (Me._adapter Is Nothing) Then
+                    Me.InitAdapter
+                End If
+                Return Me._adapter
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend ReadOnly Property Connection() As Global.System.Data.Common.DbConnection
+            Get
+                If (Me._connection Is Nothing) Then
+                    Me.InitConnection
+                End If
+                Return Me._connection
+            End Get
+        End Property
+        
+        'Insert and Update set their values by position: the columns of MLB001 in table order but the key
+        'Cpynum, then for Update each original value, after its IsNull flag (the key has none).
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitAdapter()
+            Dim factory As Global.System.Data.Common.DbProviderFactory = Global.System.Data.Common.DbProviderFactories.GetFactory("JetOleDb")
+            Dim cols As New Global.System.Collections.Generic.List(Of String), sets As New Global.System.Collections.Generic.List(Of String), wheres As New Global.System.Collections.Generic.List(Of String)
+            For Each col As Global.System.Data.DataColumn In New Global.cymerix.GLXSD.MLB001DataTable().Columns
+                If col.AutoIncrement Then
+                    wheres.Add("([" & col.ColumnName & "] = ?)")
+                Else
+                    cols.Add("[" & col.ColumnName & "]")
+                    sets.Add("[" & col.ColumnName & "] = ?")
+                    wheres.Add("((? = 1 AND [" & col.ColumnName & "] IS NULL) OR ([" & col.ColumnName & "] = ?))")
+                End If
+            Next
+            Me._adapter = factory.CreateDataAdapter
+            Me._adapter.InsertCommand = factory.CreateCommand
+            Me._adapter.InsertCommand.Connection = Me.Connection
+            Me._adapter.InsertCommand.CommandText = "INSERT INTO [MLB001] (" & String.Join(", ", cols) & ") VALUES (" & String.Join(", ", Global.System.Linq.Enumerable.Repeat("?", cols.Count)) & ")"
+            Me._adapter.UpdateCommand = factory.CreateCommand
+            Me._adapter.UpdateCommand.Connection = Me.Connection
+            Me._adapter.UpdateCommand.CommandText = "UPDATE [MLB001] SET " & String.Join(", ", sets) & " WHERE (" & String.Join(" AND ", wheres) & ")"
+            For Each cmd As Global.System.Data.Common.DbCommand In New Global.System.Data.Common.DbCommand() {Me._adapter.InsertCommand, Me._adapter.UpdateCommand}
+                For i As Integer = 1 To cmd.CommandText.Split("?"c).Length - 1
+                    cmd.Parameters.Add(cmd.CreateParameter)
+                Next
+            Next
+        End Sub
+        
+        'MLB001 is in the main catalog.
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitConnection()
+            Me._connection = Global.System.Data.Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection
+            Me._connection.ConnectionString = New Global.fennoNex.DbMainHelperDA().ConnectionString
+        End Sub
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.TableAdapter"),  _
          Global.System.ComponentModel.DataObjectMethodAttribute(Global.System.ComponentModel.DataObjectMethodType.Insert, true)>  _
