@@ -106,7 +106,6 @@ Partial Public Class ctCRM
     ''' These codes equal the ADO DataTypeEnum values of the same names. They are what each field's
     ''' Type carries to CreateTable.
     ''' </summary>
-    Private Const adWChar As Integer = 130
     Private Const adDate As Integer = 7
     Private Const adBoolean As Integer = 11
     Private Const adDouble As Integer = 5

@@ -5,13 +5,6 @@ Imports melraNo
 
 Partial Public Class ctOrder
 
-    ''' <summary>
-    ''' These values match the ADO DataTypeEnum codes: adWChar is 130, adBoolean is 11 and
-    ''' adLongVarWChar is 203.
-    ''' </summary>
-    Const adWChar As Integer = &H82
-    Const adLongVarWChar As Integer = &HCB
-
     Private Sub MakeLog_MLO002()
         ' Any exception inside the Try is caught and dropped. A failure, such as an index past a
         ' ReDim bound, therefore leaves tempComp partly filled, and the caller gets no sign of it.

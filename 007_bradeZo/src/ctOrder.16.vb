@@ -9,14 +9,6 @@ Partial Public Class ctOrder
 	'Klasse für das Bearbeiten der Auftragstabellen
 	'*******************************************************
 
-	''' <summary>
-	''' ADO data type codes. The table methods below write the same values as literals (130 for
-	''' text, 11 for bit), so changing these constants does not change them.
-	''' </summary>
-	Private Const adWChar As Int32 = 130
-
-	Private Const adBoolean As Int32 = 11
-
 #Region "Table Functions"
 
 	''' <summary>

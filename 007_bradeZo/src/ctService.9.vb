@@ -5,8 +5,6 @@ Imports melraNo.innGlobal
 
 Partial Public Class ctService
 
-    Const adBoolean As Integer = &HB
-
     Private Sub MakeSTKWebUserRights()
 
         ' ReDim takes upper bounds, so Fields(5) holds six fields (0 to 5) and Indexes(3) holds

@@ -44,13 +44,10 @@ Partial Public Class ctService
     Private g_nDatabaseType As Short
 
     ' For map the data types (ADO-OLE DB)
-    Private Const adWChar As Integer = 130
     Private Const adDate As Integer = 7
-    Private Const adBoolean As Integer = 11
     Private Const adDouble As Integer = 5
     Private Const adSmallInt As Integer = 2
     Private Const adInteger As Integer = 3
-    Private Const adLongVarWChar As Integer = 203
 
     ''' <summary>
     ''' Builds the main-database definitions first, because CreateTable(0, i) only passes the

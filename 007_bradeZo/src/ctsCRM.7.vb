@@ -4,6 +4,10 @@ Imports mivelorDatafunctions.Datafunctions
 
 Partial Public Class ctsCRM
 
+    Private Sub ExecuteSQL(ByVal nWhat As Integer, ByVal sSQL As String)
+        BLLDF.ExecuteSQL(nWhat, sSQL)
+    End Sub
+
     ''' <summary>
     ''' Returns True only when every step outside the inner Try blocks ran without an exception. An
     ''' exception that reaches the outer Catch skips all later steps and returns False. Statements

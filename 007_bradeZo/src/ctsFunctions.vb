@@ -11,11 +11,12 @@ Imports System.Data.SqlClient
 ''' called.
 ''' </summary>
 Public Class ctsFunctions
-    Dim con As OleDbConnection = Nothing
+    Dim con As System.Data.Common.DbConnection = Nothing
 
     Public Sub New(connString As String)
         MyBase.New()
-        con = New OleDbConnection(connString)
+        con = System.Data.Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection()
+        con.ConnectionString = connString
         con.Open()
     End Sub
 

@@ -327,7 +327,7 @@ Partial Public Class ctsGL
             Dim strSQL As String
             Dim iCount As Integer
             Dim dvTemp As DataView
-            If g_nDatabaseType = DataFunctions.DATABASE_ACCESS Then
+            If g_nDatabaseType = vallaTro.DatabaseFunctionBL.DATABASE_ACCESS Then
                 strSQL = "SELECT MLG005T.* From MLG005T Where (((MLG005T.BkgFCCode) Is Not Null And (MLG005T.BkgFCCode) <> ''))" & _
                          " ORDER BY MLG005T.Bkgvoucher, MLG005T.BkgTranNr, MLG005T.Bkgvouchseq;"
                 dvTemp = BLLDF.ExecuteDataTable(vallaTro.DatabaseFunctionBL.lta_Ledger, strSQL).DefaultView

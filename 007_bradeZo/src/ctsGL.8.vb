@@ -13,7 +13,6 @@ Partial Public Class ctsGL
 
 
 
-    Private Const adBoolean As Integer = 11
 
 
     Private Function Check14() As Boolean

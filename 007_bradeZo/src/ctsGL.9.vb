@@ -23,26 +23,6 @@ Imports System.IO.File
 #End If
 
 Partial Public Class ctsGL
-    Private BLLDF As DatabaseFunctionBL
-    Private g_DatafunctionsDB As quanoNex.DataFunctionsDB
-    Private globalvars As ixleNia.innFormats
-    Private g_DataFunctions As DataFunctions
-    Private arrField() As utField
-    Private arrWhere() As utField
-
-    Private g_nDatabaseType As Short
-
-    Private F As Formats
-    Private SchemaTable As DataTable
-
-    ''' <summary>
-    ''' Table names concatenated into SQL. AutoBalance sets sUnbal1A and sUnbal2A, and both
-    ''' CorrectSplit steps use sSplitErrors as a table name.
-    ''' </summary>
-    Private sUnbal1A, sUnbal2A, sSplitErrors As String
-
-    Private Const adBoolean As Integer = 11
-
     ''' <summary>
     ''' For each line in sSplitErrors, resets the VAT settings on the line and on the VAT line it
     ''' points to, taking them from the VAT category in MLG004. Returns False if MLG004 or

@@ -1735,14 +1735,15 @@ Public Class ctsPOS
     ''' through BLLDF. It compares COLUMN_FLAGS with a different value for each database type.
     ''' </summary>
     Private Function CheckFieldType(ByVal sTable As String) As Boolean
-        Dim OLEDBConn1 As OleDbConnection = Nothing
+        Dim OLEDBConn1 As System.Data.Common.DbConnection = Nothing
 
         Dim dr As DataRow()
 
         Try
             ' This local declaration shadows the field of the same name.
             Dim innCompanyConString As New fennoNex.DbCompanyHelperDA
-            OLEDBConn1 = New OleDbConnection(innCompanyConString.ConnectionString())
+            OLEDBConn1 = System.Data.Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection()
+            OLEDBConn1.ConnectionString = innCompanyConString.ConnectionString()
 
             OLEDBConn1.Open()
 

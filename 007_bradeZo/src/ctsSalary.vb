@@ -120,7 +120,7 @@ Partial Public Class ctsSalary
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.Employee ADD EmpAHVNumNew VARCHAR(16)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             ' Only Canton is tested here. If Canton already exists, the tariff, children and
@@ -129,17 +129,17 @@ Partial Public Class ctsSalary
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.Employee ADD Canton VARCHAR(2)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
                 strSQL = "ALTER TABLE dbo.Employee ADD [Tariff Group] VARCHAR(1)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
                 strSQL = "ALTER TABLE dbo.Employee ADD [Tariff Group2] VARCHAR(1)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
                 strSQL = "ALTER TABLE dbo.Employee ADD [Tariff Group3] VARCHAR(1)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
                 strSQL = "ALTER TABLE dbo.Employee ADD [Children] Integer"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
                 strSQL = "ALTER TABLE dbo.Employee ADD [Church Tax] VARCHAR(1)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
             CheckEmployeeTable = True
 
@@ -164,7 +164,7 @@ Partial Public Class ctsSalary
 
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[Annual Table] ADD Grouping INTEGER"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
             CheckAnnualTable = True
 
@@ -190,14 +190,14 @@ Partial Public Class ctsSalary
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[Transaction Details] ADD Remarks VARCHAR(50)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             foundRows = dtTemp.Select("TABLE_NAME = 'H Transaction Details' AND COLUMN_NAME = 'Remarks'")
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[H Transaction Details] ADD Remarks VARCHAR(50)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             ' strTable goes unescaped into both the Select filter and the SQL. A single quote
@@ -207,7 +207,7 @@ Partial Public Class ctsSalary
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[" & strTable & "] ADD Remarks VARCHAR(50)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
             CheckTrnxDetails = True
 
@@ -231,7 +231,7 @@ Partial Public Class ctsSalary
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[Salary Types] ADD SalaryBasePercent FLOAT null"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
 
@@ -239,28 +239,28 @@ Partial Public Class ctsSalary
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[Salary Types] ADD SalaryBaseAmount FLOAT null"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
             foundRows = dtTemp.Select("TABLE_NAME = 'Salary Types' AND COLUMN_NAME = 'VAT allowed'")
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[Salary Types] ADD [VAT allowed] bit null"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
                 strSQL = "ALTER TABLE dbo.[Salary Types] ADD CONSTRAINT DF_SalaryTypes_VAT allowed DEFAULT (0) FOR [VAT allowed]"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
             foundRows = dtTemp.Select("TABLE_NAME = 'Salary Types' AND COLUMN_NAME = 'Remarks'")
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[Salary Types] ADD Remarks VARCHAR(50)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             foundRows = dtTemp.Select("TABLE_NAME = 'Salary Types' AND COLUMN_NAME = 'Tax_ID'")
             bFound = (foundRows.Length <= 0)
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[Salary Types] ADD Tax_ID VARCHAR(6)"
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             CheckSalaryTypes = True
@@ -599,7 +599,7 @@ Partial Public Class ctsSalary
                 End If
                 ' The return value of ExecuteSQL is stored but never tested, so the function
                 ' returns True whatever the ALTER did.
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             CheckTblStruc53 = True
@@ -630,7 +630,7 @@ Partial Public Class ctsSalary
                 Else
                     strSQL = "ALTER TABLE [Annual Table] ADD [Grouping] [int];"
                 End If
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             CheckTblStruc52 = True
@@ -664,7 +664,7 @@ Partial Public Class ctsSalary
                 Else
                     strSQL = "ALTER TABLE [Salary Types] ADD [Tax_ID] [nvarchar](6);"
                 End If
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             foundRows = dtTemp.Select("TABLE_NAME = 'Salary Types' AND COLUMN_NAME = 'Remarks'")
@@ -678,7 +678,7 @@ Partial Public Class ctsSalary
                     ' and uses VARCHAR rather than nvarchar.
                     strSQL = "ALTER TABLE dbo.[Salary Types] ADD Remarks VARCHAR(50)"
                 End If
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             'setting for generic child
@@ -696,7 +696,7 @@ Partial Public Class ctsSalary
                     ' has rows.
                     strSQL = "ALTER TABLE [Salary Types] ADD [bChildValid] [bit] NOT NULL DEFAULT 0;"
                 End If
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             foundRows = dtTemp.Select("TABLE_NAME = 'Salary Types' AND COLUMN_NAME = 'bChildExtended'")
@@ -708,7 +708,7 @@ Partial Public Class ctsSalary
                 Else
                     strSQL = "ALTER TABLE [Salary Types] ADD [bChildExtended] [bit] NOT NULL DEFAULT 0;"
                 End If
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             foundRows = dtTemp.Select("TABLE_NAME = 'Salary Types' AND COLUMN_NAME = 'Ausbildungszulage'")
@@ -720,7 +720,7 @@ Partial Public Class ctsSalary
                 Else
                     strSQL = "ALTER TABLE [Salary Types] ADD [Ausbildungszulage] [bit] NOT NULL DEFAULT 0;"
                 End If
-                lRetVal = BLLDF.ExecuteSQL(1, strSQL)
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
 
             CheckTblStruc51 = True

@@ -34,7 +34,7 @@ Partial Public Class ctsService
     Private CRM_TableG As innGlobal.TableType
     Private CRM_TableH As innGlobal.TableType
 
-    Private OLEDBConn1 As OleDbConnection
+    Private OLEDBConn1 As System.Data.Common.DbConnection
     Private SchemaTable As DataTable
     Private SchemaTableT As DataTable
     Private arrField() As innGlobal.utField
@@ -72,13 +72,13 @@ Partial Public Class ctsService
 	Public WriteOnly Property OLEDBConn() As Object
 		Set(ByVal Value As Object)
 			' With Option Strict Off the Object is converted at run time, so a value that is not
-			' an OleDbConnection fails here.
+			' a DbConnection fails here.
 			OLEDBConn1 = Value
             ' Setting the connection reloads both schema tables from it and replaces any tables
             ' given through dtIndex1 or dtColumn1. Set those properties afterwards to override.
-            ' GetOleDbSchemaTable needs an open connection.
-            SchemaTable = OLEDBConn1.GetOleDbSchemaTable(System.Data.OleDb.OleDbSchemaGuid.Indexes, Nothing)
-            SchemaTableT = OLEDBConn1.GetOleDbSchemaTable(System.Data.OleDb.OleDbSchemaGuid.Columns, Nothing)
+            ' GetSchema needs an open connection.
+            SchemaTable = OLEDBConn1.GetSchema("Indexes")
+            SchemaTableT = OLEDBConn1.GetSchema("Columns")
 		End Set
 	End Property
 	

@@ -10,7 +10,6 @@ Imports DBAccessMDM
 Imports fennoNex
 
 Partial Public Class ctsStocks
-    Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Brings the stock database schema up to the layout this form needs. Each step looks up
     ''' SchemaTableT (columns) or SchemaTable (indexes) and runs a DDL statement only when the

@@ -204,7 +204,6 @@ Partial Public Class ctsStocks
                     Case "Check79"
                         RunTableStructure = Check79()
                     Case "Check81"
-                        RunTableStructure = Check81()
                     Case "Check84"
                         RunTableStructure = Check84()
 

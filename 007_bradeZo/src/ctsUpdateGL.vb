@@ -35,7 +35,7 @@ Public Class ctsUpdateGL
 	Private g_Messages As Messages = Nothing
 	
 	'~ Temporary Object Connections        
-	Private OLEDBConn1 As OleDbConnection
+	Private OLEDBConn1 As System.Data.Common.DbConnection
 	Private SchemaTable As DataTable
 	Private SchemaTableT As DataTable
 	
@@ -65,8 +65,8 @@ Public Class ctsUpdateGL
 			' Both schema tables are snapshots taken when the connection is assigned. They are
 			' not refreshed when the upkeep later adds or drops tables. SetNewMLG003 reads
 			' SchemaTableT, so this property must be set before RunTableStructure.
-			SchemaTable = OLEDBConn1.GetOleDbSchemaTable(OleDbSchemaGuid.Indexes, Nothing)
-			SchemaTableT = OLEDBConn1.GetOleDbSchemaTable(OleDbSchemaGuid.Columns, Nothing)
+			SchemaTable = OLEDBConn1.GetSchema("Indexes")
+			SchemaTableT = OLEDBConn1.GetSchema("Columns")
 		End Set
 	End Property
 	

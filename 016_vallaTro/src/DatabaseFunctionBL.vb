@@ -514,3 +514,10 @@ Public Class DatabaseFunctionBL
         End Try
     End Function
 End Class
+
+''' <summary>
+''' Connection slots under the name the stock-table updates use (ctsStocks): the data is the company catalog.
+''' </summary>
+Public Class mivelorConnection
+    Public Const eConnectionType_Data As Integer = DatabaseFunctionBL.DB_COMPANY
+End Class
