@@ -74,6 +74,7 @@ Public Class ctLIC
                     CreateCompanyTable = BLLDF.CreateTable(1, AddressDocuments)
 
                 Case "LicFile"
+                    Call MakeLicFile()
                     CreateCompanyTable = BLLDF.CreateTable(1, LicFile)
 
                 ' Unknown names leave the result at its default of False.
@@ -183,7 +184,7 @@ Public Class ctLIC
         LicFile.Fields(7).Name = "Date Updated"
         LicFile.Fields(7).Type = adDate
 
-        LicFile.Fields(8).Name = "CDVersion"
+        LicFile.Fields(8).Name = "Destination"
         LicFile.Fields(8).Type = adWChar
         LicFile.Fields(8).Len = 250
 

@@ -1,0 +1,155 @@
+Imports bradeZo
+Imports vallaTro
+Imports Xunit
+
+' The table jobs of bradeZo on Jet files (engine 0, OLE DB factory 2, so the JetOleDb stand-in). One class,
+' since the connection slots are shared; each test has files of its own.
+Public Class TableTests
+    Private ReadOnly BL As New DatabaseFunctionBL(0)
+    Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        IO.Directory.CreateDirectory(Folder)
+        BL.InitDB(0, 2, "", File("main"), "", "", False)
+        Company("co")
+    End Sub
+
+    Private Function File(ByVal name As String) As String
+        Return IO.Path.Combine(Folder, name & ".mdb")
+    End Function
+
+    Private Sub Company(ByVal name As String)
+        BL.InitDB(1, 2, "", File(name), "", "", False)
+    End Sub
+
+    ' The program's CheckCompanyTables1 / CheckCompanyTablesMango: each listed table that is missing is created.
+    Private Function CheckCompanyTables(ByVal ct As Object, ByVal nTables As Integer) As List(Of String)
+        Dim names As New List(Of String)
+        For i As Integer = 1 To nTables
+            Dim s As String = ct.GetTableNames(1, i)
+            If s = "" Then Continue For
+            names.Add(s)
+            If Not BL.TableExists(1, s) Then Assert.True(ct.CreateCompanyTable(s), s)
+        Next
+        Return names
+    End Function
+
+    Private Function Missing(ByVal nDB As Integer, ByVal names As IEnumerable(Of String)) As String()
+        Return names.Where(Function(s) Not BL.TableExists(nDB, s)).ToArray()
+    End Function
+
+    Private Function Columns(ByVal nDB As Integer, ByVal table As String) As String()
+        Return BL.ExecuteDataTable(nDB, "SELECT * FROM [" & table & "] WHERE 1 = 0").Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).OrderBy(Function(c) c).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub MainAndGLTables()
+        ' CheckMainTables: ctMain opens slot 0 itself and makes tables 1 to 8.
+        Dim m As New ctMain(0)
+        m.InitDB(0, 2, "", File("main"), "", "", False)
+        Dim main As String() = Enumerable.Range(1, 8).Select(Function(i) m.GetTableNames(0, i)).ToArray()
+        Assert.All(main, Sub(s) Assert.True(m.CreateMainTable(s), s))
+        Assert.Empty(Missing(0, main))
+        Assert.Equal({"Code", "Text"}, Columns(0, "CTF"))
+        Assert.Equal({"Date", "Mode", "Nr", "Text", "User"}, Columns(0, "InnLogs"))
+        ' Every table ctGL lists (35; the program's NUM_TABLES_ML stops at 34).
+        Dim gl As List(Of String) = CheckCompanyTables(New ctGL(0, BL), 35)
+        Assert.Equal(35, gl.Count)
+        Assert.Empty(Missing(1, gl))
+        Assert.Equal(Columns(1, "MLG005"), Columns(1, "MLG005T"))
+        Assert.Equal(New Object() {"Cat 1", "Cat 2", "Cat 3", "Cat 4"}, BL.ExecuteDataTable(1, "SELECT Code FROM [Chart Categories] ORDER BY Nr").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+    End Sub
+
+    <Fact>
+    Public Sub NewCompanyAsCreateDatabase()
+        Assert.True(New ctAdmin(0, BL).CreateTable(2, 4, 1))
+        Assert.True(BL.TableExists(1, "MLCTF"))
+        Dim names As New List(Of String)
+        names.AddRange(CheckCompanyTables(New ctAR(0, BL), New zenraRo.ARGlobalVars().AR_NUM_TABLES_ML))
+        names.AddRange(CheckCompanyTables(New ctAP(0, BL), New priveNor.APGlobalVars().AP_NUM_TABLES_ML))
+        names.AddRange(CheckCompanyTables(New ctSalary(0, BL), New landeTia.SALGlobalVars().SAL_NUM_TABLES_ML))
+        Assert.Equal(18 + 20 + 39, names.Count)
+        Assert.Empty(Missing(1, names))
+    End Sub
+
+    ' The module 7 upgrade of the program's structure check: steps 0 to 55, then RunTableStructureAlways.
+    Private Function UpdateGL(ByVal sOld As String) As Boolean
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Dim cts As New ctsGL(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))
+        cts.g_sCompanyCurrency = "CHF"
+        cts.OldVersion = sOld : cts.CurVersion = "0006.0002.0015"
+        cts.dtIndex = con.GetSchema("Indexes") : cts.dtColumn = con.GetSchema("Columns")
+        UpdateGL = True
+        For n As Integer = 0 To 55
+            UpdateGL = UpdateGL And cts.RunTableStructure(cts.GetStructureName(n))
+        Next
+        cts.RunTableStructureAlways()
+    End Function
+
+    <Fact>
+    Public Sub StructureUpdateAddsMissingColumn()
+        CheckCompanyTables(New ctGL(0, BL), 35)
+        Dim full As String() = Columns(1, "MLG000")
+        Assert.True(UpdateGL("0006.0002.0014"))
+        Assert.Equal(full, Columns(1, "MLG000"))
+        ' Check1 adds AccCalendarStart, only when the third version part has risen.
+        Company("old")
+        CheckCompanyTables(New ctGL(0, BL), 35)
+        BL.ExecuteSQL(1, "ALTER TABLE MLG000 DROP COLUMN AccCalendarStart")
+        Assert.True(UpdateGL("0006.0002.0015"))
+        Assert.DoesNotContain("AccCalendarStart", Columns(1, "MLG000"))
+        Assert.True(UpdateGL("0006.0002.0014"))
+        Assert.Equal(full, Columns(1, "MLG000"))
+    End Sub
+
+    <Fact>
+    Public Sub BitDefaultsWhereMissing()
+        Dim gl As New ctGL(0, BL)
+        CheckCompanyTables(gl, 35)
+        ' A Yes/No column without a default, as files made by Jet have them.
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & File("co")), cmd As Mono.Data.Sqlite.SqliteCommand = c.CreateCommand()
+            c.Open()
+            cmd.CommandText = "ALTER TABLE [Chart Categories] ADD COLUMN [Hidden] BIT"
+            cmd.ExecuteNonQuery()
+        End Using
+        ' SetBitDefault: the DATA_TYPE 11 columns of the GL tables.
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Dim dt As DataTable = con.GetSchema("Columns", {Nothing, Nothing, "", Nothing})
+        For i As Integer = 1 To 34
+            For Each r As DataRow In con.GetSchema("Columns", {Nothing, Nothing, gl.GetTableNames(1, i), Nothing}).Select("DATA_TYPE = '11'")
+                dt.ImportRow(r)
+            Next
+        Next
+        Dim bf As New dBitField(0, BL, 0)
+        bf.dtColumn = dt
+        bf.AlternativeCheckBitDefault2()
+        Assert.True(CBool(con.GetSchema("Columns", {Nothing, Nothing, "Chart Categories", "Hidden"}).Rows(0)("COLUMN_HASDEFAULT")))
+        BL.ExecuteSQL(1, "INSERT INTO [Chart Categories] (Nr, Code) VALUES (5, 'New')")
+        Assert.Equal(New Object() {4, "Cat 4", DBNull.Value, 5, "New", False},
+                     BL.ExecuteDataTable(1, "SELECT Nr, Code, Hidden FROM [Chart Categories] WHERE Nr > 3 ORDER BY Nr").Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub TablesOfTheOtherModules()
+        ' Every number each GetTableNames lists (ctStocks has the most, 121), on one company.
+        Dim names As New List(Of String)
+        For Each ct As Object In {New ctCRM(0, BL), New ctOrder(0, BL), New ctStocks(0, BL), New ctService(0, BL)}
+            names.AddRange(CheckCompanyTables(ct, 121))
+        Next
+        Dim pos As New ctPOS(0, BL)
+        Assert.True(pos.CheckNewPOSTables(25))
+        names.AddRange(Enumerable.Range(1, 25).Select(Function(i) pos.GetTableNames(1, i)))
+        For Each ct As Object In {New ctFA(0, BL), New ctCD(0, BL), New ctObject(0, BL), New ctWebPanel(0, BL)}
+            names.AddRange(CheckCompanyTables(ct, 121))
+        Next
+        Assert.Equal(56 + 104 + 121 + 54 + 25 + 7 + 3 + 37 + 9, names.Count)
+        ' ctWebPanel makes its table 7 under the name eav_enity_attribute.
+        Assert.Equal({"eav_entity_attribute"}, Missing(1, names))
+        Assert.True(BL.TableExists(1, "eav_enity_attribute"))
+        ' ctLIC takes MLA006 as the key of Address Documents; on a company of its own.
+        Company("lic")
+        Dim lic As New ctLIC(0, BL)
+        Assert.True(lic.CreateCompanyTable("MLA006") And lic.CreateCompanyTable("LicFile"))
+        Assert.Empty(Missing(1, {"Address Documents", "LicFile"}))
+    End Sub
+End Class
