@@ -18,7 +18,17 @@ Public Class innDatabase
 
     Property g_sInntactCatalog As String
 
+    ''' <summary>
+    ''' The main catalog under the name its readers use; it shares the value of g_sInntactCatalog.
+    ''' </summary>
     Property g_sMivelorCatalog As String
+        Get
+            Return g_sInntactCatalog
+        End Get
+        Set(value As String)
+            g_sInntactCatalog = value
+        End Set
+    End Property
 
     Property g_sCompanyCatalog As String
 

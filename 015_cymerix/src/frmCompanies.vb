@@ -51,9 +51,9 @@ Public Class frmCompanies
                     msSql = dv(i)("Cpymdb").ToString()
 
                     If (g_nDatabaseType = 0) Then
-                        ' A path with no drive colon and no leading "\\" is treated as relative to
+                        ' A path with no drive colon and no leading "\\" or "/" is treated as relative to
                         ' the catalog folder, e.g. "data\a.mdb" becomes bpth & "data\a.mdb".
-                        If msSql <> "" And InStr(msSql, ":") = 0 And F.Left(msSql, 2) <> "\\" Then
+                        If msSql <> "" And InStr(msSql, ":") = 0 And F.Left(msSql, 2) <> "\\" And F.Left(msSql, 1) <> "/" Then
                             msSql = bpth + msSql
                         End If
 
@@ -281,7 +281,7 @@ Public Class frmCompanies
             openFile.Multiselect = False
 
             openFile.FileName = ""
-            openFile.Filter = "Microsoft Access Documents (*.mdb)|*.mdb"
+            openFile.Filter = "Microsoft Access Documents (*.mdb)|*.mdb;*.MDB"
 
             rslt = openFile.ShowDialog()
 

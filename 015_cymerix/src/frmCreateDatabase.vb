@@ -58,13 +58,13 @@ Friend Class frmCreateDatabase
                 For i As Integer = 0 To dvCompany.Count - 1
                     sTmp = dvCompany(i)("Cpymdb").ToString()
 
-                    ' A Cpymdb with no drive colon and no leading "\\" is relative and is prefixed
+                    ' A Cpymdb with no drive colon and no leading "\\" or "/" is relative and is prefixed
                     ' with the catalog folder. An empty value fails File.Exists, so that company
                     ' is not listed.
                     If g_nDatabaseType = 0 Then
                         bExists = (sTmp <> "" And
                         InStr(sTmp, ":") = 0 And
-                        F.Left$(sTmp, 2) <> "\\")
+                        F.Left$(sTmp, 2) <> "\\" And F.Left$(sTmp, 1) <> "/")
                         If bExists Then sTmp = sMivelorPath & sTmp
                         bExists = File.Exists(sTmp)
 
@@ -164,7 +164,7 @@ Friend Class frmCreateDatabase
                     ' database in the catalog folder.
                     If InStr(sTmp, ":") = 0 And
                     sTmp <> "" And
-                    F.Left$(sTmp, 2) <> "\\" Then
+                    F.Left$(sTmp, 2) <> "\\" And F.Left$(sTmp, 1) <> "/" Then
                         sCatalog = F.GetPath(globalvars.g_sMivelorCatalog)
                         sPath = sCatalog
                     Else
@@ -282,7 +282,7 @@ Friend Class frmCreateDatabase
 
             ' This changes the process's current drive and folder, which every later relative path
             ' in the process depends on.
-            ChDrive(sDatabasePath)
+            If InStr(sDatabasePath, ":") > 0 Then ChDrive(sDatabasePath)
             ChDir(F.GetPath1(sDatabasePath))
 
             ' nNumber is the Cpynum of the template company read below. A value of 0 skips the
@@ -301,7 +301,7 @@ Friend Class frmCreateDatabase
                     dvCompany = BLLDF.ExecuteDataTable(0, sSQL).DefaultView
                     If dvCompany.Count > 0 Then
                         sSourceFile = dvCompany(0)("Cpymdb").ToString()
-                        If InStr(sSourceFile, ":") = 0 And sSourceFile <> "" And F.Left$(sSourceFile, 2) <> "\\" Then
+                        If InStr(sSourceFile, ":") = 0 And sSourceFile <> "" And F.Left$(sSourceFile, 2) <> "\\" And F.Left$(sSourceFile, 1) <> "/" Then
                             sGetPath = F.GetPath(globalvars.g_sMivelorCatalog)
                             sSourceFile = sGetPath & sSourceFile
                         End If

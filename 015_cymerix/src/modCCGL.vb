@@ -187,7 +187,6 @@ Module modCCGL
                 globalVarsGL.g_sSQLFilter = ""
                 DisposeChildControls()
                 frmRecording.MdiParent = frmMain
-                frmRecording.Dock = DockStyle.Fill
                 g_GLDataFunctions.Sort = 0
                 frmRecording.Show()
                 frmRecording.Activate()
@@ -235,7 +234,6 @@ Module modCCGL
                     globalVarsGL.g_sSQLFilter = ""
                     DisposeChildControls()
                     frmRecording.MdiParent = frmMain
-                    frmRecording.Dock = DockStyle.Fill
                     g_GLDataFunctions.Sort = 0
                     frmRecording.Show()
                     frmRecording.Activate()

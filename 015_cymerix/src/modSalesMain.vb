@@ -708,9 +708,9 @@ Module modSalesMain
 
                         sCompanyPath = F.GetPath(globalvars.g_sInntactCatalog)
                         ' For the file engine, a relative Cpymdb is resolved against the folder of
-                        ' the main catalog. A value with a drive colon or a leading "\\" is used
+                        ' the main catalog. A value with a drive colon or a leading "\\" or "/" is used
                         ' as is. F.GetPath must end in a backslash because no separator is added.
-                        If (sNewCompanyMDB <> "") And InStr(sNewCompanyMDB, ":") = 0 And F.Left(sNewCompanyMDB, 2) <> "\\" Then
+                        If (sNewCompanyMDB <> "") And InStr(sNewCompanyMDB, ":") = 0 And F.Left(sNewCompanyMDB, 2) <> "\\" And F.Left(sNewCompanyMDB, 1) <> "/" Then
                             sDBString = sCompanyPath & sNewCompanyMDB
                         Else
                             sDBString = sNewCompanyMDB
