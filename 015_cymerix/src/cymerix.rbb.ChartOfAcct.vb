@@ -1052,7 +1052,7 @@ Public Class frmChartOfAcct
                                             ' The tree node is removed only after the database
                                             ' delete call returns. bChanged then makes the form
                                             ' refresh MLG001 and the tree when it closes.
-                                            sstv.Nodes.Remove(sstv.SelectedNode)
+                                            sstv.SelectedNode.Remove()
                                             CNodeX = Nothing
                                             bChanged = True
                                             rtn = g_DataEx.ExitOpenForms("Chart of Accounts", Format(lNr, ""), "")
@@ -1102,7 +1102,7 @@ Public Class frmChartOfAcct
                                                 End Try
                                             End If
 
-                                            sstv.Nodes.Remove(sstv.SelectedNode)
+                                            sstv.SelectedNode.Remove()
                                             CNodeX = Nothing
                                             bChanged = True
                                             rtn = g_DataEx.ExitOpenForms("Chart of Accounts", Format(lNr, ""), "")

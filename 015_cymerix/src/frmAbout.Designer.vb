@@ -208,6 +208,7 @@ Partial Class frmAbout
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.cmd0)
+        Me.Controls.Add(Me.cmd1)
         Me.Controls.Add(Me.lbl5)
         Me.Controls.Add(Me.lbl2)
         Me.Controls.Add(Me.FormNum)
@@ -228,6 +229,7 @@ Partial Class frmAbout
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents cmd0 As System.Windows.Forms.Button
+    Friend WithEvents cmd1 As New System.Windows.Forms.Button With {.Name = "cmd1", .Text = "System &Info...", .Location = New System.Drawing.Point(164, 440), .Size = New System.Drawing.Size(115, 26)}
     Friend WithEvents lbl5 As System.Windows.Forms.Label
     Friend WithEvents lbl2 As System.Windows.Forms.Label
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel

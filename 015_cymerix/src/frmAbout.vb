@@ -12,7 +12,7 @@ Public Class frmAbout
         Me.Close()
     End Sub
 
-    Private Sub cmd1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmd1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd1.Click
         frmSysInfo.ShowDialog()
         frmSysInfo.Dispose()
     End Sub

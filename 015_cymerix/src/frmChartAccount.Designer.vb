@@ -266,6 +266,8 @@ Partial Class frmChartAccount
         Me.ClientSize = New System.Drawing.Size(477, 222)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmd5)
+        Me.Controls.Add(Me.cmd6)
+        Me.Controls.Add(Me.cmd7)
         Me.Controls.Add(Me.chk1)
         Me.Controls.Add(Me.chk0)
         Me.Controls.Add(Me.Label14)
@@ -324,4 +326,6 @@ Partial Class frmChartAccount
     Friend WithEvents chk0 As System.Windows.Forms.CheckBox
     Friend WithEvents chk1 As System.Windows.Forms.CheckBox
     Friend WithEvents cmd5 As System.Windows.Forms.Button
+    Friend WithEvents cmd6 As New System.Windows.Forms.Button With {.Name = "cmd6", .Text = "&Budget", .Location = New System.Drawing.Point(349, 120), .Size = New System.Drawing.Size(124, 25)}
+    Friend WithEvents cmd7 As New System.Windows.Forms.Button With {.Name = "cmd7", .Text = "&More Details", .Location = New System.Drawing.Point(349, 152), .Size = New System.Drawing.Size(124, 25)}
 End Class

@@ -83,6 +83,8 @@ Public Class frmChartAccount
             chk0.Enabled = (nCategory = 3)
             chk1.Enabled = chk0.Enabled
             cmd5.Enabled = (Not bAddFlag) And (nCategory = 3 Or nCategory = 4)
+            cmd6.Enabled = Not bAddFlag
+            cmd7.Enabled = Not bAddFlag
             ' Save is enabled only by a real edit.
             cmd1.Enabled = False
             SetFormInfo = True
@@ -111,9 +113,10 @@ Public Class frmChartAccount
 
     ''' <summary>
     ''' cmd0 Cancel, cmd1 Save, cmd2 to cmd4 the VAT code, cost center and cost object lookups,
-    ''' cmd5 the cost sharing. The index comes from the button name.
+    ''' cmd5 the cost sharing, cmd6 the budget and cmd7 the more details of a saved account. The
+    ''' index comes from the button name.
     ''' </summary>
-    Private Sub cmd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmd0.Click, cmd1.Click, cmd2.Click, cmd3.Click, cmd4.Click, cmd5.Click
+    Private Sub cmd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmd0.Click, cmd1.Click, cmd2.Click, cmd3.Click, cmd4.Click, cmd5.Click, cmd6.Click, cmd7.Click
         Try
             If bBusy Then Exit Sub
             bBusy = True
@@ -159,11 +162,58 @@ Public Class frmChartAccount
                         ' The shares now follow chk0, so opening them again keeps them.
                         bCalcMethod = chk0.Checked
                     End If
+                Case 6
+                    frmBudget.txt0.Text = Trim(txt0.Text)
+                    frmBudget.ShowDialog()
+                    frmBudget.Dispose()
+                Case 7
+                    ShowComments()
             End Select
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmComments shows the details of the saved account; its OK (chk7) writes them to the
+    ''' [Chart of Accounts] row and to the MLG001 row that the recording reads them from.
+    ''' </summary>
+    Private Sub ShowComments()
+        Dim rs As New DataView
+        Dim sFlags() As String = {"CC Not Allowed", "CC Needed", "CC Fixed", "CO Not Allowed", "CO Needed", "CO Fixed", "Skip Flag"}
+        Dim fldChart As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
+        Dim fldMLG001 As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
+        Dim i As Integer
+        FindADORecord(0, 1, rs, "Chart of Accounts", "Nr", CStr(SetNr), "", False)
+        frmComments.SetFormInfo()
+        For i = 0 To 6
+            CType(frmComments.Controls("chk" & i), CheckBox).Checked = g_DataFunctions.GetBoolean(rs(0)(sFlags(i)).ToString)
+        Next
+        frmComments.txt0.Text = rs(0)("Comment 1").ToString
+        frmComments.txt1.Text = rs(0)("Comment 2").ToString
+        frmComments.BookGroup = rs(0)("Default Group").ToString
+        frmComments.ShowDialog()
+        If frmComments.chk7.Checked Then
+            For i = 0 To 6
+                fldChart.SetSQLFields(sFlags(i), CType(frmComments.Controls("chk" & i), CheckBox).Checked, 3)
+                fldMLG001.SetSQLFields(sFlags(i), CType(frmComments.Controls("chk" & i), CheckBox).Checked, 3)
+            Next
+            fldChart.SetSQLFields("Comment 1", Trim(frmComments.txt0.Text), 1)
+            fldChart.SetSQLFields("Comment 2", Trim(frmComments.txt1.Text), 1)
+            fldChart.SetSQLFields("Default Group", frmComments.cbo0.Text, 1)
+            fldMLG001.SetSQLFields("Chacomm1", Trim(frmComments.txt0.Text), 1)
+            fldMLG001.SetSQLFields("Chacomm2", Trim(frmComments.txt1.Text), 1)
+            fldMLG001.SetSQLFields("ChaDefaultGrp", frmComments.cbo0.Text, 1)
+            ReDim arrWhere(0)
+            arrWhere(0).Name = "Nr"
+            arrWhere(0).Value = " = " & SetNr
+            BLLDF.UpdateData(1, fldChart.GetSQLFields, "Chart of Accounts", arrWhere)
+            arrWhere(0).Name = "Chanum"
+            arrWhere(0).Value = "='" & Replace(rs(0)("Code").ToString, "'", "''") & "'"
+            BLLDF.UpdateData(1, fldMLG001.GetSQLFields, "MLG001", arrWhere)
+        End If
+        frmComments.Dispose()
     End Sub
 
     ''' <summary>

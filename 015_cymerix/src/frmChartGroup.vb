@@ -580,7 +580,7 @@ Public Class frmChartGroup
     ''' </summary>
     Private Sub CheckFieldType()
         Dim oDbEngine As fennoNex.DbCompanyHelperDA
-        Dim DbConn As OleDbConnection = Nothing, dtSchema As DataTable
+        Dim DbConn As Common.DbConnection = Nothing, dtSchema As DataTable
 
         oDbEngine = New fennoNex.DbCompanyHelperDA
         Dim drSchema() As DataRow
@@ -588,7 +588,7 @@ Public Class frmChartGroup
         Dim CreateutField As quanoNex.CreateutField = Nothing
 
         Try
-            DbConn = New OleDbConnection(oDbEngine.ConnectionString)
+            DbConn = Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection() : DbConn.ConnectionString = oDbEngine.ConnectionString
 
             DbConn.Open()
 
@@ -975,7 +975,7 @@ Public Class frmChartGroup
                     If shClassCode = shKind Then
 
                         Try
-                            frmChartOfAcct.sstv.Nodes.Remove(frmChartOfAcct.sstv.SelectedNode)
+                            frmChartOfAcct.sstv.SelectedNode.Remove()
                             frmChartOfAcct.sstv.SelectedNode = Nothing
                         Catch ex As Exception
 
@@ -998,7 +998,7 @@ Public Class frmChartGroup
 
                         End Try
                     Else
-                        frmChartOfAcct.sstv.Nodes.Remove(frmChartOfAcct.sstv.SelectedNode)
+                        frmChartOfAcct.sstv.SelectedNode.Remove()
                         frmChartOfAcct.sstv.SelectedNode = Nothing
 
                         If shClassCode = 1 Then
@@ -1496,7 +1496,7 @@ Public Class frmChartGroup
 
     End Sub
 
-    Private Sub cbo_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbo0.TextChanged, cbo1.TextChanged, cbo2.TextChanged
+    Private Sub cbo_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbo0.SelectedIndexChanged, cbo1.SelectedIndexChanged, cbo2.SelectedIndexChanged
 
         Dim shIndex As Short
 

@@ -48,10 +48,11 @@ Public Class frmComments
                     Me.Close()
 
                 Case 1 ' OK
-                    ' Only this line sets chk7 in code, so chk7 tells OK apart from Cancel. Hiding
-                    ' rather than closing keeps the entered values readable.
+                    ' Only this line sets chk7 in code, so chk7 tells OK apart from Cancel. Ending
+                    ' the dialog rather than closing it keeps the entered values readable; under
+                    ' Mono, Hide would leave the calling form disabled.
                     chk7.Checked = True
-                    Me.Hide()
+                    Me.DialogResult = DialogResult.OK
 
                 Case 2 'Save Labels
                     SaveLabel1()

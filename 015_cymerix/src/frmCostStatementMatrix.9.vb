@@ -341,8 +341,8 @@ Partial Public Class frmCostStatementMatrix
             If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString()), sAccessCode, -1, 0) Then
 
                 ' SelectedCells(1) must exist, so at least two cells have to be selected; the key
-                ' Nr is read from it.
-                nNr = CInt(grdKSTCC.SelectedCells(1).Value.ToString)
+                ' Nr is read from the hidden Nr column of its row.
+                nNr = CInt(grdKSTCC.SelectedCells(1).OwningRow.Cells("Nr").Value.ToString)
                 shRow = grdKSTCC.SelectedCells(1).RowIndex
                 sCode = ReturnCode(nNr, 0)
                 sDes = ReturnCode(nNr, 1)

@@ -634,7 +634,8 @@ Partial Public Class frmFinancialOptions
                         Case 13, 15 To 26
 
                         Case 30 To 33
-                            utFieldM.SetSQLFields(sFieldNames(i), grp27.Controls("txt" & i + 88).Text, 1)
+                            ' As ShowCompany reads them: only where the table has those columns.
+                            If dvData1.Table.Columns.Contains(sFieldNames(i)) Then utFieldM.SetSQLFields(sFieldNames(i), grp27.Controls("txt" & i + 88).Text, 1)
                         Case Else
                         ' gb stays pic0 once set, so any field past 33 would also be read from
                         ' pic0 txt(i + 88).

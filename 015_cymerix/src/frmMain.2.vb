@@ -64,6 +64,7 @@ Partial Public Class frmMain
             If a = "" Then
                 nav.Width = CInt("231")
                 modDeclares.profile.SaveProfileString("frmMainMango", "Nav", "231", "")
+                a = "231"
             End If
             ' Stored widths over 800 fall back to 231 in both branches: "950" gives 231, while
             ' "300" gives 300.
@@ -167,7 +168,7 @@ Partial Public Class frmMain
 
 #Region "Menu Item Click"
 
-    Private Sub mnu0_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu0_0.Click, mnu0_1.Click, mnu0_2.Click, mnu0_3.Click, mnu0_4.Click
+    Private Sub mnu0_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu0_0.Click, mnu0_1.Click, mnu0_2.Click, mnu0_3.Click, mnu0_4.Click, mnu0_5.Click
         Try
             Cursor = Cursors.WaitCursor
             Call Menu0_Click(sender)
@@ -190,7 +191,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' mnu2_10 is routed here too, but the mnu2_13 items are not wired to this handler.
     ''' </summary>
-    Private Sub Tools_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu2_0.Click, mnu2_1.Click, mnu2_2.Click, mnu2_3.Click, mnu2_4.Click, mnu2_5.Click, mnu2_6.Click, mnu2_10.Click
+    Private Sub Tools_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu2_0.Click, mnu2_1.Click, mnu2_2.Click, mnu2_3.Click, mnu2_4.Click, mnu2_5.Click, mnu2_6.Click, mnu2_10.Click, mnu2_7.Click, mnu2_8.Click, mnu2_9.Click
         Try
             Cursor = Cursors.WaitCursor
             Call Tools_Click(sender)

@@ -246,7 +246,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub cmd30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd75.Click, cmd72.Click, cmd78.Click, cmd73.Click, cmd74.Click, cmd79.Click, cmd710.Click, cmd711.Click, cmd712.Click, cmd70.Click, cmd71.Click, _
         cmd713.Click, cmd714.Click, cmd715.Click, cmd716.Click, cmd717.Click, cmd718.Click, cmd719.Click, cmd720.Click, cmd721.Click, cmd722.Click, cmd723.Click, cmd724.Click, cmd730.Click, cmd735.Click, _
-        cmd732.Click, cmd736.Click, cmd734.Click, cmd733.Click, cmd741.Click, cmd742.Click, cmd739.Click
+        cmd732.Click, cmd736.Click, cmd734.Click, cmd733.Click, cmd741.Click, cmd742.Click, cmd739.Click, cmd737.Click, cmd738.Click, cmd743.Click, cmd744.Click, cmd745.Click, cmd746.Click, cmd747.Click
         Try
             Dim sAccRight As String
 
@@ -324,10 +324,10 @@ Partial Public Class frmMain
         Dim fMenuCtrl As Object
         Dim sMessage As String
         Try
-            ' Only items whose names begin with "mnu" are translated. A name shorter than three
-            ' characters makes Substring throw, and the Catch then skips every menu not yet done.
+            ' Only items whose names begin with "mnu" are translated. The window items that a
+            ' maximized child adds to the strip have no name.
             For i = 0 To CType(mnu, MenuStrip).Items.Count - 1
-                If CType(mnu, MenuStrip).Items.Item(i).Name.Substring(0, 3) = "mnu" Then
+                If CType(mnu, MenuStrip).Items.Item(i).Name.StartsWith("mnu") Then
                     fMenuCtrl = CType(mnu, MenuStrip).Items.Item(i)
                     sMessage = profile.ReadProfileString(Me.Name, fMenuCtrl.name, globalvars.g_sFrmLngFile)
                     If sMessage = "" Then

@@ -168,7 +168,7 @@ Partial Class frmMain
         '
         'mnu0
         '
-        Me.mnu0.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu0_0, Me.mnu0_1, Me.mnu0_2, Me.ToolStripSeparator1, Me.mnu0_3, Me.ToolStripSeparator2, Me.mnu0_4})
+        Me.mnu0.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu0_0, Me.mnu0_1, Me.mnu0_2, Me.mnu0_5, Me.ToolStripSeparator1, Me.mnu0_3, Me.ToolStripSeparator2, Me.mnu0_4})
         Me.mnu0.Name = "mnu0"
         Me.mnu0.Size = New System.Drawing.Size(37, 20)
         Me.mnu0.Text = "&File"
@@ -289,7 +289,7 @@ Partial Class frmMain
         '
         'mnu2
         '
-        Me.mnu2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu2_0, Me.mnu2_13, Me.mnu2_1, Me.mnu2_2, Me.sep2_0, Me.mnu2_3, Me.mnu2_4, Me.sep2_1, Me.mnu2_6, Me.sep2_3, Me.mnu2_5, Me.ToolStripSeparator7, Me.mnu2_10})
+        Me.mnu2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu2_0, Me.mnu2_13, Me.mnu2_1, Me.mnu2_2, Me.mnu2_7, Me.mnu2_8, Me.mnu2_9, Me.sep2_0, Me.mnu2_3, Me.mnu2_4, Me.sep2_1, Me.mnu2_6, Me.sep2_3, Me.mnu2_5, Me.ToolStripSeparator7, Me.mnu2_10})
         Me.mnu2.Name = "mnu2"
         Me.mnu2.Size = New System.Drawing.Size(47, 20)
         Me.mnu2.Text = "&Tools"
@@ -299,7 +299,6 @@ Partial Class frmMain
         Me.mnu2_0.Name = "mnu2_0"
         Me.mnu2_0.Size = New System.Drawing.Size(188, 22)
         Me.mnu2_0.Text = "&Editor (List and Label)"
-        Me.mnu2_0.Visible = False
         '
         'mnu2_13
         '
@@ -362,7 +361,6 @@ Partial Class frmMain
         Me.mnu2_2.Name = "mnu2_2"
         Me.mnu2_2.Size = New System.Drawing.Size(188, 22)
         Me.mnu2_2.Text = "&Counters"
-        Me.mnu2_2.Visible = False
         '
         'sep2_0
         '
@@ -520,7 +518,6 @@ Partial Class frmMain
         Me.mnu6_0.Name = "mnu6_0"
         Me.mnu6_0.Size = New System.Drawing.Size(133, 22)
         Me.mnu6_0.Text = "&About"
-        Me.mnu6_0.Visible = False
         '
         'ToolStripSeparator4
         '
@@ -746,7 +743,7 @@ Partial Class frmMain
         Me.cmd727.AutoExpandOnClick = True
         Me.cmd727.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         Me.cmd727.Name = "cmd727"
-        Me.cmd727.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.cmd714, Me.cmd715})
+        Me.cmd727.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.cmd714, Me.cmd715, Me.cmd747})
         Me.cmd727.Text = "VAT"
         '
         'cmd714
@@ -935,9 +932,8 @@ Partial Class frmMain
         Me.cmd726.AutoExpandOnClick = True
         Me.cmd726.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         Me.cmd726.Name = "cmd726"
-        Me.cmd726.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.cmd711, Me.cmd712})
+        Me.cmd726.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.cmd711, Me.cmd712, Me.cmd737, Me.cmd743})
         Me.cmd726.Text = "Cost Statement"
-        Me.cmd726.Visible = False
         '
         'cmd711
         '
@@ -1023,7 +1019,7 @@ Partial Class frmMain
         Me.Itm7.BackgroundStyle.PaddingRight = 1
         Me.Itm7.BackgroundStyle.PaddingTop = 1
         Me.Itm7.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Itm7.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.cmd70, Me.cmd71, Me.cmd721, Me.cmd730, Me.cmd731})
+        Me.Itm7.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.cmd70, Me.cmd746, Me.cmd71, Me.cmd721, Me.cmd730, Me.cmd731})
         Me.Itm7.LayoutOrientation = DevComponents.DotNetBar.eOrientation.Vertical
         Me.Itm7.LicenseKey = "F962CEC7-CD8F-4911-A9E9-CAB39962FC1F"
         Me.Itm7.Location = New System.Drawing.Point(0, 26)
@@ -1061,7 +1057,7 @@ Partial Class frmMain
         Me.cmd731.AutoExpandOnClick = True
         Me.cmd731.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         Me.cmd731.Name = "cmd731"
-        Me.cmd731.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.cmd732, Me.cmd733, Me.cmd736, Me.cmd734, Me.cmd735})
+        Me.cmd731.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.cmd732, Me.cmd733, Me.cmd736, Me.cmd734, Me.cmd735, Me.cmd738, Me.cmd744, Me.cmd745})
         Me.cmd731.Text = "Others"
         '
         'cmd732
@@ -1069,7 +1065,6 @@ Partial Class frmMain
         Me.cmd732.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         Me.cmd732.Name = "cmd732"
         Me.cmd732.Text = "Delete Trial Booking"
-        Me.cmd732.Visible = False
         '
         'cmd733
         '
@@ -1082,7 +1077,6 @@ Partial Class frmMain
         Me.cmd736.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         Me.cmd736.Name = "cmd736"
         Me.cmd736.Text = "Autom. Depreciation"
-        Me.cmd736.Visible = False
         '
         'cmd734
         '

@@ -62,6 +62,17 @@ Partial Public Class frmMain
     Friend WithEvents cmd741 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents cmd742 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents cmd739 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents cmd737 As New DevComponents.DotNetBar.ButtonItem With {.Name = "cmd737", .Text = "Cost Center Matrix", .ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground}
+    Friend WithEvents cmd738 As New DevComponents.DotNetBar.ButtonItem With {.Name = "cmd738", .Text = "Cost Statement Matrix", .ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground}
+    Friend WithEvents cmd743 As New DevComponents.DotNetBar.ButtonItem With {.Name = "cmd743", .Text = "Cost Accounting", .ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground}
+    Friend WithEvents cmd744 As New DevComponents.DotNetBar.ButtonItem With {.Name = "cmd744", .Text = "Options", .ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground}
+    Friend WithEvents cmd745 As New DevComponents.DotNetBar.ButtonItem With {.Name = "cmd745", .Text = "List Page", .ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground}
+    Friend WithEvents cmd746 As New DevComponents.DotNetBar.ButtonItem With {.Name = "cmd746", .Text = "Account Ledger", .ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground}
+    Friend WithEvents cmd747 As New DevComponents.DotNetBar.ButtonItem With {.Name = "cmd747", .Text = "VAT ID List", .ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground}
+    Friend WithEvents mnu0_5 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu0_5", .Text = "&Add Company..."}
+    Friend WithEvents mnu2_7 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu2_7", .Text = "C&ountries"}
+    Friend WithEvents mnu2_8 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu2_8", .Text = "C&urrencies"}
+    Friend WithEvents mnu2_9 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu2_9", .Text = "&Report Headers"}
 
     ''' <summary>
     ''' Class-level Dim fields are Private and start as False. Without WithEvents, they take no part

@@ -30,6 +30,9 @@ Public Class frmNewYear
                 ' instead. This is why TestMask and ShowDate accept both separators.
                 msk0.Mask = "##.####"
                 msk1.Mask = "##.####"
+                ' Under Mono a new Mask drops the text, so the years the caller had shown are
+                ' shown again in the new masks.
+                chkOption.Checked = True
                 If globalvars.g_bLngFileOK Then ShowLabelsGL(Me)
                 ' This holds the text of an empty mask. Assigning it back is how a date box is
                 ' reset to blank.

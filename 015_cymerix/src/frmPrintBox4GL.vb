@@ -174,9 +174,12 @@ Public Class frmPrintBox4GL
         End Try
     End Sub
     Private Sub InitMasks()
+        ' The dates the caller set are kept: under Mono setting Mask clears the text.
+        Dim s0 As String = msk0.Text, s1 As String = msk1.Text
         Try
             msk0.Mask = GetDateMask()
             msk1.Mask = msk0.Mask
+            msk0.Text = s0 : msk1.Text = s1
             ' mskBlank.Text is the reference value for an empty date box. ValidateDates,
             ' msk_GotFocus and msk_LostFocus compare against it.
             mskBlank.Text = msk0.Mask

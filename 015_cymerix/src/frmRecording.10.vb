@@ -18,12 +18,12 @@ Partial Public Class frmRecording
     ''' <summary>
     ''' Turns a "code / name" origin string into a German label, keeping the name part. For example,
     ''' "ARPRO / 1001" gives "Debitoren / 1001". Matching is case-insensitive because of Option
-    ''' Compare Text. An unknown code, or an lNr other than 0 or 1, returns Nothing.
+    ''' Compare Text. An unknown code, or an lNr other than 0 or 1, returns "", so the row still shows.
     ''' </summary>
     Private Function ColumnOrigin(ByVal lNr As Integer, ByVal sBy As String) As String
         Dim sTemp() As String
         Dim sTemp1() As String
-        Dim sOutput As String = Nothing
+        Dim sOutput As String = String.Empty
         Dim sOriginDesc As String = String.Empty
         Dim sOriginName As String = String.Empty
         Dim sOriginDesc1 As String = String.Empty

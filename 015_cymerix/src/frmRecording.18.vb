@@ -398,8 +398,8 @@ Partial Public Class frmRecording
                                 bInclude = frmTranscientBooking.grd0.Item("Include", l_nSelectedRow).Value
                                 If bInclude Then
                                     l_nTransactionId = frmTranscientBooking.grd0.Item("BkgTranNr", l_nSelectedRow).Value
-                                    l_sVoucher1 = frmTranscientBooking.grd0.Item("Bkgvoucher1", l_nSelectedRow).Value
-                                    l_sVoucher = frmTranscientBooking.grd0.Item("Bkgvoucher", l_nSelectedRow).Value
+                                    l_sVoucher1 = frmTranscientBooking.grd0.Item("BkgVoucher1", l_nSelectedRow).Value
+                                    l_sVoucher = frmTranscientBooking.grd0.Item("BkgVoucher", l_nSelectedRow).Value
                                     l_sBkgDate = frmTranscientBooking.grd0.Item("BkgText", l_nSelectedRow).Value
 
                                     ' A row goes to the DIV branch when either of its accounts is
@@ -786,7 +786,7 @@ Partial Public Class frmRecording
                         sFileName = "D:\ExportCymerix.xls"
                         ' OpenWrite is only a probe, and it creates an empty file when none
                         ' exists. The first path is used when it opens for writing; otherwise the
-                        ' second path is used whatever its probe returns.
+                        ' second path, in the temp folder, is used whatever its probe returns.
                         bWritable = False
                         Try
                             fsTestD = File.OpenWrite(sFileName)
@@ -797,7 +797,7 @@ Partial Public Class frmRecording
                         End Try
                         If Not bWritable Then
                             Try
-                                sFileName = "C:\ExportCymerix.xls"
+                                sFileName = Path.Combine(Path.GetTempPath(), "ExportCymerix.xls")
                                 fsTestC = File.OpenWrite(sFileName)
                                 fsTestC.Close()
                                 bWritable = True

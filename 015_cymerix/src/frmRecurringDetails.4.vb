@@ -99,7 +99,6 @@ Partial Public Class frmRecurringDetails
                 LocalField.SetSQLFields("Entered By", globalVarsGL.APP_SIGN, 1)
                 arrField = LocalField.GetSQLFields
                 BLLDF.AddData(1, arrField, "RecurBooking")
-                SaveDataRecur()
             Else
                 ' Editing a template that is no longer found in RecurBooking inserts it as a new
                 ' row instead.
@@ -142,8 +141,9 @@ Partial Public Class frmRecurringDetails
 
             If iLocalOption = 1 Then
                 ' For a new template, its lines are linked to the highest Nr in RecurBooking. That
-                ' Nr is taken to be the row just added above.
+                ' Nr is taken to be the row just added above; its standing bookings go under it.
                 sBookdNr = sBookingNr
+                SaveDataRecur()
             Else
                 ' txt2.Text now holds the next proposed number, so an edited template takes its
                 ' own number from txt2.Tag instead.

@@ -138,7 +138,7 @@ Public Class frmRepDet
 
             If nMode = 1 Then
 
-                If cbo1.Enabled Then LoadComboBox()
+                If cbo1.Enabled And cbo1.Items.Count = 0 Then LoadComboBox()
                 cmd3.Visible = True
                 cmd4.Visible = True
                 txt2.Text = "1"

@@ -255,7 +255,9 @@ Partial Public Class frmReportList
                     .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     .DefaultCellStyle.Format = arrGrdCol(ix).ColumnFormat
                     .DefaultCellStyle.Alignment = arrGrdCol(ix).ColumnAlignment
-                    .Width = arrGrdCol(ix).ColumnWidth
+                    ' Mono refuses a width under MinimumWidth (the hidden Module column has 0) where
+                    ' .NET sets the minimum.
+                    .Width = Math.Max(arrGrdCol(ix).ColumnWidth, .MinimumWidth)
                 End With
 
                 grd2.Columns.Add(colTextBox)
@@ -294,7 +296,7 @@ Partial Public Class frmReportList
             grd2.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
             For ix = 0 To iCols - 1
-                grd2.Columns(ix).Width = arrGrdCol(ix).ColumnWidth
+                grd2.Columns(ix).Width = Math.Max(arrGrdCol(ix).ColumnWidth, grd2.Columns(ix).MinimumWidth)
             Next
 
             arrGridWidths = Nothing
@@ -406,6 +408,9 @@ Partial Public Class frmReportList
                         With frmRepDet
                             .nOption = 0
                             .nMode = 1
+                            ' Filled while this list is still enabled: Mono disables it for the
+                            ' dialog, and its check boxes would all read as disabled in Load.
+                            .LoadComboBox()
                             .ShowDialog()
                             ' frmRepDet is the default instance, so after Dispose the next access
                             ' creates a fresh form.

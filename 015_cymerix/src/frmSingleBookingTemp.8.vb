@@ -455,9 +455,9 @@ Partial Public Class frmSingleBookingTemp
 
             End If
 
-            ' The form is hidden, not closed, so its instance and grid stay as they are for the
-            ' next time it is shown.
-            Me.Hide()
+            ' Ends the dialog without disposing it, so its instance and grid stay as they are for
+            ' the next time it is shown; under Mono a hidden dialog would leave its caller disabled.
+            Me.DialogResult = DialogResult.OK
         Catch ex As Exception
 
         End Try

@@ -657,8 +657,8 @@ Public Class frmTablesList
         Dim sTable As String
 
         Try
-            ' With no current row this line throws, the catch swallows it, and no dialog opens.
-            If grd.CurrentRow.Index > -1 Then
+            ' Mono gives an empty list no current row (not even the new row), so none is needed here.
+            If grd.CurrentRow IsNot Nothing AndAlso grd.CurrentRow.Index > -1 Then
                 i = grd.CurrentRow.Index
             End If
 
@@ -882,8 +882,8 @@ Public Class frmTablesList
     End Sub
     ''' <summary>
     ''' Deletes the current row's record after confirmation, an access check and IsItOkayToEnter.
-    ''' The VAT ID and tax code lists have no case here, so sNr stays empty and only the toolbar
-    ''' state is refreshed.
+    ''' The VAT ID list has no case here, so sNr stays empty and only the toolbar state is
+    ''' refreshed.
     ''' </summary>
     Public Sub DeleteMenu()
 
@@ -928,6 +928,9 @@ Public Class frmTablesList
                     sNr = Trim(grd("Nr", grd.CurrentRow.Index).Value.ToString)
                     bIsText = True
                     sWhereColumn = "Nr"
+                Case "cmd741", "cmd742"
+                    sNr = Trim(grd(m_sKey, grd.CurrentRow.Index).Value.ToString)
+                    sWhereColumn = m_sKey
             End Select
 
             If sNr <> "" Then
@@ -969,6 +972,8 @@ Public Class frmTablesList
                         If g_DataEx.AccessRight(CLng(F.GVal(globalvars.g_lUserNr.ToString())), sAccessString, 0, 0) Then
                             bResult = True
                         End If
+                    ElseIf sTable = "cmd741" Or sTable = "cmd742" Then
+                        bResult = g_DataEx.AccessRight(CLng(F.GVal(globalvars.g_lUserNr.ToString())), "7.82.02.000", 0, 0)
                     End If
                     If bResult Then
 
@@ -992,8 +997,9 @@ Public Class frmTablesList
 
                             ' After removing the row, the selection is restored so that Edit and
                             ' Delete still have a target. Tables 716 and 718 to 720 select cell 1
-                            ' because their column 0 is hidden.
-                            grd.Rows.Remove(grd.CurrentRow)
+                            ' because their column 0 is hidden. A bound list is read again, as
+                            ' Mono's grid adds rows to the view when a bound row is removed.
+                            If m_nWhat = 714 Then grd.Rows.Remove(grd.CurrentRow) Else ShowData()
                             If grd.Rows.Count = 1 Then
                                 grd.Rows(0).Selected = True
                                 If m_nWhat = 716 Or m_nWhat = 718 Or m_nWhat = 719 Or m_nWhat = 720 Then

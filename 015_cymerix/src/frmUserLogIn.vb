@@ -158,7 +158,9 @@ Public Class frmUserLogIn
         Try
             globalvars.g_lTempUserNr = 0
             globalvars.g_sTempDBUser = ""
-            Me.Hide()
+            ' Close ends ShowDialog as Hide does; under Mono a hidden dialog leaves the other
+            ' windows disabled.
+            Me.Close()
         Catch ex As Exception
 
         End Try
@@ -203,7 +205,7 @@ Public Class frmUserLogIn
                 End If
             End If
             If lOK Then
-                Me.Hide()
+                Me.Close()
             End If
         Catch ex As Exception
 

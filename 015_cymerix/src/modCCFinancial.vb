@@ -37,7 +37,21 @@ Module modCCFinancial
                     ' Values preset on an earlier use therefore do not carry over.
                     frmReportList.Dispose()
 
-                Case 1, 2, 3, 4
+                Case 1, 3, 4
+
+                Case 2 'Counters
+                    frmCounter.ShowDialog()
+                    frmCounter.Dispose()
+
+                Case 7
+                    OpenCountryCodes(0, "")
+
+                Case 8
+                    OpenCurrencies(0, "")
+
+                Case 9
+                    frmReports.ShowDialog()
+                    frmReports.Dispose()
 
                 Case 5 'copy OF tables
                     ' Values are set on the form before ShowDialog so the dialog already has them
@@ -191,6 +205,9 @@ Module modCCFinancial
                     ' File-menu exit only closes the main form. The toolbar exit also deletes temp
                     ' tables.
                     frmMain.Close()
+                Case 5
+                    frmNewCompany.ShowDialog()
+                    frmNewCompany.Dispose()
             End Select
         Catch ex As Exception
 

@@ -664,10 +664,27 @@ Module modCCGL
                 If g_DataEx.AccessRight(F.GVal((globalvars.g_lUserNr).ToString), "7.11.00.000", -1, 0) Then
                     DisposeChildControls()
                     frmCostStatementMatrix.MdiParent = frmMain
-                    frmCostStatementMatrix.Dock = DockStyle.Fill
                     frmCostStatementMatrix.Show()
                     frmCostStatementMatrix.Activate()
                 End If
+            Case "cmd743"
+                frmMain.cmd726.Checked = True
+                frmPrintBox10GL.ShowDialog()
+                frmPrintBox10GL.Dispose()
+                ActiveMDICheck()
+                frmMain.cmd726.Checked = False
+            Case "cmd744"
+                If g_DataEx.AccessRight(F.GVal((globalvars.g_lUserNr).ToString), "7.40.10.000", 0, 0) Then frmOptionsGL.ShowDialog()
+                frmOptionsGL.Dispose()
+            Case "cmd745"
+                If g_DataEx.AccessRight(F.GVal((globalvars.g_lUserNr).ToString), "7.40.10.001", 0, 0) Then frmListPage.ShowDialog()
+                frmListPage.Dispose()
+            Case "cmd746"
+                If g_DataEx.AccessRight(F.GVal((globalvars.g_lUserNr).ToString), "7.12.00.000", 0, 0) Then frmLedger.ShowDialog()
+                frmLedger.Dispose()
+            Case "cmd747"
+                If g_DataEx.AccessRight(F.GVal((globalvars.g_lUserNr).ToString), "7.80.21.000", 0, 0) Then frmVATID.ShowDialog()
+                frmVATID.Dispose()
             Case "cmd739"
                 frmMain.cmd739.Checked = True
                 frmMain.cmd729.Checked = True

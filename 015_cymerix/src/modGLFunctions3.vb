@@ -1745,8 +1745,8 @@ Friend Module modGLFunctions3
                 If g_nDatabaseType = 0 Then
                     sTempFile = F.GetPath(globalvars.g_sInntactCatalog)
                     ' For Access, a relative file name is placed under the catalog path. Names
-                    ' with a drive colon or a leading \\ are kept as they are.
-                    If (sFile <> "") And (InStr(sFile, ":") = 0) And (F.Left(sFile, 2) <> "\\") Then
+                    ' with a drive colon, a leading \\ or a leading / are kept as they are.
+                    If (sFile <> "") And (InStr(sFile, ":") = 0) And (F.Left(sFile, 2) <> "\\") And (F.Left(sFile, 1) <> "/") Then
                         sFile = sTempFile & sFile
                     End If
                 Else

@@ -1513,9 +1513,9 @@ Module modSFunctions
                 sPath = globalvars.sRPTPath & sPath
             End If
 
-            ' Names without a drive colon that are not UNC paths get the global report folder
-            ' prefixed.
-            If InStr(sPath, ":") = 0 And Not sPath = "" And Left(sPath, 2) <> "\\" Then
+            ' Names without a drive colon that are not UNC or rooted paths get the global report
+            ' folder prefixed.
+            If InStr(sPath, ":") = 0 And Not sPath = "" And Left(sPath, 2) <> "\\" And Left(sPath, 1) <> "/" Then
                 sPath = globalvars.sRPTPath & sPath
             End If
             ' A file that does not exist yields "" and message 330.
@@ -1812,10 +1812,10 @@ Module modSFunctions
             End If
 
 
-            ' The version stamp is Major.Minor.Revision of the entry assembly, each part padded to
+            ' The version stamp is Major.Minor.Revision of the program assembly, each part padded to
             ' four digits: 6.2.15 gives "0006.0002.0015". The padding makes the plain string
             ' comparison below follow numeric order while every part stays below 10000.
-            sSQLTN = Format(System.Reflection.Assembly.GetEntryAssembly.GetName.Version.Major, "0000") & "." & Format(System.Reflection.Assembly.GetEntryAssembly.GetName.Version.Minor, "0000") & "." & Format(System.Reflection.Assembly.GetEntryAssembly.GetName.Version.Revision, "0000")
+            sSQLTN = Format(System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.Major, "0000") & "." & Format(System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.Minor, "0000") & "." & Format(System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.Revision, "0000")
 
             'DB Structure
             bResult = False

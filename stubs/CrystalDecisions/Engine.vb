@@ -12,8 +12,25 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
     Public Class ReportDocument
         Private m_DataSource As Object
+        Private m_FileName As String = ""
 
-        Public Property FileName As String = ""
+        ''' <summary>
+        ''' The report file. Setting it loads the layout: here a text file naming one formula field
+        ''' a line. A missing file is kept by its name only.
+        ''' </summary>
+        Public Property FileName As String
+            Get
+                Return m_FileName
+            End Get
+            Set(ByVal value As String)
+                m_FileName = value
+                If File.Exists(value) Then
+                    For Each sName As String In File.ReadAllLines(value)
+                        If sName.Trim() <> "" Then DataDefinition.FormulaFields.Add(New FormulaFieldDefinition() With {.Name = sName.Trim()})
+                    Next
+                End If
+            End Set
+        End Property
         Public Property RecordSelectionFormula As String = ""
         Public ReadOnly Property DataDefinition As DataDefinition = New DataDefinition()
         Public ReadOnly Property Database As Database = New Database()

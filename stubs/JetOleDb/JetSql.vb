@@ -72,6 +72,11 @@ Friend Module JetSql
                 t(i) = If(us = "TRUE", "-1", "0")
             ElseIf i + 1 < t.Count AndAlso t(i + 1) = "(" AndAlso Functions.Contains(us) Then
                 t(i) = "Jet" & s
+            ElseIf s.StartsWith("[") AndAlso s.IndexOf("["c, 1) > 0 Then
+                Throw New JetException("Invalid bracketing of name '" & s & "'")
+            ElseIf Char.IsDigit(s(0)) AndAlso i > 1 AndAlso (t(i - 1) = "," OrElse U(t(i - 1)) = "BY") AndAlso (i + 1 = t.Count OrElse t(i + 1) = "," OrElse t(i + 1) = ";" OrElse U(t(i + 1)) = "HAVING") AndAlso InGroupBy(U(Span(t, 0, i))) Then
+                ' Jet groups by a number as by a constant; SQLite would read it as a column number.
+                t(i) = s & "+0"
             ElseIf us = "IN" AndAlso i > 0 AndAlso i + 1 < t.Count AndAlso t(i + 1).StartsWith("'") Then
                 ' FROM t IN 'file.mdb': the other file is attached and its table named through the alias.
                 t(i - 1) = Attach(con, t(i + 1).Trim("'"c).Replace("''", "'").Replace("\"c, "/"c)) & "." & t(i - 1)
@@ -98,6 +103,11 @@ Friend Module JetSql
                 Return Ddl(t, con)
         End Select
         Throw Unknown()
+    End Function
+
+    ''' <summary>Whether the text before a token ends inside a GROUP BY list.</summary>
+    Private Function InGroupBy(ByVal pre As String) As Boolean
+        Return pre.LastIndexOf("GROUP BY") >= 0 AndAlso pre.LastIndexOf("GROUP BY") > Math.Max(pre.LastIndexOf("ORDER BY"), Math.Max(pre.LastIndexOf("HAVING"), pre.LastIndexOf("SELECT")))
     End Function
 
     ''' <summary>SELECT [DISTINCT] TOP n … becomes SELECT [DISTINCT] … LIMIT n at the end of that SELECT.</summary>
