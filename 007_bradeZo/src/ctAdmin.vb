@@ -1153,9 +1153,9 @@ Public Class ctAdmin
             Country.Fields(i).Len = 30
 
 
-            ' Field Access
+            ' Field Access code, under the name frmCountry reads and writes
             i = i + 1
-            Country.Fields(i).Name = "Access"
+            Country.Fields(i).Name = "Access code"
             Country.Fields(i).Type = adWChar
             Country.Fields(i).Len = 10
 

@@ -328,7 +328,10 @@ Public Class frmApplyFilter
         Try
             If nIndex = 0 Then
                 Dim sPrjIndex As Short = cbo0.SelectedIndex
-                lblSortOrder.Text = cbo0.Items.IndexOf(sPrjIndex)
+                ' The chosen sort's SRTNum; the fixed first item has none (-1).
+                Dim dvSort As DataView = Nothing
+                FindADORecord(0, 1, dvSort, "SortDef", "SRTName", "::" & cbo0.Text, "", False)
+                lblSortOrder.Text = If(sPrjIndex > 0 AndAlso dvSort.Count > 0, dvSort(0)("SRTNum").ToString, "-1")
             End If
             cmd0.Enabled = True
         Catch ex As Exception
@@ -442,7 +445,7 @@ Public Class frmApplyFilter
                 Else
                     sTempName = F.Left(sTempName, 2)
                 End If
-                ok1 = FindADORecord(0, 1, recASet, "FilterDef", "FLTNum", sName, "", False)
+                ok1 = FindADORecord(0, 1, recASet, "FilterDef", "FLTNum", sTempName, "", False)
                 If recASet.Count <> 0 Then
                     lblSortOrder.Text = Format(recASet.Item(0).Item("FLTSortNum").ToString, "{0}")
                     ok2 = FindADORecord(0, 1, recBSet, "SortDef", "SRTNum", lblSortOrder.Text, "", False)
@@ -804,8 +807,9 @@ Public Class frmApplyFilter
                     sSQLFilter = sSQLFilter & "((" & sTableName & ".[" & sFieldName & "] " & sOperator & "'" & Replace(sParameter, "'", "''") & "')) "
                 End If
             Next i
-            ' This clause is always appended. It keeps only rows with BkgVouchseq of 1 or more.
-            sSQLFilter = sSQLFilter & "AND (" & sTableName & ".[BkgVouchseq] = 1 or " & sTableName & ".[BkgVouchseq] > 1)"
+            ' This clause is always appended, after AND only when a clause came before. It keeps only
+            ' rows with BkgVouchseq of 1 or more.
+            sSQLFilter = sSQLFilter & If(Len(sSQLFilter) > 0, "AND ", "") & "(" & sTableName & ".[BkgVouchseq] = 1 or " & sTableName & ".[BkgVouchseq] > 1)"
             ' Rows entered by 'insidebook' count as imported data. The Both option adds no
             ' condition.
             If opt0.Checked = True Then

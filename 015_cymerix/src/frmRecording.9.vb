@@ -42,8 +42,9 @@ Partial Public Class frmRecording
         Try
 
             ' gridrow starts as the current row. It is kept only when bUpdate is set, so an update
-            ' inserts the rebuilt row at that position.
-            If grd0.Rows.Count > 0 Then
+            ' inserts the rebuilt row at that position. Under Mono a grid filled in code may have no
+            ' current row (.NET makes its first cell current); gridrow then stays 0.
+            If grd0.CurrentRow IsNot Nothing Then
                 gridrow = grd0.CurrentRow.Index
             End If
 

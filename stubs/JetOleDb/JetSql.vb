@@ -74,7 +74,7 @@ Friend Module JetSql
                 t(i) = "Jet" & s
             ElseIf s.StartsWith("[") AndAlso s.IndexOf("["c, 1) > 0 Then
                 Throw New JetException("Invalid bracketing of name '" & s & "'")
-            ElseIf Char.IsDigit(s(0)) AndAlso i > 1 AndAlso (t(i - 1) = "," OrElse U(t(i - 1)) = "BY") AndAlso (i + 1 = t.Count OrElse t(i + 1) = "," OrElse t(i + 1) = ";" OrElse U(t(i + 1)) = "HAVING") AndAlso InGroupBy(U(Span(t, 0, i))) Then
+            ElseIf s <> "" AndAlso Char.IsDigit(s(0)) AndAlso i > 1 AndAlso (t(i - 1) = "," OrElse U(t(i - 1)) = "BY") AndAlso (i + 1 = t.Count OrElse t(i + 1) = "," OrElse t(i + 1) = ";" OrElse U(t(i + 1)) = "HAVING") AndAlso InGroupBy(U(Span(t, 0, i))) Then
                 ' Jet groups by a number as by a constant; SQLite would read it as a column number.
                 t(i) = s & "+0"
             ElseIf us = "IN" AndAlso i > 0 AndAlso i + 1 < t.Count AndAlso t(i + 1).StartsWith("'") Then

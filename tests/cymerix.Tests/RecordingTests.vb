@@ -3,42 +3,47 @@ Imports System.Windows.Forms
 Imports cymerix
 Imports Xunit
 
-' Jobs of the booking journal frmRecording, on the company the fixture opened.
+' Jobs of the booking journal frmRecording (#13) on the fixture's company, through the handlers its
+' buttons and fields are joined to. Bookings carry "J13" in their text and go after each test.
 Public Class RecordingTests
-
-    ' The journal frmMain opened, and a handler or other private member of a form, by name.
-    Private Shared Function Rec() As frmRecording
-        Return Global.cymerix.My.MyProject.Forms.frmRecording
-    End Function
     Private Shared Function Run(ByVal o As Object, ByVal name As String, ParamArray a() As Object) As Object
-        Return o.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = a.Length).Invoke(o, a)
+        Return o.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = a.Length).Invoke(o, a)
     End Function
-    Private Shared Function Rows(ByVal sql As String) As DataTable
-        Return modDeclares.BLLDF.ExecuteDataTable(1, sql)
+    Private Shared Sub Click(ByVal o As Object, ByVal name As String, ByVal b As Object)
+        Run(o, name, b, EventArgs.Empty)
+    End Sub
+    Private Shared Function Rows(ByVal sql As String) As String()
+        Return modDeclares.BLLDF.ExecuteDataTable(1, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
     End Function
     Private Shared Sub X(ParamArray sql() As String)
         For Each s As String In sql
             modDeclares.BLLDF.ExecuteSQL(1, s)
         Next
     End Sub
-    Private Shared Function Dump(ByVal sql As String) As String
-        Return String.Join(vbLf, Rows(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))))
+    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+    Private Shared Function Grid(ByVal g As DataGridView, ParamArray cols() As Integer) As String()
+        Return g.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", cols.Select(Function(c) CStr(r.Cells(c).Value)))).ToArray()
+    End Function
+    Private Shared Function Row(ByVal g As DataGridView, ByVal nCol As Integer, ByVal sValue As String) As DataGridViewRow
+        Return g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(nCol).Value) = sValue)
     End Function
 
-    ' Runs job answering each message box with the button named sAnswer (else closing it); returns the messages.
+    ' Runs job answering message boxes with the button sAnswer (else OK) and file dialogs with
+    ' sFile; returns the messages shown.
     Private Shared Function Boxes(ByVal job As Action, Optional ByVal sAnswer As String = "", Optional ByVal sFile As String = "") As List(Of String)
         Dim l As New List(Of String), before As Action(Of Form) = Nothing
         StartFixture.Answers.TryGetValue("", before)
-        StartFixture.Answers("") = Sub(f)
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                       l.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                                       ' A file dialog gets the file name typed in.
-                                       Dim cbo As ComboBox = All(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                       If fi Is Nothing AndAlso cbo IsNot Nothing Then cbo.Text = sFile
-                                       Console.WriteLine("dialog [" & l.Last() & "] " & f.GetType().FullName & " : " & String.Join(",", All(f).Select(Function(c) c.GetType().Name & "=" & c.Text)))
-                                       Dim b As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(c) c.Text.Replace("&", "") = sAnswer OrElse c.Text = "OK")
-                                       If b IsNot Nothing Then b.PerformClick() Else f.Close()
-                                   End Sub
+        StartFixture.Answers("") =
+            Sub(f)
+                Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                l.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                Dim cbo As ComboBox = All(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                If fi Is Nothing AndAlso cbo IsNot Nothing Then cbo.Text = sFile : sAnswer = "Open"
+                Dim b As Button = All(f).OfType(Of Button).FirstOrDefault(Function(c) c.Text.Replace("&", "") = sAnswer OrElse c.Text = "OK")
+                If b IsNot Nothing Then b.PerformClick() Else f.Close()
+            End Sub
         Try
             job()
         Finally
@@ -48,439 +53,433 @@ Public Class RecordingTests
         Return l
     End Function
 
-    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
-
-    ' An account as the chart forms write it: [Chart of Accounts] and MLG001; bOpen is the
-    ' Locked / Chalock flag, which the journal takes as "entries allowed".
-    Private Shared Sub Account(ByVal sCode As String, ByVal sVAT As String, Optional ByVal bOpen As Boolean = True)
-        X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Type, VatCat, Locked, [Allow FC], [CC Needed], [CO Needed]) VALUES ('" & sCode & "', 'Acct " & sCode & "', 4, 1, 1, '" & sVAT & "', " & bOpen & ", False, False, False)",
-          "INSERT INTO MLG001 (Chanum, Chatext, ChaType, Chavatcat, Chalock, ChaAllowFC, [CC Needed], [CO Needed]) VALUES ('" & sCode & "', 'Acct " & sCode & "', '1', '" & sVAT & "', " & bOpen & ", False, False, False)")
+    ' Runs job on the journal, reloaded with its first row current as it opens, answering the named
+    ' dialogs (name, Action(Of Form) pairs); then removes the answers and the test's data. The
+    ' main catalog gets the Currencies and Currency Formats tables of ctAdmin: the shipped one
+    ' lacks them, and amounts are formatted and read through them.
+    Private Shared Sub Journal(ByVal job As Action(Of frmRecording), ParamArray dialogs() As Object)
+        StartFixture.Start()
+        StartFixture.OnUi(
+            Sub()
+                Dim r As frmRecording = Global.cymerix.My.MyProject.Forms.frmRecording
+                For i As Integer = 0 To dialogs.Length - 1 Step 2
+                    StartFixture.Answers(CStr(dialogs(i))) = CType(dialogs(i + 1), Action(Of Form))
+                Next
+                Try
+                    ' The fixture's culture: dialogs such as frmExcelImport leave de-DE behind.
+                    Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+                    For Each t In {"Currencies", "Currency Formats"}
+                        If Not modDeclares.BLLDF.TableExists(0, t) Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, If(t = "Currencies", 4, 5), 0)
+                    Next
+                    Click(r, "cmd_Click", r.cmd1)
+                    r.ShowData()
+                    If r.grd0.RowCount > 0 Then r.grd0.CurrentCell = r.grd0.Rows(0).Cells(0)
+                    job(r)
+                Finally
+                    For i As Integer = 0 To dialogs.Length - 1 Step 2
+                        StartFixture.Answers.Remove(CStr(dialogs(i)))
+                    Next
+                    X("DELETE FROM MLG005T WHERE Bkgtext LIKE '%J13%'", "DELETE FROM MLG004 WHERE Vatcat LIKE '_13'",
+                      "DELETE FROM MLG001 WHERE Chatext LIKE 'A__13'", "DELETE FROM [Chart of Accounts] WHERE Description LIKE 'A__13'")
+                    If sRptBefore IsNot Nothing Then modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRptBefore)
+                    sRptBefore = Nothing
+                End Try
+            End Sub)
     End Sub
 
-    ' Fills the entry fields as the user types them, leaving each account field.
-    Private Shared Sub Enter(ByVal sDebit As String, ByVal sCredit As String, ByVal sAmount As String, ByVal sText As String, Optional ByVal sDate As String = "03/15/2026")
-        Dim r = Rec()
+    ' Accounts as the chart forms write them ([Chart of Accounts], MLG001); Locked / Chalock True is
+    ' what the journal takes as "entries allowed" (3913 has it False). A VAT code as in MLG004.
+    Private Shared Sub Accounts(ByVal sVAT As String, ParamArray sCodes() As String)
+        For Each s As String In sCodes.Where(Function(c) Rows("SELECT Chanum FROM MLG001 WHERE Chanum = '" & c & "'").Length = 0)
+            Dim v As String = "'" & s & "', 'A" & s & "', 1, '" & sVAT & "', " & (s <> "3913") & ", False, False, False)"
+            X("INSERT INTO [Chart of Accounts] (Kind, Category, Code, Description, Type, VatCat, Locked, [Allow FC], [CC Needed], [CO Needed]) VALUES (4, 1, " & v,
+              "INSERT INTO MLG001 (Chanum, Chatext, ChaType, Chavatcat, Chalock, ChaAllowFC, [CC Needed], [CO Needed]) VALUES (" & v)
+        Next
+        If sVAT <> "" AndAlso Rows("SELECT Vatcat FROM MLG004 WHERE Vatcat = '" & sVAT & "'").Length = 0 Then
+            Accounts("", "2213")
+            X("INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, Vatpercent2, Vattype, Vatnumvat, Vatinclu) VALUES ('" & sVAT & "', 'VAT 8%', 0.08, 0, '1', '2213', False)")
+        End If
+    End Sub
+
+    ' Types a booking as the user does, leaving each account field; Save is the OK button.
+    Private Shared Sub Enter(ByVal r As frmRecording, ByVal sDebit As String, ByVal sCredit As String, ByVal sAmount As String, ByVal sText As String, Optional ByVal sDate As String = "03/15/2026")
         r.msk0.Text = sDate
-        r.txt0.Text = sDebit
-        Run(r, "txt_LostFocus", r.txt0, EventArgs.Empty)
-        r.txt1.Text = sCredit
-        Run(r, "txt_LostFocus", r.txt1, EventArgs.Empty)
-        r.txt3.Text = sText
-        r.txt4.Text = sAmount
+        r.txt0.Text = sDebit : Click(r, "txt_LostFocus", r.txt0)
+        r.txt1.Text = sCredit : Click(r, "txt_LostFocus", r.txt1)
+        r.txt3.Text = sText : r.txt4.Text = sAmount
     End Sub
-
-    <Fact>
-    Public Sub FilterProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1000", "") : Account("1020", "") : Account("3000", "")
-                              For Each c In {"1000|3000|100", "1020|3000|200", "1000|3000|300"}
-                                  Dim v = c.Split("|"c)
-                                  Enter(v(0), v(1), v(2), "F" & v(2))
-                                  Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Next
-                              StartFixture.Answers("frmSortlist") = Sub(f)
-                                                                         CType(f, frmSortlist).cmd1.PerformClick()
-                                                                         f.Close()
-                                                                     End Sub
-                              StartFixture.Answers("frmSortDef") = Sub(f)
-                                                                        With CType(f, frmSortDef)
-                                                                            .txt0.Text = "By amount"
-                                                                            .lst.SelectedIndex = 7
-                                                                            .opt1.Checked = True
-                                                                            Run(f, "AddLine")
-                                                                            .cmd1.PerformClick()
-                                                                        End With
-                                                                    End Sub
-                              Dim m = Boxes(Sub() Run(r, "btn_Click", r.btn10, EventArgs.Empty))
-                              Console.WriteLine("sort boxes " & String.Join("/", m) & " : " & Dump("SELECT * FROM SortDef"))
-                              StartFixture.Answers("frmFilterlist") = Sub(f)
-                                                                           CType(f, frmFilterlist).cmd1.PerformClick()
-                                                                           f.Close()
-                                                                       End Sub
-                              StartFixture.Answers("frmFilterDef") = Sub(f)
-                                                                          With CType(f, frmFilterDef)
-                                                                              .txt0.Text = "Cash"
-                                                                              .txt1.Text = Rows("SELECT SRTNum FROM SortDef").Rows(0)(0).ToString()
-                                                                              .cbo0.SelectedIndex = 4
-                                                                              .cbo1.SelectedIndex = 1
-                                                                              .txt2.Text = "1000"
-                                                                              .cmd2.PerformClick()
-                                                                              .cmd1.PerformClick()
-                                                                          End With
-                                                                      End Sub
-                              m = Boxes(Sub() Run(r, "btn_Click", r.btn9, EventArgs.Empty))
-                              Console.WriteLine("filter boxes " & String.Join("/", m) & " : " & Dump("SELECT * FROM FilterDef"))
-                              StartFixture.Answers("frmApplyFilter") = Sub(f)
-                                                                            With CType(f, frmApplyFilter)
-                                                                                Console.WriteLine("lst1 " & String.Join(",", .lst1.Items.Cast(Of Object)) & " lst0 " & String.Join(",", .lst0.Items.Cast(Of Object)))
-                                                                                .lst1.SelectedIndex = 0
-                                                                                Run(f, "cmd_Click", .cmd2, EventArgs.Empty)
-                                                                                Console.WriteLine("lst0 " & String.Join(",", .lst0.Items.Cast(Of Object)) & " sort " & .lblSortOrder.Text & " cmd0 " & .cmd0.Enabled)
-                                                                                Console.WriteLine("ok boxes " & String.Join("/", Boxes(Sub() Run(f, "cmd_Click", .cmd0, EventArgs.Empty))))
-                                                                                If f.Visible Then f.Close()
-                                                                            End With
-                                                                        End Sub
-                              StartFixture.Answers("frmPrintBox4GL") = Sub(f)
-                                                                            Run(f, "cmd_Click", CType(f, frmPrintBox4GL).cmd3, EventArgs.Empty)
-                                                                            Console.WriteLine("after cmd3: " & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & ":" & x.Modal & ":" & x.Visible & ":" & x.GetType().Name)))
-                                                                            f.Close()
-                                                                            Console.WriteLine("after close: " & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & ":" & x.Modal & ":" & x.Visible & ":" & x.GetType().Name)))
-                                                                        End Sub
-                              r.txt0.Text = "1000" : Run(r, "txt_GotFocus", r.txt0, EventArgs.Empty)
-                              m = Boxes(Sub() Run(r, "btn_Click", r.btn5, EventArgs.Empty))
-                              Console.WriteLine("apply boxes " & String.Join("/", m) & " flag " & modGLDeclares.globalVarsGL.g_bFilterFlag & vbLf & " filter " & modGLDeclares.globalVarsGL.g_sSQLFilter & vbLf & " sort " & modGLDeclares.globalVarsGL.g_sSQLSort)
-                              Run(r, "cmd_Click", r.cmd1, EventArgs.Empty)
-                              r.ShowData()
-                              For Each row As DataGridViewRow In r.grd0.Rows
-                                  Console.WriteLine(String.Join("|", row.Cells.Cast(Of DataGridViewCell).Take(8).Select(Function(c) CStr(If(c.Value, "")))))
-                              Next
-                          End Sub)
+    Private Shared Function Save(ByVal r As frmRecording) As List(Of String)
+        Return Boxes(Sub() Click(r, "cmd_Click", r.cmd0))
+    End Function
+    Private Shared Function Lines(ByVal sText As String) As String()
+        Return Rows("SELECT Bkgvouchseq, Bkgentrydate, Bkgacctnum, BkgacctnumOpp, BkgamountDebit, BkgamountCredit, BkgVATCode FROM MLG005T WHERE Bkgtext LIKE '%" & sText & "' ORDER BY BkgTranNr, Bkgvouchseq")
+    End Function
+    ' Double-click on the journal row with this text opens it for change.
+    Private Shared Sub Pick(ByVal r As frmRecording, ByVal sText As String)
+        r.grd0.CurrentCell = Row(r.grd0, 6, sText).Cells(1)
+        Run(r, "grd0_CellDoubleClick", r.grd0, New DataGridViewCellEventArgs(1, r.grd0.CurrentRow.Index))
     End Sub
-
-    <Fact>
-    Public Sub RefuseProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1000", "") : Account("3000", "") : Account("3900", "", False)
-                              For Each c In {"1000|9999|100|03/15/2026", "1000|3000||03/15/2026", "1000|3900|100|03/15/2026", "1000|3000|100|03/15/2027", "LOCK|1000|3000|100|03/15/2026"}
-                                  Dim v = c.Split("|"c)
-                                  If v(0) = "LOCK" Then X("UPDATE MLG001 SET LockedUntil = #03/31/2026# WHERE Chanum = '3000'") : v = v.Skip(1).ToArray()
-                                  Dim m1 = Boxes(Sub() Enter(v(0), v(1), v(2), "Refused", v(3)))
-                                  Dim m2 = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                                  Console.WriteLine(c & " => enter [" & String.Join("/", m1) & "] save [" & String.Join("/", m2) & "] rows " & Rows("SELECT * FROM MLG005T").Rows.Count)
-                                  Run(r, "cmd_Click", r.cmd1, EventArgs.Empty)
-                              Next
-                              ' VAT fixed booking edited
-                              X("UPDATE MLG001 SET LockedUntil = NULL")
-                              Enter("1000", "3000", "100", "Fixed")
-                              Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              X("UPDATE MLG005T SET BkgVATFixed = True, BkgVATFixedDateF = #01/01/2026#, BkgVATFixedDateT = #03/31/2026#")
-                              r.grd0.CurrentCell = r.grd0.Rows(0).Cells(1)
-                              Run(r, "grd0_CellDoubleClick", r.grd0, New DataGridViewCellEventArgs(1, 0))
-                              r.txt4.Text = "120"
-                              StartFixture.Answers("frmMessVATFlag") = Sub(f)
-                                                                            Dim d = CType(f, frmMessVATFlag)
-                                                                            Console.WriteLine("flag dialog " & d.lbl0.Text)
-                                                                            d.chk0.Checked = True
-                                                                            d.cmd0.PerformClick()
-                                                                        End Sub
-                              Dim m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Console.WriteLine("save boxes " & String.Join("/", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgacctnum,BkgamountDebit,BkgamountCredit,BkgVATFixed FROM MLG005T"))
-                          End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub VatProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              X("INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, Vatpercent2, Vattype, Vatnumvat, Vatinclu) VALUES ('V8', 'Sales 8%', 0.08, 0, '1', '2200', False)",
-                                "INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, Vatpercent2, Vattype, Vatnumvat, Vatinclu) VALUES ('P8', 'Input 8%', 0.08, 0, '2', '1170', False)")
-                              Account("1000", "") : Account("2200", "") : Account("1170", "")
-                              Account("3000", "V8") : Account("4000", "P8")
-                              Dim m = Boxes(Sub() Enter("1000", "3000", "200", "VAT sale"))
-                              Console.WriteLine("enter boxes " & String.Join("/", m) & " vat " & r.txt5.Text & " base " & r.txt6.Text & " vis " & r.txt5.Visible)
-                              m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Console.WriteLine("save boxes " & String.Join("/", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgacctnum,BkgacctnumOpp,BkgamountDebit,BkgamountCredit,BkgVATCode,BkgVATBase,Bkgvouseqvat FROM MLG005T"))
-                              ' both accounts with VAT codes
-                              StartFixture.Answers("frmMessVATcodes") = Sub(f)
-                                                                             Dim d = CType(f, frmMessVATcodes)
-                                                                             Console.WriteLine("codes " & d.info1.Text & " " & d.info3.Text & " / " & d.info2.Text & " " & d.info4.Text)
-                                                                             d.cmd1.PerformClick()
-                                                                         End Sub
-                              m = Boxes(Sub() Enter("4000", "3000", "50", "Both VAT"))
-                              Console.WriteLine("enter boxes " & String.Join("/", m) & " vat " & r.txt5.Text)
-                              ' voucher exists
-                              r.txt2.Text = "1"
-                              StartFixture.Answers("frmVoucherExist") = Sub(f)
-                                                                             Console.WriteLine("voucher exists dialog")
-                                                                             CType(f, frmVoucherExist).cmd1.PerformClick()
-                                                                         End Sub
-                              m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Console.WriteLine("save boxes " & String.Join("/", m) & " rows " & Rows("SELECT * FROM MLG005T").Rows.Count)
-                              StartFixture.Answers("frmVoucherExist") = Sub(f) CType(f, frmVoucherExist).cmd0.PerformClick()
-                              m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Console.WriteLine("save boxes " & String.Join("/", m) & " rows " & Rows("SELECT * FROM MLG005T").Rows.Count)
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgacctnum,BkgacctnumOpp,BkgamountDebit,BkgamountCredit,BkgVATCode,BkgVATBase,Bkgvouseqvat FROM MLG005T"))
-                          End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub LedgerProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1000", "")
-                              Account("3000", "")
-                              Enter("1000", "3000", "100", "Cash sale")
-                              Dim m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              r.grd0.CurrentCell = r.grd0.Rows(0).Cells(1)
-                              Run(r, "grd0_CellDoubleClick", r.grd0, New DataGridViewCellEventArgs(1, 0))
-                              Run(r, "txt_GotFocus", r.txt0, EventArgs.Empty)
-                              Dim sRpt = IO.Path.Combine(StartFixture.Folder, "rpt13")
-                              IO.Directory.CreateDirectory(sRpt)
-                              For Each rw As DataRow In Rows("SELECT [Text] FROM MLCTF WHERE Code LIKE 'GLR%'").Rows
-                                  IO.File.WriteAllText(IO.Path.Combine(sRpt, rw(0).ToString()), "")
-                              Next
-                              modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRpt)
-                              Dim sPreview = ""
-                              StartFixture.Answers("frmPreview") = Sub(f)
-                                                                        sPreview = CType(f, frmPreview).crview.Text
-                                                                        f.Close()
-                                                                    End Sub
-                              Console.WriteLine("btn5 " & r.btn5.Enabled & " txt0 " & r.txt0.Text)
-                              StartFixture.Answers("frmPrintBox4GL") = Sub(f)
-                                                                            Dim d = CType(f, frmPrintBox4GL)
-                                                                            Console.WriteLine("print " & d.txt0.Text & "-" & d.txt1.Text & " " & d.msk0.Text & "-" & d.msk1.Text)
-                                                                            Console.WriteLine("print boxes " & String.Join("/", Boxes(Sub() Run(d, "cmd_Click", d.cmd0, EventArgs.Empty))))
-                                                                            Console.WriteLine("visible " & d.Visible & " open " & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & ":" & x.Text)))
-                                                                            d.Close()
-                                                                        End Sub
-                              m = Boxes(Sub() Run(r, "btn_Click", r.btn5, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine("preview: " & sPreview)
-                              Run(r, "cmd_Click", r.cmd1, EventArgs.Empty)
-                          End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub LinkProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1000", "")
-                              Account("3000", "")
-                              Enter("1000", "3000", "75", "Linked sale")
-                              Dim m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              ' The linked company: a copy of this one, registered in MLB001; its number in CTF dblNr.
-                              Dim sLinked = IO.Path.Combine(StartFixture.Folder, "data", "Linked.MDB")
-                              IO.File.Copy(modDeclares.globalvars.g_sCompanyCatalog, sLinked)
-                              modDeclares.BLLDF.ExecuteSQL(0, "INSERT INTO MLB001 (Cpynum, Cpyname, Cpymdb) VALUES (77, 'Linked AG', '" & sLinked & "')")
-                              X("DELETE FROM MLG005T")
-                              modDeclares.g_DataFunctionsDB.SaveCTF("dblNr", "77")
-                              StartFixture.Answers("frmImportData") = Sub(f)
-                                                                           Dim d = CType(f, frmImportData)
-                                                                           Console.WriteLine("range " & d.msk0.Text & " - " & d.msk1.Text)
-                                                                           Console.WriteLine("import boxes " & String.Join("/", Boxes(Sub() d.cmd1.PerformClick())))
-                                                                           If d.Visible Then d.Close()
-                                                                       End Sub
-                              m = Boxes(Sub() Run(r, "btn_Click", r.btn17, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgentrydate,Bkgacctnum,BkgacctnumOpp,Bkgtext,BkgamountDebit,BkgamountCredit,[Entered By] FROM MLG005T"))
-                              Console.WriteLine("grid " & r.grd0.RowCount)
-                              r.ShowData()
-                              Console.WriteLine("grid2 " & r.grd0.RowCount & " sql " & CStr(Run(r, "CreateJournalR")))
-                          End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ImportProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1000", "")
-                              Account("3000", "")
-                              Dim sFile = IO.Path.Combine(StartFixture.Folder, "import.xls")
-                              IO.File.WriteAllLines(sFile, {"Date,Debit,Credit,Text,Amount", "03/10/2026,1000,3000,Sale A,120.50", "03/11/2026,3000,1000,Refund B,20"})
-                              StartFixture.Answers("frmExcelImport") = Sub(f)
-                                                                            Dim x = CType(f, frmExcelImport)
-                                                                            Dim m0 = Boxes(Sub() x.lkp0.PerformClick(), "Open", sFile)
-                                                                            Console.WriteLine("lkp0 boxes " & String.Join("/", m0) & " txt0 " & x.txt0.Text)
-                                                                            Console.WriteLine("grd0 fields " & String.Join(",", x.grd0.Rows.Cast(Of DataGridViewRow).Select(Function(rw) CStr(rw.Cells("Field").Value))))
-                                                                            Console.WriteLine("grd1 fields " & String.Join(",", x.grd1.Rows.Cast(Of DataGridViewRow).Select(Function(rw) CStr(rw.Cells("Field").Value))))
-                                                                            For Each pair In {"BkgEntryDate=Date", "BkgAcctNum=Debit", "BkgAcctNumOpp=Credit", "BkgText=Text", "BkgAmount=Amount"}
-                                                                                x.grd0.CurrentCell = x.grd0.Rows.Cast(Of DataGridViewRow).First(Function(rw) CStr(rw.Cells("Field").Value) = pair.Split("="c)(0)).Cells(0)
-                                                                                x.grd1.CurrentCell = x.grd1.Rows.Cast(Of DataGridViewRow).First(Function(rw) CStr(rw.Cells("Field").Value) = pair.Split("="c)(1)).Cells(0)
-                                                                                x.lkpOut1.PerformClick()
-                                                                            Next
-                                                                            Console.WriteLine("links " & String.Join(",", x.grd0.Rows.Cast(Of DataGridViewRow).Select(Function(rw) CStr(rw.Cells("Field").Value) & "=" & CStr(rw.Cells("Value").Value))) & " cmd1 " & x.cmd1.Enabled)
-                                                                            m0 = Boxes(Sub() x.cmd1.PerformClick(), "Yes")
-                                                                            Console.WriteLine("import boxes " & String.Join("/", m0))
-                                                                            If x.Visible Then x.Close()
-                                                                        End Sub
-                              Dim m = Boxes(Sub() Run(r, "btn_Click", r.btn14, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgentrydate,Bkgacctnum,BkgacctnumOpp,Bkgtext,BkgamountDebit,BkgamountCredit FROM MLG005T"))
-                              Console.WriteLine("grid " & r.grd0.RowCount)
-                          End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ExcelProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1000", "")
-                              Account("3000", "")
-                              Enter("1000", "3000", "100", "Cash sale")
-                              Dim m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Console.WriteLine("cwd " & Environment.CurrentDirectory & " grid " & r.grd0.RowCount)
-                              m = Boxes(Sub() Run(r, "btn_Click", r.btn21, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              For Each sFile In IO.Directory.GetFiles(IO.Path.GetTempPath(), "*xportCym*")
-                                  Console.WriteLine("file " & sFile & vbLf & IO.File.ReadAllText(sFile))
-                              Next
-                              Console.WriteLine("root " & IO.File.Exists("/ExportCymerix.xls"))
-                          End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub TransProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1000", "")
-                              Account("1090", "")
-                              X("UPDATE MLG001 SET Transcient = True WHERE Chanum = '1090'")
-                              Enter("1090", "1000", "250", "Transfer")
-                              Dim m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m) & " cols " & String.Join(",", Rows("SELECT * FROM MLG005T").Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName)))
-                              StartFixture.Answers("frmTranscientBooking") = Sub(f)
-                                                                                  Dim b = CType(f, frmTranscientBooking)
-                                                                                  Console.WriteLine("listed " & b.grd0.RowCount)
-                                                                                  For Each row As DataGridViewRow In b.grd0.Rows
-                                                                                      Console.WriteLine(String.Join("|", row.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "")))))
-                                                                                  Next
-                                                                                  b.msk2.Text = "04/30/2026"
-                                                                                  Run(b, "cmd_Click", b.cmd2, EventArgs.Empty)
-                                                                              End Sub
-                              Console.WriteLine("current " & (r.grd0.CurrentRow Is Nothing))
-                              m = Boxes(Sub() Run(r, "btn_Click", r.btn18, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgentrydate,Bkgacctnum,BkgacctnumOpp,Bkgtext,BkgamountDebit,BkgamountCredit,TFlag FROM MLG005T"))
-                          End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub StandingProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("6000", "")
-                              Account("1020", "")
-                              r.tabc1.SelectedIndex = 2
-                              Console.WriteLine("m_index " & r.m_index & " cbo3 items " & r.cbo3.Items.Count & " opt0 " & r.opt0.Checked & " opt1 " & r.opt1.Checked & " tag " & CStr(r.lblOption.Tag))
-                              Dim m = Boxes(Sub()
-                                                r.txtR0.Text = "6000" : Run(r, "txtR_LostFocus", r.txtR0, EventArgs.Empty)
-                                                r.txtR1.Text = "1020" : Run(r, "txtR_LostFocus", r.txtR1, EventArgs.Empty)
-                                                r.txtR3.Text = "Rent"
-                                                r.txtR5.Text = "1000"
-                                                r.msk2.Text = "01/31/2026"
-                                                r.cbo3.SelectedIndex = 0
-                                                r.opt0.Checked = True
-                                                r.txtR6.Text = "3"
-                                                Run(r, "cmdR_Click", r.cmd6, EventArgs.Empty)
-                                            End Sub)
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine("RecurBooking: " & Dump("SELECT Nr, RecDebit, RecCredit, RecAmount, RecPeriodicity, RecNoOfRecord FROM RecurBooking"))
-                              Console.WriteLine("Standing: " & Dump("SELECT Nr, RecurNr, BkgDebit, BkgCredit, BkgEntryDate, BkgAmount, BkgInactive FROM RecurBookStanding"))
-                              r.tabc1.SelectedIndex = 0
-                              StartFixture.Answers("frmBookStanding") = Sub(f)
-                                                                             Dim b = CType(f, frmBookStanding)
-                                                                             b.msk0.Text = "03/31/2026"
-                                                                             Run(b, "cmd_Click", b.cmd2, EventArgs.Empty)
-                                                                             Console.WriteLine("due rows " & b.grd.RowCount)
-                                                                             Run(b, "cmd_Click", b.cmd1, EventArgs.Empty)
-                                                                             Run(b, "cmd_Click", b.cmd0, EventArgs.Empty)
-                                                                         End Sub
-                              m = Boxes(Sub() Run(r, "btn_Click", r.btn13, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgentrydate,Bkgacctnum,BkgacctnumOpp,Bkgtext,BkgamountDebit,BkgamountCredit FROM MLG005T"))
-                              Console.WriteLine("Standing: " & Dump("SELECT Nr, RecurNr, BkgEntryDate, BkgInactive FROM RecurBookStanding"))
-                          End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub SplitProbe()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1100", "")
-                              Account("1200", "")
-                              Account("3100", "")
-                              Dim m = Boxes(Sub()
-                                                Enter("", "3100", "300", "Split")
-                                                Run(r, "txt_GotFocus", r.txt0, EventArgs.Empty)
-                                                r.lkp14.PerformClick()
-                                            End Sub)
-                              Console.WriteLine("txt0 " & r.txt0.Text & " txtR2 [" & r.txtR2.Text & "] single " & r.ChkSingleOpen.Checked & " busy " & CStr(r.GetType().GetField("bBusy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(r)) & " lkp " & CStr(r.GetType().GetField("bFlagLKP", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(r)) & " SB_Label17 " & (r.pnl5.Controls("SB_Label17") IsNot Nothing))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m) & " tab " & r.tabc1.SelectedIndex & " m_index " & r.m_index & " txtSB0vis " & r.txtSB0.Visible & " cbo9vis " & r.cbo9.Visible)
-                              r.msk4.Text = "03/20/2026"
-                              For Each ln In {"1100|200|", "1200|100|", "3100||300"}
-                                  r.txtSB0.Text = ln.Split("|"c)(0) : r.cbo9.Text = r.txtSB0.Text
-                                  Run(r, "txtSB_LostFocus", r.txtSB0, EventArgs.Empty)
-                                  r.txtSB2.Text = ln.Split("|"c)(1)
-                                  r.txtSB3.Text = ln.Split("|"c)(2)
-                                  r.txtSB1.Text = "line " & ln
-                                  m = Boxes(Sub() Run(r, "cmdSB_Click", r.cmd4, EventArgs.Empty))
-                                  Console.WriteLine("add boxes: " & String.Join(" / ", m) & " grd2 " & r.grd2.RowCount)
-                              Next
-                              For Each row As DataGridViewRow In r.grd2.Rows
-                                  Console.WriteLine(String.Join("|", row.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "")))))
-                              Next
-                              m = Boxes(Sub() Run(r, "cmdSB_Click", r.cmd10, EventArgs.Empty))
-                              Console.WriteLine("update boxes: " & String.Join(" / ", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgacctnum,BkgacctnumOpp,Bkgtext,BkgamountDebit,BkgamountCredit FROM MLG005T"))
-                              For Each row As DataGridViewRow In r.grd0.Rows
-                                  Console.WriteLine(String.Join("|", row.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "")))))
-                              Next
-                          End Sub)
+    ' Report settings as the options keep them: the G/L report folder with the layouts (plain files
+    ' for the Crystal stand-in); the earlier setting comes back after the test.
+    Private Shared sRptBefore As String
+    Private Shared Sub ReportFolder()
+        Dim sRpt As String = IO.Directory.CreateDirectory(IO.Path.Combine(StartFixture.Folder, "rpt13")).FullName
+        For Each sName As String In Rows("SELECT [Text] FROM MLCTF WHERE Code LIKE 'GLR%'")
+            IO.File.WriteAllText(IO.Path.Combine(sRpt, sName), "")
+        Next
+        sRptBefore = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
+        modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRpt)
     End Sub
 
     <Fact>
     Public Sub BookChangeDelete()
-        StartFixture.Start()
-        StartFixture.OnUi(Sub()
-                              Dim r = Rec()
-                              If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, 4, 0)
-                              Account("1000", "")
-                              Account("3000", "")
-                              Enter("1000", "3000", "100", "Cash sale")
-                              Console.WriteLine("voucher " & r.txt2.Text & " mode " & r.lblMode.Text)
-                              Dim m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgentrydate,Bkgacctnum,BkgacctnumOpp,Bkgtext,BkgamountDebit,BkgamountCredit FROM MLG005T"))
-                              Console.WriteLine("grid rows " & r.grd0.RowCount & " cols " & r.grd0.ColumnCount)
-                              Console.WriteLine(String.Join("|", r.grd0.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name & ":" & c.HeaderText)))
-                              For Each row As DataGridViewRow In r.grd0.Rows
-                                  Console.WriteLine(String.Join("|", row.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "")))))
-                              Next
-                              ' change
-                              r.grd0.CurrentCell = r.grd0.Rows(0).Cells(1)
-                              r.grd0.Rows(0).Selected = True
-                              Run(r, "grd0_CellDoubleClick", r.grd0, New DataGridViewCellEventArgs(1, 0))
-                              Console.WriteLine("edit mode " & r.lblMode.Text & " txt0 " & r.txt0.Text & " txt1 " & r.txt1.Text & " txt4 " & r.txt4.Text & " txt2 " & r.txt2.Text & " date " & r.msk0.Text)
-                              r.txt4.Text = "150"
-                              r.txt3.Text = "Cash sale 2"
-                              m = Boxes(Sub() Run(r, "cmd_Click", r.cmd0, EventArgs.Empty))
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine(Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq,Bkgentrydate,Bkgacctnum,BkgacctnumOpp,Bkgtext,BkgamountDebit,BkgamountCredit FROM MLG005T"))
-                              For Each row As DataGridViewRow In r.grd0.Rows
-                                  Console.WriteLine(String.Join("|", row.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "")))))
-                              Next
-                              ' delete
-                              r.grd0.CurrentCell = r.grd0.Rows(0).Cells(1)
-                              r.grd0.Rows(0).Selected = True
-                              m = Boxes(Sub() Run(r, "btn_Click", r.btn2, EventArgs.Empty), "Yes")
-                              Console.WriteLine("boxes: " & String.Join(" / ", m))
-                              Console.WriteLine("after delete: " & Dump("SELECT BkgTranNr,Bkgvoucher,Bkgvouchseq FROM MLG005T") & " grid " & r.grd0.RowCount)
-                          End Sub)
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "100", "J13 sale")
+                Assert.Empty(Save(r))
+                Assert.Equal({"1|03/15/2026 00:00:00|1013|3013|100|0|", "2|03/15/2026 00:00:00|3013|1013|0|100|"}, Lines("J13 sale"))
+                Assert.Contains("03/15/2026|1013|3013|J13 sale|100.00", Grid(r.grd0, 0, 1, 2, 6, 7))
+                Pick(r, "J13 sale")
+                Assert.Equal({"Edit", "1013", "3013", "100.00"}, {r.lblMode.Text, r.txt0.Text, r.txt1.Text, r.txt4.Text})
+                r.txt4.Text = "150"
+                Assert.Empty(Save(r))
+                Assert.Equal({"1|03/15/2026 00:00:00|1013|3013|150|0|", "2|03/15/2026 00:00:00|3013|1013|0|150|"}, Lines("J13 sale"))
+                r.grd0.CurrentCell = Row(r.grd0, 6, "J13 sale").Cells(1)
+                Assert.Equal({"Do you really want to delete this Record?"}, Boxes(Sub() Click(r, "btn_Click", r.btn2), "Yes"))
+                Assert.Empty(Lines("J13 sale"))
+                Assert.DoesNotContain("J13 sale", Grid(r.grd0, 6))
+            End Sub)
+    End Sub
+
+    ' Refused with the code's messages: unknown account, empty amount, an account that allows no
+    ' entries, a date outside the year, an account locked until a date.
+    <Fact>
+    Public Sub RefusedWithTheCodesMessages()
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013", "3913")
+                Dim m As New List(Of String)
+                For Each c In {"9999||100|03/15/2026", "3013|||03/15/2026", "3913||100|03/15/2026", "3013||100|03/15/2027", "3013|LOCK|100|03/15/2026"}
+                    Dim v = c.Split("|"c)
+                    If v(1) = "LOCK" Then X("UPDATE MLG001 SET LockedUntil = #03/31/2026# WHERE Chanum = '3013'")
+                    m.AddRange(Boxes(Sub() Enter(r, "1013", v(0), v(2), "J13 refused", v(3))))
+                    m.AddRange(Save(r))
+                    Click(r, "cmd_Click", r.cmd1)
+                Next
+                X("UPDATE MLG001 SET LockedUntil = NULL")
+                Assert.Equal({"Enter first a valid Accountnumber.", "Please enter a valid Account Nr.", "Please enter a valid amount.", "This Account allows not entries.",
+                              "This date is not within the Active Accounting Year.", "Booking period for the account [3013-A3013] is locked until 03/31/2026"}, m)
+                Assert.Empty(Lines("J13 refused"))
+            End Sub)
+    End Sub
+
+    ' The demo limit (DEMOfunction, run by every journal command): past 100 lines in MLG005T the
+    ' journal is locked; under it, open again.
+    <Fact>
+    Public Sub DemoLimitLocksTheJournal()
+        Journal(
+            Sub(r)
+                Assert.True(modDeclares.globalvars.bDemoFlag)
+                Dim n As Integer = 101 - CInt(modDeclares.BLLDF.ExecuteDataTable(1, "SELECT Count(*) FROM MLG005T").Rows(0)(0))
+                For i As Integer = 0 To n
+                    X("INSERT INTO MLG005T (BkgTranNr, Bkgvoucher, Bkgvouchseq, Bkgtext) VALUES (" & 913000 + i & ", 1, 1, 'J13 demo')")
+                Next
+                Click(r, "cmd_Click", r.cmd1)
+                Assert.Equal({False, False, False}, {r.pnl.Enabled, r.tlbr.Enabled, r.grd0.Enabled})
+                X("DELETE FROM MLG005T WHERE Bkgtext = 'J13 demo'")
+                Click(r, "cmd_Click", r.cmd1)
+                Assert.Equal({True, True, True}, {r.pnl.Enabled, r.tlbr.Enabled, r.grd0.Enabled})
+            End Sub)
+    End Sub
+
+    ' VAT booking with its VAT line; prompts for two VAT codes (frmMessVATcodes), an existing
+    ' voucher (frmVoucherExist: Cancel refuses, OK books) and a VAT-fixed booking (frmMessVATFlag).
+    <Fact>
+    Public Sub VATAndVoucherPrompts()
+        Dim sSeen As String = "", bOk As Boolean
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Accounts("V13", "3813")
+                Accounts("P13", "4813")
+                Enter(r, "1013", "3813", "200", "J13 vat")
+                Dim sVoucher As String = r.txt2.Text
+                Assert.Empty(Save(r))
+                Assert.Equal({"1|03/15/2026 00:00:00|1013|3813|216|0|V13", "2|03/15/2026 00:00:00|2213|3813|0|16|V13", "3|03/15/2026 00:00:00|3813|1013|0|200|V13"}, Lines("J13 vat"))
+                Enter(r, "4813", "3813", "50", "J13 twice")
+                Assert.Equal({"4813 P13 (Excl. 8%) 3813 V13 (Excl. 8%)", "V13"}, {sSeen, r.txt5.Text})
+                r.txt2.Text = sVoucher
+                Save(r)
+                Assert.Empty(Lines("J13 twice"))
+                bOk = True
+                Save(r)
+                Assert.Equal(3, Lines("J13 twice").Length)
+                Enter(r, "1013", "3013", "100", "J13 fixed")
+                Save(r)
+                X("UPDATE MLG005T SET BkgVATFixed = True, BkgVATFixedDateF = #01/01/2026#, BkgVATFixedDateT = #03/31/2026# WHERE Bkgtext = 'J13 fixed'")
+                Pick(r, "J13 fixed")
+                r.txt4.Text = "120"
+                Save(r)
+                Assert.Equal("This booking records is part of the VAT Statement from 01/01/2026 Until 03/31/2026 Do you really want to edit this booking record?", sSeen)
+                Assert.Equal({"1|03/15/2026 00:00:00|1013|3013|120|0|", "2|03/15/2026 00:00:00|3013|1013|0|120|"}, Lines("J13 fixed"))
+            End Sub,
+            "frmMessVATcodes", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmMessVATcodes)
+                    sSeen = d.info1.Text & " " & d.info3.Text & " " & d.info2.Text & " " & d.info4.Text
+                    d.cmd1.PerformClick()
+                End Sub),
+            "frmVoucherExist", New Action(Of Form)(Sub(f) Call If(bOk, CType(f, frmVoucherExist).cmd0, CType(f, frmVoucherExist).cmd1).PerformClick()),
+            "frmMessVATFlag", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmMessVATFlag)
+                    sSeen = d.lbl0.Text
+                    d.chk0.Checked = True
+                    d.cmd0.PerformClick()
+                End Sub))
+    End Sub
+
+    ' Collective booking: lkp14 puts DIV on the debit side and opens the split page, whose lines are
+    ' booked under one transaction.
+    <Fact>
+    Public Sub CollectiveBooking()
+        Journal(
+            Sub(r)
+                Accounts("", "1113", "1213", "3113")
+                Enter(r, "", "3113", "300", "J13 split")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "LookUpDate_Click", r.lkp14)
+                Assert.Equal({"DIV", "1"}, {r.txt0.Text, CStr(r.tabc1.SelectedIndex)})
+                r.msk4.Text = "03/20/2026"
+                For Each ln In {"1113|200|", "1213|100|", "3113||300"}
+                    Dim v = ln.Split("|"c)
+                    r.txtSB0.Text = v(0) : Click(r, "txtSB_LostFocus", r.txtSB0)
+                    r.txtSB1.Text = "J13 line " & v(0) : r.txtSB2.Text = v(1) : r.txtSB3.Text = v(2)
+                    Boxes(Sub() Click(r, "cmdSB_Click", r.cmd4))
+                Next
+                Boxes(Sub() Click(r, "cmdSB_Click", r.cmd10))
+                Dim l = Rows("SELECT BkgTranNr, Bkgentrydate, Bkgacctnum, BkgamountDebit, BkgamountCredit FROM MLG005T WHERE Bkgtext LIKE 'J13 line%' ORDER BY Bkgvouchseq")
+                Assert.Single(l.Select(Function(s) s.Split("|"c)(0)).Distinct())
+                Assert.Equal({"03/20/2026 00:00:00|1113|200|", "03/20/2026 00:00:00|1213|100|", "03/20/2026 00:00:00|3113||300"}, l.Select(Function(s) s.Substring(s.IndexOf("|") + 1)))
+            End Sub)
+    End Sub
+
+    ' Standing orders: a weekly order saved on the recurring page, then booked up to a date in
+    ' frmBookStanding (toolbar 13); the booked one turns inactive.
+    <Fact>
+    Public Sub StandingOrders()
+        Journal(
+            Sub(r)
+                Accounts("", "6013", "2013")
+                r.tabc1.SelectedIndex = 2
+                r.txtR0.Text = "6013" : Click(r, "txtR_LostFocus", r.txtR0)
+                r.txtR1.Text = "2013" : Click(r, "txtR_LostFocus", r.txtR1)
+                r.txtR3.Text = "J13 rent" : r.txtR5.Text = "1000" : r.msk2.Text = "01/31/2026"
+                r.cbo3.SelectedIndex = 0 : r.opt0.Checked = True : r.txtR6.Text = "1"
+                Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
+                Dim sOrders As String = "SELECT BkgDebit, BkgCredit, BkgAmount, BkgEntryDate, BkgInactive FROM RecurBookStanding WHERE BkgText = 'J13 rent' ORDER BY BkgEntryDate"
+                Assert.Equal({"6013|2013|1000|01/31/2026 00:00:00|True", "6013|2013|1000|02/07/2026 00:00:00|True"}, Rows(sOrders))
+                r.tabc1.SelectedIndex = 0
+                Click(r, "btn_Click", r.btn13)
+                Assert.Equal({"1|01/31/2026 00:00:00|6013|2013|1000|0|", "2|01/31/2026 00:00:00|2013|6013|0|1000|"}, Lines("J13 rent"))
+                Assert.Equal({"False", "True"}, Rows(sOrders).Select(Function(s) s.Split("|"c)(4)))
+                X("DELETE FROM RecurBookStanding WHERE BkgText = 'J13 rent'", "DELETE FROM RecurBooking WHERE RecText = 'J13 rent'")
+            End Sub,
+            "frmBookStanding", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmBookStanding).msk0.Text = "02/01/2026"
+                    For Each b In {"cmd2", "cmd1", "cmd0"}
+                        Click(f, "cmd_Click", f.Controls.Find(b, True)(0))
+                    Next
+                End Sub))
+    End Sub
+
+    ' Transient clearing: frmTranscientBooking (toolbar 18) lists the entries on a clearing account
+    ' and books them back on the date given, linking both through TFlag.
+    <Fact>
+    Public Sub TransientClearing()
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "1913")
+                X("UPDATE MLG001 SET Transcient = True WHERE Chanum = '1913'")
+                Enter(r, "1913", "1013", "250", "J13 transfer")
+                Save(r)
+                Click(r, "btn_Click", r.btn18)
+                Dim l = Rows("SELECT Bkgentrydate, Bkgacctnum, BkgacctnumOpp, BkgamountDebit, Bkgtext, BkgTranNr, TFlag FROM MLG005T WHERE Bkgtext LIKE '%J13 transfer' AND Bkgvouchseq = 1 ORDER BY BkgTranNr").Select(Function(s) s.Split("|"c)).ToArray()
+                Assert.Equal({"03/15/2026 00:00:00|1913|1013|250|J13 transfer", "04/30/2026 00:00:00|1013|1913|250|RB J13 transfer"}, l.Select(Function(v) String.Join("|", v.Take(5))))
+                Assert.Equal({l(1)(5), l(0)(5)}, {l(0)(6), l(1)(6)})
+            End Sub,
+            "frmTranscientBooking", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmTranscientBooking)
+                    For Each rw As DataGridViewRow In d.grd0.Rows
+                        rw.Cells("Include").Value = CStr(rw.Cells("BkgText").Value).EndsWith("J13 transfer")
+                    Next
+                    d.msk2.Text = "04/30/2026"
+                    Click(d, "cmd_Click", d.cmd2)
+                End Sub))
+    End Sub
+
+    ' Filter and sort lists (toolbar 9 and 10) define a filter on the debit account and a sort by
+    ' amount, descending; chosen in frmApplyFilter (from the ledger dialog) they narrow and order
+    ' the journal's search.
+    <Fact>
+    Public Sub FilterAndSortLists()
+        Dim sSort As String = ""
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "2013", "3013")
+                For Each c In {"1013|100", "2013|200", "1013|300"}
+                    Enter(r, c.Split("|"c)(0), "3013", c.Split("|"c)(1), "J13 F" & c.Split("|"c)(1))
+                    Save(r)
+                Next
+                Click(r, "btn_Click", r.btn10)
+                Dim nSort As String = Rows("SELECT SRTNum FROM SortDef WHERE SRTName = 'J13 by amount'").Single()
+                Click(r, "btn_Click", r.btn9)
+                Assert.Equal({"BkgAmountDebit;|Descending;"}, Rows("SELECT SRTFields, SRTOrder FROM SortDef WHERE SRTNum = " & nSort))
+                Assert.Equal({"BkgAcctNum;|=;|1013;|" & nSort}, Rows("SELECT FLTFields, FLTOperators, FLTParameters, FLTSortNum FROM FilterDef WHERE FLTName = 'J13 cash'"))
+                ReportFolder()
+                Click(r, "btn_Click", r.btn5)
+                Assert.Equal("J13 by amount", sSort)
+                r.chk11.Checked = True
+                Click(r, "cmdS_Click", r.cmd2)
+                Assert.Equal({"1013|J13 F300|300.00", "1013|J13 F100|100.00"}, Grid(r.grd0, 1, 6, 7))
+                r.chk11.Checked = False
+                Click(r, "btn_Click", r.btn11)
+                X("DELETE FROM FilterDef WHERE FLTName = 'J13 cash'", "DELETE FROM SortDef WHERE SRTName = 'J13 by amount'")
+            End Sub,
+            "frmSortlist", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmSortlist).cmd1.PerformClick()
+                    f.Close()
+                End Sub),
+            "frmSortDef", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmSortDef)
+                    d.txt0.Text = "J13 by amount" : d.lst.SelectedIndex = 7 : d.opt1.Checked = True
+                    Click(d, "lst_DoubleClick", d.lst)
+                    d.cmd1.PerformClick()
+                End Sub),
+            "frmFilterlist", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmFilterlist).cmd1.PerformClick()
+                    f.Close()
+                End Sub),
+            "frmFilterDef", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmFilterDef)
+                    d.txt0.Text = "J13 cash" : d.txt1.Text = Rows("SELECT SRTNum FROM SortDef WHERE SRTName = 'J13 by amount'").Single()
+                    d.cbo0.SelectedIndex = 4 : d.cbo1.SelectedIndex = 1 : d.txt2.Text = "1013"
+                    d.cmd2.PerformClick()
+                    d.cmd1.PerformClick()
+                End Sub),
+            "frmPrintBox4GL", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmPrintBox4GL).chk0.Checked = True
+                    Click(f, "cmd_Click", CType(f, frmPrintBox4GL).cmd3)
+                    Click(f, "cmd_Click", CType(f, frmPrintBox4GL).cmd2)
+                End Sub),
+            "frmApplyFilter", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmApplyFilter)
+                    d.lst1.SelectedIndex = d.lst1.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().EndsWith("J13 cash"))
+                    Click(d, "cmd_Click", d.cmd2)
+                    sSort = d.cbo0.Text
+                    Click(d, "cmd_Click", d.cmd0)
+                End Sub))
+    End Sub
+
+    ' Export of the journal grid (toolbar 21) to a workbook in the temp folder; import of bookings
+    ' from a workbook (toolbar 14, frmExcelImport) whose columns are linked to the fields.
+    <Fact>
+    Public Sub ExcelExportAndImport()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "import13.xls")
+        IO.File.WriteAllLines(sFile, {"Date,Debit,Credit,Text,Amount", "03/10/2026,1013,3013,J13 import A,120.50", "03/11/2026,3013,1013,J13 import B,20"})
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "100", "J13 export")
+                Save(r)
+                Click(r, "btn_Click", r.btn21)
+                Dim sOut As String() = IO.File.ReadAllLines(IO.Path.Combine(IO.Path.GetTempPath(), "ExportCymerix.xls"))
+                Assert.StartsWith("Book-Date,Debit Acct.,Credit Acct.,Voucher,", sOut(0))
+                Assert.Contains(sOut, Function(s) s.StartsWith("03/15/2026,1013,3013,") AndAlso s.Contains(",J13 export,100.00,"))
+                Click(r, "btn_Click", r.btn14)
+                Assert.Equal({"1|03/10/2026 00:00:00|1013|3013|120.5|0|", "2|03/10/2026 00:00:00|3013|1013|0|120.5|"}, Lines("J13 import A"))
+                Assert.Equal({"1|03/11/2026 00:00:00|3013|1013|20|0|", "2|03/11/2026 00:00:00|1013|3013|0|20|"}, Lines("J13 import B"))
+                Assert.Contains("J13 import A|120.50", Grid(r.grd0, 6, 7))
+            End Sub,
+            "frmExcelImport", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmExcelImport)
+                    Boxes(Sub() d.lkp0.PerformClick(), "", sFile)
+                    For Each pair In {"BkgEntryDate=Date", "BkgAcctNum=Debit", "BkgAcctNumOpp=Credit", "BkgText=Text", "BkgAmount=Amount"}
+                        d.grd0.CurrentCell = Row(d.grd0, 0, pair.Split("="c)(0)).Cells(0)
+                        d.grd1.CurrentCell = Row(d.grd1, 0, pair.Split("="c)(1)).Cells(0)
+                        d.lkpOut1.PerformClick()
+                    Next
+                    Boxes(Sub() d.cmd1.PerformClick(), "Yes")
+                End Sub))
+    End Sub
+
+    ' Import from the linked company (toolbar 17, frmImportData): its bookings of the period are
+    ' copied here (slot 3, CTF dblNr) and shown in the journal.
+    <Fact>
+    Public Sub LinkedCompanyImport()
+        Dim m As New List(Of String)
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "75", "J13 linked")
+                Save(r)
+                Dim sLinked As String = IO.Path.Combine(StartFixture.Folder, "data", "Linked13.MDB")
+                IO.File.Copy(modDeclares.globalvars.g_sCompanyCatalog, sLinked, True)
+                X("DELETE FROM MLG005T WHERE Bkgtext = 'J13 linked'")
+                modDeclares.BLLDF.ExecuteSQL(0, "INSERT INTO MLB001 (Cpynum, Cpyname, Cpymdb) VALUES (1313, 'Linked 13', '" & sLinked & "')")
+                modDeclares.g_DataFunctionsDB.SaveCTF("dblNr", "1313")
+                Try
+                    Click(r, "btn_Click", r.btn17)
+                Finally
+                    modDeclares.BLLDF.ExecuteSQL(0, "DELETE FROM MLB001 WHERE Cpynum = 1313")
+                    modDeclares.g_DataFunctionsDB.SaveCTF("dblNr", "0")
+                End Try
+                Assert.Equal({"Import process was successful."}, m)
+                Assert.Equal({"1|1013|75|0|insidebook", "2|3013|0|75|insidebook"}, Rows("SELECT Bkgvouchseq, Bkgacctnum, BkgamountDebit, BkgamountCredit, [Entered By] FROM MLG005T WHERE Bkgtext = 'J13 linked' ORDER BY Bkgvouchseq"))
+                Assert.Contains("J13 linked|75.00", Grid(r.grd0, 6, 7))
+            End Sub,
+            "frmImportData", New Action(Of Form)(Sub(f) m = Boxes(Sub() CType(f, frmImportData).cmd1.PerformClick())))
+    End Sub
+
+    ' Ledger of the account picked in the journal (toolbar 5, frmPrintBox4GL) handed to the preview.
+    <Fact>
+    Public Sub LedgerFromTheJournal()
+        Dim sAccounts As String = "", sPreview As String = ""
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                ReportFolder()
+                Enter(r, "1013", "3013", "100", "J13 ledger")
+                Save(r)
+                Pick(r, "J13 ledger")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "btn_Click", r.btn5)
+                Assert.Equal("1013-1013 01/01/2026-12/31/2026", sAccounts)
+                Dim sLedger As String = sPreview.Substring(sPreview.IndexOf("[TempLedger]"))
+                Assert.Contains(vbLf & "1013" & vbTab & "03/15/2026 00:00:00" & vbTab, sLedger)
+                Assert.Contains(vbTab & "100" & vbTab & "0" & vbTab & r.txt2.Text & vbTab & vbTab & "3013" & vbTab & "J13 ledger" & vbTab, sLedger)
+            End Sub,
+            "frmPrintBox4GL", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmPrintBox4GL)
+                    sAccounts = d.txt0.Text & "-" & d.txt1.Text & " " & d.msk0.Text & "-" & d.msk1.Text
+                    Click(d, "cmd_Click", d.cmd0)
+                    Click(d, "cmd_Click", d.cmd2)
+                End Sub),
+            "frmPreview", New Action(Of Form)(
+                Sub(f)
+                    sPreview = CType(f, frmPreview).crview.Text
+                    f.Close()
+                End Sub))
     End Sub
 End Class

@@ -37,17 +37,6 @@ Public Class ReportTests
         StartFixture.Start()
         If sRpt IsNot Nothing Then Return
         OnUi(Sub()
-                 ' The structure update of the G/L tables, as InitializeSF's TableStructure runs it
-                 ' on a new company; there it takes the version from the entry assembly, which
-                 ' the test runner lacks.
-                 Using con As Common.DbConnection = Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection()
-                     con.ConnectionString = New fennoNex.DbCompanyHelperDA().ConnectionString : con.Open()
-                     Dim c As New bradeZo.ctsGL(modDeclares.g_nDatabaseType, modDeclares.BLLDF, modDeclares.g_DataFunctionsDB, modDeclares.g_DataFunctions)
-                     c.OldVersion = "" : c.CurVersion = "0001.0000.0001" : c.dtColumn = con.GetSchema("Columns") : c.dtIndex = con.GetSchema("Indexes")
-                     For n As Short = 0 To 55
-                         c.RunTableStructure(c.GetStructureName(n))
-                     Next
-                 End Using
                  ' The data functions find their INI through HOME and winDir (as run.sh sets them);
                  ' here it is the fixture's, so the temporary tables they record are dropped again.
                  For Each o As Object In {modDeclares.g_DataFunctions, modDeclares.g_DataFunctionsDB}
@@ -139,7 +128,6 @@ Public Class ReportTests
                 Answers.Remove(k)
             Next
         End Try
-        Console.WriteLine("RUN " & sCmd & " prev=" & (sPreview IsNot Nothing) & " msgs=" & String.Join("/", Msgs) & " closed=" & String.Join("/", StartFixture.Closed.Skip(Math.Max(0, StartFixture.Closed.Count - 3))) & " filter=" & modGLDeclares.globalVarsGL.g_bFilterFlag & " yr=" & modGLDeclares.globalVarsGL.g_dActCalStart & " cur=" & modGLDeclares.globalVarsGL.g_nActYearCurrent & " user=" & modDeclares.globalvars.g_lUserNr)
         Return sPreview
     End Function
 

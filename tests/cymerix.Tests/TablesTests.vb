@@ -5,45 +5,49 @@ Imports Xunit
 
 ' Jobs of the Tables group in frmMain's navigation (issue 16), on the company the fixture opened.
 Public Class TablesTests
-
-    ' Texts of the message boxes answered by Box, in order.
+    Private Const NP As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+    ' Texts of the message boxes answered meanwhile (Mono's message box form has no name).
     Private Shared ReadOnly Msgs As New List(Of String)
 
-    ' Mono's message box form has no name; Box answers it with r and keeps its text.
-    Private Shared Sub Box(ByVal r As DialogResult)
-        StartFixture.Answers("") = Sub(f)
-                                       Msgs.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
-                                       f.DialogResult = r
-                                   End Sub
-    End Sub
     Private Shared Function Msg(ByVal n As Integer) As String
         Return modDeclares.g_Messages.ShowMessage(n)
     End Function
-    Private Shared Function Rows(ByVal sql As String) As DataTable
-        Return modDeclares.BLLDF.ExecuteDataTable(1, sql)
+    Private Shared Function Rows(ByVal sql As String, Optional ByVal nDB As Integer = 1) As DataTable
+        Return modDeclares.BLLDF.ExecuteDataTable(nDB, sql)
     End Function
-    ' Clicks a navigation button of frmMain by name.
+    Private Shared Sub X(ByVal sql As String, Optional ByVal nDB As Integer = 1)
+        modDeclares.BLLDF.ExecuteSQL(nDB, sql)
+    End Sub
+    Private Shared Function Col(ByVal sql As String) As String
+        Return String.Join(",", Rows(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+    End Function
+    ' What the user does: a navigation button of frmMain clicked, a combo clicked and an item
+    ' picked, a field left.
     Private Shared Sub Nav(ByVal sName As String)
         Dim m As frmMain = Global.cymerix.My.MyProject.Forms.frmMain
-        CType(m.GetType().GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(m), ToolStripItem).PerformClick()
+        CType(m.GetType().GetProperty(sName, NP).GetValue(m), ToolStripItem).PerformClick()
     End Sub
-    ' As the user does: a click on the combo, then an item picked.
     Private Shared Sub Pick(ByVal cbo As ComboBox, ByVal sStart As String)
-        GetType(ComboBox).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(cbo, {EventArgs.Empty})
+        GetType(ComboBox).GetMethod("OnClick", NP).Invoke(cbo, {EventArgs.Empty})
         cbo.SelectedIndex = cbo.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith(sStart))
     End Sub
-    ' Answers dialog T once it takes input (not while a dialog it opens in its Load is up), also
-    ' when the program shows its default instance again.
+    Private Shared Sub Leave(ByVal c As Control)
+        GetType(Control).GetMethod("OnLostFocus", NP).Invoke(c, {EventArgs.Empty})
+    End Sub
+    ' The fixture answers each dialog instance once; a default instance shown again, or a dialog
+    ' still disabled by one it opened in its Load, is answered (again) later.
+    Private Shared Sub Again(ByVal f As Form)
+        CType(GetType(StartFixture).GetField("handled", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), HashSet(Of Form)).Remove(f)
+    End Sub
     Private Shared Sub Answer(Of T As Form)(ByVal a As Action(Of T))
-        StartFixture.Answers(GetType(T).Name) = Sub(f)
-                                                    If f.Enabled Then a(CType(f, T)) Else Again(f)
-                                                End Sub
+        StartFixture.Answers(GetType(T).Name) = Sub(f) If f.Enabled Then a(CType(f, T)) Else Again(f)
         Dim o As Object = Global.cymerix.My.MyProject.Forms
         Dim d As Object = o.GetType().GetField("m_" & GetType(T).Name).GetValue(o)
         If d IsNot Nothing Then Again(CType(d, Form))
     End Sub
-    ' The GL part of the session-start upgrade (modSFunctions.TableStructure) as it runs there; it
-    ' takes the version of the entry assembly, which the test runner has not.
+
+    ' The GL schema steps of the session-start upgrade (modSFunctions.TableStructure) and its fill
+    ' of an empty chart (S129); it takes the version of the entry assembly, which the runner has not.
     Private Shared Sub Upgrade()
         If Rows("SELECT * FROM [Chart of Accounts] WHERE Nr = 0").Columns.Contains("Deactivate") Then Return
         Dim a() As Object = {New DataTable, New DataTable}
@@ -56,16 +60,35 @@ Public Class TablesTests
         For n As Short = 0 To 55
             gl.RunTableStructure(gl.GetStructureName(n))
         Next
-        gl.RunTableStructureAlways()
+        gl.S129Routines()
     End Sub
-    ' Runs a job on the open company; message boxes are answered Yes meanwhile.
+    ' The shipped main catalog has no Currencies and Currency Formats, by which amounts are read
+    ' and shown; ctAdmin makes them, with the company currency CHF and NOK.
+    Private Shared Sub Currencies()
+        Dim ct As New bradeZo.ctAdmin(modDeclares.g_nDatabaseType, modDeclares.BLLDF)
+        If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then ct.CreateTable(1, 4, 0)
+        If Not modDeclares.BLLDF.TableExists(0, "Currency Formats") Then ct.CreateTable(1, 5, 0)
+        If Rows("SELECT * FROM [Currency Formats] WHERE Nr = 1", 0).Rows.Count = 0 Then X("INSERT INTO [Currency Formats] (Nr, Rounding, [Decimal Digits], [Show Thousands], [Thousands Separator], [Show Decimals], [Decimal Separator]) VALUES (1, 1, 2, True, ',', True, '.')", 0)
+        For Each s As String In {"CHF", "NOK"}
+            If Rows("SELECT * FROM Currencies WHERE Currency = '" & s & "'", 0).Rows.Count = 0 Then X("INSERT INTO Currencies (Currency, Unit, [Text], ISO, Format) VALUES ('" & s & "', 1, '" & s & "', '" & s & "', 1)", 0)
+        Next
+    End Sub
+    Private Shared Sub Accounts()
+        For Each s As String In {"1020|Bank|1", "3200|Sales|4", "3210|Services|4", "2201|VAT due|2", "1171|Input VAT|1"}
+            Dim a() As String = s.Split("|"c)
+            If Rows("SELECT * FROM MLG001 WHERE Chanum = '" & a(0) & "'").Rows.Count = 0 Then X("INSERT INTO MLG001 (Chanum, Chatext, Chatype) VALUES ('" & a(0) & "', '" & a(1) & "', '" & a(2) & "')")
+        Next
+    End Sub
+    ' Runs a job on the open company; message boxes are answered Yes and their texts kept.
     Private Shared Sub Ui(ByVal job As Action)
         Start()
         Dim keys As New List(Of String)(StartFixture.Answers.Keys)
         OnUi(Sub()
-                 Upgrade()
-                 Msgs.Clear()
-                 Box(DialogResult.Yes)
+                 Upgrade() : Currencies() : Msgs.Clear()
+                 StartFixture.Answers("") = Sub(f)
+                                                Msgs.Add(CStr(f.GetType().GetField("msgbox_text", NP).GetValue(f)))
+                                                f.DialogResult = DialogResult.Yes
+                                            End Sub
                  Try
                      job()
                  Finally
@@ -76,91 +99,7 @@ Public Class TablesTests
              End Sub)
     End Sub
 
-    ' Chart of Accounts (cmd713): classes, groups and accounts added, a group moved to another
-    ' class, an account with bookings refused (307), one without deleted; closing rebuilds MLGTree.
-    <Fact>
-    Public Sub ChartOfAccounts()
-        Ui(Sub()
-                 Nav("cmd713")
-                 Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
-                 Assert.True(c.Visible)
-                 Dim sCat As String = Rows("SELECT Code FROM [Chart of Accounts] WHERE Kind = 0 AND Category = 1").Rows(0)(0).ToString()
-                 c.sstv.SelectedNode = c.sstv.Nodes(0)
-                 Answer(Of frmChartGroup)(Sub(g)
-                                              g.txt1.Text = "Assets" : g.cmd1.PerformClick()   ' no code: message 3
-                                              For Each s As String() In {New String() {"T10", "Assets", "0", sCat}, New String() {"T20", "Stock", "0", sCat},
-                                                                        New String() {"T100", "Cash", "1", "T10 "}, New String() {"T110", "Bank", "1", "T10 "}}
-                                                  g.txt0.Text = s(0) : g.txt1.Text = s(1)
-                                                  CType(g.grp1.Controls("opt" & (CInt(s(2)) + 3)), RadioButton).PerformClick()
-                                                  Pick(CType(g.grp1.Controls("cbo" & s(2)), ComboBox), s(3))
-                                                  g.cmd1.PerformClick()
-                                              Next
-                                              g.txt0.Text = "T10" : g.cmd1.PerformClick()  ' code used: message 421
-                                              g.Close()
-                                          End Sub)
-                 c.tsm0.PerformClick()
-                 Assert.Equal({Msg(3), Msg(421)}, Msgs)
-                 Dim nr = Function(s As String) Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = '" & s & "'").Rows(0)(0).ToString()
-                 Assert.Equal("T10|T100|2", String.Join("|", Rows("SELECT Class, [Group], Kind FROM [Chart of Accounts] WHERE Code = 'T100'").Rows(0).ItemArray))
-                 ' Accounts T1000 and T1010 under group T100.
-                 For Each s As String In {"T1000", "T1010"}
-                     c.sstv.SelectedNode = c.sstv.Nodes.Find(nr("T100"), True)(0)
-                     Answer(Of frmChartAccount)(Sub(a)
-                                                    a.txt0.Text = s : a.txt1.Text = "Account " & s
-                                                    a.cmd1.PerformClick()
-                                                    If a.Visible Then a.Close()
-                                                End Sub)
-                     c.tsm1.PerformClick()
-                 Next
-                 Assert.Equal("T10|T100|4", String.Join("|", Rows("SELECT Class, [Group], Kind FROM [Chart of Accounts] WHERE Code = 'T1010'").Rows(0).ItemArray))
-                 Assert.Equal("T100", Rows("SELECT Chagroup FROM MLG001 WHERE Chanum = 'T1000'").Rows(0)(0).ToString())
-                 Assert.Equal(2, c.sstv.Nodes.Find(nr("T100"), True)(0).Nodes.Count)
-                 ' Group T110 moved from class T10 to class T20.
-                 c.sstv.SelectedNode = c.sstv.Nodes.Find(nr("T110"), True)(0)
-                 Answer(Of frmChartGroup)(Sub(g)
-                                              Pick(g.cbo1, "T20 ")
-                                              g.cmd1.PerformClick()
-                                              If g.Visible Then g.Close()
-                                          End Sub)
-                 c.btn2.PerformClick()
-                 Assert.Equal("T20", Rows("SELECT Class FROM [Chart of Accounts] WHERE Code = 'T110'").Rows(0)(0).ToString())
-                 Assert.Equal(nr("T20"), c.sstv.Nodes.Find(nr("T110"), True)(0).Parent.Name)
-                 ' Account T1000 and category 1 changed (frmChartAccount, frmChartCatA).
-                 c.sstv.SelectedNode = c.sstv.Nodes.Find(nr("T1000"), True)(0)
-                 Answer(Of frmChartAccount)(Sub(a)
-                                                a.txt1.Text = "Cash CHF"
-                                                a.cmd1.PerformClick()
-                                                If a.Visible Then a.Close()
-                                            End Sub)
-                 c.btn2.PerformClick()
-                 c.sstv.SelectedNode = c.sstv.Nodes(0)
-                 Answer(Of frmChartCatA)(Sub(a)
-                                             a.txt1.Text = "Assets"
-                                             a.cmd1.PerformClick()
-                                             If a.Visible Then a.Close()
-                                         End Sub)
-                 c.btn2.PerformClick()
-                 Assert.Equal("Cash CHF", Rows("SELECT Chatext FROM MLG001 WHERE Chanum = 'T1000'").Rows(0)(0).ToString())
-                 Assert.Equal(sCat & " - Assets", c.sstv.Nodes(0).Text)
-                 ' Deleting: T1000 has a booking and stays, T1010 goes with its MLG001 row.
-                 modDeclares.BLLDF.ExecuteSQL(1, "INSERT INTO MLG005 (Bkgacctnum, Bkgentrydate) VALUES ('T1000', #01/15/2026#)")
-                 Dim n1010 As String = nr("T1010")
-                 For Each s As String In {nr("T1000"), n1010}
-                     c.sstv.SelectedNode = c.sstv.Nodes.Find(s, True)(0)
-                     c.btn3.PerformClick()
-                 Next
-                 Assert.Empty(c.sstv.Nodes.Find(n1010, True))
-                 Assert.Equal({Msg(3), Msg(421), Msg(307), Msg(6)}, Msgs)
-                 Assert.Equal(0, Rows("SELECT * FROM MLG001 WHERE Chanum = 'T1010'").Rows.Count)
-                 Assert.Equal(1, Rows("SELECT * FROM [Chart of Accounts] WHERE Code IN ('T1000', 'T1010')").Rows.Count)
-                 ' Closing writes MLG003 and the MLGTree of the account.
-                 c.btn0.PerformClick()
-                 Assert.Equal("T10|Assets|T100|Cash", String.Join("|", Rows("SELECT Class, [Class Text], [Group], [Group Text] FROM MLGTree WHERE Chanum = 'T1000'").Rows(0).ItemArray))
-           End Sub)
-    End Sub
-
-    ' Opens a table list through frmMain's navigation and selects the grid row whose column
-    ' sCol holds sValue, as a click does.
+    ' A table list opened through frmMain's navigation; a row selected as a click does.
     Private Shared Function List(ByVal sCmd As String) As frmTablesList
         Nav(sCmd)
         Dim t As frmTablesList = Global.cymerix.My.MyProject.Forms.frmTablesList
@@ -172,219 +111,7 @@ Public Class TablesTests
         t.grd.CurrentCell = r.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
         r.Selected = True
     End Sub
-    Private Shared Function Rows0(ByVal sql As String) As DataTable
-        Return modDeclares.BLLDF.ExecuteDataTable(0, sql)
-    End Function
-    Private Shared Function Col(ByVal sql As String) As String
-        Return String.Join(",", Rows(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
-    End Function
-
-    ' Standard texts (cmd716): two added (an empty one refused, 308), one changed, one deleted.
-    <Fact>
-    Public Sub StandardTexts()
-        Ui(Sub()
-               Dim t As frmTablesList = List("cmd716")
-               Answer(Of frmStandardText)(Sub(d)
-                                              For Each s As String In {" ", "Rent", "Salary"}
-                                                  d.txt0.Text = s : d.cmd6.PerformClick()
-                                              Next
-                                              d.cmd5.PerformClick()
-                                          End Sub)
-               t.AddNewLine()
-               Assert.Equal("Rent,Salary", Col("SELECT Description FROM StandardText WHERE Description IN ('Rent', 'Salary') ORDER BY Nr"))
-               Sel(t, "Description", "Rent")
-               Answer(Of frmStandardText)(Sub(d)
-                                              d.txt0.Text = "Office rent" : d.cmd6.PerformClick()
-                                          End Sub)
-               t.EditMenu()
-               Sel(t, "Description", "Salary")
-               t.DeleteMenu()
-               Assert.Equal("Office rent", Col("SELECT Description FROM StandardText WHERE Description IN ('Rent', 'Office rent', 'Salary')"))
-               Assert.Equal({Msg(308), Msg(6)}, Msgs)
-               Assert.DoesNotContain("Salary", t.grd.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Description").Value & "")))
-           End Sub)
-    End Sub
-
-    ' Booking groups (cmd717): added (a duplicate code refused, 421), changed, deleted.
-    <Fact>
-    Public Sub BookingGroups()
-        Ui(Sub()
-               Dim t As frmTablesList = List("cmd717")
-               Answer(Of frmBookingGroups)(Sub(d)
-                                               For Each s As String In {"EU", "US", "EU"}
-                                                   d.txt0.Text = s : d.txt1.Text = "Group " & s : d.chk0.Checked = (s = "EU")
-                                                   d.cmd5.PerformClick()
-                                               Next
-                                               d.cmd4.PerformClick()
-                                           End Sub)
-               t.AddNewLine()
-               Assert.Equal("EU|Group EU|True,US|Group US|False", Col("SELECT GroupCode, GroupText, CurrencyGroup FROM BookingGroups WHERE GroupCode IN ('EU', 'US') ORDER BY GroupCode"))
-               Sel(t, "GroupCode", "US")
-               Answer(Of frmBookingGroups)(Sub(d)
-                                               d.txt1.Text = "United States" : d.cmd5.PerformClick() : d.Close()
-                                           End Sub)
-               t.EditMenu()
-               Assert.Equal("United States", Col("SELECT GroupText FROM BookingGroups WHERE GroupCode = 'US'"))
-               Sel(t, "GroupCode", "US")
-               t.DeleteMenu()
-               Assert.Equal("EU", Col("SELECT GroupCode FROM BookingGroups WHERE GroupCode IN ('EU', 'US')"))
-               Assert.Equal({Msg(421), Msg(6)}, Msgs)
-           End Sub)
-    End Sub
-
-    ' Exchange rates (cmd718) of a currency of the main catalog: added (without currency 372, a
-    ' second rate of the same day 371), changed, deleted.
-    <Fact>
-    Public Sub ExchangeRates()
-        Ui(Sub()
-               ' The shipped main catalog has no Currencies table; ctAdmin makes it, with NOK in it.
-               If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(modDeclares.g_nDatabaseType, modDeclares.BLLDF).CreateTable(1, 4, 0)
-               If Rows0("SELECT * FROM Currencies WHERE Currency = 'NOK'").Rows.Count = 0 Then modDeclares.BLLDF.ExecuteSQL(0, "INSERT INTO Currencies (Currency, Unit, [Text], ISO, Format) VALUES ('NOK', 1, 'Krone', 'NOK', 1)")
-               Dim t As frmTablesList = List("cmd718")
-               Answer(Of frmCurrRate)(Sub(d)
-                                          For Each s As String In {"", "NOK", "NOK"}
-                                              d.cbo0.SelectedIndex = d.cbo0.Items.IndexOf(s)
-                                              d.msk0.Text = "01/15/2026" : d.txt0.Text = "0.95"
-                                              d.cmd6.PerformClick()
-                                          Next
-                                          d.cmd5.PerformClick()
-                                      End Sub)
-               t.AddNewLine()
-               Assert.Equal({Msg(372), Msg(371)}, Msgs)
-               Assert.Equal("EUR|0.95|True", Col("SELECT CurExchCode, CurExchRate, CurExchActive FROM MLF010 WHERE CurExchCode = 'NOK'"))
-               Assert.Equal(#1/15/2026#, CDate(Rows("SELECT CurExchDate FROM MLF010 WHERE CurExchCode = 'NOK'").Rows(0)(0)))
-               Sel(t, "CurExchCode", "NOK")
-               Answer(Of frmCurrRate)(Sub(d)
-                                          d.txt0.Text = "0.97" : d.cmd6.PerformClick()
-                                      End Sub)
-               t.EditMenu()
-               Assert.Equal("0.97", Col("SELECT CurExchRate FROM MLF010 WHERE CurExchCode = 'NOK'"))
-               Sel(t, "CurExchCode", "NOK")
-               t.DeleteMenu()
-               Assert.Equal("", Col("SELECT * FROM MLF010 WHERE CurExchCode = 'NOK'"))
-           End Sub)
-    End Sub
-
-    ' VAT table (cmd714): a receivable code added on a VAT account (an account of the wrong kind
-    ' refused, 296), changed, deleted.
-    <Fact>
-    Public Sub VatTable()
-        Ui(Sub()
-               Accounts()
-               Dim t As frmTablesList = List("cmd714")
-               Answer(Of frmVAT)(Sub(d)
-                                     For Each s As String In {"1171", "2201"}
-                                         d.txt0.Text = "S8" : d.txt1.Text = "8.1" : d.txt2.Text = "Standard" : d.txt3.Text = s
-                                         d.cmd6.PerformClick()
-                                     Next
-                                     d.cmd5.PerformClick()
-                                 End Sub)
-               t.AddNewLine()
-               Assert.Equal("S8|1|0.081|Standard|2201", Col("SELECT Vatcat, Vattype, Vatpercent, Vattext, Vatnumvat FROM MLG004 WHERE Vatcat = 'S8'"))
-               Sel(t, "Vatcat", "S8")
-               Answer(Of frmVAT)(Sub(d)
-                                     d.txt2.Text = "Standard rate" : d.cmd6.PerformClick()
-                                 End Sub)
-               t.EditMenu()
-               Assert.Equal("Standard rate", Col("SELECT Vattext FROM MLG004 WHERE Vatcat = 'S8'"))
-               Assert.Equal("Standard rate", CStr(t.grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Vatcat").Value) = "S8").Cells("Vattext").Value))
-               Sel(t, "Vatcat", "S8")
-               t.DeleteMenu()
-               Assert.Equal("", Col("SELECT * FROM MLG004 WHERE Vatcat = 'S8'"))
-               Assert.Equal({Msg(296), Msg(6)}, Msgs)
-           End Sub)
-    End Sub
-
-    ' VAT ID (cmd715): a VAT code linked to a VAT ID; leaving with the change unsaved asks (218).
-    <Fact>
-    Public Sub VatId()
-        Ui(Sub()
-               modDeclares.BLLDF.ExecuteSQL(1, "INSERT INTO MLG004 (Vatcat, Vattype, Vatpercent, Vattext) VALUES ('R2', '1', 0.026, 'Reduced')")
-               Dim t As frmTablesList = List("cmd715")
-               Dim sId As String = CStr(t.grd("VAT_ID", 0).Value)
-               Sel(t, "VAT_ID", sId)
-               Answer(Of frmVATIDDetails)(Sub(d)
-                                              d.lst1.SelectedIndex = d.lst1.Items.IndexOf("R2" & vbTab & "R2_VATBase")
-                                              d.cmd2.PerformClick()
-                                              d.cmd0.PerformClick()
-                                          End Sub)
-               t.EditMenu()
-               Assert.Equal({Msg(218)}, Msgs)
-               Assert.Equal("True", Col("SELECT VAT_Base FROM VAT_ID_swiss WHERE VAT_ID = '" & sId & "' AND VAT_Code = 'R2'"))
-           End Sub)
-    End Sub
-
-    ' Tax code types (cmd742) and tax codes (cmd741), shown with g_bPH: a type added (an empty
-    ' code refused, 319), a tax code added with its type picked in frmLookUpATC, both changed
-    ' and deleted.
-    <Fact>
-    Public Sub TaxCodes()
-        Ui(Sub()
-               modDeclares.globalvars.g_bPH = True
-               Dim m As frmMain = Global.cymerix.My.MyProject.Forms.frmMain
-               m.cmd740.Visible = True
-               Try
-                   Dim t As frmTablesList = List("cmd742")
-                   Answer(Of frmATCDetails)(Sub(d)
-                                                d.txt8.Text = "Withholding" : d.cmd1.PerformClick()
-                                                d.txt6.Text = "wc" : d.txt7.Text = "wc010" : d.cmd1.PerformClick()
-                                                d.cmd0.PerformClick()
-                                            End Sub)
-                   t.AddNewLine()
-                   Assert.Equal("WC|WC010|Withholding", Col("SELECT TaxTypeCode, ATC, TypeOfTax FROM MLGATCtype WHERE TaxTypeCode = 'WC'"))
-                   Sel(t, "TaxTypeCode", "WC")
-                   Answer(Of frmATCDetails)(Sub(d)
-                                                d.txt8.Text = "Withholding tax" : d.cmd1.PerformClick()
-                                            End Sub)
-                   t.EditMenu()
-                   Assert.Equal("Withholding tax", Col("SELECT TypeOfTax FROM MLGATCtype WHERE TaxTypeCode = 'WC'"))
-                   t = List("cmd741")
-                   Answer(Of frmLookUpATC)(Sub(d)
-                                               d.grd0.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "WC").Selected = True : d.cmd1.PerformClick()
-                                           End Sub)
-                   Answer(Of frmATCDetails)(Sub(d)
-                                                d.txt0.Text = "wc010" : d.lkp0.PerformClick()
-                                                d.txt2.Text = "10" : d.txt3.Text = "2201" : d.txt5.Text = "Fees"
-                                                d.cmd1.PerformClick() : d.cmd0.PerformClick()
-                                            End Sub)
-                   t.AddNewLine()
-                   Assert.Equal("WC010|WC|10|2201|Fees", Col("SELECT ATC, TaxTypeCode, ATCTaxRate, ATCAccount, ATCnature FROM MLGATC WHERE ATC = 'WC010'"))
-                   Sel(t, "ATC", "WC010")
-                   Answer(Of frmATCDetails)(Sub(d)
-                                                d.txt2.Text = "15" : d.cmd1.PerformClick()
-                                            End Sub)
-                   t.EditMenu()
-                   Assert.Equal("15", Col("SELECT ATCTaxRate FROM MLGATC WHERE ATC = 'WC010'"))
-                   Sel(t, "ATC", "WC010")
-                   t.DeleteMenu()
-                   t = List("cmd742")
-                   Sel(t, "TaxTypeCode", "WC")
-                   t.DeleteMenu()
-                   Assert.Equal("", Col("SELECT * FROM MLGATC WHERE ATC = 'WC010'") & Col("SELECT * FROM MLGATCtype WHERE TaxTypeCode = 'WC'"))
-                   Assert.Equal({Msg(319), Msg(6), Msg(6)}, Msgs)
-               Finally
-                   modDeclares.globalvars.g_bPH = False
-                   m.cmd740.Visible = False
-               End Try
-           End Sub)
-    End Sub
-
-    ' The fixture answers each dialog instance once; a dialog the program shows again (not
-    ' disposed in between) is to be answered again.
-    Private Shared Sub Again(ByVal f As Form)
-        CType(GetType(StartFixture).GetField("handled", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), HashSet(Of Form)).Remove(f)
-    End Sub
-    ' Leaving a field, as the user does (its LostFocus handler runs).
-    Private Shared Sub Leave(ByVal c As Control)
-        GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-    End Sub
-    Private Shared Sub Accounts()
-        For Each s As String In {"1020|Bank|1", "3200|Sales|4", "3210|Services|4", "2201|VAT due|2", "1171|Input VAT|1"}
-            Dim a() As String = s.Split("|"c)
-            If Rows("SELECT * FROM MLG001 WHERE Chanum = '" & a(0) & "'").Rows.Count = 0 Then modDeclares.BLLDF.ExecuteSQL(1, "INSERT INTO MLG001 (Chanum, Chatext, Chatype) VALUES ('" & a(0) & "', '" & a(1) & "', '" & a(2) & "')")
-        Next
-    End Sub
-    ' Split lines entered in frmSingleBookingTemp: account, debit, credit; then saved.
+    ' Split lines (account|debit|credit) entered in frmSingleBookingTemp, then saved.
     Private Shared Sub Split(ByVal d As frmSingleBookingTemp, ParamArray lines() As String)
         For Each s As String In lines
             Dim a() As String = s.Split("|"c)
@@ -395,8 +122,220 @@ Public Class TablesTests
         d.cmd1.PerformClick()
     End Sub
 
-    ' Booking templates (cmd720): a template added (an unknown account refused, 296), a split
-    ' template (DIV) with its lines from frmSingleBookingTemp, changed there, deleted with them.
+    ' Chart of Accounts (cmd713): classes, groups and accounts added (no code 3, a used code 421),
+    ' a group moved to another class, an account and a category changed, an account with a
+    ' booking kept (307) and one without deleted; closing rebuilds MLGTree.
+    <Fact>
+    Public Sub ChartOfAccounts()
+        Ui(Sub()
+               Nav("cmd713")
+               Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
+               Assert.True(c.Visible)
+               Dim sCat As String = Rows("SELECT Code FROM [Chart of Accounts] WHERE Kind = 0 AND Category = 1").Rows(0)(0).ToString()
+               Dim nr = Function(s As String) Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = '" & s & "'").Rows(0)(0).ToString()
+               Dim node = Function(s As String) c.sstv.Nodes.Find(nr(s), True)(0)
+               c.sstv.SelectedNode = c.sstv.Nodes(0)
+               Answer(Of frmChartGroup)(Sub(g)
+                   g.txt1.Text = "Assets" : g.cmd1.PerformClick()
+                   For Each s As String In {"T10|Assets|0|" & sCat, "T20|Stock|0|" & sCat, "T100|Cash|1|T10 ", "T110|Bank|1|T10 "}
+                       Dim a() As String = s.Split("|"c)
+                       g.txt0.Text = a(0) : g.txt1.Text = a(1)
+                       CType(g.grp1.Controls("opt" & (CInt(a(2)) + 3)), RadioButton).PerformClick()
+                       Pick(CType(g.grp1.Controls("cbo" & a(2)), ComboBox), a(3))
+                       g.cmd1.PerformClick()
+                   Next
+                   g.txt0.Text = "T10" : g.cmd1.PerformClick()
+                   g.Close()
+               End Sub)
+               c.tsm0.PerformClick()
+               Assert.Equal({Msg(3), Msg(421)}, Msgs)
+               Assert.Equal("T10|T100|2", Col("SELECT Class, [Group], Kind FROM [Chart of Accounts] WHERE Code = 'T100'"))
+               For Each s As String In {"T1000", "T1010"}
+                   c.sstv.SelectedNode = node("T100")
+                   Answer(Of frmChartAccount)(Sub(a)
+                       a.txt0.Text = s : a.txt1.Text = "Account " & s : a.cmd1.PerformClick()
+                       If a.Visible Then a.Close()
+                   End Sub)
+                   c.tsm1.PerformClick()
+               Next
+               Assert.Equal("T10|T100|4", Col("SELECT Class, [Group], Kind FROM [Chart of Accounts] WHERE Code = 'T1010'"))
+               Assert.Equal("T100", Col("SELECT Chagroup FROM MLG001 WHERE Chanum = 'T1000'"))
+               Assert.Equal(2, node("T100").Nodes.Count)
+               ' Group T110 moved from class T10 to class T20.
+               c.sstv.SelectedNode = node("T110")
+               Answer(Of frmChartGroup)(Sub(g)
+                   Pick(g.cbo1, "T20 ") : g.cmd1.PerformClick()
+                   If g.Visible Then g.Close()
+               End Sub)
+               c.btn2.PerformClick()
+               Assert.Equal("T20", Col("SELECT Class FROM [Chart of Accounts] WHERE Code = 'T110'"))
+               Assert.Equal(nr("T20"), node("T110").Parent.Name)
+               ' Account T1000 (frmChartAccount) and category 1 (frmChartCatA) changed.
+               c.sstv.SelectedNode = node("T1000")
+               Answer(Of frmChartAccount)(Sub(a)
+                   a.txt1.Text = "Cash CHF" : a.cmd1.PerformClick()
+                   If a.Visible Then a.Close()
+               End Sub)
+               c.btn2.PerformClick()
+               c.sstv.SelectedNode = c.sstv.Nodes(0)
+               Answer(Of frmChartCatA)(Sub(a)
+                   a.txt1.Text = "Assets" : a.cmd1.PerformClick()
+                   If a.Visible Then a.Close()
+               End Sub)
+               c.btn2.PerformClick()
+               Assert.Equal("Cash CHF", Col("SELECT Chatext FROM MLG001 WHERE Chanum = 'T1000'"))
+               Assert.Equal(sCat & " - Assets", c.sstv.Nodes(0).Text)
+               X("INSERT INTO MLG005 (Bkgacctnum, Bkgentrydate) VALUES ('T1000', #01/15/2026#)")
+               Dim n1010 As String = nr("T1010")
+               For Each s As String In {nr("T1000"), n1010}
+                   c.sstv.SelectedNode = c.sstv.Nodes.Find(s, True)(0)
+                   c.btn3.PerformClick()
+               Next
+               Assert.Empty(c.sstv.Nodes.Find(n1010, True))
+               Assert.Equal({Msg(3), Msg(421), Msg(307), Msg(6)}, Msgs)
+               Assert.Equal("T1000", Col("SELECT Code FROM [Chart of Accounts] WHERE Code IN ('T1000', 'T1010')") & Col("SELECT * FROM MLG001 WHERE Chanum = 'T1010'"))
+               c.btn0.PerformClick()
+               Assert.Equal("T10|Assets|T100|Cash", Col("SELECT Class, [Class Text], [Group], [Group Text] FROM MLGTree WHERE Chanum = 'T1000'"))
+               X("DELETE FROM MLG005 WHERE Bkgacctnum = 'T1000'")
+           End Sub)
+    End Sub
+
+    ' VAT table (cmd714): a receivable code added on a VAT account (one of the wrong kind 296),
+    ' changed, deleted.
+    <Fact>
+    Public Sub VatTable()
+        Ui(Sub()
+               Accounts()
+               Dim t As frmTablesList = List("cmd714")
+               Answer(Of frmVAT)(Sub(d)
+                   For Each s As String In {"1171", "2201"}
+                       d.txt0.Text = "S8" : d.txt1.Text = "8.1" : d.txt2.Text = "Standard" : d.txt3.Text = s
+                       d.cmd6.PerformClick()
+                   Next
+                   d.cmd5.PerformClick()
+               End Sub)
+               t.AddNewLine()
+               Assert.Equal("S8|1|0.081|Standard|2201", Col("SELECT Vatcat, Vattype, Vatpercent, Vattext, Vatnumvat FROM MLG004 WHERE Vatcat = 'S8'"))
+               Sel(t, "Vatcat", "S8")
+               Answer(Of frmVAT)(Sub(d)
+                   d.txt2.Text = "Standard rate" : d.cmd6.PerformClick()
+               End Sub)
+               t.EditMenu()
+               Assert.Equal("Standard rate", Col("SELECT Vattext FROM MLG004 WHERE Vatcat = 'S8'"))
+               Assert.Equal("Standard rate", CStr(t.grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Vatcat").Value) = "S8").Cells("Vattext").Value))
+               Sel(t, "Vatcat", "S8")
+               t.DeleteMenu()
+               Assert.Equal("", Col("SELECT * FROM MLG004 WHERE Vatcat = 'S8'"))
+               Assert.Equal({Msg(296), Msg(6)}, Msgs)
+           End Sub)
+    End Sub
+
+    ' VAT ID (cmd715): a VAT code linked to a VAT ID; leaving with it unsaved asks (218), Yes saves.
+    <Fact>
+    Public Sub VatId()
+        Ui(Sub()
+               X("INSERT INTO MLG004 (Vatcat, Vattype, Vatpercent, Vattext) VALUES ('R2', '1', 0.026, 'Reduced')")
+               Dim t As frmTablesList = List("cmd715")
+               Dim sId As String = CStr(t.grd("VAT_ID", 0).Value)
+               Sel(t, "VAT_ID", sId)
+               Answer(Of frmVATIDDetails)(Sub(d)
+                   d.lst1.SelectedIndex = d.lst1.Items.IndexOf("R2" & vbTab & "R2_VATBase")
+                   d.cmd2.PerformClick() : d.cmd0.PerformClick()
+               End Sub)
+               t.EditMenu()
+               Assert.Equal({Msg(218)}, Msgs)
+               Assert.Equal("True", Col("SELECT VAT_Base FROM VAT_ID_swiss WHERE VAT_ID = '" & sId & "' AND VAT_Code = 'R2'"))
+               X("DELETE FROM MLG004 WHERE Vatcat = 'R2'")
+           End Sub)
+    End Sub
+
+    ' Exchange rates (cmd718) of a currency of the main catalog: added (without currency 372, a
+    ' second rate of the same day 371), changed, deleted.
+    <Fact>
+    Public Sub ExchangeRates()
+        Ui(Sub()
+               Dim t As frmTablesList = List("cmd718")
+               Answer(Of frmCurrRate)(Sub(d)
+                   For Each s As String In {"", "NOK", "NOK"}
+                       d.cbo0.SelectedIndex = d.cbo0.Items.IndexOf(s)
+                       d.msk0.Text = "01/15/2026" : d.txt0.Text = "0.95" : d.cmd6.PerformClick()
+                   Next
+                   d.cmd5.PerformClick()
+               End Sub)
+               t.AddNewLine()
+               Assert.Equal({Msg(372), Msg(371)}, Msgs)
+               Const W As String = " FROM MLF010 WHERE CurExchCode = 'NOK'"
+               Assert.Equal("NOK|0.95|True", Col("SELECT CurExchCode, CurExchRate, CurExchActive" & W))
+               Assert.Equal(#1/15/2026#, CDate(Rows("SELECT CurExchDate" & W).Rows(0)(0)))
+               Sel(t, "CurExchCode", "NOK")
+               Answer(Of frmCurrRate)(Sub(d)
+                   d.txt0.Text = "0.97" : d.cmd6.PerformClick()
+               End Sub)
+               t.EditMenu()
+               Assert.Equal("0.97", Col("SELECT CurExchRate" & W))
+               Sel(t, "CurExchCode", "NOK")
+               t.DeleteMenu()
+               Assert.Equal("", Col("SELECT *" & W))
+           End Sub)
+    End Sub
+
+    ' Standard texts (cmd716): two added (an empty one refused, 308), one changed, one deleted.
+    <Fact>
+    Public Sub StandardTexts()
+        Ui(Sub()
+               Dim t As frmTablesList = List("cmd716")
+               Answer(Of frmStandardText)(Sub(d)
+                   For Each s As String In {" ", "Rent", "Salary"}
+                       d.txt0.Text = s : d.cmd6.PerformClick()
+                   Next
+                   d.cmd5.PerformClick()
+               End Sub)
+               t.AddNewLine()
+               Const W As String = "SELECT Description FROM StandardText WHERE Description IN ('Rent', 'Office rent', 'Salary') ORDER BY Nr"
+               Assert.Equal("Rent,Salary", Col(W))
+               Sel(t, "Description", "Rent")
+               Answer(Of frmStandardText)(Sub(d)
+                   d.txt0.Text = "Office rent" : d.cmd6.PerformClick()
+               End Sub)
+               t.EditMenu()
+               Sel(t, "Description", "Salary")
+               t.DeleteMenu()
+               Assert.Equal("Office rent", Col(W))
+               Assert.DoesNotContain("Salary", t.grd.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Description").Value & "")))
+               Assert.Equal({Msg(308), Msg(6)}, Msgs)
+           End Sub)
+    End Sub
+
+    ' Booking groups (cmd717): added (a used code refused, 421), changed, deleted.
+    <Fact>
+    Public Sub BookingGroups()
+        Ui(Sub()
+               Dim t As frmTablesList = List("cmd717")
+               Answer(Of frmBookingGroups)(Sub(d)
+                   For Each s As String In {"EU", "US", "EU"}
+                       d.txt0.Text = s : d.txt1.Text = "Group " & s : d.chk0.Checked = (s = "EU")
+                       d.cmd5.PerformClick()
+                   Next
+                   d.cmd4.PerformClick()
+               End Sub)
+               t.AddNewLine()
+               Const W As String = " FROM BookingGroups WHERE GroupCode IN ('EU', 'US') ORDER BY GroupCode"
+               Assert.Equal("EU|Group EU|True,US|Group US|False", Col("SELECT GroupCode, GroupText, CurrencyGroup" & W))
+               Sel(t, "GroupCode", "US")
+               Answer(Of frmBookingGroups)(Sub(d)
+                   d.txt1.Text = "United States" : d.cmd5.PerformClick() : d.Close()
+               End Sub)
+               t.EditMenu()
+               Assert.Equal("EU|Group EU,US|United States", Col("SELECT GroupCode, GroupText" & W))
+               Sel(t, "GroupCode", "US")
+               t.DeleteMenu()
+               Assert.Equal("EU", Col("SELECT GroupCode" & W))
+               Assert.Equal({Msg(421), Msg(6)}, Msgs)
+           End Sub)
+    End Sub
+
+    ' Booking templates (cmd720): one added (an unknown account refused, 296), a split one (DIV)
+    ' with its lines from frmSingleBookingTemp, changed there, deleted with its lines.
     <Fact>
     Public Sub BookingTemplates()
         Ui(Sub()
@@ -404,39 +343,37 @@ Public Class TablesTests
                Dim t As frmTablesList = List("cmd720")
                Answer(Of frmSingleBookingTemp)(Sub(d) Split(d, "1020|100|0", "3200||60", "3210||40"))
                Answer(Of frmBookingTemplates)(Sub(d)
-                                                  For Each s As String In {"9999", "1020"}
-                                                      d.txt0.Text = s : d.txt1.Text = "3200" : d.txt3.Text = "Rent" : d.txt5.Text = "100"
-                                                      d.cmd6.PerformClick()
-                                                  Next
-                                                  d.txt0.Text = "DIV" : Leave(d.txt0)
-                                                  d.txt3.Text = "Split"
-                                                  d.cmd6.PerformClick()
-                                                  d.cmd5.PerformClick()
-                                              End Sub)
+                   For Each s As String In {"9999", "1020"}
+                       d.txt0.Text = s : d.txt1.Text = "3200" : d.txt3.Text = "Tpl rent" : d.txt5.Text = "100"
+                       d.cmd6.PerformClick()
+                   Next
+                   d.txt0.Text = "DIV" : Leave(d.txt0)
+                   d.txt3.Text = "Tpl split" : d.cmd6.PerformClick()
+                   d.cmd5.PerformClick()
+               End Sub)
                t.AddNewLine()
-               Assert.Equal("1020|3200|Rent|100,1020|DIV|Split|100", Col("SELECT BkgDebit, BkgCredit, BkgText, BkgAmount FROM BookingTemplates WHERE BkgText IN ('Rent', 'Split') ORDER BY Nr"))
-               Dim nr As String = Col("SELECT Nr FROM BookingTemplates WHERE BkgText = 'Split'")
+               Assert.Equal("1020|3200|Tpl rent|100,1020|DIV|Tpl split|100", Col("SELECT BkgDebit, BkgCredit, BkgText, BkgAmount FROM BookingTemplates WHERE BkgText LIKE 'Tpl %' ORDER BY Nr"))
+               Dim nr As String = Col("SELECT Nr FROM BookingTemplates WHERE BkgText = 'Tpl split'")
                Dim sLines As String = "SELECT BkgAccount, BkgAmountDebit, BkgAmountCredit FROM BookingTempSingle WHERE FormNo = 0 AND BookNr = " & nr
                Assert.Equal("1020|100|0,3200|0|60,3210|0|40", Col(sLines))
-               ' The split template changed: its lines come back in frmSingleBookingTemp, one more is added.
-               Sel(t, "BkgText", "Split")
+               Sel(t, "BkgText", "Tpl split")
                Answer(Of frmSingleBookingTemp)(Sub(d) Split(d, "1020|50|0", "3210||50"))
                Answer(Of frmBookingTemplates)(Sub(d)
-                                                  d.txt3.Text = "Split 2" : d.cmd6.PerformClick()
-                                              End Sub)
+                   d.txt3.Text = "Tpl split 2" : d.cmd6.PerformClick()
+               End Sub)
                t.EditMenu()
-               Assert.Equal("DIV|DIV|Split 2|150", Col("SELECT BkgDebit, BkgCredit, BkgText, BkgAmount FROM BookingTemplates WHERE Nr = " & nr))
+               Assert.Equal("DIV|DIV|Tpl split 2|150", Col("SELECT BkgDebit, BkgCredit, BkgText, BkgAmount FROM BookingTemplates WHERE Nr = " & nr))
                Assert.Equal("1020|100|0,3200|0|60,3210|0|40,1020|50|0,3210|0|50", Col(sLines))
-               Sel(t, "BkgText", "Split 2")
+               Sel(t, "BkgText", "Tpl split 2")
                t.DeleteMenu()
-               Assert.Equal("Rent", Col("SELECT BkgText FROM BookingTemplates WHERE BkgText IN ('Rent', 'Split', 'Split 2')"))
+               Assert.Equal("Tpl rent", Col("SELECT BkgText FROM BookingTemplates WHERE BkgText LIKE 'Tpl %'"))
                Assert.Equal("", Col(sLines))
                Assert.Equal({Msg(296), Msg(6)}, Msgs)
            End Sub)
     End Sub
 
-    ' Recurring booking records (cmd719): one added monthly for three more months (a zero
-    ' amount refused, 501) with its standing bookings, a split one (DIV) with its lines from
+    ' Recurring booking records (cmd719): one monthly for three more months (a zero amount
+    ' refused, 501) with its standing bookings, a split one (DIV) with its lines from
     ' frmSingleBookingTemp, changed, deleted with its lines.
     <Fact>
     Public Sub RecurringBookings()
@@ -445,35 +382,91 @@ Public Class TablesTests
                Dim t As frmTablesList = List("cmd719")
                Answer(Of frmSingleBookingTemp)(Sub(d) Split(d, "1020|300|0", "3200||100", "3210||200"))
                Answer(Of frmRecurringDetails)(Sub(d)
-                                                  For Each s As String In {"0", "500"}
-                                                      d.txt0.Text = "1020" : d.txt1.Text = "3200" : d.txt3.Text = "Rent" : d.txt5.Text = s
-                                                      d.cbo1.SelectedIndex = 1 : d.msk0.Text = "01/31/2026" : d.opt0.Checked = True : d.txt6.Text = "3"
-                                                      d.cmd6.PerformClick()
-                                                  Next
-                                                  d.txt0.Text = "DIV" : Leave(d.txt0)
-                                                  d.txt3.Text = "Split" : d.cbo1.SelectedIndex = 1 : d.msk0.Text = "01/31/2026" : d.opt0.Checked = True : d.txt6.Text = "1"
-                                                  d.cmd6.PerformClick()
-                                                  d.cmd5.PerformClick()
-                                              End Sub)
+                   For Each s As String In {"0", "500"}
+                       d.txt0.Text = "1020" : d.txt1.Text = "3200" : d.txt3.Text = "Lease" : d.txt5.Text = s
+                       d.cbo1.SelectedIndex = 1 : d.msk0.Text = "01/31/2026" : d.opt0.Checked = True : d.txt6.Text = "3"
+                       d.cmd6.PerformClick()
+                   Next
+                   d.txt0.Text = "DIV" : Leave(d.txt0)
+                   d.txt3.Text = "Split lease" : d.cbo1.SelectedIndex = 1 : d.msk0.Text = "01/31/2026" : d.opt0.Checked = True : d.txt6.Text = "1"
+                   d.cmd6.PerformClick()
+                   d.cmd5.PerformClick()
+               End Sub)
                t.AddNewLine()
                Assert.Equal({Msg(501)}, Msgs)
-               Assert.Equal("1020|3200|Rent|500|1|3,1020|DIV|Split|300|1|1", Col("SELECT RecDebit, RecCredit, RecText, RecAmount, RecPeriodicity, RecNoOfRecord FROM RecurBooking WHERE RecText IN ('Rent', 'Split') ORDER BY Nr"))
-               Dim nr As String = Col("SELECT Nr FROM RecurBooking WHERE RecText = 'Rent'")
+               Assert.Equal("1020|3200|Lease|500|1|3,1020|DIV|Split lease|300|1|1", Col("SELECT RecDebit, RecCredit, RecText, RecAmount, RecPeriodicity, RecNoOfRecord FROM RecurBooking WHERE RecText IN ('Lease', 'Split lease') ORDER BY Nr"))
+               Dim nr As String = Col("SELECT Nr FROM RecurBooking WHERE RecText = 'Lease'")
                Assert.Equal("01/31/2026,02/28/2026,03/28/2026,04/28/2026", String.Join(",", Rows("SELECT BkgEntryDate FROM RecurBookStanding WHERE RecurNr = " & nr & " ORDER BY BkgEntryDate").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).ToString("MM/dd/yyyy"))))
-               Dim nSplit As String = Col("SELECT Nr FROM RecurBooking WHERE RecText = 'Split'")
-               Dim sLines As String = "SELECT BkgAccount, BkgAmountDebit, BkgAmountCredit FROM BookingTempSingle WHERE FormNo = 1 AND BookNr = " & nSplit
+               Dim sLines As String = "SELECT BkgAccount, BkgAmountDebit, BkgAmountCredit FROM BookingTempSingle WHERE FormNo = 1 AND BookNr = " & Col("SELECT Nr FROM RecurBooking WHERE RecText = 'Split lease'")
                Assert.Equal("1020|300|0,3200|0|100,3210|0|200", Col(sLines))
-               Sel(t, "RecText", "Rent")
+               Sel(t, "RecText", "Lease")
                Answer(Of frmRecurringDetails)(Sub(d)
-                                                  d.txt3.Text = "Office rent" : d.cmd6.PerformClick()
-                                              End Sub)
+                   d.txt3.Text = "Office lease" : d.cmd6.PerformClick()
+               End Sub)
                t.EditMenu()
-               Assert.Equal("Office rent", Col("SELECT RecText FROM RecurBooking WHERE Nr = " & nr))
-               Sel(t, "RecText", "Split")
+               Assert.Equal("Office lease", Col("SELECT RecText FROM RecurBooking WHERE Nr = " & nr))
+               Sel(t, "RecText", "Split lease")
                t.DeleteMenu()
-               Assert.Equal("Office rent", Col("SELECT RecText FROM RecurBooking WHERE RecText IN ('Office rent', 'Split')"))
+               Assert.Equal("Office lease", Col("SELECT RecText FROM RecurBooking WHERE RecText IN ('Office lease', 'Split lease')"))
                Assert.Equal("", Col(sLines))
                Assert.Equal({Msg(501), Msg(6)}, Msgs)
+           End Sub)
+    End Sub
+
+    ' Tax code types (cmd742) and tax codes (cmd741), shown with g_bPH: a type added (an empty
+    ' code refused, 319), a tax code added with its type picked in frmLookUpATC, both changed and
+    ' deleted.
+    <Fact>
+    Public Sub TaxCodes()
+        Ui(Sub()
+               modDeclares.globalvars.g_bPH = True
+               Dim m As frmMain = Global.cymerix.My.MyProject.Forms.frmMain
+               m.cmd740.Visible = True
+               Try
+                   Dim t As frmTablesList = List("cmd742")
+                   Answer(Of frmATCDetails)(Sub(d)
+                       d.txt8.Text = "Withholding" : d.cmd1.PerformClick()
+                       d.txt6.Text = "wc" : d.txt7.Text = "wc010" : d.cmd1.PerformClick()
+                       d.cmd0.PerformClick()
+                   End Sub)
+                   t.AddNewLine()
+                   Const W As String = " FROM MLGATCtype WHERE TaxTypeCode = 'WC'", W1 As String = " FROM MLGATC WHERE ATC = 'WC010'"
+                   Assert.Equal("WC|WC010|Withholding", Col("SELECT TaxTypeCode, ATC, TypeOfTax" & W))
+                   Sel(t, "TaxTypeCode", "WC")
+                   Answer(Of frmATCDetails)(Sub(d)
+                       d.txt8.Text = "Withholding tax" : d.cmd1.PerformClick()
+                   End Sub)
+                   t.EditMenu()
+                   Assert.Equal("Withholding tax", Col("SELECT TypeOfTax" & W))
+                   t = List("cmd741")
+                   Answer(Of frmLookUpATC)(Sub(d)
+                       d.grd0.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "WC").Selected = True
+                       d.cmd1.PerformClick()
+                   End Sub)
+                   Answer(Of frmATCDetails)(Sub(d)
+                       d.txt0.Text = "wc010" : d.lkp0.PerformClick()
+                       d.txt2.Text = "10" : d.txt3.Text = "2201" : d.txt5.Text = "Fees"
+                       d.cmd1.PerformClick() : d.cmd0.PerformClick()
+                   End Sub)
+                   t.AddNewLine()
+                   Assert.Equal("WC010|WC|10|2201|Fees", Col("SELECT ATC, TaxTypeCode, ATCTaxRate, ATCAccount, ATCnature" & W1))
+                   Sel(t, "ATC", "WC010")
+                   Answer(Of frmATCDetails)(Sub(d)
+                       d.txt2.Text = "15" : d.cmd1.PerformClick()
+                   End Sub)
+                   t.EditMenu()
+                   Assert.Equal("15", Col("SELECT ATCTaxRate" & W1))
+                   Sel(t, "ATC", "WC010")
+                   t.DeleteMenu()
+                   t = List("cmd742")
+                   Sel(t, "TaxTypeCode", "WC")
+                   t.DeleteMenu()
+                   Assert.Equal("", Col("SELECT *" & W1) & Col("SELECT *" & W))
+                   Assert.Equal({Msg(319), Msg(6), Msg(6)}, Msgs)
+               Finally
+                   modDeclares.globalvars.g_bPH = False
+                   m.cmd740.Visible = False
+               End Try
            End Sub)
     End Sub
 
