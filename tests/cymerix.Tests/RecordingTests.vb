@@ -1,0 +1,491 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports cymerix
+Imports Xunit
+
+' Jobs of the booking journal frmRecording (#13) on the fixture's company, through the handlers its
+' buttons and fields are joined to. Bookings carry "J13" in their text and go after each test.
+Public Class RecordingTests
+    Private Shared Function Run(ByVal o As Object, ByVal name As String, ParamArray a() As Object) As Object
+        Return o.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = a.Length).Invoke(o, a)
+    End Function
+    Private Shared Sub Click(ByVal o As Object, ByVal name As String, ByVal b As Object)
+        Run(o, name, b, EventArgs.Empty)
+    End Sub
+    Private Shared Function Rows(ByVal sql As String) As String()
+        Return modDeclares.BLLDF.ExecuteDataTable(1, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)))).ToArray()
+    End Function
+    Private Shared Sub X(ParamArray sql() As String)
+        For Each s As String In sql
+            modDeclares.BLLDF.ExecuteSQL(1, s)
+        Next
+    End Sub
+    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+    Private Shared Function Grid(ByVal g As DataGridView, ParamArray cols() As Integer) As String()
+        Return g.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", cols.Select(Function(c) CStr(r.Cells(c).Value)))).ToArray()
+    End Function
+    Private Shared Function Row(ByVal g As DataGridView, ByVal nCol As Integer, ByVal sValue As String) As DataGridViewRow
+        Return g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(nCol).Value) = sValue)
+    End Function
+
+    ' Runs job answering message boxes with the button sAnswer (else OK) and file dialogs with
+    ' sFile; returns the messages shown.
+    Private Shared Function Boxes(ByVal job As Action, Optional ByVal sAnswer As String = "", Optional ByVal sFile As String = "") As List(Of String)
+        Dim l As New List(Of String), before As Action(Of Form) = Nothing
+        StartFixture.Answers.TryGetValue("", before)
+        StartFixture.Answers("") =
+            Sub(f)
+                Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                l.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                Dim cbo As ComboBox = All(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                If fi Is Nothing AndAlso cbo IsNot Nothing Then cbo.Text = sFile : sAnswer = "Open"
+                Dim b As Button = All(f).OfType(Of Button).FirstOrDefault(Function(c) c.Text.Replace("&", "") = sAnswer OrElse c.Text = "OK")
+                If b IsNot Nothing Then b.PerformClick() Else f.Close()
+            End Sub
+        Try
+            job()
+        Finally
+            StartFixture.Answers.Remove("")
+            If before IsNot Nothing Then StartFixture.Answers("") = before
+        End Try
+        Return l
+    End Function
+
+    ' Runs job on the journal, reloaded with its first row current as it opens, answering the named
+    ' dialogs (name, Action(Of Form) pairs); then removes the answers and the test's data. The
+    ' main catalog gets the Currencies and Currency Formats tables of ctAdmin: the shipped one
+    ' lacks them, and amounts are formatted and read through them.
+    Private Shared Sub Journal(ByVal job As Action(Of frmRecording), ParamArray dialogs() As Object)
+        StartFixture.Start()
+        StartFixture.OnUi(
+            Sub()
+                ' Other tests may have closed the journal; frmMain's Recording button opens it again.
+                Dim r As frmRecording = Global.cymerix.My.MyProject.Forms.m_frmRecording
+                If r Is Nothing OrElse Not r.Visible Then modCCGL.GLNavigationButtons("cmd70")
+                r = Global.cymerix.My.MyProject.Forms.frmRecording
+                For i As Integer = 0 To dialogs.Length - 1 Step 2
+                    StartFixture.Answers(CStr(dialogs(i))) = CType(dialogs(i + 1), Action(Of Form))
+                Next
+                ' The fixture's culture (dialogs such as frmExcelImport leave de-DE behind); the one
+                ' found comes back afterwards.
+                Dim before As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+                Try
+                    For Each t In {"Currencies", "Currency Formats"}
+                        If Not modDeclares.BLLDF.TableExists(0, t) Then Call New bradeZo.ctAdmin(0, modDeclares.BLLDF).CreateTable(1, If(t = "Currencies", 4, 5), 0)
+                    Next
+                    Click(r, "cmd_Click", r.cmd1)
+                    r.ShowData()
+                    If r.grd0.RowCount > 0 Then r.grd0.CurrentCell = r.grd0.Rows(0).Cells(0)
+                    job(r)
+                Finally
+                    For i As Integer = 0 To dialogs.Length - 1 Step 2
+                        StartFixture.Answers.Remove(CStr(dialogs(i)))
+                    Next
+                    X("DELETE FROM MLG005T WHERE Bkgtext LIKE '%J13%'", "DELETE FROM MLG004 WHERE Vatcat LIKE '_13'",
+                      "DELETE FROM MLG001 WHERE Chatext LIKE 'A__13'", "DELETE FROM [Chart of Accounts] WHERE Description LIKE 'A__13'")
+                    Threading.Thread.CurrentThread.CurrentCulture = before
+                    If sRptBefore IsNot Nothing Then modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRptBefore)
+                    sRptBefore = Nothing
+                End Try
+            End Sub)
+    End Sub
+
+    ' Accounts as the chart forms write them ([Chart of Accounts], MLG001); Locked / Chalock True is
+    ' what the journal takes as "entries allowed" (3913 has it False). A VAT code as in MLG004.
+    Private Shared Sub Accounts(ByVal sVAT As String, ParamArray sCodes() As String)
+        For Each s As String In sCodes.Where(Function(c) Rows("SELECT Chanum FROM MLG001 WHERE Chanum = '" & c & "'").Length = 0)
+            Dim v As String = "'" & s & "', 'A" & s & "', 1, '" & sVAT & "', " & (s <> "3913") & ", False, False, False)"
+            X("INSERT INTO [Chart of Accounts] (Kind, Category, Code, Description, Type, VatCat, Locked, [Allow FC], [CC Needed], [CO Needed]) VALUES (4, 1, " & v,
+              "INSERT INTO MLG001 (Chanum, Chatext, ChaType, Chavatcat, Chalock, ChaAllowFC, [CC Needed], [CO Needed]) VALUES (" & v)
+        Next
+        If sVAT <> "" AndAlso Rows("SELECT Vatcat FROM MLG004 WHERE Vatcat = '" & sVAT & "'").Length = 0 Then
+            Accounts("", "2213")
+            X("INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, Vatpercent2, Vattype, Vatnumvat, Vatinclu) VALUES ('" & sVAT & "', 'VAT 8%', 0.08, 0, '1', '2213', False)")
+        End If
+    End Sub
+
+    ' Types a booking as the user does, leaving each account field; Save is the OK button.
+    Private Shared Sub Enter(ByVal r As frmRecording, ByVal sDebit As String, ByVal sCredit As String, ByVal sAmount As String, ByVal sText As String, Optional ByVal sDate As String = "03/15/2026")
+        r.msk0.Text = sDate
+        r.txt0.Text = sDebit : Click(r, "txt_LostFocus", r.txt0)
+        r.txt1.Text = sCredit : Click(r, "txt_LostFocus", r.txt1)
+        r.txt3.Text = sText : r.txt4.Text = sAmount
+    End Sub
+    Private Shared Function Save(ByVal r As frmRecording) As List(Of String)
+        Return Boxes(Sub() Click(r, "cmd_Click", r.cmd0))
+    End Function
+    Private Shared Function Lines(ByVal sText As String) As String()
+        Return Rows("SELECT Bkgvouchseq, Bkgentrydate, Bkgacctnum, BkgacctnumOpp, BkgamountDebit, BkgamountCredit, BkgVATCode FROM MLG005T WHERE Bkgtext LIKE '%" & sText & "' ORDER BY BkgTranNr, Bkgvouchseq")
+    End Function
+    ' Double-click on the journal row with this text opens it for change.
+    Private Shared Sub Pick(ByVal r As frmRecording, ByVal sText As String)
+        r.grd0.CurrentCell = Row(r.grd0, 6, sText).Cells(1)
+        Run(r, "grd0_CellDoubleClick", r.grd0, New DataGridViewCellEventArgs(1, r.grd0.CurrentRow.Index))
+    End Sub
+    ' Report settings as the options keep them: the G/L report folder with the layouts (plain files
+    ' for the Crystal stand-in); the earlier setting comes back after the test.
+    Private Shared sRptBefore As String
+    Private Shared Sub ReportFolder()
+        Dim sRpt As String = IO.Directory.CreateDirectory(IO.Path.Combine(StartFixture.Folder, "rpt13")).FullName
+        For Each sName As String In Rows("SELECT [Text] FROM MLCTF WHERE Code LIKE 'GLR%'")
+            IO.File.WriteAllText(IO.Path.Combine(sRpt, sName), "")
+        Next
+        sRptBefore = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
+        modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRpt)
+    End Sub
+
+    <Fact>
+    Public Sub BookChangeDelete()
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "100", "J13 sale")
+                Assert.Empty(Save(r))
+                Assert.Equal({"1|03/15/2026 00:00:00|1013|3013|100|0|", "2|03/15/2026 00:00:00|3013|1013|0|100|"}, Lines("J13 sale"))
+                Assert.Contains("03/15/2026|1013|3013|J13 sale|100.00", Grid(r.grd0, 0, 1, 2, 6, 7))
+                Pick(r, "J13 sale")
+                Assert.Equal({"Edit", "1013", "3013", "100.00"}, {r.lblMode.Text, r.txt0.Text, r.txt1.Text, r.txt4.Text})
+                r.txt4.Text = "150"
+                Assert.Empty(Save(r))
+                Assert.Equal({"1|03/15/2026 00:00:00|1013|3013|150|0|", "2|03/15/2026 00:00:00|3013|1013|0|150|"}, Lines("J13 sale"))
+                r.grd0.CurrentCell = Row(r.grd0, 6, "J13 sale").Cells(1)
+                Assert.Equal({"Do you really want to delete this Record?"}, Boxes(Sub() Click(r, "btn_Click", r.btn2), "Yes"))
+                Assert.Empty(Lines("J13 sale"))
+                Assert.DoesNotContain("J13 sale", Grid(r.grd0, 6))
+            End Sub)
+    End Sub
+
+    ' Refused with the code's messages: unknown account, empty amount, an account that allows no
+    ' entries, a date outside the year, an account locked until a date.
+    <Fact>
+    Public Sub RefusedWithTheCodesMessages()
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013", "3913")
+                Dim m As New List(Of String)
+                For Each c In {"9999||100|03/15/2026", "3013|||03/15/2026", "3913||100|03/15/2026", "3013||100|03/15/2027", "3013|LOCK|100|03/15/2026"}
+                    Dim v = c.Split("|"c)
+                    If v(1) = "LOCK" Then X("UPDATE MLG001 SET LockedUntil = #03/31/2026# WHERE Chanum = '3013'")
+                    m.AddRange(Boxes(Sub() Enter(r, "1013", v(0), v(2), "J13 refused", v(3))))
+                    m.AddRange(Save(r))
+                    Click(r, "cmd_Click", r.cmd1)
+                Next
+                X("UPDATE MLG001 SET LockedUntil = NULL")
+                Assert.Equal({"Enter first a valid Accountnumber.", "Please enter a valid Account Nr.", "Please enter a valid amount.", "This Account allows not entries.",
+                              "This date is not within the Active Accounting Year.", "Booking period for the account [3013-A3013] is locked until 03/31/2026"}, m)
+                Assert.Empty(Lines("J13 refused"))
+            End Sub)
+    End Sub
+
+    ' The demo limit (DEMOfunction, run by every journal command): past 100 lines in MLG005T the
+    ' journal is locked; under it, open again.
+    <Fact>
+    Public Sub DemoLimitLocksTheJournal()
+        Journal(
+            Sub(r)
+                Assert.True(modDeclares.globalvars.bDemoFlag)
+                Dim n As Integer = 101 - CInt(modDeclares.BLLDF.ExecuteDataTable(1, "SELECT Count(*) FROM MLG005T").Rows(0)(0))
+                For i As Integer = 0 To n
+                    X("INSERT INTO MLG005T (BkgTranNr, Bkgvoucher, Bkgvouchseq, Bkgtext) VALUES (" & 913000 + i & ", 1, 1, 'J13 demo')")
+                Next
+                Click(r, "cmd_Click", r.cmd1)
+                Assert.Equal({False, False, False}, {r.pnl.Enabled, r.tlbr.Enabled, r.grd0.Enabled})
+                X("DELETE FROM MLG005T WHERE Bkgtext = 'J13 demo'")
+                Click(r, "cmd_Click", r.cmd1)
+                Assert.Equal({True, True, True}, {r.pnl.Enabled, r.tlbr.Enabled, r.grd0.Enabled})
+            End Sub)
+    End Sub
+
+    ' VAT booking with its VAT line; prompts for two VAT codes (frmMessVATcodes), an existing
+    ' voucher (frmVoucherExist: Cancel refuses, OK books) and a VAT-fixed booking (frmMessVATFlag).
+    <Fact>
+    Public Sub VATAndVoucherPrompts()
+        Dim sSeen As String = "", bOk As Boolean
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Accounts("V13", "3813")
+                Accounts("P13", "4813")
+                Enter(r, "1013", "3813", "200", "J13 vat")
+                Dim sVoucher As String = r.txt2.Text
+                Assert.Empty(Save(r))
+                Assert.Equal({"1|03/15/2026 00:00:00|1013|3813|216|0|V13", "2|03/15/2026 00:00:00|2213|3813|0|16|V13", "3|03/15/2026 00:00:00|3813|1013|0|200|V13"}, Lines("J13 vat"))
+                Enter(r, "4813", "3813", "50", "J13 twice")
+                Assert.Equal({"4813 P13 (Excl. 8%) 3813 V13 (Excl. 8%)", "V13"}, {sSeen, r.txt5.Text})
+                r.txt2.Text = sVoucher
+                Save(r)
+                Assert.Empty(Lines("J13 twice"))
+                bOk = True
+                Save(r)
+                Assert.Equal(3, Lines("J13 twice").Length)
+                Enter(r, "1013", "3013", "100", "J13 fixed")
+                Save(r)
+                X("UPDATE MLG005T SET BkgVATFixed = True, BkgVATFixedDateF = #01/01/2026#, BkgVATFixedDateT = #03/31/2026# WHERE Bkgtext = 'J13 fixed'")
+                Pick(r, "J13 fixed")
+                r.txt4.Text = "120"
+                Save(r)
+                Assert.Equal("This booking records is part of the VAT Statement from " & #1/1/2026# & " Until " & #3/31/2026# & " Do you really want to edit this booking record?", sSeen)
+                Assert.Equal({"1|03/15/2026 00:00:00|1013|3013|120|0|", "2|03/15/2026 00:00:00|3013|1013|0|120|"}, Lines("J13 fixed"))
+            End Sub,
+            "frmMessVATcodes", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmMessVATcodes)
+                    sSeen = d.info1.Text & " " & d.info3.Text & " " & d.info2.Text & " " & d.info4.Text
+                    d.cmd1.PerformClick()
+                End Sub),
+            "frmVoucherExist", New Action(Of Form)(Sub(f) Call If(bOk, CType(f, frmVoucherExist).cmd0, CType(f, frmVoucherExist).cmd1).PerformClick()),
+            "frmMessVATFlag", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmMessVATFlag)
+                    sSeen = d.lbl0.Text
+                    d.chk0.Checked = True
+                    d.cmd0.PerformClick()
+                End Sub))
+    End Sub
+
+    ' Collective booking: lkp14 puts DIV on the debit side and opens the split page, whose lines are
+    ' booked under one transaction.
+    <Fact>
+    Public Sub CollectiveBooking()
+        Journal(
+            Sub(r)
+                Accounts("", "1113", "1213", "3113")
+                Enter(r, "", "3113", "300", "J13 split")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "LookUpDate_Click", r.lkp14)
+                Assert.Equal({"DIV", "1"}, {r.txt0.Text, CStr(r.tabc1.SelectedIndex)})
+                r.msk4.Text = "03/20/2026"
+                For Each ln In {"1113|200|", "1213|100|", "3113||300"}
+                    Dim v = ln.Split("|"c)
+                    r.txtSB0.Text = v(0) : Click(r, "txtSB_LostFocus", r.txtSB0)
+                    r.txtSB1.Text = "J13 line " & v(0) : r.txtSB2.Text = v(1) : r.txtSB3.Text = v(2)
+                    Boxes(Sub() Click(r, "cmdSB_Click", r.cmd4))
+                Next
+                Boxes(Sub() Click(r, "cmdSB_Click", r.cmd10))
+                Dim l = Rows("SELECT BkgTranNr, Bkgentrydate, Bkgacctnum, BkgamountDebit, BkgamountCredit FROM MLG005T WHERE Bkgtext LIKE 'J13 line%' ORDER BY Bkgvouchseq")
+                Assert.Single(l.Select(Function(s) s.Split("|"c)(0)).Distinct())
+                Assert.Equal({"03/20/2026 00:00:00|1113|200|", "03/20/2026 00:00:00|1213|100|", "03/20/2026 00:00:00|3113||300"}, l.Select(Function(s) s.Substring(s.IndexOf("|") + 1)))
+            End Sub)
+    End Sub
+
+    ' Standing orders: a weekly order saved on the recurring page, then booked up to a date in
+    ' frmBookStanding (toolbar 13); the booked one turns inactive.
+    <Fact>
+    Public Sub StandingOrders()
+        Journal(
+            Sub(r)
+                Accounts("", "6013", "2013")
+                r.tabc1.SelectedIndex = 2
+                r.txtR0.Text = "6013" : Click(r, "txtR_LostFocus", r.txtR0)
+                r.txtR1.Text = "2013" : Click(r, "txtR_LostFocus", r.txtR1)
+                r.txtR3.Text = "J13 rent" : r.txtR5.Text = "1000" : r.msk2.Text = "01/31/2026"
+                r.cbo3.SelectedIndex = 0 : r.opt0.Checked = True : r.txtR6.Text = "1"
+                Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
+                Dim sOrders As String = "SELECT BkgDebit, BkgCredit, BkgAmount, BkgEntryDate, BkgInactive FROM RecurBookStanding WHERE BkgText = 'J13 rent' ORDER BY BkgEntryDate"
+                Assert.Equal({"6013|2013|1000|01/31/2026 00:00:00|True", "6013|2013|1000|02/07/2026 00:00:00|True"}, Rows(sOrders))
+                r.tabc1.SelectedIndex = 0
+                Click(r, "btn_Click", r.btn13)
+                Assert.Equal({"1|01/31/2026 00:00:00|6013|2013|1000|0|", "2|01/31/2026 00:00:00|2013|6013|0|1000|"}, Lines("J13 rent"))
+                Assert.Equal({"False", "True"}, Rows(sOrders).Select(Function(s) s.Split("|"c)(4)))
+                X("DELETE FROM RecurBookStanding WHERE BkgText = 'J13 rent'", "DELETE FROM RecurBooking WHERE RecText = 'J13 rent'")
+            End Sub,
+            "frmBookStanding", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmBookStanding).msk0.Text = "02/01/2026"
+                    For Each b In {"cmd2", "cmd1", "cmd0"}
+                        Click(f, "cmd_Click", f.Controls.Find(b, True)(0))
+                    Next
+                End Sub))
+    End Sub
+
+    ' Transient clearing: frmTranscientBooking (toolbar 18) lists the entries on a clearing account
+    ' and books them back on the date given, linking both through TFlag.
+    <Fact>
+    Public Sub TransientClearing()
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "1913")
+                X("UPDATE MLG001 SET Transcient = True WHERE Chanum = '1913'")
+                Enter(r, "1913", "1013", "250", "J13 transfer")
+                Save(r)
+                Click(r, "btn_Click", r.btn18)
+                Dim l = Rows("SELECT Bkgentrydate, Bkgacctnum, BkgacctnumOpp, BkgamountDebit, Bkgtext, BkgTranNr, TFlag FROM MLG005T WHERE Bkgtext LIKE '%J13 transfer' AND Bkgvouchseq = 1 ORDER BY BkgTranNr").Select(Function(s) s.Split("|"c)).ToArray()
+                Assert.Equal({"03/15/2026 00:00:00|1913|1013|250|J13 transfer", "04/30/2026 00:00:00|1013|1913|250|RB J13 transfer"}, l.Select(Function(v) String.Join("|", v.Take(5))))
+                Assert.Equal({l(1)(5), l(0)(5)}, {l(0)(6), l(1)(6)})
+            End Sub,
+            "frmTranscientBooking", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmTranscientBooking)
+                    For Each rw As DataGridViewRow In d.grd0.Rows
+                        rw.Cells("Include").Value = CStr(rw.Cells("BkgText").Value).EndsWith("J13 transfer")
+                    Next
+                    d.msk2.Text = "04/30/2026"
+                    Click(d, "cmd_Click", d.cmd2)
+                End Sub))
+    End Sub
+
+    ' Filter and sort lists (toolbar 9 and 10) define a filter on the debit account and a sort by
+    ' amount, descending; chosen in frmApplyFilter (from the ledger dialog) they narrow and order
+    ' the journal's search.
+    <Fact>
+    Public Sub FilterAndSortLists()
+        Dim sSort As String = ""
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "2013", "3013")
+                For Each c In {"1013|100", "2013|200", "1013|300"}
+                    Enter(r, c.Split("|"c)(0), "3013", c.Split("|"c)(1), "J13 F" & c.Split("|"c)(1))
+                    Save(r)
+                Next
+                Click(r, "btn_Click", r.btn10)
+                Dim nSort As String = Rows("SELECT SRTNum FROM SortDef WHERE SRTName = 'J13 by amount'").Single()
+                Click(r, "btn_Click", r.btn9)
+                Assert.Equal({"BkgAmountDebit;|Descending;"}, Rows("SELECT SRTFields, SRTOrder FROM SortDef WHERE SRTNum = " & nSort))
+                Assert.Equal({"BkgAcctNum;|=;|1013;|" & nSort}, Rows("SELECT FLTFields, FLTOperators, FLTParameters, FLTSortNum FROM FilterDef WHERE FLTName = 'J13 cash'"))
+                ReportFolder()
+                Click(r, "btn_Click", r.btn5)
+                Assert.Equal("J13 by amount", sSort)
+                r.chk11.Checked = True
+                Click(r, "cmdS_Click", r.cmd2)
+                Assert.Equal({"1013|J13 F300|300.00", "1013|J13 F100|100.00"}, Grid(r.grd0, 1, 6, 7))
+                r.chk11.Checked = False
+                Click(r, "btn_Click", r.btn11)
+                X("DELETE FROM FilterDef WHERE FLTName = 'J13 cash'", "DELETE FROM SortDef WHERE SRTName = 'J13 by amount'")
+            End Sub,
+            "frmSortlist", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmSortlist).cmd1.PerformClick()
+                    f.Close()
+                End Sub),
+            "frmSortDef", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmSortDef)
+                    d.txt0.Text = "J13 by amount" : d.lst.SelectedIndex = 7 : d.opt1.Checked = True
+                    Click(d, "lst_DoubleClick", d.lst)
+                    d.cmd1.PerformClick()
+                End Sub),
+            "frmFilterlist", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmFilterlist).cmd1.PerformClick()
+                    f.Close()
+                End Sub),
+            "frmFilterDef", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmFilterDef)
+                    d.txt0.Text = "J13 cash" : d.txt1.Text = Rows("SELECT SRTNum FROM SortDef WHERE SRTName = 'J13 by amount'").Single()
+                    d.cbo0.SelectedIndex = 4 : d.cbo1.SelectedIndex = 1 : d.txt2.Text = "1013"
+                    d.cmd2.PerformClick()
+                    d.cmd1.PerformClick()
+                End Sub),
+            "frmPrintBox4GL", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmPrintBox4GL).chk0.Checked = True
+                    Click(f, "cmd_Click", CType(f, frmPrintBox4GL).cmd3)
+                    Click(f, "cmd_Click", CType(f, frmPrintBox4GL).cmd2)
+                End Sub),
+            "frmApplyFilter", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmApplyFilter)
+                    d.lst1.SelectedIndex = d.lst1.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().EndsWith("J13 cash"))
+                    Click(d, "cmd_Click", d.cmd2)
+                    sSort = d.cbo0.Text
+                    Click(d, "cmd_Click", d.cmd0)
+                End Sub))
+    End Sub
+
+    ' Export of the journal grid (toolbar 21) to a workbook in the temp folder; import of bookings
+    ' from a workbook (toolbar 14, frmExcelImport) whose columns are linked to the fields.
+    <Fact>
+    Public Sub ExcelExportAndImport()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "import13.xls")
+        IO.File.WriteAllLines(sFile, {"Date,Debit,Credit,Text,Amount", "03/10/2026,1013,3013,J13 import A,120.50", "03/11/2026,3013,1013,J13 import B,20"})
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "100", "J13 export")
+                Save(r)
+                Click(r, "btn_Click", r.btn21)
+                Dim sOut As String() = IO.File.ReadAllLines(IO.Path.Combine(IO.Path.GetTempPath(), "ExportCymerix.xls"))
+                Assert.StartsWith("Book-Date,Debit Acct.,Credit Acct.,Voucher,", sOut(0))
+                Assert.Contains(sOut, Function(s) s.StartsWith("03/15/2026,1013,3013,") AndAlso s.Contains(",J13 export,100.00,"))
+                Click(r, "btn_Click", r.btn14)
+                Assert.Equal({"1|03/10/2026 00:00:00|1013|3013|120.5|0|", "2|03/10/2026 00:00:00|3013|1013|0|120.5|"}, Lines("J13 import A"))
+                Assert.Equal({"1|03/11/2026 00:00:00|3013|1013|20|0|", "2|03/11/2026 00:00:00|1013|3013|0|20|"}, Lines("J13 import B"))
+                Assert.Contains("J13 import A|120.50", Grid(r.grd0, 6, 7))
+            End Sub,
+            "frmExcelImport", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmExcelImport)
+                    Boxes(Sub() d.lkp0.PerformClick(), "", sFile)
+                    For Each pair In {"BkgEntryDate=Date", "BkgAcctNum=Debit", "BkgAcctNumOpp=Credit", "BkgText=Text", "BkgAmount=Amount"}
+                        d.grd0.CurrentCell = Row(d.grd0, 0, pair.Split("="c)(0)).Cells(0)
+                        d.grd1.CurrentCell = Row(d.grd1, 0, pair.Split("="c)(1)).Cells(0)
+                        d.lkpOut1.PerformClick()
+                    Next
+                    Boxes(Sub() d.cmd1.PerformClick(), "Yes")
+                End Sub))
+    End Sub
+
+    ' Import from the linked company (toolbar 17, frmImportData): its bookings of the period are
+    ' copied here (slot 3, CTF dblNr) and shown in the journal.
+    <Fact>
+    Public Sub LinkedCompanyImport()
+        Dim m As New List(Of String)
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "75", "J13 linked")
+                Save(r)
+                Dim sLinked As String = IO.Path.Combine(StartFixture.Folder, "data", "Linked13.MDB")
+                IO.File.Copy(modDeclares.globalvars.g_sCompanyCatalog, sLinked, True)
+                X("DELETE FROM MLG005T WHERE Bkgtext = 'J13 linked'")
+                modDeclares.BLLDF.ExecuteSQL(0, "INSERT INTO MLB001 (Cpynum, Cpyname, Cpymdb) VALUES (1313, 'Linked 13', '" & sLinked & "')")
+                modDeclares.g_DataFunctionsDB.SaveCTF("dblNr", "1313")
+                Try
+                    Click(r, "btn_Click", r.btn17)
+                Finally
+                    modDeclares.BLLDF.ExecuteSQL(0, "DELETE FROM MLB001 WHERE Cpynum = 1313")
+                    modDeclares.g_DataFunctionsDB.SaveCTF("dblNr", "0")
+                End Try
+                Assert.Equal({"Import process was successful."}, m)
+                Assert.Equal({"1|1013|75|0|insidebook", "2|3013|0|75|insidebook"}, Rows("SELECT Bkgvouchseq, Bkgacctnum, BkgamountDebit, BkgamountCredit, [Entered By] FROM MLG005T WHERE Bkgtext = 'J13 linked' ORDER BY Bkgvouchseq"))
+                Assert.Contains("J13 linked|75.00", Grid(r.grd0, 6, 7))
+            End Sub,
+            "frmImportData", New Action(Of Form)(Sub(f) m = Boxes(Sub() CType(f, frmImportData).cmd1.PerformClick())))
+    End Sub
+
+    ' Ledger of the account picked in the journal (toolbar 5, frmPrintBox4GL) handed to the preview.
+    <Fact>
+    Public Sub LedgerFromTheJournal()
+        Dim sAccounts As String = "", sPreview As String = ""
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                ReportFolder()
+                Enter(r, "1013", "3013", "100", "J13 ledger")
+                Save(r)
+                Pick(r, "J13 ledger")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "btn_Click", r.btn5)
+                Assert.Equal("1013-1013 01/01/2026-12/31/2026", sAccounts)
+                Dim sLedger As String = sPreview.Substring(sPreview.IndexOf("[TempLedger]"))
+                Assert.Contains(vbLf & "1013" & vbTab & #3/15/2026#.ToString() & vbTab, sLedger)
+                Assert.Contains(vbTab & "100" & vbTab & "0" & vbTab & r.txt2.Text & vbTab & vbTab & "3013" & vbTab & "J13 ledger" & vbTab, sLedger)
+            End Sub,
+            "frmPrintBox4GL", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmPrintBox4GL)
+                    sAccounts = d.txt0.Text & "-" & d.txt1.Text & " " & d.msk0.Text & "-" & d.msk1.Text
+                    Click(d, "cmd_Click", d.cmd0)
+                    Click(d, "cmd_Click", d.cmd2)
+                End Sub),
+            "frmPreview", New Action(Of Form)(
+                Sub(f)
+                    sPreview = CType(f, frmPreview).crview.Text
+                    f.Close()
+                End Sub))
+    End Sub
+End Class
