@@ -47,7 +47,12 @@ Public Module StartFixture
             t.IsBackground = True
             t.SetApartmentState(ApartmentState.STA)
             ' A modal window left open keeps the test domain from unloading: end the run, failed.
-            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() If busy OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal) Then Environment.Exit(1)
+            ' Else the UI thread ends its message loop before the domain unloads, so no paint is aborted.
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                If busy OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal) Then Environment.Exit(1)
+                ui.BeginInvoke(New Action(AddressOf Application.ExitThread))
+                t.Join(30000)
+            End Sub
             t.Start()
             ready.WaitOne()
         End If
