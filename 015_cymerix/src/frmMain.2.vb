@@ -191,7 +191,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' mnu2_10 is routed here too, but the mnu2_13 items are not wired to this handler.
     ''' </summary>
-    Private Sub Tools_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu2_0.Click, mnu2_1.Click, mnu2_2.Click, mnu2_3.Click, mnu2_4.Click, mnu2_5.Click, mnu2_6.Click, mnu2_10.Click, mnu2_7.Click, mnu2_8.Click, mnu2_9.Click
+    Private Sub Tools_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu2_0.Click, mnu2_1.Click, mnu2_2.Click, mnu2_3.Click, mnu2_4.Click, mnu2_5.Click, mnu2_6.Click, mnu2_10.Click, mnu2_7.Click, mnu2_8.Click, mnu2_9.Click, mnu2_11.Click
         Try
             Cursor = Cursors.WaitCursor
             Call Tools_Click(sender)

@@ -289,7 +289,7 @@ Partial Class frmMain
         '
         'mnu2
         '
-        Me.mnu2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu2_0, Me.mnu2_13, Me.mnu2_1, Me.mnu2_2, Me.mnu2_7, Me.mnu2_8, Me.mnu2_9, Me.sep2_0, Me.mnu2_3, Me.mnu2_4, Me.sep2_1, Me.mnu2_6, Me.sep2_3, Me.mnu2_5, Me.ToolStripSeparator7, Me.mnu2_10})
+        Me.mnu2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu2_0, Me.mnu2_13, Me.mnu2_1, Me.mnu2_2, Me.mnu2_7, Me.mnu2_8, Me.mnu2_9, Me.mnu2_11, Me.sep2_0, Me.mnu2_3, Me.mnu2_4, Me.sep2_1, Me.mnu2_6, Me.sep2_3, Me.mnu2_5, Me.ToolStripSeparator7, Me.mnu2_10})
         Me.mnu2.Name = "mnu2"
         Me.mnu2.Size = New System.Drawing.Size(47, 20)
         Me.mnu2.Text = "&Tools"

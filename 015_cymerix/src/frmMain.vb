@@ -73,6 +73,7 @@ Partial Public Class frmMain
     Friend WithEvents mnu2_7 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu2_7", .Text = "C&ountries"}
     Friend WithEvents mnu2_8 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu2_8", .Text = "C&urrencies"}
     Friend WithEvents mnu2_9 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu2_9", .Text = "&Report Headers"}
+    Friend WithEvents mnu2_11 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu2_11", .Text = "Ledger &Password"}
 
     ''' <summary>
     ''' Class-level Dim fields are Private and start as False. Without WithEvents, they take no part

@@ -129,7 +129,7 @@ Partial Class frmReportList
         '
         'mnu0
         '
-        Me.mnu0.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu0_0, Me.mnu0_1, Me.mnu0_2})
+        Me.mnu0.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu0_0, Me.mnu0_1, Me.mnu0_2, Me.mnu0_3})
         Me.mnu0.Name = "mnu0"
         Me.mnu0.Size = New System.Drawing.Size(51, 20)
         Me.mnu0.Text = "Na&mes"
@@ -536,6 +536,7 @@ Partial Class frmReportList
     Friend WithEvents mnu0_0 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnu0_1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnu0_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu0_3 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "mnu0_3", .Text = "Re&marks..."}
     Friend WithEvents mnu1_0 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnu1_0_0 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnu1_1 As System.Windows.Forms.ToolStripMenuItem

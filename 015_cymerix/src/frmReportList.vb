@@ -806,6 +806,27 @@ Partial Public Class frmReportList
     End Sub
 
     ''' <summary>
+    ''' Names > Remarks edits the remarks of the selected entry in the remarks lookup (frmText) and
+    ''' saves them to its row, in the table that EditReport reads it from.
+    ''' </summary>
+    Private Sub mnu0_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu0_3.Click
+        Dim oClass As New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
+        Try
+            With grd2.Rows(grd2.SelectedRows.Item(0).Index)
+                RemarksLookupValue(.Cells(2))
+                oClass.SetSQLFields("Remarks", Trim(.Cells(2).Value), eFType.CharFieldType)
+                ReDim arrWhere(2)
+                arrWhere(0).Name = "Module" : arrWhere(0).Value = " = " & CInt(.Cells(7).Value)
+                arrWhere(1).Name = "Report" : arrWhere(1).Value = " = " & CInt(.Cells(5).Value)
+                arrWhere(2).Name = "Key" : arrWhere(2).Value = " = " & CInt(.Cells(6).Value)
+                BLLDF.UpdateData(DatabaseFunctionBL.DB_COMPANY, oClass.GetSQLFields, If(CInt(.Cells(7).Value) = 12, "Report Names 1", "Report Names"), arrWhere)
+            End With
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Deletes the selected entry after confirmation and lock checks, then removes its grid row.
     ''' </summary>
     Private Sub DeleteData()

@@ -53,6 +53,9 @@ Module modCCFinancial
                     frmReports.ShowDialog()
                     frmReports.Dispose()
 
+                Case 11
+                    CheckModulePassword("GL_Password")
+
                 Case 5 'copy OF tables
                     ' Values are set on the form before ShowDialog so the dialog already has them
                     ' when it loads.
