@@ -124,7 +124,7 @@ Public Class TablesTests
 
     ' Chart of Accounts (cmd713): classes, groups and accounts added (no code 3, a used code 421),
     ' a group moved to another class, an account and a category changed, an account with a
-    ' booking kept (307) and one without deleted; closing rebuilds MLGTree.
+    ' booking kept (307), one without and the empty group T110 deleted; closing rebuilds MLGTree.
     <Fact>
     Public Sub ChartOfAccounts()
         Ui(Sub()
@@ -186,17 +186,63 @@ Public Class TablesTests
                Assert.Equal("Cash CHF", Col("SELECT Chatext FROM MLG001 WHERE Chanum = 'T1000'"))
                Assert.Equal(sCat & " - Assets", c.sstv.Nodes(0).Text)
                X("INSERT INTO MLG005 (Bkgacctnum, Bkgentrydate) VALUES ('T1000', #01/15/2026#)")
-               Dim n1010 As String = nr("T1010")
-               For Each s As String In {nr("T1000"), n1010}
+               Dim n1010 As String = nr("T1010"), n110 As String = nr("T110")
+               For Each s As String In {nr("T1000"), n1010, n110}
                    c.sstv.SelectedNode = c.sstv.Nodes.Find(s, True)(0)
                    c.btn3.PerformClick()
                Next
-               Assert.Empty(c.sstv.Nodes.Find(n1010, True))
-               Assert.Equal({Msg(3), Msg(421), Msg(307), Msg(6)}, Msgs)
-               Assert.Equal("T1000", Col("SELECT Code FROM [Chart of Accounts] WHERE Code IN ('T1000', 'T1010')") & Col("SELECT * FROM MLG001 WHERE Chanum = 'T1010'"))
+               Assert.Empty(c.sstv.Nodes.Find(n1010, True).Concat(c.sstv.Nodes.Find(n110, True)))
+               Assert.Equal({Msg(3), Msg(421), Msg(307), Msg(6), Msg(6)}, Msgs)
+               Assert.Equal("T1000", Col("SELECT Code FROM [Chart of Accounts] WHERE Code IN ('T1000', 'T1010', 'T110')") & Col("SELECT * FROM MLG001 WHERE Chanum = 'T1010'"))
                c.btn0.PerformClick()
                Assert.Equal("T10|Assets|T100|Cash", Col("SELECT Class, [Class Text], [Group], [Group Text] FROM MLGTree WHERE Chanum = 'T1000'"))
                X("DELETE FROM MLG005 WHERE Bkgacctnum = 'T1000'")
+           End Sub)
+    End Sub
+
+    ' Cost accounting (g_bCCCOFlag, off since the CCCO module was unbundled) with a category 5
+    ' (its Kind 0 row as the chart fill writes it): a class added under it in frmChartGroup links
+    ' class L20 of category 2 in frmChartLinkGroup (btn7); opened again it shows the link, removed
+    ' (LinkKA 0, which the form reads as unlinked).
+    <Fact>
+    Public Sub ChartLinkGroup()
+        Ui(Sub()
+               X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category) VALUES ('KA', 'Cost accounting', 0, 5)")
+               X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('L20', 'Loans', 1, 2, 'L20', 4)")
+               X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('L2000', 'Bank loan', 4, 2, 'L20', 4)")
+               modDeclares.globalvars.g_bCCCOFlag = True
+               Try
+                   Nav("cmd713")
+                   Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
+                   c.sstv.SelectedNode = c.sstv.Nodes(4)
+                   Answer(Of frmChartGroup)(Sub(g)
+                       g.txt0.Text = "KS" : g.txt1.Text = "Cost centres"
+                       g.opt3.PerformClick() : Pick(g.cbo0, "KA ") : g.cmd1.PerformClick()
+                       g.Close()
+                   End Sub)
+                   c.tsm0.PerformClick()
+                   Dim nr As String = Col("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'KS'")
+                   Assert.Equal("1|5", Col("SELECT Kind, Category FROM [Chart of Accounts] WHERE Code = 'KS'"))
+                   c.sstv.SelectedNode = c.sstv.Nodes.Find(nr, True)(0)
+                   Answer(Of frmChartLinkGroup)(Sub(l)
+                       l.lst1.SelectedIndex = l.lst1.Items.IndexOf("L20" & vbTab & "Loans")
+                       l.cmd2.PerformClick() : l.cmd1.PerformClick()
+                   End Sub)
+                   c.btn7.PerformClick()
+                   Assert.Equal(nr, Col("SELECT LinkKA FROM [Chart of Accounts] WHERE Code = 'L20'"))
+                   Dim linked As New List(Of Object)
+                   Answer(Of frmChartLinkGroup)(Sub(l)
+                       linked.AddRange(l.lst0.Items.Cast(Of Object))
+                       l.cmd3.PerformClick() : l.cmd0.PerformClick()
+                   End Sub)
+                   c.btn7.PerformClick()
+                   Assert.Equal({"L20" & vbTab & "Loans"}, linked)
+                   Assert.Equal("0", Col("SELECT LinkKA FROM [Chart of Accounts] WHERE Code = 'L20'"))
+                   X("DELETE FROM [Chart of Accounts] WHERE Code IN ('KA', 'KS', 'L20', 'L2000')")
+                   c.btn0.PerformClick()
+               Finally
+                   modDeclares.globalvars.g_bCCCOFlag = False
+               End Try
            End Sub)
     End Sub
 
