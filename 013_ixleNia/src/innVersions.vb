@@ -232,6 +232,7 @@ Public Class innVersions
 
     Property g_bElvomex As Boolean
 
-    Property g_bGL1ModOK As Boolean
+    ' The G/L module is the financial program's own: its account lookups and checks read this.
+    Property g_bGL1ModOK As Boolean = True
 
 End Class

@@ -550,13 +550,37 @@ Partial Public Class frmFinancialOptions
     End Function
 
     ''' <summary>
+    ''' Writes sValue into column sColumn of the Defaults row of module nModule, table sTable and
+    ''' field sField, adding the row when there is none.
+    ''' </summary>
+    Private Sub SaveDefault(ByVal nModule As Short, ByVal sTable As String, ByVal sField As String, ByVal sColumn As String, ByVal sValue As String, ByVal nType As Short)
+        Dim dvCode As New DataView
+        Dim bFound As Boolean = FindADORecord(0, 1, dvCode, "Defaults", "Module;Table;Field", "1;" & nModule & ";2;" & sTable & ";2;" & sField, "", False)
+        Dim utTemp As New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
+        If Not bFound Then
+            utTemp.SetSQLFields("Module", CStr(nModule), 0)
+            utTemp.SetSQLFields("Table", sTable, 1)
+            utTemp.SetSQLFields("Field", sField, 1)
+        End If
+        utTemp.SetSQLFields(sColumn, sValue, nType)
+        arrField = utTemp.GetSQLFields
+        If bFound Then
+            ReDim arrWhere(0)
+            arrWhere(0).Name = "Nr"
+            arrWhere(0).Value = " = " & dvCode(0)("Nr").ToString
+            BLLDF.UpdateData(1, arrField, "Defaults", arrWhere)
+        Else
+            BLLDF.AddData(1, arrField, "Defaults")
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Saves the A/R pages under the keys DisplayOptions and DisplayDataAR read them from: the
     ''' options to the profile, the counters, and the MLC001 defaults (module 5) to Defaults.
     ''' </summary>
     Private Function SaveData1AR() As Boolean
-        Dim i As Integer, nType As Short, bFound As Boolean
+        Dim i As Integer, nType As Short
         Dim sHelp As String = "", sColumn As String = "", sValue As String = ""
-        Dim dvCode As DataView, utTemp As CreateutField
         Dim sFields() As String = {"Cusacctn1", "Cusacctn2", "Cuscond", "Cusboni", "Cusvatcat", "Cusabc", "Cuscurrency"}
 
         Try
@@ -587,25 +611,7 @@ Partial Public Class frmFinancialOptions
                         sHelp = "Cuscredit" : sColumn = "Numeric Value" : nType = 0
                         sValue = Str(g_DataFunctions.GetValue(txt80.Text, False))
                 End Select
-
-                dvCode = New DataView
-                bFound = FindADORecord(0, 1, dvCode, "Defaults", "Module;Table;Field", "1;5;2;MLC001;2;" & sHelp, "", False)
-                utTemp = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
-                If Not bFound Then
-                    utTemp.SetSQLFields("Module", "5", 0)
-                    utTemp.SetSQLFields("Table", "MLC001", 1)
-                    utTemp.SetSQLFields("Field", sHelp, 1)
-                End If
-                utTemp.SetSQLFields(sColumn, sValue, nType)
-                arrField = utTemp.GetSQLFields
-                If bFound Then
-                    ReDim arrWhere(0)
-                    arrWhere(0).Name = "Nr"
-                    arrWhere(0).Value = " = " & dvCode(0)("Nr").ToString
-                    BLLDF.UpdateData(1, arrField, "Defaults", arrWhere)
-                Else
-                    BLLDF.AddData(1, arrField, "Defaults")
-                End If
+                SaveDefault(5, "MLC001", sHelp, sColumn, sValue, nType)
             Next i
 
             cmd0.Enabled = False
@@ -621,9 +627,8 @@ Partial Public Class frmFinancialOptions
     ''' (module 6) to Defaults.
     ''' </summary>
     Private Function SaveData1AP() As Boolean
-        Dim i As Integer, nType As Short, bFound As Boolean
+        Dim i As Integer, nType As Short
         Dim sHelp As String = "", sColumn As String = "", sValue As String = ""
-        Dim dvCode As DataView, utTemp As CreateutField
         Dim sFields() As String = {"Supacctn1", "Supacctn2", "Supcond", "Supvatcat", "Supcurrency"}
 
         Try
@@ -662,25 +667,7 @@ Partial Public Class frmFinancialOptions
                         sHelp = IIf(i = 16, "Supcreditline", "Supminorder") : sColumn = "Numeric Value" : nType = 0
                         sValue = Str(g_DataFunctions.GetValue(tbp12.Controls("txt" & CStr(i + 35)).Text, False))
                 End Select
-
-                dvCode = New DataView
-                bFound = FindADORecord(0, 1, dvCode, "Defaults", "Module;Table;Field", "1;6;2;MLS001;2;" & sHelp, "", False)
-                utTemp = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
-                If Not bFound Then
-                    utTemp.SetSQLFields("Module", "6", 0)
-                    utTemp.SetSQLFields("Table", "MLS001", 1)
-                    utTemp.SetSQLFields("Field", sHelp, 1)
-                End If
-                utTemp.SetSQLFields(sColumn, sValue, nType)
-                arrField = utTemp.GetSQLFields
-                If bFound Then
-                    ReDim arrWhere(0)
-                    arrWhere(0).Name = "Nr"
-                    arrWhere(0).Value = " = " & dvCode(0)("Nr").ToString
-                    BLLDF.UpdateData(1, arrField, "Defaults", arrWhere)
-                Else
-                    BLLDF.AddData(1, arrField, "Defaults")
-                End If
+                SaveDefault(6, "MLS001", sHelp, sColumn, sValue, nType)
             Next i
 
             cmd0.Enabled = False

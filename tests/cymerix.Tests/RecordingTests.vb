@@ -301,6 +301,27 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
+    ' The recurring page's account button (lkp8) picks the account in frmMLG001 (LookUpAccounts);
+    ' it comes back into the debit box with its name.
+    <Fact>
+    Public Sub RecurringPagePicksAnAccountInTheList()
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "2013")
+                r.tabc1.SelectedIndex = 2
+                Click(r, "LookUpDate_Click", r.lkp8)
+                Assert.Equal({"2013", "A2013"}, {r.txtR0.Text, r.lbl62.Text})
+                Click(r, "cmdR_Click", r.cmd5)
+                r.tabc1.SelectedIndex = 0
+            End Sub,
+            "frmMLG001", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmMLG001)
+                    d.grd.CurrentCell = Row(d.grd, 0, "2013").Cells(0)
+                    d.cmd1.PerformClick()
+                End Sub))
+    End Sub
+
     ' Transient clearing: frmTranscientBooking (toolbar 18) lists the entries on a clearing account
     ' and books them back on the date given, linking both through TFlag.
     <Fact>
