@@ -266,8 +266,10 @@ Public Class frmChartAccount
                 For Each sFlag In New String() {"Class", "Group", "Subgroup"}
                     CreateutField.SetSQLFields(sFlag, rsParent(0)(sFlag).ToString, 1)
                 Next
-                ' Boolean fields can't be left null.
-                For Each sFlag In New String() {"VAT Group Flag", "Depr Group Flag", "Locked", "Allow FC", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Productive", "Transcient", "Bruttogewinn"}
+                ' Boolean fields can't be left null. Locked set is what the journal and the account
+                ' lookups take as "entries allowed" (groups are saved with it cleared).
+                CreateutField.SetSQLFields("Locked", True, 3)
+                For Each sFlag In New String() {"VAT Group Flag", "Depr Group Flag", "Allow FC", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Productive", "Transcient", "Bruttogewinn"}
                     CreateutField.SetSQLFields(sFlag, False, 3)
                 Next
                 CreateutField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)
@@ -308,7 +310,9 @@ Public Class frmChartAccount
                     arrWhere(0).Value = "='" & Replace(sCode, "'", "''") & "'"
                     BLLDF.UpdateData(1, CreateutField.GetSQLFields, "MLG001", arrWhere)
                 Else
-                    For Each sFlag In New String() {"Chalock", "ChaAllowFC", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Transcient", "Bruttogewinn"}
+                    ' Chalock mirrors Locked of [Chart of Accounts], as when MLG001 is first filled.
+                    CreateutField.SetSQLFields("Chalock", True, 3)
+                    For Each sFlag In New String() {"ChaAllowFC", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Transcient", "Bruttogewinn"}
                         CreateutField.SetSQLFields(sFlag, False, 3)
                     Next
                     CreateutField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)

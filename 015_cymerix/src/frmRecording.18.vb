@@ -331,9 +331,9 @@ Partial Public Class frmRecording
 
                     End Try
 
-                Case 16 ' Transient Booking
+                Case 16 ' Single Booking
                     ' sSingleBook 0 puts "DIV" on the debit account and 1 on the credit account.
-                    ' Other values only move focus to txt2.
+                    ' Other values only open the dialog.
                     Select Case sSingleBook
 
                         Case 0   '  Recording of the Transient Booking
@@ -343,7 +343,11 @@ Partial Public Class frmRecording
                             txt1.Text = "DIV"
                             globalVarsGL.g_sBookTemplate = "Credit"
                     End Select
-                    txt2.Focus()
+                    ' The collective booking dialog frmSingleBooking; its CloseForm hands the lines
+                    ' back to this entry, and SaveData writes them through SaveData2. Cancelled, the
+                    ' dialog goes, so a later split page booking is not taken for its lines.
+                    LoadMultiRec()
+                    If Not ChkSingleBooking.Checked Then My.Forms.frmSingleBooking = Nothing
 
                 Case 17 ' Import Data 
                     frmImportData.Text = F.StripULine(btn17.Text)

@@ -274,9 +274,13 @@ Partial Public Class frmRecording
                     Catch ex As Exception
                     End Try
                 Else '== multi
-                    ' bCopyAndExhange decides which split save routine runs.
+                    ' bCopyAndExhange decides which split save routine runs; lines entered in the
+                    ' dialog frmSingleBooking (toolbar Single Booking) are written by SaveData2.
                     If bCopyAndExhange Then
                         bReturn = SB_SaveData2_CopyExchange()
+                    ElseIf My.Forms.m_frmSingleBooking IsNot Nothing Then
+                        bReturn = SaveData2()
+                        My.Forms.frmSingleBooking = Nothing
                     Else
                         bReturn = SB_SaveData2()
                     End If

@@ -1089,7 +1089,7 @@ Partial Class frmRecording
         Me.btn16.Name = "btn16"
         Me.btn16.Size = New System.Drawing.Size(23, 22)
         Me.btn16.Text = "Single Booking"
-        Me.btn16.Visible = False
+        Me.btn16.Visible = True
         '
         'tss7
         '

@@ -271,6 +271,69 @@ Public Class RecordingTests
             End Sub)
     End Sub
 
+    ' A split line with only a VAT amount (txtSB6) asks for its side in frmVATSide; the credit side
+    ' chosen there books the VAT on the credit of the VAT account.
+    <Fact>
+    Public Sub VATSideOfASplitLine()
+        Dim sSide As String = ""
+        Journal(
+            Sub(r)
+                Accounts("", "1113", "3113")
+                Accounts("V13", "3813")
+                Enter(r, "", "3113", "108", "J13 side")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "LookUpDate_Click", r.lkp14)
+                For Each ln In {"1113|108||", "3813|||8", "3113||100|"}
+                    Dim v = ln.Split("|"c)
+                    r.txtSB0.Text = v(0) : Click(r, "txtSB_LostFocus", r.txtSB0)
+                    r.txtSB1.Text = "J13 vline" : r.txtSB2.Text = v(1) : r.txtSB3.Text = v(2)
+                    Click(r, "txtSB_LostFocus", r.txtSB2) : Click(r, "txtSB_LostFocus", r.txtSB3)
+                    If v(3) <> "" Then r.txtSB6.Text = v(3)
+                    Boxes(Sub() Click(r, "cmdSB_Click", r.cmd4))
+                Next
+                Boxes(Sub() Click(r, "cmdSB_Click", r.cmd10))
+                Assert.Equal("H", sSide)
+                Assert.Equal({"1113|108|", "3813||0", "2213||8", "3113||100"}, Rows("SELECT Bkgacctnum, BkgamountDebit, BkgamountCredit FROM MLG005T WHERE Bkgtext = 'J13 vline' ORDER BY Bkgvouchseq"))
+            End Sub,
+            "frmVATSide", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmVATSide).opt1.Checked = True
+                    sSide = CType(f, frmVATSide).BookingSide
+                    CType(f, frmVATSide).cmd0.PerformClick()
+                End Sub))
+    End Sub
+
+    ' Collective booking in the dialog frmSingleBooking (toolbar Single Booking, btn16): its lines
+    ' come back to the entry as DIV and are saved under one transaction on the entry's date.
+    <Fact>
+    Public Sub SingleBookingDialog()
+        Journal(
+            Sub(r)
+                Accounts("", "1113", "1213", "3113")
+                r.msk0.Text = "03/18/2026"
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "btn_Click", r.btn16)
+                Assert.Equal({"DIV", "300.00"}, {r.txt0.Text, r.txt4.Text})
+                Assert.Empty(Save(r))
+                Dim l = Rows("SELECT BkgTranNr, Bkgentrydate, Bkgacctnum, BkgamountDebit, BkgamountCredit FROM MLG005T WHERE Bkgtext LIKE 'J13 dialog%' ORDER BY Bkgvouchseq")
+                Assert.Single(l.Select(Function(s) s.Split("|"c)(0)).Distinct())
+                Assert.Equal({"03/18/2026 00:00:00|1113|200|", "03/18/2026 00:00:00|1213|100|", "03/18/2026 00:00:00|3113||300"}, l.Select(Function(s) s.Substring(s.IndexOf("|") + 1)))
+                Assert.Contains("03/18/2026|DIV|J13 dialog 1113|300.00", Grid(r.grd0, 0, 1, 6, 7))
+            End Sub,
+            "frmSingleBooking", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmSingleBooking)
+                    For Each ln In {"1113|200|", "1213|100|", "3113||300"}
+                        Dim v = ln.Split("|"c)
+                        d.txt0.Text = v(0) : Click(d, "txt_LostFocus", d.txt0)
+                        d.txt1.Text = "J13 dialog " & v(0) : d.txt2.Text = v(1) : d.txt3.Text = v(2)
+                        Click(d, "txt_LostFocus", d.txt2) : Click(d, "txt_LostFocus", d.txt3)
+                        Boxes(Sub() Click(d, "cmd_Click", d.cmd2))
+                    Next
+                    Click(d, "cmd_Click", d.cmd1)
+                End Sub))
+    End Sub
+
     ' Standing orders: a weekly order saved on the recurring page, then booked up to a date in
     ' frmBookStanding (toolbar 13); the booked one turns inactive.
     <Fact>

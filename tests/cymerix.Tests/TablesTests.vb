@@ -160,6 +160,8 @@ Public Class TablesTests
                Next
                Assert.Equal("T10|T100|4", Col("SELECT Class, [Group], Kind FROM [Chart of Accounts] WHERE Code = 'T1010'"))
                Assert.Equal("T100", Col("SELECT Chagroup FROM MLG001 WHERE Chanum = 'T1000'"))
+               ' A new account is open for entries (Locked / Chalock set), as the journal asks.
+               Assert.Equal("True|True", Col("SELECT c.Locked, m.Chalock FROM [Chart of Accounts] c, MLG001 m WHERE c.Code = 'T1000' AND m.Chanum = 'T1000'"))
                Assert.Equal(2, node("T100").Nodes.Count)
                ' Group T110 moved from class T10 to class T20.
                c.sstv.SelectedNode = node("T110")
