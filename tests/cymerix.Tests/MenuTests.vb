@@ -129,9 +129,6 @@ Public Class MenuTests
                                                    n += 1
                                                    e.Cancel = True
                                                End Sub
-            For Each o As Object In {g_DataFunctions, g_DataFunctionsDB}
-                CType(o.GetType().GetField("c_INI", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o), fenmeTia.INIManager).INIFilename = profile.INIFilename
-            Next
             BLLDF.ExecuteSQL(1, "CREATE TABLE TmpMenu (Nr INTEGER)")
             g_DataFunctions.SaveTemp2INI("TmpMenu", sKey)
             AddHandler M.FormClosing, h

@@ -37,11 +37,6 @@ Public Class ReportTests
         StartFixture.Start()
         If sRpt IsNot Nothing Then Return
         OnUi(Sub()
-                 ' The data functions find their INI through HOME and winDir (as run.sh sets them);
-                 ' here it is the fixture's, so the temporary tables they record are dropped again.
-                 For Each o As Object In {modDeclares.g_DataFunctions, modDeclares.g_DataFunctionsDB}
-                     CType(o.GetType().GetField("c_INI", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o), fenmeTia.INIManager).INIFilename = modDeclares.profile.INIFilename
-                 Next
                  sRpt = Path.Combine(StartFixture.Folder, "rpt")
                  Directory.CreateDirectory(sRpt)
                  ' The Crystal stand-in reads the layout's formula names from the file.

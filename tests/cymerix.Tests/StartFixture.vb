@@ -129,7 +129,16 @@ Public Module StartFixture
                     Recording = Global.cymerix.My.MyProject.Forms.m_frmRecording
                     RecordingInMain = Recording IsNot Nothing AndAlso Recording.Visible AndAlso Recording.MdiParent Is Global.cymerix.My.MyProject.Forms.m_frmMain
                 End Sub)
-                If RecordingInMain Then Return
+                If RecordingInMain Then
+                    ' The data functions find their INI through HOME and winDir as run.sh sets them;
+                    ' here they get the fixture's, as profile did above.
+                    OnUi(Sub()
+                        For Each o As Object In {modDeclares.g_DataFunctions, modDeclares.g_DataFunctionsDB}
+                            CType(o.GetType().GetField("c_INI", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o), fenmeTia.INIManager).INIFilename = ini
+                        Next
+                    End Sub)
+                    Return
+                End If
                 Thread.Sleep(100)
             Next
             Throw New TimeoutException("frmRecording did not open in frmMain")

@@ -46,32 +46,9 @@ Public Class TablesTests
         If d IsNot Nothing Then Again(CType(d, Form))
     End Sub
 
-    ' The GL schema steps of the session-start upgrade (modSFunctions.TableStructure) and its fill
-    ' of an empty chart (S129); it takes the version of the entry assembly, which the runner has not.
-    Private Shared Sub Upgrade()
-        If Rows("SELECT * FROM [Chart of Accounts] WHERE Nr = 0").Columns.Contains("Deactivate") Then Return
-        Dim a() As Object = {New DataTable, New DataTable}
-        GetType(frmMain).Assembly.GetType("cymerix.modSFunctions").GetMethod("ProcessSchema", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, a)
-        Dim v As Version = GetType(frmMain).Assembly.GetName().Version
-        Dim gl As New bradeZo.ctsGL(modDeclares.g_nDatabaseType, modDeclares.BLLDF, modDeclares.g_DataFunctionsDB, modDeclares.g_DataFunctions)
-        gl.OldVersion = modDeclares.g_DataFunctionsDB.GetCTF("FGL6", "")
-        gl.CurVersion = Format(v.Major, "0000") & "." & Format(v.Minor, "0000") & "." & Format(v.Revision, "0000")
-        gl.dtIndex = CType(a(0), DataTable) : gl.dtColumn = CType(a(1), DataTable)
-        For n As Short = 0 To 55
-            gl.RunTableStructure(gl.GetStructureName(n))
-        Next
-        gl.S129Routines()
-    End Sub
-    ' The shipped main catalog has no Currencies and Currency Formats, by which amounts are read
-    ' and shown; ctAdmin makes them, with the company currency CHF and NOK.
+    ' The shipped main catalog holds CHF in format 1; the exchange rates take NOK as well.
     Private Shared Sub Currencies()
-        Dim ct As New bradeZo.ctAdmin(modDeclares.g_nDatabaseType, modDeclares.BLLDF)
-        If Not modDeclares.BLLDF.TableExists(0, "Currencies") Then ct.CreateTable(1, 4, 0)
-        If Not modDeclares.BLLDF.TableExists(0, "Currency Formats") Then ct.CreateTable(1, 5, 0)
-        If Rows("SELECT * FROM [Currency Formats] WHERE Nr = 1", 0).Rows.Count = 0 Then X("INSERT INTO [Currency Formats] (Nr, Rounding, [Decimal Digits], [Show Thousands], [Thousands Separator], [Show Decimals], [Decimal Separator]) VALUES (1, 1, 2, True, ',', True, '.')", 0)
-        For Each s As String In {"CHF", "NOK"}
-            If Rows("SELECT * FROM Currencies WHERE Currency = '" & s & "'", 0).Rows.Count = 0 Then X("INSERT INTO Currencies (Currency, Unit, [Text], ISO, Format) VALUES ('" & s & "', 1, '" & s & "', '" & s & "', 1)", 0)
-        Next
+        If Rows("SELECT * FROM Currencies WHERE Currency = 'NOK'", 0).Rows.Count = 0 Then X("INSERT INTO Currencies (Currency, Unit, [Text], ISO, Format) VALUES ('NOK', 1, 'NOK', 'NOK', 1)", 0)
     End Sub
     Private Shared Sub Accounts()
         For Each s As String In {"1020|Bank|1", "3200|Sales|4", "3210|Services|4", "2201|VAT due|2", "1171|Input VAT|1"}
@@ -84,7 +61,7 @@ Public Class TablesTests
         Start()
         Dim keys As New List(Of String)(StartFixture.Answers.Keys)
         OnUi(Sub()
-                 Upgrade() : Currencies() : Msgs.Clear()
+                 Currencies() : Msgs.Clear()
                  StartFixture.Answers("") = Sub(f)
                                                 Msgs.Add(CStr(f.GetType().GetField("msgbox_text", NP).GetValue(f)))
                                                 f.DialogResult = DialogResult.Yes
