@@ -106,13 +106,14 @@ Public Class MenuTests
         Assert.Equal(nTest & "|Test AG|True", s)
     End Sub
 
-    ' Mono shows its own "no printers" box where no printer is set up; either way a window opens.
+    ' Where no printer is set up, Mono's page setup shows its own "no printers" box: the one
+    ' window that opens must come from frmMain's PageSetupDialog.
     <Fact>
     Public Sub PrintSetupOpensThePageSetup()
         Start()
         Dim n As Integer
         Modal(New A From {{"", Sub(f)
-            n += 1
+            If New Diagnostics.StackTrace().GetFrames().Any(Function(fr) fr.GetMethod().DeclaringType Is GetType(PageSetupDialog)) Then n += 1
             f.Close()
         End Sub}}, Sub() M.mnu0_3.PerformClick())
         Assert.Equal(1, n)
