@@ -724,7 +724,7 @@ Public Class frmCountry
         Dim Drv As DataRowView                  'Data row view
 
         Try
-            If SaveData() = True Then
+            If ValidRecord() AndAlso SaveData() = True Then
 
                 'If sort change then show all records in new order
                 If grd.RowCount > 0 Then

@@ -13,7 +13,7 @@ Public Class frmNewCompany
                     Me.Close()
                 Case 1
                     Fbd0.InitialDirectory = "My Documents:\"
-                    Fbd0.Filter = "Database files (*.mdb)|*.mdb"
+                    Fbd0.Filter = "Database files (*.mdb)|*.mdb;*.MDB"
                     Fbd0.FilterIndex = 2
                     Fbd0.RestoreDirectory = True
 
@@ -41,8 +41,8 @@ Public Class frmNewCompany
         Dim bolGoNext As Boolean
 
         Try
-            Dim mCpymdb As String = Trim(txt1.Text)
-            ' Looks up the company by file name alone, without the folder.
+            ' Looks up the company by its full path, as frmCompanies.SaveCompany stores it.
+            Dim mCpymdb As String = Trim(txt0.Text)
             bolGoNext = FindADORecord(0, 0, datacombo, "MLB001", "Cpymdb", mCpymdb, "", False)
 
             If datacombo.Count > 0 Then
@@ -64,13 +64,12 @@ Public Class frmNewCompany
                 End If
                 mSelect.SetSQLFields("Cpyshon", strCpyShon, 1)
                 mSelect.SetSQLFields("Cpyname", strCpyname, 1)
-                mSelect.SetSQLFields("Cpymdb", txt1.Text, 1)
+                mSelect.SetSQLFields("Cpymdb", mCpymdb, 1)
                 arrField = mSelect.GetSQLFields
 
                 BLLDF.AddData(0, arrField, "MLB001")
 
-                ' Cpynum is not among the fields written, so the new number is read back by file
-                ' name.
+                ' Cpynum is not among the fields written, so the new number is read back by path.
                 bolReturn = FindADORecord(0, 0, newdatacombo, "MLB001", "Cpymdb", mCpymdb, "", False)
 
                 If newdatacombo.Count > 0 Then

@@ -80,7 +80,7 @@ Partial Class frmReports
         '
         'cmd3
         '
-        Me.cmd3.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmd3.DialogResult = System.Windows.Forms.DialogResult.None
         Me.cmd3.Location = New System.Drawing.Point(414, 37)
         Me.cmd3.Name = "cmd3"
         Me.cmd3.Size = New System.Drawing.Size(109, 25)
@@ -90,7 +90,7 @@ Partial Class frmReports
         '
         'cmd2
         '
-        Me.cmd2.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmd2.DialogResult = System.Windows.Forms.DialogResult.None
         Me.cmd2.Location = New System.Drawing.Point(414, 6)
         Me.cmd2.Name = "cmd2"
         Me.cmd2.Size = New System.Drawing.Size(109, 25)
@@ -167,7 +167,7 @@ Partial Class frmReports
         '
         'cmd1
         '
-        Me.cmd1.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmd1.DialogResult = System.Windows.Forms.DialogResult.None
         Me.cmd1.Location = New System.Drawing.Point(425, 51)
         Me.cmd1.Name = "cmd1"
         Me.cmd1.Size = New System.Drawing.Size(109, 25)

@@ -21,7 +21,6 @@ Public Class frmReports
     ''' </summary>
     Private Sub cmd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd1.Click, cmd2.Click, cmd3.Click, lst.DoubleClick
         Dim n As Integer = lst.SelectedIndex
-        Me.DialogResult = DialogResult.None
         If n < 0 Then Exit Sub
         If sender Is cmd3 Then
             Dim fld As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
@@ -35,8 +34,8 @@ Public Class frmReports
             dv = BLLDF.ExecuteDataTable(1, "SELECT * FROM Reports ORDER BY Variable").DefaultView
         End If
         Panel1.Enabled = (sender Is cmd1 Or sender Is lst)
-        lbl1.Tag = dv(n)("Variable").ToString
-        lbl2.Tag = dv(n)("Label 0").ToString
+        lbl1.Text = Split(lbl1.Text, ":")(0) & ": " & dv(n)("Variable").ToString
+        lbl2.Text = Split(lbl2.Text, ":")(0) & ": " & dv(n)("Label 0").ToString
         txt0.Text = dv(n)("Label 1").ToString
         txt1.Text = dv(n)("Label 2").ToString
         txt3.Text = dv(n)("Label 3").ToString

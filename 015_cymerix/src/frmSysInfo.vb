@@ -12,14 +12,14 @@ Public Class frmSysInfo
 
             ShowItems()
 
-            ' All three lists use message nBase + 89 for the first column and nBase + 90 for the
-            ' second.
-            ListView1.Columns(0).Text = g_Messages.ShowMessage(globalvars.nBase + 89)
-            ListView1.Columns(1).Text = g_Messages.ShowMessage(globalvars.nBase + 90)
-            ListView2.Columns(0).Text = g_Messages.ShowMessage(globalvars.nBase + 89)
-            ListView2.Columns(1).Text = g_Messages.ShowMessage(globalvars.nBase + 90)
-            ListView3.Columns(0).Text = g_Messages.ShowMessage(globalvars.nBase + 89)
-            ListView3.Columns(1).Text = g_Messages.ShowMessage(globalvars.nBase + 90)
+            ' All three lists use message nBase3 + 89 (Item) for the first column and nBase3 + 90
+            ' (Value) for the second.
+            ListView1.Columns(0).Text = g_Messages.ShowMessage(globalvars.nBase3 + 89)
+            ListView1.Columns(1).Text = g_Messages.ShowMessage(globalvars.nBase3 + 90)
+            ListView2.Columns(0).Text = g_Messages.ShowMessage(globalvars.nBase3 + 89)
+            ListView2.Columns(1).Text = g_Messages.ShowMessage(globalvars.nBase3 + 90)
+            ListView3.Columns(0).Text = g_Messages.ShowMessage(globalvars.nBase3 + 89)
+            ListView3.Columns(1).Text = g_Messages.ShowMessage(globalvars.nBase3 + 90)
         Catch ex As Exception
         End Try
     End Sub

@@ -890,8 +890,10 @@ Partial Module modGLFunctions1
 			Else
 				globalVarsGL.g_nPrevLocked = globalVarsGL.g_nPrevPeriods
 				Cls_MLG000_Util.SetSQLFields("AccClosedUntilP", CStr(globalVarsGL.g_nPrevPeriods), 0)
-				' Closing the previous year also clears the flag for working on the previous year.
+				' Closing the previous year also clears the flag for working on the previous year,
+				' and the actual year is the working year again.
 				Cls_MLG000_Util.SetSQLFields("AccWorkOnPrevious", CStr(False), 3)
+				globalVarsGL.g_nActYearCurrent = True
 			End If
 
 			arrField = Cls_MLG000_Util.GetSQLFields

@@ -233,7 +233,8 @@ Public Class GLProcessingTests
     End Sub
 
     ' Yearend Statement (cmd730, frmYearEndBalance): trial bookings are posted, balances rebuilt and
-    ' checked, the year locked through its last period. An unbalanced voucher stops it first.
+    ' checked, the year locked through its last period. An unbalanced voucher stops it first. Closing
+    ' the previous year, worked on after the next one was opened, makes the next one the working year.
     <Fact>
     Public Sub YearEndClosesTheYear()
         Modal(New A From {{"frmYearEndBalance", Sub(f)
@@ -252,6 +253,12 @@ Public Class GLProcessingTests
             Assert.Equal("0", Cells("SELECT Count(*) FROM MLG005T"))
             Assert.Equal("6 80 0", Cells("SELECT ChanumMonthperiod, CharbalDebit, CharbalCredit FROM MLG010 WHERE Chanum = '1014' AND ChanumYearperiod = '2026'"))
             Assert.Equal("12", Cells("SELECT AccClosedUntil FROM MLG000"))
+            X("UPDATE MLG000 SET AccyearP = Accyear, AccPeriodsP = AccPeriods, AccCalendarStartP = AccCalendarStart, AccCalendarEndP = AccCalendarEnd, AccClosedUntilP = 0, " &
+              "Accyear = '2027', AccCalendarStart = #01/01/2027#, AccCalendarEnd = #12/31/2027#, AccClosedUntil = 0, AccWorkOnPrevious = True")
+            modGLFunctions.InitAcctInfo()
+            Main.cmd730.PerformClick()
+            Assert.Equal("2027 12 0", Cells("SELECT Accyear, AccClosedUntilP, AccWorkOnPrevious FROM MLG000"))
+            Assert.True(modGLDeclares.globalVarsGL.g_nActYearCurrent)
         End Sub)
     End Sub
 
