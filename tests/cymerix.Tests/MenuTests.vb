@@ -252,6 +252,30 @@ Public Class MenuTests
         Assert.Equal("42|25|Strasse 1|42", s)
     End Sub
 
+    ' Tools > Options shows a caption on each label, check box, option, group, page and button of
+    ' its pages (the controls ShowLabels captions), the ledger and company captions among them.
+    <Fact>
+    Public Sub OptionsShowTheirCaptions()
+        Start()
+        Dim empty As New List(Of String), s As String = ""
+        Dim walk As Action(Of Control) = Nothing
+        walk = Sub(c)
+                   For Each k As Control In c.Controls
+                       If TypeOf c Is TabControl Then CType(c, TabControl).SelectedTab = CType(k, TabPage)
+                       If {"cmd", "chk", "opt", "lbl", "grp", "tbp"}.Contains(Left(k.Name, 3)) AndAlso k.Visible AndAlso k.Text = "" Then empty.Add(k.Name)
+                       walk(k)
+                   Next
+               End Sub
+        Modal(New A From {{"frmFinancialOptions", Sub(f)
+            Dim o = CType(f, frmFinancialOptions)
+            walk(o)
+            s = String.Join("|", o.tbp2.Text, o.tbp14.Text, o.lbl5.Text, o.chk8.Text, o.lbl120.Text, o.lbl59.Text, o.cmd0.Text)
+            o.cmd1.PerformClick()
+        End Sub}}, Sub() M.mnu2_5.PerformClick())
+        Assert.Empty(empty)
+        Assert.Equal("G/L Options|Company|Records per page:|Voucher date as booking date for newly saved vouchers|Linked company:|Company name:|OK", s)
+    End Sub
+
     ' Tools > Remove OF Table empties [Open Forms] when the question is answered Yes, not on No.
     <Fact>
     Public Sub RemoveOFTableEmptiesOpenForms()
