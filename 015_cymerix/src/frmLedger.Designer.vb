@@ -198,7 +198,6 @@ Partial Class frmLedger
         '
         'cmd1
         '
-        Me.cmd1.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.cmd1.Location = New System.Drawing.Point(562, 109)
         Me.cmd1.Name = "cmd1"
         Me.cmd1.Size = New System.Drawing.Size(132, 25)
@@ -340,7 +339,6 @@ Partial Class frmLedger
         '
         'cnd3
         '
-        Me.cnd3.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.cnd3.Location = New System.Drawing.Point(558, 461)
         Me.cnd3.Name = "cnd3"
         Me.cnd3.Size = New System.Drawing.Size(130, 24)
@@ -350,7 +348,6 @@ Partial Class frmLedger
         '
         'cmd2
         '
-        Me.cmd2.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmd2.Location = New System.Drawing.Point(426, 461)
         Me.cmd2.Name = "cmd2"
         Me.cmd2.Size = New System.Drawing.Size(130, 25)

@@ -303,6 +303,58 @@ Public Class GLProcessingTests
         End Sub)
     End Sub
 
+    ' Account Ledger (cmd746, frmLedger): Search lists the picked account's bookings in the date range
+    ' with Balance and Count and leaves the dialog open (no DialogResult); Incl. Trial Bookings adds
+    ' the trial ones.
+    <Fact>
+    Public Sub AccountLedgerListsTheAccountsBookings()
+        Dim s As New List(Of String)
+        Modal(New A From {{"frmLedger", Sub(f)
+            With CType(f, frmLedger)
+                .lst0.SelectedIndex = .lst0.FindString("1014 ")
+                .msk0.Text = "03/01/2026" : .msk1.Text = "03/31/2026"
+                For Each b In {False, True}
+                    .chk0.Checked = b : .cmd1.PerformClick()
+                    s.Add(String.Join("|", .grd.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", {0, 2, 6, 7}.Select(Function(i) r.Cells(i).Value)))) &
+                          " " & .lblBalance.Text & " " & .lblCount.Text & " " & .DialogResult.ToString)
+                Next
+                .cmd0.PerformClick()
+            End With
+        End Sub}}, Sub()
+            Book("A14", 1, #3/10/2026#, "1014", "2014", 100)
+            Book("A14", 2, #3/12/2026#, "2014", "1014", 30)
+            Book("A14", 3, #4/2/2026#, "1014", "2014", 7)
+            modGLFunctions1.TransferTrial("", "", #4/30/2026#, True)
+            Book("A14", 4, #3/20/2026#, "1014", "2014", 5)
+            Main.cmd746.PerformClick()
+            Assert.Equal({"2014 1 100 0|2014 2 0 30 70.00 2 None", "2014 1 100 0|2014 2 0 30|2014 4 5 0 75.00 3 None"}, s)
+        End Sub)
+    End Sub
+
+    ' Its pages hold the G/L list page size (Options, List Page) of bookings (here trial ones, ticked as
+    ' it opens); Next and Previous Page stop at the last and the first page.
+    <Fact>
+    Public Sub AccountLedgerPagesByTheListPageSize()
+        Dim s As New List(Of String), n As Integer
+        Modal(New A From {{"frmLedger", Sub(f)
+            With CType(f, frmLedger)
+                .txt0.Text = "1014"
+                For Each c In {.cmd1, .cnd3, .cnd3, .cmd2}
+                    c.PerformClick()
+                    s.Add(.grd.Rows.Count & " " & .lblPage.Text & " " & .DialogResult.ToString)
+                Next
+                .cmd0.PerformClick()
+            End With
+        End Sub}}, Sub()
+            n = modDeclares.globalvars.g_PageCounterGL
+            For i As Integer = 1 To n + 1
+                Book("A14", i, #5/5/2026#, "1014", "2014", i)
+            Next
+            Main.cmd746.PerformClick()
+            Assert.Equal({n & " 1 / 2 None", "1 2 / 2 None", "1 2 / 2 None", n & " 1 / 2 None"}, s)
+        End Sub)
+    End Sub
+
     ' Recalculate monthly balances (cmd734, frmRecalculate) rebuilds MLG010 from the ledger; Remove fixed
     ' VAT records (cmd735) clears BkgVATFixed in ledger and trial bookings, after a Yes only.
     <Fact>
