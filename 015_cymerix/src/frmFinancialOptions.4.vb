@@ -381,6 +381,7 @@ Partial Public Class frmFinancialOptions
                 ' and at run time it falls back to the application path.
                 If sTemp <> globalvars.g_sAppPath Then profile.SaveProfileString("Path Settings", "RPTFiles", sTemp, "")
                 If Len(sTemp) = 0 Then globalvars.sRPTPath = globalvars.g_sAppPath Else globalvars.sRPTPath = sTemp
+                If F.Right(globalvars.sRPTPath, 1) <> "\" Then globalvars.sRPTPath = globalvars.sRPTPath & "\"
 
                 globalvars.sAltRPTPath = Trim(txt2.Text)
                 If globalvars.sAltRPTPath <> "" And F.Right(globalvars.sAltRPTPath, 1) <> "\" Then globalvars.sAltRPTPath = globalvars.sAltRPTPath & "\"

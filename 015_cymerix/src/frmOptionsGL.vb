@@ -24,6 +24,7 @@ Public Class frmOptionsGL
             profile.SaveProfileString("G/L Options", "Use Voucher Date", If(chk0.Checked, "-1", "0"), "")
             If Trim(txt2.Text) <> globalvars.g_sAppPath Then profile.SaveProfileString("Path Settings", "RPTFiles", Trim(txt2.Text), "")
             globalvars.sRPTPath = If(Len(Trim(txt2.Text)) = 0, globalvars.g_sAppPath, Trim(txt2.Text))
+            If F.Right(globalvars.sRPTPath, 1) <> "\" Then globalvars.sRPTPath = globalvars.sRPTPath & "\"
             globalvars.sAltRPTPath = Trim(txt3.Text)
             profile.SaveProfileString("Path Settings", "GLRPTFiles", globalvars.sAltRPTPath, "")
         Else

@@ -87,8 +87,6 @@ Public Class RecordingTests
                     X("DELETE FROM MLG005T WHERE Bkgtext LIKE '%J13%'", "DELETE FROM MLG004 WHERE Vatcat LIKE '_13'",
                       "DELETE FROM MLG001 WHERE Chatext LIKE 'A__13'", "DELETE FROM [Chart of Accounts] WHERE Description LIKE 'A__13'")
                     Threading.Thread.CurrentThread.CurrentCulture = before
-                    If sRptBefore IsNot Nothing Then modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRptBefore)
-                    sRptBefore = Nothing
                 End Try
             End Sub)
     End Sub
@@ -125,18 +123,6 @@ Public Class RecordingTests
         r.grd0.CurrentCell = Row(r.grd0, 6, sText).Cells(1)
         Run(r, "grd0_CellDoubleClick", r.grd0, New DataGridViewCellEventArgs(1, r.grd0.CurrentRow.Index))
     End Sub
-    ' Report settings as the options keep them: the G/L report folder with the layouts (plain files
-    ' for the Crystal stand-in); the earlier setting comes back after the test.
-    Private Shared sRptBefore As String
-    Private Shared Sub ReportFolder()
-        Dim sRpt As String = IO.Directory.CreateDirectory(IO.Path.Combine(StartFixture.Folder, "rpt13")).FullName
-        For Each sName As String In Rows("SELECT [Text] FROM MLCTF WHERE Code LIKE 'GLR%'")
-            IO.File.WriteAllText(IO.Path.Combine(sRpt, sName), "")
-        Next
-        sRptBefore = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
-        modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRpt)
-    End Sub
-
     <Fact>
     Public Sub BookChangeDelete()
         Journal(
@@ -429,7 +415,6 @@ Public Class RecordingTests
                 Click(r, "btn_Click", r.btn9)
                 Assert.Equal({"BkgAmountDebit;|Descending;"}, Rows("SELECT SRTFields, SRTOrder FROM SortDef WHERE SRTNum = " & nSort))
                 Assert.Equal({"BkgAcctNum;|=;|1013;|" & nSort}, Rows("SELECT FLTFields, FLTOperators, FLTParameters, FLTSortNum FROM FilterDef WHERE FLTName = 'J13 cash'"))
-                ReportFolder()
                 Click(r, "btn_Click", r.btn5)
                 Assert.Equal("J13 by amount", sSort)
                 r.chk11.Checked = True
@@ -548,7 +533,6 @@ Public Class RecordingTests
         Journal(
             Sub(r)
                 Accounts("", "1013", "3013")
-                ReportFolder()
                 Enter(r, "1013", "3013", "100", "J13 ledger")
                 Save(r)
                 Pick(r, "J13 ledger")

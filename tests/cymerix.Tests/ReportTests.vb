@@ -6,7 +6,7 @@ Imports Xunit
 ' Jobs of the Reports group in frmMain's navigation, on bookings made here in the company the
 ' fixture opened. The reports go to the stand-in renderers, whose preview shows them as text.
 Public Class ReportTests
-    Private Shared sRpt, sPreview As String
+    Private Shared sRpt, sApp, sPreview As String
     Private Shared ReadOnly Msgs As New List(Of String)
 
     Private Shared Sub X(ByVal sql As String)
@@ -30,7 +30,8 @@ Public Class ReportTests
           ", '" & v(0) & "', " & If(v(0) = "", "NULL", "0.08") & ", " & v(1) & ", " & v(2) & ", False, False, " & (v(0) <> "") & ", " & If(v(0) = "", "NULL", "#" & sDate & "#") & ", 2, 'NTGL')")
     End Sub
 
-    ' Layout files; accounts, cost centre CC1 and object CO1, VAT code U8 (8%); a posted sale of
+    ' The shipped layouts in the program's folder; the List & Label project and the export folder
+    ' sRpt; accounts, cost centre CC1 and object CO1, VAT code U8 (8%); a posted sale of
     ' 1000 (9101, March), a trial purchase of 300 on CC1/CO1 (9102, May) and a trial sale of 500
     ' plus 40 VAT (9103, June) in 2026; a budget of 100 a month on sales.
     Private Shared Sub Prepare()
@@ -38,14 +39,9 @@ Public Class ReportTests
         If sRpt IsNot Nothing Then Return
         OnUi(Sub()
                  sRpt = Path.Combine(StartFixture.Folder, "rpt")
+                 sApp = modDeclares.globalvars.g_sAppPath
                  Directory.CreateDirectory(sRpt)
-                 ' The Crystal stand-in reads the layout's formula names from the file.
-                 For Each r As DataRow In modDeclares.BLLDF.ExecuteDataTable(1, "SELECT [Text] FROM MLCTF WHERE Code LIKE 'GLR%'").Rows
-                     File.WriteAllText(Path.Combine(sRpt, r(0).ToString()), "Doc_Acc_End_Date" & vbLf)
-                 Next
-                 File.WriteAllText(Path.Combine(sRpt, "GLPH1601C.RPT"), "val_Month" & vbLf & "val_ATC" & vbLf & "val_AOF15" & vbLf)
                  File.WriteAllText(Path.Combine(sRpt, "MWSt_Abrechnung_2011.crd"), "")
-                 modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRpt)
                  modDeclares.profile.SaveProfileString("Path Settings", "LLTempPath", sRpt & "/")
                  X("UPDATE [Report Names] SET [Path] = '" & sRpt & "' WHERE [Module] = 77")
                  Acct("1091", "Bank", 1, 1) : Acct("2291", "VAT due", 1, 2) : Acct("3491", "Sales", 1, 4, "U8") : Acct("4491", "Purchases", 1, 3)
@@ -64,11 +60,10 @@ Public Class ReportTests
                      X("INSERT INTO Budget (BudgetAcctNum, BudgetPeriod, BudgetAmount, BudgetOption) VALUES ('3491', #" & m & "/01/2026#, 100, 1)")
                  Next
                  ' Box 200 (turnover) takes the base of U8, as frmVATIDDetails saves it; the PH
-                 ' ATC WC100 and the compensation account of 1601-C.
+                 ' ATC WC100.
                  X("DELETE FROM VAT_ID_swiss WHERE VAT_ID = '200'")
                  X("INSERT INTO VAT_ID_swiss (VAT_ID, VAT_Code, VAT_Base, VAT_BaseNew, [Entered By]) VALUES ('200', 'U8', True, 0, 'NTGL')")
                  X("INSERT INTO MLGATC (ATC, ATCnature, TaxTypeCode, ATCTaxRate, ATCAccount) VALUES ('WC100', 'Professional fees', 'WE', 10, '4491')")
-                 modDeclares.g_DataFunctionsDB.SaveCTF("COT15", "4491")
              End Sub)
     End Sub
 
@@ -152,15 +147,14 @@ Public Class ReportTests
     Public Sub BalanceAndIncomeSheet()
         Prepare()
         Dim s As String = Run("cmd74", "frmPrintBox2GL", "cmd1", "msk1=12/31/2026", "chk0=False")
-        Assert.StartsWith("Report: " & sRpt & "\BALANCE.RPT", s)
-        Assert.Contains("Doc_Acc_End_Date = '12/31/2026'", s)
+        Assert.StartsWith("Report: " & sApp & "BALANCE.RPT", s)
         Assert.Equal({"1091 1000 0", "3491 0 1000"}, Mine(Rows(s, "tblTemp1", True, "Chanum", "SumOfBkgamountDebit", "SumOfBkgamountCredit")))
         s = Run("cmd75", "frmPrintBox2GL", "cmd1", "msk0=01/01/2026", "msk1=12/31/2026", "chk0=True")
-        Assert.StartsWith("Report: " & sRpt & "\INCOME.RPT", s)
+        Assert.StartsWith("Report: " & sApp & "INCOME.RPT", s)
         Assert.Equal({"1091 1540 300", "2291 0 40", "3491 0 1500", "4491 300 0"}, Mine(Rows(s, "tblTemp2", True, "Chanum", "SumOfBkgamountDebit", "SumOfBkgamountCredit")))
     End Sub
 
-    ' The filter set in frmApplyFilter (voucher 9103), an empty date, a missing layout file.
+    ' The filter set in frmApplyFilter (voucher 9103), an empty date.
     <Fact>
     Public Sub BalanceSheetFilterAndMessages()
         Prepare()
@@ -170,12 +164,27 @@ Public Class ReportTests
         Assert.Equal({"1091 540 0", "2291 0 40", "3491 0 500"}, Rows(s, "tblTemp1", True, "Chanum", "SumOfBkgamountDebit", "SumOfBkgamountCredit"))
         Assert.Null(Run("cmd74", "frmPrintBox2GL", "cmd1", "msk1="))
         Assert.Equal({"Please enter a valid date."}, Msgs)
-        OnUi(Sub() modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", Path.Combine(sRpt, "none")))
+    End Sub
+
+    ' A report folder chosen in Others > Options (cmd744 → frmOptionsGL) or Tools > Options
+    ' (mnu2_5 → frmFinancialOptions) without a trailing separator: without the layout there,
+    ' message 330; with it, the balance sheet takes it.
+    <Fact>
+    Public Sub ReportFolderChosenInOptions()
+        Prepare()
+        Dim sDir As String = Directory.CreateDirectory(Path.Combine(sRpt, "options")).FullName
         Try
+            Run("cmd744", "frmOptions", "cmd0", "txt2=" & sDir, "txt3=")
+            Assert.Equal(sDir, modDeclares.profile.ReadProfileString("Path Settings", "RPTFiles", ""))
             Assert.Null(Run("cmd74", "frmPrintBox2GL", "cmd1", "msk1=12/31/2026"))
             Assert.Equal({"Error reading Report file.  Please check Report settings."}, Msgs.Distinct())
+            File.Copy(sApp & "BALANCE.RPT", Path.Combine(sDir, "BALANCE.RPT"))
+            Assert.StartsWith("Report: " & sDir & "\BALANCE.RPT", Run("cmd74", "frmPrintBox2GL", "cmd1", "msk1=12/31/2026"))
+            Run("cmd744", "frmOptions", "cmd0", "txt2=")
+            Run("mnu2_5", "frmFinancialOptions", "cmd0", "txt1=" & sDir)
+            Assert.StartsWith("Report: " & sDir & "\BALANCE.RPT", Run("cmd74", "frmPrintBox2GL", "cmd1", "msk1=12/31/2026"))
         Finally
-            OnUi(Sub() modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sRpt))
+            Run("cmd744", "frmOptions", "cmd0", "txt2=")
         End Try
     End Sub
 
@@ -185,7 +194,6 @@ Public Class ReportTests
     Public Sub Ledger()
         Prepare()
         Dim s As String = Run("cmd722", "frmPrintBox4GL", "cmd0", "txt0=1091", "txt1=1091", "chk0=True")
-        Assert.Contains("Doc_Acc_End_Date = '12/31/2026'", s)
         Assert.Equal({"1091"}, Rows(s, "TempLedger1", False, "Chanum"))
         Assert.Equal({"9101 3491 1000 0", "9102 4491 0 300", "9103 3491 540 0"}, Rows(s, "TempLedger", False, "Bkgvoucher", "BkgacctnumOpp", "BkgamountDebit", "BkgamountCredit"))
         ' A period without bookings gives an empty report, as the code has it.
@@ -211,7 +219,7 @@ Public Class ReportTests
     Public Sub BudgetPreviewAndPrint()
         Prepare()
         Dim s As String = Run("cmd73", "frmPrintBox7GL", "cmd0", "cbo0=2026")
-        Assert.StartsWith("Report: " & sRpt & "\Budget1p.rpt", s)
+        Assert.StartsWith("Report: " & sApp & "Budget1p.rpt", s)
         Assert.Equal({"3491 1200 0"}, Rows(s, "TempBudget1", False, "BkgAcctnum", "Current", "Previous"))
         ' Print goes to the stand-in's printer: no preview, no message.
         Assert.Null(Run("cmd73", "frmPrintBox7GL", "cmd1"))
@@ -281,7 +289,7 @@ Public Class ReportTests
 
     ' Monthly remittance return (cmd739 → frmPrintBox1PH → ShowMRR) of a Philippine company for
     ' May: 1601-E with the ATC picked through frmDefaultATC and frmLookUpATC, whose tax base is
-    ' taken from the bookings; 1601-C with the compensation booked on the COT15 account.
+    ' taken from the bookings; 1601-C, whose figures the blank shipped layout does not name.
     <Fact>
     Public Sub MonthlyRemittanceReturn()
         Prepare()
@@ -292,9 +300,7 @@ Public Class ReportTests
             Dim s As String = Run("cmd739", "frmPrintBox1PH", "cmd1", "opt1=True", "msk0=05.2026", "lkp1!")
             Assert.Equal({"WC100 Professional fees 300 10"}, Rows(s, "MLGATCe", False, "ATC", "ATCnature", "ATCTaxBase", "ATCTaxRate"))
             s = Run("cmd739", "frmPrintBox1PH", "cmd1", "opt0=True", "msk0=05.2026", "lkp1!")
-            Assert.Contains("val_Month = '05'", s)
-            Assert.Contains("val_ATC = 'WC100'", s)
-            Assert.Contains("val_AOF15 = 300", s)
+            Assert.StartsWith("Report: " & sApp & "GLPH1601C.RPT", s)
         Finally
             Answers.Remove("frmLookUpATC") : Answers.Remove("frmDefaultATC")
             OnUi(Sub() modDeclares.globalvars.g_bPH = False)

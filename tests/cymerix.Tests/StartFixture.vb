@@ -99,8 +99,12 @@ Public Module StartFixture
         ' run.sh lets GetWindowsInntactIni find the INI through HOME and winDir; Mono fixes HOME
         ' when the process starts, so the INI is handed over while the activation dialog is open,
         ' before Main reads it. The dialog is left with Demo: no activation code, no licence service.
+        ' Mono takes the program's folder from the command line, here the runner's: it gets the folder
+        ' of cymerix.exe, with the report layouts that the build puts next to it.
         Answers("frmActivation") = Sub(f)
             modDeclares.profile.INIFilename = ini
+            modDeclares.globalvars.g_sAppPath = Path.GetDirectoryName(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "cymerix.exe")) & "\"
+            modDeclares.globalvars.sRPTPath = modDeclares.globalvars.g_sAppPath
             CType(f, frmActivation).cmd1.PerformClick()
         End Sub
         Answers("frmCompanies") = Sub(f)
