@@ -129,6 +129,15 @@ Public Class frmTablesList
         Try
 
             Me.Cursor = Cursors.WaitCursor
+            ' Under Mono, clearing the grid while a cell that a click made current is still current
+            ' throws and leaves it half cleared, and a click on the new-row placeholder leaves a
+            ' pending new row that hides the last row read next. So the current cell is left
+            ' first, from the placeholder when the current row is one the click added to the view,
+            ' which ends the pending row.
+            If grd.CurrentRow IsNot Nothing AndAlso TypeOf grd.CurrentRow.DataBoundItem Is DataRowView Then
+                If CType(grd.CurrentRow.DataBoundItem, DataRowView).IsNew Then grd.CurrentCell = grd(grd.CurrentCell.ColumnIndex, grd.NewRowIndex)
+            End If
+            grd.CurrentCell = Nothing
             If grd.Columns.Count > 0 Then
                 grd.Columns.Clear()
             End If
@@ -241,6 +250,8 @@ Public Class frmTablesList
         Try
 
             Me.Cursor = Cursors.WaitCursor
+            ' As in ShowData, the current cell is left before the grid is cleared.
+            grd.CurrentCell = Nothing
 
             If m_nSort = 0 Then
 

@@ -88,6 +88,19 @@ Public Class TablesTests
         t.grd.CurrentCell = r.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
         r.Selected = True
     End Sub
+    ' A mouse click (or double-click) with button b on row nRow of a list, as Mono's grid takes it;
+    ' the pointer is set there, as the double-click finds its cell by it. The rows a list shows.
+    Private Shared Sub Mouse(ByVal t As frmTablesList, ByVal nRow As Integer, ByVal b As MouseButtons, Optional ByVal bDouble As Boolean = False)
+        Dim r As Drawing.Rectangle = t.grd.GetCellDisplayRectangle(t.grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index, nRow, False)
+        Cursor.Position = t.grd.PointToScreen(r.Location + New Drawing.Size(5, 5))
+        Dim e As New MouseEventArgs(b, 1, r.X + 5, r.Y + 5, 0)
+        For Each s As String In If(bDouble, {"OnMouseDown", "OnMouseUp", "OnMouseDown", "OnDoubleClick", "OnMouseUp"}, {"OnMouseDown", "OnMouseUp"})
+            GetType(DataGridView).GetMethod(s, NP, Nothing, {e.GetType()}, Nothing).Invoke(t.grd, {e})
+        Next
+    End Sub
+    Private Shared Function Shown(ByVal t As frmTablesList, ByVal sCol As String) As String
+        Return String.Join(",", t.grd.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(sCol).Value & "")))
+    End Function
     ' Split lines (account|debit|credit) entered in frmSingleBookingTemp, then saved.
     Private Shared Sub Split(ByVal d As frmSingleBookingTemp, ParamArray lines() As String)
         For Each s As String In lines
@@ -252,6 +265,54 @@ Public Class TablesTests
                t.DeleteMenu()
                Assert.Equal("", Col("SELECT * FROM MLG004 WHERE Vatcat = 'S8'"))
                Assert.Equal({Msg(296), Msg(6)}, Msgs)
+           End Sub)
+    End Sub
+
+    ' The VAT table (cmd714) and the standard texts (cmd716), a list unbound and one bound, by mouse
+    ' (#23): in the empty list a right-click on the new-row placeholder, then Add; a row changed by
+    ' double-click; in the VAT table a code added by right-click on the current row. Each list
+    ' shows every saved row at once, keeps its columns, and the next list opens.
+    <Fact>
+    Public Sub ListsByMouse()
+        Ui(Sub()
+               Accounts()
+               X("DELETE FROM MLG004") : X("DELETE FROM StandardText")
+               Dim t As frmTablesList = List("cmd714")
+               Dim add = Sub(sCode As String, sText As String)
+                             Answer(Of frmVAT)(Sub(d)
+                                 d.txt0.Text = sCode : d.txt1.Text = "8.1" : d.txt2.Text = sText : d.txt3.Text = "2201"
+                                 d.cmd6.PerformClick() : d.cmd5.PerformClick()
+                             End Sub)
+                             Mouse(t, 0, MouseButtons.Right) : t.mnu0.PerformClick()
+                         End Sub
+               add("S8", "Standard")
+               Assert.Equal("S8", Shown(t, "Vatcat"))
+               Answer(Of frmVAT)(Sub(d)
+                   d.txt2.Text = "Standard rate" : d.cmd6.PerformClick()
+               End Sub)
+               Mouse(t, 0, MouseButtons.Left, True)
+               add("R2", "Reduced")
+               Assert.Equal("R2|Reduced,S8|Standard rate", Col("SELECT Vatcat, Vattext FROM MLG004 ORDER BY Vatcat"))
+               Assert.Equal("R2,S8", Shown(t, "Vatcat"))
+               Assert.Equal("Reduced,Standard rate", Shown(t, "Vattext"))
+               t = List("cmd716")
+               Answer(Of frmStandardText)(Sub(d)
+                   For Each s As String In {"Rent", "Salary"}
+                       d.txt0.Text = s : d.cmd6.PerformClick()
+                   Next
+                   d.cmd5.PerformClick()
+               End Sub)
+               Mouse(t, 0, MouseButtons.Right) : t.mnu0.PerformClick()
+               Assert.Equal("Rent,Salary", Shown(t, "Description"))
+               Answer(Of frmStandardText)(Sub(d)
+                   d.txt0.Text = "Office rent" : d.cmd6.PerformClick()
+               End Sub)
+               Mouse(t, 0, MouseButtons.Left, True)
+               Assert.Equal("Office rent,Salary", Col("SELECT Description FROM StandardText ORDER BY Nr"))
+               Assert.Equal("Office rent,Salary", Shown(t, "Description"))
+               Assert.Equal("R2,S8", Shown(List("cmd714"), "Vatcat"))
+               X("DELETE FROM MLG004") : X("DELETE FROM StandardText")
+               Assert.Empty(Msgs)
            End Sub)
     End Sub
 
