@@ -65,7 +65,7 @@ Partial Class frmChartAccount
         Me.cmd0.Location = New System.Drawing.Point(349, 24)
         Me.cmd0.Name = "cmd0"
         Me.cmd0.Size = New System.Drawing.Size(124, 25)
-        Me.cmd0.TabIndex = 12
+        Me.cmd0.TabIndex = 17
         Me.cmd0.Text = "&Cancel"
         Me.cmd0.UseVisualStyleBackColor = True
         '
@@ -75,7 +75,7 @@ Partial Class frmChartAccount
         Me.cmd1.Location = New System.Drawing.Point(349, 56)
         Me.cmd1.Name = "cmd1"
         Me.cmd1.Size = New System.Drawing.Size(124, 25)
-        Me.cmd1.TabIndex = 11
+        Me.cmd1.TabIndex = 16
         Me.cmd1.Text = "S&ave"
         Me.cmd1.UseVisualStyleBackColor = True
         '
@@ -254,7 +254,7 @@ Partial Class frmChartAccount
         Me.cmd5.Location = New System.Drawing.Point(349, 186)
         Me.cmd5.Name = "cmd5"
         Me.cmd5.Size = New System.Drawing.Size(124, 25)
-        Me.cmd5.TabIndex = 10
+        Me.cmd5.TabIndex = 15
         Me.cmd5.Text = "Cost &Sharing"
         Me.cmd5.UseVisualStyleBackColor = True
         '
@@ -263,8 +263,9 @@ Partial Class frmChartAccount
         Me.AcceptButton = Me.cmd1
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.CancelButton = Me.cmd0
-        Me.ClientSize = New System.Drawing.Size(477, 222)
+        Me.ClientSize = New System.Drawing.Size(477, 326)
         Me.ControlBox = False
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.lbl6, Me.cbo0, Me.chk2, Me.lbl7, Me.txt5, Me.lbl8, Me.txt6, Me.lbl9, Me.txt7})
         Me.Controls.Add(Me.cmd5)
         Me.Controls.Add(Me.cmd6)
         Me.Controls.Add(Me.cmd7)
@@ -327,5 +328,16 @@ Partial Class frmChartAccount
     Friend WithEvents chk1 As System.Windows.Forms.CheckBox
     Friend WithEvents cmd5 As System.Windows.Forms.Button
     Friend WithEvents cmd6 As New System.Windows.Forms.Button With {.Name = "cmd6", .Text = "&Budget", .Location = New System.Drawing.Point(349, 120), .Size = New System.Drawing.Size(124, 25)}
+    ' The foreign currency, the settlement account of its translation and the depreciation of the
+    ' account.
+    Friend WithEvents lbl6 As New System.Windows.Forms.Label With {.Name = "lbl6", .Text = "C&urrency:", .AutoSize = True, .Location = New System.Drawing.Point(9, 221)}
+    Friend WithEvents cbo0 As New System.Windows.Forms.ComboBox With {.Name = "cbo0", .MaxLength = 3, .Location = New System.Drawing.Point(101, 217), .Size = New System.Drawing.Size(60, 21), .TabIndex = 10}
+    Friend WithEvents chk2 As New System.Windows.Forms.CheckBox With {.Name = "chk2", .Text = "Allow &FC", .AutoSize = True, .Location = New System.Drawing.Point(195, 219), .TabIndex = 11}
+    Friend WithEvents lbl7 As New System.Windows.Forms.Label With {.Name = "lbl7", .Text = "Sett&lement Acc.:", .AutoSize = True, .Location = New System.Drawing.Point(9, 248)}
+    Friend WithEvents txt5 As New System.Windows.Forms.TextBox With {.Name = "txt5", .MaxLength = 10, .Location = New System.Drawing.Point(101, 244), .Size = New System.Drawing.Size(102, 20), .TabIndex = 12}
+    Friend WithEvents lbl8 As New System.Windows.Forms.Label With {.Name = "lbl8", .Text = "Depr. &Rate %:", .AutoSize = True, .Location = New System.Drawing.Point(9, 274)}
+    Friend WithEvents txt6 As New System.Windows.Forms.TextBox With {.Name = "txt6", .Location = New System.Drawing.Point(101, 270), .Size = New System.Drawing.Size(60, 20), .TabIndex = 13}
+    Friend WithEvents lbl9 As New System.Windows.Forms.Label With {.Name = "lbl9", .Text = "Depr. Accou&nt:", .AutoSize = True, .Location = New System.Drawing.Point(9, 300)}
+    Friend WithEvents txt7 As New System.Windows.Forms.TextBox With {.Name = "txt7", .MaxLength = 10, .Location = New System.Drawing.Point(101, 296), .Size = New System.Drawing.Size(102, 20), .TabIndex = 14}
     Friend WithEvents cmd7 As New System.Windows.Forms.Button With {.Name = "cmd7", .Text = "&More Details", .Location = New System.Drawing.Point(349, 152), .Size = New System.Drawing.Size(124, 25)}
 End Class

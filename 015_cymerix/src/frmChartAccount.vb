@@ -40,7 +40,14 @@ Public Class frmChartAccount
     Function SetFormInfo() As Boolean
         Dim rs As New DataView
         Dim nodSel As TreeNode
+        Dim i As Integer
         Try
+            ' The currencies of the company, after an empty entry for an account without one.
+            cbo0.Items.Add("")
+            FindADORecord(0, 0, rs, "Currencies", "", "", "", False)
+            For i = 0 To rs.Count - 1
+                cbo0.Items.Add(rs(i)("Currency").ToString)
+            Next
             nodSel = frmChartOfAcct.sstv.SelectedNode
             bAddFlag = (SetNr = 0 Or g_dCopy = -1)
             If bAddFlag Then
@@ -69,6 +76,12 @@ Public Class frmChartAccount
                     bCalcMethod = g_DataFunctions.GetBoolean(rs(0)("CalcMethod").ToString)
                     chk0.Checked = bCalcMethod
                     chk1.Checked = g_DataFunctions.GetBoolean(rs(0)("preCC").ToString)
+                    cbo0.Text = rs(0)("FC Code").ToString
+                    chk2.Checked = g_DataFunctions.GetBoolean(rs(0)("Allow FC").ToString)
+                    txt5.Text = rs(0)("Sett Account").ToString
+                    ' The rate is stored as a fraction and shown as a percent, as the VAT rates.
+                    If g_DataFunctions.GetValue(rs(0)("Depr").ToString, False) <> 0 Then txt6.Text = g_DataFunctions.GetValue(rs(0)("Depr").ToString, False) * 100
+                    txt7.Text = rs(0)("Depr Account").ToString
                     nCategory = F.GVal(rs(0)("Category").ToString)
                 End If
             End If
@@ -107,7 +120,7 @@ Public Class frmChartAccount
         End Try
     End Sub
 
-    Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt0.TextChanged, txt1.TextChanged, txt2.TextChanged, txt3.TextChanged, txt4.TextChanged, chk0.Click, chk1.Click
+    Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt0.TextChanged, txt1.TextChanged, txt2.TextChanged, txt3.TextChanged, txt4.TextChanged, chk0.Click, chk1.Click, cbo0.TextChanged, chk2.Click, txt5.TextChanged, txt6.TextChanged, txt7.TextChanged
         cmd1.Enabled = True
     End Sub
 
@@ -217,11 +230,16 @@ Public Class frmChartAccount
     End Sub
 
     ''' <summary>
-    ''' The code is required, and a new code must not be used by another row.
+    ''' The code is required, and a new code must not be used by another row. A currency must be one
+    ''' of Currencies (360). The settlement and the depreciation account must be accounts (296) whose
+    ''' currency fits this one as the recording wants it for a booking between the two (367).
     ''' </summary>
     Private Function ValidateData() As Boolean
         Dim rs As New DataView
         Dim sMsg As String = String.Empty
+        Dim ctlFocus As Control = txt0
+        Dim txt As TextBox
+        Dim sFC As String = Trim(cbo0.Text)
         Try
             If F.Length(Trim(txt0.Text)) = 0 Then
                 sMsg = g_Messages.ShowMessage(3)
@@ -229,10 +247,25 @@ Public Class frmChartAccount
                 FindADORecord(0, 1, rs, "Chart of Accounts", "Code", "::" & Trim(txt0.Text), "", False)
                 If rs.Count <> 0 Then sMsg = g_Messages.ShowMessage(421)
             End If
+            If F.Length(sMsg) = 0 And F.Length(sFC) > 0 Then
+                FindADORecord(0, 0, rs, "Currencies", "Currency", "::" & sFC, "", False)
+                If rs.Count = 0 Then sMsg = g_Messages.ShowMessage(360) : ctlFocus = cbo0
+            End If
+            For Each txt In New TextBox() {txt5, txt7}
+                If F.Length(sMsg) = 0 And F.Length(Trim(txt.Text)) > 0 Then
+                    ctlFocus = txt
+                    FindADORecord(0, 1, rs, "MLG001", "Chanum", "::" & Trim(txt.Text), "", False)
+                    If rs.Count = 0 Then
+                        sMsg = g_Messages.ShowMessage(296)
+                    ElseIf Not (sFC = Trim(rs(0)("ChaFCCode").ToString) Or (F.Length(sFC) > 0 And g_DataFunctions.GetBoolean(rs(0)("ChaAllowFC").ToString)) Or (F.Length(Trim(rs(0)("ChaFCCode").ToString)) > 0 And chk2.Checked)) Then
+                        sMsg = g_Messages.ShowMessage(367)
+                    End If
+                End If
+            Next
             If F.Length(sMsg) > 0 Then
                 Beep()
                 MsgBox(sMsg, MsgBoxStyle.OkOnly, Text)
-                txt0.Focus()
+                ctlFocus.Focus()
                 Exit Function
             End If
             ValidateData = True
@@ -259,6 +292,11 @@ Public Class frmChartAccount
             CreateutField.SetSQLFields("Cost Object", Trim(txt4.Text), 1)
             CreateutField.SetSQLFields("CalcMethod", chk0.Checked, 3)
             CreateutField.SetSQLFields("preCC", chk1.Checked, 3)
+            CreateutField.SetSQLFields("FC Code", Trim(cbo0.Text), 1)
+            CreateutField.SetSQLFields("Allow FC", chk2.Checked, 3)
+            CreateutField.SetSQLFields("Sett Account", Trim(txt5.Text), 1)
+            CreateutField.SetSQLFields("Depr", g_DataFunctions.GetValue(txt6.Text, False) / 100, 0)
+            CreateutField.SetSQLFields("Depr Account", Trim(txt7.Text), 1)
             If bAddFlag Then
                 CreateutField.SetSQLFields("Kind", 4, 0)
                 CreateutField.SetSQLFields("Category", rsParent(0)("Category").ToString, 0)
@@ -269,7 +307,7 @@ Public Class frmChartAccount
                 ' Boolean fields can't be left null. Locked set is what the journal and the account
                 ' lookups take as "entries allowed" (groups are saved with it cleared).
                 CreateutField.SetSQLFields("Locked", True, 3)
-                For Each sFlag In New String() {"VAT Group Flag", "Depr Group Flag", "Allow FC", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Productive", "Transcient", "Bruttogewinn"}
+                For Each sFlag In New String() {"VAT Group Flag", "Depr Group Flag", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Productive", "Transcient", "Bruttogewinn"}
                     CreateutField.SetSQLFields(sFlag, False, 3)
                 Next
                 CreateutField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)
@@ -301,6 +339,11 @@ Public Class frmChartAccount
                 CreateutField.SetSQLFields("Chavatcat", Trim(txt2.Text), 1)
                 CreateutField.SetSQLFields("Cost Center", Trim(txt3.Text), 1)
                 CreateutField.SetSQLFields("Cost Object", Trim(txt4.Text), 1)
+                CreateutField.SetSQLFields("ChaFCCode", Trim(cbo0.Text), 1)
+                CreateutField.SetSQLFields("ChaAllowFC", chk2.Checked, 3)
+                CreateutField.SetSQLFields("ChaSettAcct", Trim(txt5.Text), 1)
+                CreateutField.SetSQLFields("Chadeprp", g_DataFunctions.GetValue(txt6.Text, False) / 100, 0)
+                CreateutField.SetSQLFields("Chanumdep", Trim(txt7.Text), 1)
                 FindADORecord(0, 1, rs, "MLG001", "Chanum", "::" & sCode, "", False)
                 If rs.Count > 0 Then
                     CreateutField.SetSQLFields("Date Updated", Now.ToShortDateString, 2)
@@ -312,7 +355,7 @@ Public Class frmChartAccount
                 Else
                     ' Chalock mirrors Locked of [Chart of Accounts], as when MLG001 is first filled.
                     CreateutField.SetSQLFields("Chalock", True, 3)
-                    For Each sFlag In New String() {"ChaAllowFC", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Transcient", "Bruttogewinn"}
+                    For Each sFlag In New String() {"CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Transcient", "Bruttogewinn"}
                         CreateutField.SetSQLFields(sFlag, False, 3)
                     Next
                     CreateutField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)

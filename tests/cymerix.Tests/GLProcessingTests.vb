@@ -48,7 +48,7 @@ Public Class GLProcessingTests
                      X("DELETE FROM " & t)
                  Next
                  ' number;type;depreciation account;rate;currency;settlement account
-                 For Each s In {"1014;1", "2014;2", "1514;1;6814;0.2", "6814;3", "1114;1;;0;EUR;6914", "6914;3"}
+                 For Each s In {"1014;1", "2014;2", "6814;3"}
                      Dim v() As String = (s & ";;0;;").Split(";"c)
                      X("INSERT INTO MLG001 (Chanum, Chatext, Chatype, Chanumdep, Chadeprp, ChaFCCode, ChaSettAcct, Chagroup) VALUES ('" & v(0) & "', 'T14', '" & v(1) & "', '" & v(2) & "', " & v(3) & ", '" & v(4) & "', '" & v(5) & "', 'T14')")
                  Next
@@ -65,6 +65,7 @@ Public Class GLProcessingTests
                          X("DROP TABLE T14" & t)
                      Next
                      X("DELETE FROM MLG001 WHERE Chagroup = 'T14'")
+                     X("DELETE FROM [Chart of Accounts] WHERE Class = 'T14'")
                      Dim r As DataRow = year.Rows(0)
                      Dim c = year.Columns.Cast(Of DataColumn).Where(Function(k) Not IsDBNull(r(k)))
                      X("DELETE FROM MLG000")
@@ -73,6 +74,27 @@ Public Class GLProcessingTests
                      modGLFunctions.InitAcctInfo()
                  End Sub)
         End Try
+    End Sub
+
+    ' Accounts made in the chart of accounts (cmd713) with frmChartAccount, under a class T14 of type
+    ' 1, each as code;currency;allow FC;settlement account;depreciation %;depreciation account.
+    Private Shared Sub Accounts(ParamArray accounts() As String)
+        X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('T14', 'T14', 1, 1, 'T14', 1)")
+        Dim nr As String = Cells("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'T14'")
+        Main.cmd713.PerformClick()
+        Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
+        For Each s As String In accounts
+            Dim v() As String = (s & ";;;;;").Split(";"c)
+            StartFixture.Answers("frmChartAccount") = Sub(f)
+                With CType(f, frmChartAccount)
+                    .txt0.Text = v(0) : .txt1.Text = "T14" : .cbo0.Text = v(1) : .chk2.Checked = (v(2) = "1")
+                    .txt5.Text = v(3) : .txt6.Text = v(4) : .txt7.Text = v(5) : .cmd1.PerformClick()
+                End With
+            End Sub
+            c.sstv.SelectedNode = c.sstv.Nodes.Find(nr, True)(0)
+            c.tsm1.PerformClick()
+        Next
+        c.btn0.PerformClick()
     End Sub
 
     ' A booking of group sGroup from account sDr to sCr as frmRecording saves it (SaveMotherBookings):
@@ -256,7 +278,7 @@ Public Class GLProcessingTests
     End Sub
 
     ' FC Translation (cmd733, frmFCTranslation): a foreign-currency account is valued at the rate given
-    ' and the difference booked against its settlement account.
+    ' and the difference booked against its settlement account, both made in the account dialog.
     <Fact>
     Public Sub FCTranslationBooksTheDifference()
         Modal(New A From {{"frmFCTranslation", Sub(f)
@@ -271,6 +293,7 @@ Public Class GLProcessingTests
             If Not db.TableExists(0, "Currencies") Then Call New bradeZo.ctAdmin(0, db).CreateTable(1, 4, 0)
             db.ExecuteSQL(0, "INSERT INTO Currencies (Currency, Unit, [Text]) VALUES ('EUR', 1, 'T14')")
             Try
+                Accounts("6914;;1", "1114;EUR;0;6914")
                 Book("A14", 1, #6/10/2026#, "1114", "2014", 110, 100)
                 Main.cmd733.PerformClick()
             Finally
@@ -281,7 +304,7 @@ Public Class GLProcessingTests
     End Sub
 
     ' Autom. Depreciation (cmd736, frmAutoDepreciation): each asset with a depreciation account is
-    ' written down by its rate; text and group are required.
+    ' written down by its rate (both given in the account dialog); text and group are required.
     <Fact>
     Public Sub AutoDepreciationBooksTheRate()
         Modal(New A From {{"frmAutoDepreciation", Sub(f)
@@ -295,6 +318,7 @@ Public Class GLProcessingTests
                 .cmd0.PerformClick()
             End With
         End Sub}}, Sub()
+            Accounts("1514;;0;;20;6814")
             Book("A14", 1, #2/1/2026#, "1514", "2014", 1000)
             Assert.True(Main.cmd736.Available)
             Main.cmd736.PerformClick()
