@@ -466,7 +466,8 @@ FunExit:
                             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                             .DefaultCellStyle.Format = arrGrdCol(lCol).ColumnFormat
                             .DefaultCellStyle.Alignment = arrGrdCol(lCol).ColumnAlignment
-                            .Width = arrGrdCol(lCol).ColumnWidth
+                            ' Mono refuses a width under MinimumWidth (the hidden Nr column has 0).
+                            .Width = Math.Max(arrGrdCol(lCol).ColumnWidth, .MinimumWidth)
                             .ReadOnly = True
 
                             Select Case lCol

@@ -1059,7 +1059,7 @@ Partial Class frmRecording
         Me.btn21.Name = "btn21"
         Me.btn21.Size = New System.Drawing.Size(23, 22)
         Me.btn21.Text = "Export to Excel"
-        Me.btn21.Visible = False
+        Me.btn21.Visible = True
         '
         'tss5
         '

@@ -239,6 +239,9 @@ Partial Public Class frmSingleBooking
 
     Private Sub frmSingleBooking_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
+            ' Ended by CloseForm (OK), the dialog keeps its lines and state for the journal's save,
+            ' as when it was only hidden.
+            If Me.DialogResult = DialogResult.OK Then Exit Sub
             ' 03.02.2000 Popup Einstellungen retten
             SetINIOptions()
             frmRecording.ChkSingleOpen.Checked = False

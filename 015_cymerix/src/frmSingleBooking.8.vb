@@ -382,7 +382,9 @@ Partial Public Class frmSingleBooking
                 frmRecording.picEnable(False)
                 frmRecording.cmd0.Enabled = True
             End If
-            Me.Hide()
+            ' Ends the dialog without disposing it, so SaveData2 still reads its grid; under Mono a
+            ' hidden dialog would leave its caller disabled.
+            Me.DialogResult = DialogResult.OK
         Catch ex As Exception
         End Try
     End Sub

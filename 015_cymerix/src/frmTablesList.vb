@@ -190,7 +190,8 @@ Public Class frmTablesList
                     grd.Columns(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     grd.Columns(i).DefaultCellStyle.Format = arrGrdCol(i).ColumnFormat
                     grd.Columns(i).DefaultCellStyle.Alignment = arrGrdCol(i).ColumnAlignment
-                    grd.Columns(i).Width = arrGrdCol(i).ColumnWidth
+                    ' Mono refuses a width under MinimumWidth (the hidden Nr column has 0).
+                    grd.Columns(i).Width = Math.Max(arrGrdCol(i).ColumnWidth, grd.Columns(i).MinimumWidth)
                 End If
 
                 ' The VAT ID list hides VATIDCalculatedFix, which the query filter makes the same

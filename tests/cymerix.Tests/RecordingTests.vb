@@ -304,7 +304,8 @@ Public Class RecordingTests
     End Sub
 
     ' Collective booking in the dialog frmSingleBooking (toolbar Single Booking, btn16): its lines
-    ' come back to the entry as DIV and are saved under one transaction on the entry's date.
+    ' come back to the entry as DIV, the main window open for input again, and are saved under one
+    ' transaction on the entry's date.
     <Fact>
     Public Sub SingleBookingDialog()
         Journal(
@@ -314,6 +315,7 @@ Public Class RecordingTests
                 Click(r, "txt_GotFocus", r.txt0)
                 Click(r, "btn_Click", r.btn16)
                 Assert.Equal({"DIV", "300.00"}, {r.txt0.Text, r.txt4.Text})
+                Assert.True(Global.cymerix.My.MyProject.Forms.frmMain.Enabled)
                 Assert.Empty(Save(r))
                 Dim l = Rows("SELECT BkgTranNr, Bkgentrydate, Bkgacctnum, BkgamountDebit, BkgamountCredit FROM MLG005T WHERE Bkgtext LIKE 'J13 dialog%' ORDER BY Bkgvouchseq")
                 Assert.Single(l.Select(Function(s) s.Split("|"c)(0)).Distinct())
@@ -362,6 +364,47 @@ Public Class RecordingTests
                         Click(f, "cmd_Click", f.Controls.Find(b, True)(0))
                     Next
                 End Sub))
+    End Sub
+
+    ' Standing orders booked on the recurring page: a monthly order saved shows in its list (Nr
+    ' hidden), the month picked lists its due order, and the page's Book writes it to MLG005T.
+    <Fact>
+    Public Sub RecurringPageBooksTheDueOrders()
+        Journal(
+            Sub(r)
+                Accounts("", "4013", "2013")
+                r.tabc1.SelectedIndex = 2
+                r.txtR0.Text = "4013" : Click(r, "txtR_LostFocus", r.txtR0)
+                r.txtR1.Text = "2013" : Click(r, "txtR_LostFocus", r.txtR1)
+                r.txtR3.Text = "J13 monthly" : r.txtR5.Text = "1500" : r.msk2.Text = "01/01/2026"
+                r.cbo3.SelectedIndex = 1 : r.opt0.Checked = True : r.txtR6.Text = "1"
+                Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
+                Assert.Contains("4013|2013|J13 monthly", Grid(r.grd1, 1, 2, 3).Select(Function(s) s.Trim()))
+                Assert.Equal({False, True}, {r.grd1.Columns("Nr").Visible, r.grd1.Columns("Include").Visible})
+                r.cbo6.SelectedIndex = 0
+                Assert.Equal({"01/01/2026|J13 monthly|1,500.00"}, Grid(r.grd0, 0, 3, 4))
+                Assert.True(r.cmd13.Enabled)
+                Click(r, "cmdR_Click", r.cmd13)
+                Assert.Equal({"1|01/01/2026 00:00:00|4013|2013|1500|0|", "2|01/01/2026 00:00:00|2013|4013|0|1500|"}, Lines("J13 monthly"))
+                Assert.Equal({"01/01/2026 00:00:00|False", "02/01/2026 00:00:00|True"}, Rows("SELECT BkgEntryDate, BkgInactive FROM RecurBookStanding WHERE BkgText = 'J13 monthly' ORDER BY BkgEntryDate"))
+                X("DELETE FROM RecurBookStanding WHERE BkgText = 'J13 monthly'", "DELETE FROM RecurBooking WHERE RecText = 'J13 monthly'", "DELETE FROM RecurForBooking")
+                r.tabc1.SelectedIndex = 0
+            End Sub)
+    End Sub
+
+    ' The table lists of frmMain's navigation (exchange rates, standard texts, booking templates)
+    ' hide their Nr column, as the recurring page's list does.
+    <Fact>
+    Public Sub TableListsHideTheirNrColumn()
+        Journal(
+            Sub(r)
+                For Each sCmd In {"cmd718", "cmd719", "cmd720"}
+                    modCCGL.GLNavigationButtons(sCmd)
+                    Dim g As DataGridView = Global.cymerix.My.MyProject.Forms.frmTablesList.grd
+                    Assert.Equal({"Nr", "False"}, {g.Columns(0).Name, CStr(g.Columns(0).Visible)})
+                Next
+                Global.cymerix.My.MyProject.Forms.frmTablesList.Close()
+            End Sub)
     End Sub
 
     ' The recurring page's account button (lkp8) picks the account in frmMLG001 (LookUpAccounts);
@@ -480,8 +523,8 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
-    ' Export of the journal grid (toolbar 21) to a workbook in the temp folder; import of bookings
-    ' from a workbook (toolbar 14, frmExcelImport) whose columns are linked to the fields.
+    ' Export of the journal grid (toolbar 21, shown) to a workbook in the temp folder; import of
+    ' bookings from a workbook (toolbar 14, frmExcelImport) whose columns are linked to the fields.
     <Fact>
     Public Sub ExcelExportAndImport()
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "import13.xls")
@@ -491,6 +534,7 @@ Public Class RecordingTests
                 Accounts("", "1013", "3013")
                 Enter(r, "1013", "3013", "100", "J13 export")
                 Save(r)
+                Assert.True(r.btn21.Available)
                 Click(r, "btn_Click", r.btn21)
                 Dim sOut As String() = IO.File.ReadAllLines(IO.Path.Combine(IO.Path.GetTempPath(), "ExportCymerix.xls"))
                 Assert.StartsWith("Book-Date,Debit Acct.,Credit Acct.,Voucher,", sOut(0))
@@ -513,8 +557,9 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
-    ' Import from the linked company (toolbar 17, frmImportData): its bookings of the period are
-    ' copied here (slot 3, CTF dblNr) and shown in the journal.
+    ' Import from the linked company (toolbar 17, frmImportData): the link is typed in Tools >
+    ' Options (CTF dblNr), then the linked company's bookings of the period are copied here
+    ' (slot 3) and shown in the journal.
     <Fact>
     Public Sub LinkedCompanyImport()
         Dim m As New List(Of String)
@@ -527,8 +572,9 @@ Public Class RecordingTests
                 IO.File.Copy(modDeclares.globalvars.g_sCompanyCatalog, sLinked, True)
                 X("DELETE FROM MLG005T WHERE Bkgtext = 'J13 linked'")
                 modDeclares.BLLDF.ExecuteSQL(0, "INSERT INTO MLB001 (Cpynum, Cpyname, Cpymdb) VALUES (1313, 'Linked 13', '" & sLinked & "')")
-                modDeclares.g_DataFunctionsDB.SaveCTF("dblNr", "1313")
                 Try
+                    Global.cymerix.My.MyProject.Forms.frmMain.mnu2_5.PerformClick()
+                    Assert.Equal({"1313", "Linked 13"}, {modDeclares.g_DataFunctionsDB.GetCTF("dblNr", ""), modDeclares.g_DataFunctionsDB.GetCTF("dblNa", "")})
                     Click(r, "btn_Click", r.btn17)
                 Finally
                     modDeclares.BLLDF.ExecuteSQL(0, "DELETE FROM MLB001 WHERE Cpynum = 1313")
@@ -538,6 +584,13 @@ Public Class RecordingTests
                 Assert.Equal({"1|1013|75|0|insidebook", "2|3013|0|75|insidebook"}, Rows("SELECT Bkgvouchseq, Bkgacctnum, BkgamountDebit, BkgamountCredit, [Entered By] FROM MLG005T WHERE Bkgtext = 'J13 linked' ORDER BY Bkgvouchseq"))
                 Assert.Contains("J13 linked|75.00", Grid(r.grd0, 6, 7))
             End Sub,
+            "frmFinancialOptions", New Action(Of Form)(
+                Sub(f)
+                    Dim o = CType(f, frmFinancialOptions)
+                    o.txt106.Text = "1313" : Click(o, "txt106_LostFocus", o.txt106)
+                    o.cmd0.PerformClick()
+                    If o.Visible Then o.Close()
+                End Sub),
             "frmImportData", New Action(Of Form)(Sub(f) m = Boxes(Sub() CType(f, frmImportData).cmd1.PerformClick())))
     End Sub
 
