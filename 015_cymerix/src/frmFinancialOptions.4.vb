@@ -332,14 +332,13 @@ Partial Public Class frmFinancialOptions
         Try
 
             Me.Cursor = Windows.Forms.Cursors.WaitCursor
-            If nPageCount < 10 Then nPageCount = 10 Else If nPageCount > 1000 Then nPageCount = 1000
             bAns = True
             ' Without the access right nothing is written, yet the function still returns True
             ' because bAns is already set.
             If g_DataEx.AccessRight(globalvars.g_lUserNr, m_sFormNumber, 0, 0) Then
                 nPageCount = F.GVal(txt5.Text)
-                ' Format "00" pads to at least two digits, so 5 is stored as "05" and 120 as
-                ' "120".
+                If nPageCount < 10 Then nPageCount = 10 Else If nPageCount > 1000 Then nPageCount = 1000
+                ' Format "00" pads to at least two digits; the page count is kept within 10..1000.
                 profile.SaveProfileString("G/L Options", "Listpage", _
                     Format(nPageCount, "00"), "")
                 globalvars.g_PageCounterGL = nPageCount

@@ -621,7 +621,7 @@ Partial Public Class frmFinancialOptions
  txt29.TextChanged,
  txt30.TextChanged,
  txt0.TextChanged, txt1.TextChanged, txt2.TextChanged, txt3.TextChanged, txt40.TextChanged, txt41.TextChanged, txt42.TextChanged, txt43.TextChanged, txt81.TextChanged, txt82.TextChanged, txt83.TextChanged, txt84.TextChanged,
- txt17.TextChanged, txt106.TextChanged
+ txt17.TextChanged, txt106.TextChanged, txt5.TextChanged, txt6.TextChanged
 
         Try
 

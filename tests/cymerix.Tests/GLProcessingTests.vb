@@ -362,12 +362,16 @@ Public Class GLProcessingTests
         End Sub)
     End Sub
 
-    ' Its pages hold the G/L list page size (Options, List Page) of bookings (here trial ones, ticked as
-    ' it opens); Next and Previous Page stop at the last and the first page.
+    ' Its pages hold the G/L list page size (Tools > Options, Records per page, held to 10..1000: "3"
+    ' and an empty box give 10) of bookings (here trial ones, ticked as it opens); Next and Previous
+    ' Page stop at the last and the first page.
     <Fact>
     Public Sub AccountLedgerPagesByTheListPageSize()
-        Dim s As New List(Of String), n As Integer
-        Modal(New A From {{"frmLedger", Sub(f)
+        Dim s As New List(Of String), n As New List(Of Integer), sPage As String = "", nOld As Integer
+        Modal(New A From {{"frmFinancialOptions", Sub(f)
+            CType(f, frmFinancialOptions).txt5.Text = sPage
+            CType(f, frmFinancialOptions).cmd0.PerformClick()
+        End Sub}, {"frmLedger", Sub(f)
             With CType(f, frmLedger)
                 .txt0.Text = "1014"
                 For Each c In {.cmd1, .cnd3, .cnd3, .cmd2}
@@ -377,12 +381,22 @@ Public Class GLProcessingTests
                 .cmd0.PerformClick()
             End With
         End Sub}}, Sub()
-            n = modDeclares.globalvars.g_PageCounterGL
-            For i As Integer = 1 To n + 1
-                Book("A14", i, #5/5/2026#, "1014", "2014", i)
-            Next
-            Main.cmd746.PerformClick()
-            Assert.Equal({n & " 1 / 2 None", "1 2 / 2 None", "1 2 / 2 None", n & " 1 / 2 None"}, s)
+            nOld = modDeclares.globalvars.g_PageCounterGL
+            Try
+                For Each sPage In {"3", ""}
+                    Main.mnu2_5.PerformClick()
+                    n.Add(modDeclares.globalvars.g_PageCounterGL)
+                Next
+                For i As Integer = 1 To 11
+                    Book("A14", i, #5/5/2026#, "1014", "2014", i)
+                Next
+                Main.cmd746.PerformClick()
+            Finally
+                modDeclares.globalvars.g_PageCounterGL = nOld
+                modDeclares.profile.SaveProfileString("G/L Options", "Listpage", Format(nOld, "00"), "")
+            End Try
+            Assert.Equal({10, 10}, n)
+            Assert.Equal({"10 1 / 2 None", "1 2 / 2 None", "1 2 / 2 None", "10 1 / 2 None"}, s)
         End Sub)
     End Sub
 
