@@ -65,7 +65,7 @@ Partial Class frmChartAccount
         Me.cmd0.Location = New System.Drawing.Point(349, 24)
         Me.cmd0.Name = "cmd0"
         Me.cmd0.Size = New System.Drawing.Size(124, 25)
-        Me.cmd0.TabIndex = 17
+        Me.cmd0.TabIndex = 19
         Me.cmd0.Text = "&Cancel"
         Me.cmd0.UseVisualStyleBackColor = True
         '
@@ -75,7 +75,7 @@ Partial Class frmChartAccount
         Me.cmd1.Location = New System.Drawing.Point(349, 56)
         Me.cmd1.Name = "cmd1"
         Me.cmd1.Size = New System.Drawing.Size(124, 25)
-        Me.cmd1.TabIndex = 16
+        Me.cmd1.TabIndex = 18
         Me.cmd1.Text = "S&ave"
         Me.cmd1.UseVisualStyleBackColor = True
         '
@@ -254,7 +254,7 @@ Partial Class frmChartAccount
         Me.cmd5.Location = New System.Drawing.Point(349, 186)
         Me.cmd5.Name = "cmd5"
         Me.cmd5.Size = New System.Drawing.Size(124, 25)
-        Me.cmd5.TabIndex = 15
+        Me.cmd5.TabIndex = 17
         Me.cmd5.Text = "Cost &Sharing"
         Me.cmd5.UseVisualStyleBackColor = True
         '
@@ -263,9 +263,9 @@ Partial Class frmChartAccount
         Me.AcceptButton = Me.cmd1
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.CancelButton = Me.cmd0
-        Me.ClientSize = New System.Drawing.Size(477, 326)
+        Me.ClientSize = New System.Drawing.Size(477, 352)
         Me.ControlBox = False
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.lbl6, Me.cbo0, Me.chk2, Me.lbl7, Me.txt5, Me.lbl8, Me.txt6, Me.lbl9, Me.txt7})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.lbl6, Me.cbo0, Me.chk2, Me.lbl7, Me.txt5, Me.lbl8, Me.txt6, Me.lbl9, Me.txt7, Me.lbl10, Me.dtp0, Me.chk3})
         Me.Controls.Add(Me.cmd5)
         Me.Controls.Add(Me.cmd6)
         Me.Controls.Add(Me.cmd7)
@@ -339,5 +339,10 @@ Partial Class frmChartAccount
     Friend WithEvents txt6 As New System.Windows.Forms.TextBox With {.Name = "txt6", .Location = New System.Drawing.Point(101, 270), .Size = New System.Drawing.Size(60, 20), .TabIndex = 13}
     Friend WithEvents lbl9 As New System.Windows.Forms.Label With {.Name = "lbl9", .Text = "Depr. Accou&nt:", .AutoSize = True, .Location = New System.Drawing.Point(9, 300)}
     Friend WithEvents txt7 As New System.Windows.Forms.TextBox With {.Name = "txt7", .MaxLength = 10, .Location = New System.Drawing.Point(101, 296), .Size = New System.Drawing.Size(102, 20), .TabIndex = 14}
+    ' Transient accounts are those the transient clearing lists; no booking is taken on or before the
+    ' locked until date, and an account with the date unticked is not locked.
+    Friend WithEvents lbl10 As New System.Windows.Forms.Label With {.Name = "lbl10", .Text = "Loc&ked until:", .AutoSize = True, .Location = New System.Drawing.Point(9, 326)}
+    Friend WithEvents dtp0 As New System.Windows.Forms.DateTimePicker With {.Name = "dtp0", .Format = System.Windows.Forms.DateTimePickerFormat.Short, .ShowCheckBox = True, .Checked = False, .Location = New System.Drawing.Point(101, 322), .Size = New System.Drawing.Size(120, 20), .TabIndex = 15}
+    Friend WithEvents chk3 As New System.Windows.Forms.CheckBox With {.Name = "chk3", .Text = "Trans&ient", .AutoSize = True, .Location = New System.Drawing.Point(233, 324), .TabIndex = 16}
     Friend WithEvents cmd7 As New System.Windows.Forms.Button With {.Name = "cmd7", .Text = "&More Details", .Location = New System.Drawing.Point(349, 152), .Size = New System.Drawing.Size(124, 25)}
 End Class

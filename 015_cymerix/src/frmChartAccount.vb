@@ -82,6 +82,8 @@ Public Class frmChartAccount
                     ' The rate is stored as a fraction and shown as a percent, as the VAT rates.
                     If g_DataFunctions.GetValue(rs(0)("Depr").ToString, False) <> 0 Then txt6.Text = g_DataFunctions.GetValue(rs(0)("Depr").ToString, False) * 100
                     txt7.Text = rs(0)("Depr Account").ToString
+                    chk3.Checked = g_DataFunctions.GetBoolean(rs(0)("Transcient").ToString)
+                    If IsDate(rs(0)("LockedUntil")) Then dtp0.Value = rs(0)("LockedUntil") : dtp0.Checked = True
                     nCategory = F.GVal(rs(0)("Category").ToString)
                 End If
             End If
@@ -120,7 +122,7 @@ Public Class frmChartAccount
         End Try
     End Sub
 
-    Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt0.TextChanged, txt1.TextChanged, txt2.TextChanged, txt3.TextChanged, txt4.TextChanged, chk0.Click, chk1.Click, cbo0.TextChanged, chk2.Click, txt5.TextChanged, txt6.TextChanged, txt7.TextChanged
+    Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt0.TextChanged, txt1.TextChanged, txt2.TextChanged, txt3.TextChanged, txt4.TextChanged, chk0.Click, chk1.Click, cbo0.TextChanged, chk2.Click, txt5.TextChanged, txt6.TextChanged, txt7.TextChanged, chk3.Click, dtp0.ValueChanged
         cmd1.Enabled = True
     End Sub
 
@@ -297,6 +299,8 @@ Public Class frmChartAccount
             CreateutField.SetSQLFields("Sett Account", Trim(txt5.Text), 1)
             CreateutField.SetSQLFields("Depr", g_DataFunctions.GetValue(txt6.Text, False) / 100, 0)
             CreateutField.SetSQLFields("Depr Account", Trim(txt7.Text), 1)
+            CreateutField.SetSQLFields("Transcient", chk3.Checked, 3)
+            CreateutField.SetSQLFields("LockedUntil", If(dtp0.Checked, dtp0.Value.ToShortDateString, ""), 2)
             If bAddFlag Then
                 CreateutField.SetSQLFields("Kind", 4, 0)
                 CreateutField.SetSQLFields("Category", rsParent(0)("Category").ToString, 0)
@@ -307,7 +311,7 @@ Public Class frmChartAccount
                 ' Boolean fields can't be left null. Locked set is what the journal and the account
                 ' lookups take as "entries allowed" (groups are saved with it cleared).
                 CreateutField.SetSQLFields("Locked", True, 3)
-                For Each sFlag In New String() {"VAT Group Flag", "Depr Group Flag", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Productive", "Transcient", "Bruttogewinn"}
+                For Each sFlag In New String() {"VAT Group Flag", "Depr Group Flag", "CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Productive", "Bruttogewinn"}
                     CreateutField.SetSQLFields(sFlag, False, 3)
                 Next
                 CreateutField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)
@@ -344,6 +348,8 @@ Public Class frmChartAccount
                 CreateutField.SetSQLFields("ChaSettAcct", Trim(txt5.Text), 1)
                 CreateutField.SetSQLFields("Chadeprp", g_DataFunctions.GetValue(txt6.Text, False) / 100, 0)
                 CreateutField.SetSQLFields("Chanumdep", Trim(txt7.Text), 1)
+                CreateutField.SetSQLFields("Transcient", chk3.Checked, 3)
+                CreateutField.SetSQLFields("LockedUntil", If(dtp0.Checked, dtp0.Value.ToShortDateString, ""), 2)
                 FindADORecord(0, 1, rs, "MLG001", "Chanum", "::" & sCode, "", False)
                 If rs.Count > 0 Then
                     CreateutField.SetSQLFields("Date Updated", Now.ToShortDateString, 2)
@@ -355,7 +361,7 @@ Public Class frmChartAccount
                 Else
                     ' Chalock mirrors Locked of [Chart of Accounts], as when MLG001 is first filled.
                     CreateutField.SetSQLFields("Chalock", True, 3)
-                    For Each sFlag In New String() {"CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Transcient", "Bruttogewinn"}
+                    For Each sFlag In New String() {"CC Needed", "CC Fixed", "CC Not Allowed", "CO Needed", "CO Fixed", "CO Not Allowed", "Skip Flag", "Bruttogewinn"}
                         CreateutField.SetSQLFields(sFlag, False, 3)
                     Next
                     CreateutField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)

@@ -105,6 +105,34 @@ Public Class RecordingTests
         End If
     End Sub
 
+    ' An account made as the user does, before the journal opens again: in the Chart of Accounts
+    ' (frmMain cmd713) a new account (tsm1) under a class C13, in frmChartAccount transient or locked
+    ' until a date.
+    Private Shared Sub Account(ByVal sCode As String, ByVal bTransient As Boolean, Optional ByVal dLockedUntil As Date = Nothing)
+        StartFixture.Start()
+        StartFixture.OnUi(
+            Sub()
+                If Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'C13'").Length = 0 Then X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('C13', 'AC013', 1, 1, 'C13', 1)")
+                Global.cymerix.My.MyProject.Forms.frmMain.cmd713.PerformClick()
+                Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
+                StartFixture.Answers("frmChartAccount") =
+                    Sub(f)
+                        With CType(f, frmChartAccount)
+                            .txt0.Text = sCode : .txt1.Text = "A" & sCode : .chk3.Checked = bTransient
+                            If dLockedUntil <> Nothing Then .dtp0.Value = dLockedUntil : .dtp0.Checked = True
+                            .cmd1.PerformClick()
+                        End With
+                    End Sub
+                Try
+                    c.sstv.SelectedNode = c.sstv.Nodes.Find(Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'C13'")(0), True)(0)
+                    c.tsm1.PerformClick()
+                Finally
+                    StartFixture.Answers.Remove("frmChartAccount")
+                    c.btn0.PerformClick()
+                End Try
+            End Sub)
+    End Sub
+
     ' Types a booking as the user does, leaving each account field; Save is the OK button.
     Private Shared Sub Enter(ByVal r As frmRecording, ByVal sDebit As String, ByVal sCredit As String, ByVal sAmount As String, ByVal sText As String, Optional ByVal sDate As String = "03/15/2026")
         r.msk0.Text = sDate
@@ -145,24 +173,27 @@ Public Class RecordingTests
     End Sub
 
     ' Refused with the code's messages: unknown account, empty amount, an account that allows no
-    ' entries, a date outside the year, an account locked until a date.
+    ' entries, a date outside the year, an account locked until a date (set in the account dialog)
+    ' booked on that date; booked the day after, it is taken.
     <Fact>
     Public Sub RefusedWithTheCodesMessages()
+        Account("3113", False, #3/31/2026#)
         Journal(
             Sub(r)
                 Accounts("", "1013", "3013", "3913")
                 Dim m As New List(Of String)
-                For Each c In {"9999||100|03/15/2026", "3013|||03/15/2026", "3913||100|03/15/2026", "3013||100|03/15/2027", "3013|LOCK|100|03/15/2026"}
+                For Each c In {"9999||100|03/15/2026", "3013|||03/15/2026", "3913||100|03/15/2026", "3013||100|03/15/2027", "3113||100|03/31/2026"}
                     Dim v = c.Split("|"c)
-                    If v(1) = "LOCK" Then X("UPDATE MLG001 SET LockedUntil = #03/31/2026# WHERE Chanum = '3013'")
                     m.AddRange(Boxes(Sub() Enter(r, "1013", v(0), v(2), "J13 refused", v(3))))
                     m.AddRange(Save(r))
                     Click(r, "cmd_Click", r.cmd1)
                 Next
-                X("UPDATE MLG001 SET LockedUntil = NULL")
                 Assert.Equal({"Enter first a valid Accountnumber.", "Please enter a valid Account Nr.", "Please enter a valid amount.", "This Account allows not entries.",
-                              "This date is not within the Active Accounting Year.", "Booking period for the account [3013-A3013] is locked until 03/31/2026"}, m)
+                              "This date is not within the Active Accounting Year.", "Booking period for the account [3113-A3113] is locked until 03/31/2026"}, m)
                 Assert.Empty(Lines("J13 refused"))
+                Enter(r, "1013", "3113", "100", "J13 after lock", "04/01/2026")
+                Assert.Empty(Save(r))
+                Assert.Equal({"1|04/01/2026 00:00:00|1013|3113|100|0|", "2|04/01/2026 00:00:00|3113|1013|0|100|"}, Lines("J13 after lock"))
             End Sub)
     End Sub
 
@@ -415,13 +446,14 @@ Public Class RecordingTests
     End Sub
 
     ' Transient clearing: frmTranscientBooking (toolbar 18) lists the entries on a clearing account
-    ' and books them back on the date given, linking both through TFlag.
+    ' (made transient in the account dialog) and books them back on the date given, linking both
+    ' through TFlag.
     <Fact>
     Public Sub TransientClearing()
+        Account("1913", True)
         Journal(
             Sub(r)
-                Accounts("", "1013", "1913")
-                X("UPDATE MLG001 SET Transcient = True WHERE Chanum = '1913'")
+                Accounts("", "1013")
                 Enter(r, "1913", "1013", "250", "J13 transfer")
                 Save(r)
                 Click(r, "btn_Click", r.btn18)

@@ -240,7 +240,8 @@ Public Class TablesTests
 
     ' The currency, settlement and depreciation of an account in frmChartAccount (#23): an unknown
     ' currency (360), an unknown settlement account (296) and one of another currency (367) are
-    ' refused; saved to both tables, the rate as a fraction, and shown again as a percent.
+    ' refused; saved to both tables, the rate as a fraction, and shown again as a percent. The
+    ' transient flag and the locked until date too; an account without a date keeps none.
     <Fact>
     Public Sub ChartAccountCurrencyAndDepreciation()
         Ui(Sub()
@@ -256,23 +257,23 @@ Public Class TablesTests
                c.tsm1.PerformClick()
                c.sstv.SelectedNode = node("F10")
                Answer(Of frmChartAccount)(Sub(a)
-                   a.txt0.Text = "F100" : a.txt6.Text = "20" : a.txt7.Text = "F690"
+                   a.txt0.Text = "F100" : a.txt6.Text = "20" : a.txt7.Text = "F690" : a.chk3.Checked = True : a.dtp0.Value = #3/31/2026# : a.dtp0.Checked = True
                    For Each s As String In {"XYZ|", "NOK|9999", "NOK|1020", "NOK|F690"}
                        a.cbo0.Text = s.Split("|"c)(0) : a.txt5.Text = s.Split("|"c)(1) : a.cmd1.PerformClick()
                    Next
                End Sub)
                c.tsm1.PerformClick()
                Assert.Equal({Msg(360), Msg(296), Msg(367)}, Msgs)
-               Assert.Equal("NOK|False|F690|0.2|F690", Col("SELECT [FC Code], [Allow FC], [Sett Account], Depr, [Depr Account] FROM [Chart of Accounts] WHERE Code = 'F100'"))
-               Assert.Equal("NOK|False|F690|0.2|F690,|True||0|", Col("SELECT ChaFCCode, ChaAllowFC, ChaSettAcct, Chadeprp, Chanumdep FROM MLG001 WHERE Chanum IN ('F100', 'F690') ORDER BY Chanum"))
+               Assert.Equal("NOK|False|F690|0.2|F690|True|" & #3/31/2026#.ToString(), Col("SELECT [FC Code], [Allow FC], [Sett Account], Depr, [Depr Account], Transcient, LockedUntil FROM [Chart of Accounts] WHERE Code = 'F100'"))
+               Assert.Equal("NOK|False|F690|0.2|F690|True|" & #3/31/2026#.ToString() & ",|True||0||False|", Col("SELECT ChaFCCode, ChaAllowFC, ChaSettAcct, Chadeprp, Chanumdep, Transcient, LockedUntil FROM MLG001 WHERE Chanum IN ('F100', 'F690') ORDER BY Chanum"))
                Dim shown As String = ""
                c.sstv.SelectedNode = node("F100")
                Answer(Of frmChartAccount)(Sub(a)
-                   shown = String.Join("|", a.cbo0.Text, a.chk2.Checked, a.txt5.Text, a.txt6.Text, a.txt7.Text)
+                   shown = String.Join("|", a.cbo0.Text, a.chk2.Checked, a.txt5.Text, a.txt6.Text, a.txt7.Text, a.chk3.Checked, a.dtp0.Checked, a.dtp0.Value.Date)
                    a.cmd0.PerformClick()
                End Sub)
                c.btn2.PerformClick()
-               Assert.Equal("NOK|False|F690|20|F690", shown)
+               Assert.Equal("NOK|False|F690|20|F690|True|True|" & #3/31/2026#.ToString(), shown)
                X("DELETE FROM [Chart of Accounts] WHERE Class = 'F10'") : X("DELETE FROM MLG001 WHERE Chagroup = 'F10'")
                c.btn0.PerformClick()
            End Sub)
