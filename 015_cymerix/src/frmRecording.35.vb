@@ -713,6 +713,9 @@ Partial Public Class frmRecording
 
                 Case 13
 
+                    ' Book reached by its key (Alt+B) leaves a box just clicked in edit mode, and
+                    ' Mono cannot clear grd0 for the reload below while it is.
+                    grd0.EndEdit()
                     ' Keeps the previous mode, because lblMode is forced to "Add" below; the combo
                     ' is reset only if it was already "Add".
                     sTempSQL1 = lblMode.Text

@@ -19,7 +19,7 @@ Partial Public Class frmRecording
 
     Private Sub R_ShowRecord(ByVal m_dvtemp As DataView, ByVal nCount As Integer)
         Dim Acols As New System.Collections.SortedList
-        Dim arrDecl() As String
+        Dim arrDecl() As Object
         Dim bChecked As Boolean
         Dim sBookNr As String
         Dim sSelect As String

@@ -722,8 +722,8 @@ Partial Public Class frmRecording
                 bAttention = True
 
 
-                ' bAttention is converted to the string "True" for the fifth cell.
-                Dim asRecArray As String() = {slUnsorted.Item(0).ToString, _
+                ' The fifth cell, the Include check box, holds bAttention as a Boolean.
+                Dim asRecArray As Object() = {slUnsorted.Item(0).ToString, _
                                             slUnsorted.Item(1).ToString, _
                                             slUnsorted.Item(2).ToString, _
                                             slUnsorted.Item(3).ToString, _

@@ -352,28 +352,53 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
-    ' Standing orders booked on the recurring page: a monthly order saved shows in its list (Nr
-    ' hidden), the month picked lists its due order, and the page's Book writes it to MLG005T.
+    ' Standing orders booked on the recurring page: two orders saved show in its list (Nr hidden),
+    ' ticked; the month picked lists the due ones ticked, as Book would book them (Mono draws a
+    ' check box ticked only for a Boolean); a click on one's box unticks it and takes it out of
+    ' RecurForBooking, so the page's Book (Alt+B) writes only the other to MLG005T and lists anew.
     <Fact>
     Public Sub RecurringPageBooksTheDueOrders()
         Journal(
             Sub(r)
-                Accounts("", "4013", "2013")
+                Accounts("", "4013", "2013", "1013")
                 r.tabc1.SelectedIndex = 2
-                r.txtR0.Text = "4013" : Click(r, "txtR_LostFocus", r.txtR0)
-                r.txtR1.Text = "2013" : Click(r, "txtR_LostFocus", r.txtR1)
-                r.txtR3.Text = "J13 monthly" : r.txtR5.Text = "1500" : r.msk2.Text = "01/01/2026"
-                r.cbo3.SelectedIndex = 1 : r.opt0.Checked = True : r.txtR6.Text = "1"
-                Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
-                Assert.Contains("4013|2013|J13 monthly", Grid(r.grd1, 1, 2, 3).Select(Function(s) s.Trim()))
+                For Each o As String() In {({"2013", "J13 monthly", "1500", "1"}), ({"1013", "J13 quarterly", "300", "2"})}
+                    r.txtR0.Text = "4013" : Click(r, "txtR_LostFocus", r.txtR0)
+                    r.txtR1.Text = o(0) : Click(r, "txtR_LostFocus", r.txtR1)
+                    r.txtR3.Text = o(1) : r.txtR5.Text = o(2) : r.msk2.Text = "01/01/2026"
+                    r.cbo3.SelectedIndex = CInt(o(3)) : r.opt0.Checked = True : r.txtR6.Text = "1"
+                    Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
+                Next
+                Assert.Equal({"4013|2013|J13 monthly|True", "4013|1013|J13 quarterly|True"}, Grid(r.grd1, 1, 2, 3, 4).Where(Function(s) s.Contains("J13")).Select(Function(s) s.Replace(" |", "|")))
+                Assert.Equal({True, True}, r.grd1.Rows.Cast(Of DataGridViewRow).Where(Function(x) CStr(x.Cells(3).Value).Contains("J13")).Select(Function(x) x.Cells("Include").FormattedValue))
                 Assert.Equal({False, True}, {r.grd1.Columns("Nr").Visible, r.grd1.Columns("Include").Visible})
                 r.cbo6.SelectedIndex = 0
-                Assert.Equal({"01/01/2026|J13 monthly|1,500.00"}, Grid(r.grd0, 0, 3, 4))
+                Assert.Equal({"01/01/2026|J13 monthly|1,500.00|True", "01/01/2026|J13 quarterly|300.00|True"}, Grid(r.grd0, 0, 3, 4, 6))
+                Assert.Equal({True, True}, r.grd0.Rows.Cast(Of DataGridViewRow).Select(Function(x) x.Cells(6).FormattedValue))
+                Dim sQueue As String = "SELECT BkgText FROM RecurForBooking ORDER BY BkgText"
+                Assert.Equal({"J13 monthly", "J13 quarterly"}, Rows(sQueue))
+                ' The user clicks the quarterly order's box (pointer there, button down, up, click): it
+                ' unticks and leaves the queue, comes back ticked, and unticks again.
+                Dim c As DataGridViewCell = Row(r.grd0, 3, "J13 quarterly").Cells(6), rc As Drawing.Rectangle = r.grd0.GetCellDisplayRectangle(6, c.RowIndex, False)
+                Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
+                Cursor.Position = r.grd0.PointToScreen(e.Location)
+                For Each bTicked As Boolean In {False, True, False}
+                    For Each s As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                        GetType(DataGridView).GetMethod(s, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(r.grd0, {e})
+                    Next
+                    Assert.Equal(CObj(bTicked), c.EditedFormattedValue)
+                    Assert.Equal(If(bTicked, {"J13 monthly", "J13 quarterly"}, {"J13 monthly"}), Rows(sQueue))
+                Next
+                ' Book by its key, Alt+B, with the focus still in the grid.
                 Assert.True(r.cmd13.Enabled)
-                Click(r, "cmdR_Click", r.cmd13)
+                Run(r.cmd13, "ProcessMnemonic", "b"c)
                 Assert.Equal({"1|01/01/2026 00:00:00|4013|2013|1500|0|", "2|01/01/2026 00:00:00|2013|4013|0|1500|"}, Lines("J13 monthly"))
+                Assert.Empty(Lines("J13 quarterly"))
+                ' The overview lists the quarterly order again, ticked and queued.
+                Assert.Equal({"01/01/2026|J13 quarterly|300.00|True"}, Grid(r.grd0, 0, 3, 4, 6))
+                Assert.Equal({"J13 quarterly"}, Rows(sQueue))
                 Assert.Equal({"01/01/2026 00:00:00|False", "02/01/2026 00:00:00|True"}, Rows("SELECT BkgEntryDate, BkgInactive FROM RecurBookStanding WHERE BkgText = 'J13 monthly' ORDER BY BkgEntryDate"))
-                X("DELETE FROM RecurBookStanding WHERE BkgText = 'J13 monthly'", "DELETE FROM RecurBooking WHERE RecText = 'J13 monthly'", "DELETE FROM RecurForBooking")
+                X("DELETE FROM RecurBookStanding WHERE BkgText LIKE 'J13 %'", "DELETE FROM RecurBooking WHERE RecText LIKE 'J13 %'", "DELETE FROM RecurForBooking")
                 r.tabc1.SelectedIndex = 0
             End Sub)
     End Sub

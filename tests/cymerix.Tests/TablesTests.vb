@@ -536,6 +536,8 @@ Public Class TablesTests
                Assert.Equal("Office lease", Col("SELECT RecText FROM RecurBooking WHERE RecText IN ('Office lease', 'Split lease')"))
                Assert.Equal("", Col(sLines))
                Assert.Equal({Msg(501), Msg(6)}, Msgs)
+               ' Its standing bookings (due from January) would show on the journal's recurring page.
+               X("DELETE FROM RecurBookStanding WHERE RecurNr = " & nr) : X("DELETE FROM RecurBooking WHERE Nr = " & nr)
            End Sub)
     End Sub
 
