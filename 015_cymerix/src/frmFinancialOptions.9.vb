@@ -249,7 +249,7 @@ Partial Public Class frmFinancialOptions
         End Try
     End Sub
     Private Sub opt0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt0.CheckedChanged, opt1.CheckedChanged, opt2.CheckedChanged, opt9.CheckedChanged, opt10.CheckedChanged, opt11.CheckedChanged, opt12.CheckedChanged, opt4.CheckedChanged,
- chk0.CheckedChanged, chk1.CheckedChanged, chk2.CheckedChanged, chk3.CheckedChanged, chk4.CheckedChanged, chk5.CheckedChanged, chk6.CheckedChanged, chk7.CheckedChanged, chk14.CheckedChanged, chk21.CheckedChanged, chk53.CheckedChanged, chk54.CheckedChanged, chk57.CheckedChanged
+ chk0.CheckedChanged, chk1.CheckedChanged, chk2.CheckedChanged, chk3.CheckedChanged, chk4.CheckedChanged, chk5.CheckedChanged, chk6.CheckedChanged, chk7.CheckedChanged, chk14.CheckedChanged, chk21.CheckedChanged, chk53.CheckedChanged, chk54.CheckedChanged, chk57.CheckedChanged, chk8.CheckedChanged
         Try
             cmd0.Enabled = True
         Catch ex As Exception

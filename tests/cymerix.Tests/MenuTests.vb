@@ -220,8 +220,9 @@ Public Class MenuTests
         Assert.Equal("Kontenplan 2|geprueft|konten.lst|" & Texts(0) & "|True", s)
     End Sub
 
-    ' Tools > Options saves the ledger page (voucher counter, list page) and the company page;
-    ' a wrong country code gets the form's message and the company row is kept.
+    ' Tools > Options saves the ledger page (voucher counter, list page, and the voucher-date option
+    ' changed alone) and the company page; a wrong country code gets the form's message and the
+    ' company row is kept.
     <Fact>
     Public Sub OptionsSaveTheLedgerAndCompanyPages()
         Start()
@@ -235,7 +236,7 @@ Public Class MenuTests
             o.cmd0.PerformClick()
         End Sub}}
         Dim sql As String = "SELECT Cpyaddr1 FROM MLB001 WHERE Cpyname = 'Test AG'", sOld As String = ""
-        OnUi(Sub() sOld = g_DataFunctionsDB.GetCTF("CNTR10", "") & "|" & profile.ReadProfileString("G/L Options", "Listpage", ""))
+        OnUi(Sub() sOld = g_DataFunctionsDB.GetCTF("CNTR10", "") & "|" & profile.ReadProfileString("G/L Options", "Listpage", "") & "|" & profile.ReadProfileString("G/L Options", "Use Voucher Date", ""))
         Modal(fill("ZZ"), Sub()
             M.mnu2_5.PerformClick()
             s = Cell(0, sql) & "|" & String.Join("/", Texts)
@@ -245,12 +246,22 @@ Public Class MenuTests
             M.mnu2_5.PerformClick()
             s = g_DataFunctionsDB.GetCTF("CNTR10", "") & "|" & profile.ReadProfileString("G/L Options", "Listpage", "") & "|" & Cell(0, sql) & "|" & Global.cymerix.My.MyProject.Forms.frmRecording.txt2.Text
         End Sub)
-        ' The voucher counter and list page go back for the other tests.
+        Modal(New A From {{"", Box()}, {"frmFinancialOptions", Sub(f)
+            CType(f, frmFinancialOptions).chk8.Checked = Not CType(f, frmFinancialOptions).chk8.Checked
+            CType(f, frmFinancialOptions).cmd0.PerformClick()
+        End Sub}}, Sub()
+            M.mnu2_5.PerformClick()
+            s &= "|" & profile.ReadProfileString("G/L Options", "Use Voucher Date", "")
+            M.mnu2_5.PerformClick()
+            s &= "|" & profile.ReadProfileString("G/L Options", "Use Voucher Date", "")
+        End Sub)
+        ' The voucher counter, list page and voucher-date option go back for the other tests.
         OnUi(Sub()
             g_DataFunctionsDB.SaveCTF("CNTR10", sOld.Split("|"c)(0))
             profile.SaveProfileString("G/L Options", "Listpage", sOld.Split("|"c)(1), "")
+            profile.SaveProfileString("G/L Options", "Use Voucher Date", sOld.Split("|"c)(2), "")
         End Sub)
-        Assert.Equal("42|25|Strasse 1|42", s)
+        Assert.Equal("42|25|Strasse 1|42|0|-1", s)
     End Sub
 
     ' Tools > Options shows a caption on each label, check box, option, group, page and button of
