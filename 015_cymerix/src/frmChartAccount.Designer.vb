@@ -340,9 +340,10 @@ Partial Class frmChartAccount
     Friend WithEvents lbl9 As New System.Windows.Forms.Label With {.Name = "lbl9", .Text = "Depr. Accou&nt:", .AutoSize = True, .Location = New System.Drawing.Point(9, 300)}
     Friend WithEvents txt7 As New System.Windows.Forms.TextBox With {.Name = "txt7", .MaxLength = 10, .Location = New System.Drawing.Point(101, 296), .Size = New System.Drawing.Size(102, 20), .TabIndex = 14}
     ' Transient accounts are those the transient clearing lists; no booking is taken on or before the
-    ' locked until date, and an account with the date unticked is not locked.
-    Friend WithEvents lbl10 As New System.Windows.Forms.Label With {.Name = "lbl10", .Text = "Loc&ked until:", .AutoSize = True, .Location = New System.Drawing.Point(9, 326)}
-    Friend WithEvents dtp0 As New System.Windows.Forms.DateTimePicker With {.Name = "dtp0", .Format = System.Windows.Forms.DateTimePickerFormat.Short, .ShowCheckBox = True, .Checked = False, .Location = New System.Drawing.Point(101, 322), .Size = New System.Drawing.Size(120, 20), .TabIndex = 15}
-    Friend WithEvents chk3 As New System.Windows.Forms.CheckBox With {.Name = "chk3", .Text = "Trans&ient", .AutoSize = True, .Location = New System.Drawing.Point(233, 324), .TabIndex = 16}
+    ' locked until date, and an account with the date unticked is not locked. Both stand below the
+    ' buttons, clear of the bottom edge that Mono cuts off.
+    Friend WithEvents lbl10 As New System.Windows.Forms.Label With {.Name = "lbl10", .Text = "Loc&ked until:", .AutoSize = True, .Location = New System.Drawing.Point(349, 224)}
+    Friend WithEvents dtp0 As New System.Windows.Forms.DateTimePicker With {.Name = "dtp0", .Format = System.Windows.Forms.DateTimePickerFormat.Short, .ShowCheckBox = True, .Checked = False, .Location = New System.Drawing.Point(349, 240), .Size = New System.Drawing.Size(124, 20), .TabIndex = 15}
+    Friend WithEvents chk3 As New System.Windows.Forms.CheckBox With {.Name = "chk3", .Text = "Trans&ient", .AutoSize = True, .Location = New System.Drawing.Point(349, 268), .TabIndex = 16}
     Friend WithEvents cmd7 As New System.Windows.Forms.Button With {.Name = "cmd7", .Text = "&More Details", .Location = New System.Drawing.Point(349, 152), .Size = New System.Drawing.Size(124, 25)}
 End Class

@@ -122,7 +122,8 @@ Public Class frmChartAccount
         End Try
     End Sub
 
-    Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt0.TextChanged, txt1.TextChanged, txt2.TextChanged, txt3.TextChanged, txt4.TextChanged, chk0.Click, chk1.Click, cbo0.TextChanged, chk2.Click, txt5.TextChanged, txt6.TextChanged, txt7.TextChanged, chk3.Click, dtp0.ValueChanged
+    ' Mono raises no ValueChanged for the date's tick box; a mouse up on it is taken as a change.
+    Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt0.TextChanged, txt1.TextChanged, txt2.TextChanged, txt3.TextChanged, txt4.TextChanged, chk0.Click, chk1.Click, cbo0.TextChanged, chk2.Click, txt5.TextChanged, txt6.TextChanged, txt7.TextChanged, chk3.Click, dtp0.ValueChanged, dtp0.MouseUp
         cmd1.Enabled = True
     End Sub
 

@@ -349,16 +349,17 @@ Partial Public Class frmRecording
                 If bFlag = False Then ClickFunction("AllFalse")
 
                 ' sNr and bAddButton are set before the exit below, so they change even for empty
-                ' or marker rows.
-                sNr = grd1.SelectedCells(0).Value.ToString
+                ' or marker rows. The Nr is the clicked row's: Mono raises CellClick before it
+                ' moves the selection there.
+                sNr = grd1.Rows(e.RowIndex).Cells(0).Value.ToString
                 bAddButton = True
 
-                If grd1.SelectedCells(0).Value.ToString = "" Or grd1.SelectedCells(0).Value.ToString = g_Messages.ShowMessage(globalvars.nBase3 + 98) Then Exit Sub
+                If sNr = "" Or sNr = g_Messages.ShowMessage(globalvars.nBase3 + 98) Then Exit Sub
 
                 If F.GVal(grd1.RowCount) > 0 Then
 
                     nRowR = grd1.CurrentRow.Index
-                    sNr = grd1.SelectedCells(0).Value.ToString
+                    sNr = grd1.Rows(e.RowIndex).Cells(0).Value.ToString
 
                     ' Without this right the row is only selected; it is not loaded into the form.
                     If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), "7.80.10.000", 0, 0) = True Then

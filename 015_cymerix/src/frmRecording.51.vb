@@ -308,6 +308,16 @@ Partial Public Class frmRecording
         End Try
     End Sub
 
+    ' Mono raises no dirty state for a click on an Include box; the click's content event then
+    ' still finds the new state uncommitted and takes it, rebuilding the overview as cbo6 does.
+    Private Sub grd1_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd1.CellContentClick
+        If e.ColumnIndex = 4 AndAlso Not grd1.CurrentCell.EditedFormattedValue.Equals(grd1.CurrentCell.Value) Then
+            grd1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+            bFlagCbo6 = True
+            R_ComboFunction()
+        End If
+    End Sub
+
     Private Sub grd1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grd1.KeyDown
 
         Try

@@ -40,6 +40,8 @@ Public Class frmTranscientBooking
                 Case 1
                     ShowData()
                 Case 2
+                    ' A box clicked last is taken as shown.
+                    grd0.EndEdit()
                     bBook = True
                     Me.Close()
 
@@ -314,7 +316,7 @@ Public Class frmTranscientBooking
         Dim lstValues As New SortedList
         Dim bCurrentTransNumber As Boolean = False
         Dim dDebit, dCredit As Double
-        Dim arrFields() As String
+        Dim arrFields() As Object
         Dim dPerAmount As Double
 
         sTableN = String.Empty
@@ -447,8 +449,8 @@ Public Class frmTranscientBooking
                                 lstValues.Add(5, Format(.Item("BkgTranNr").ToString, "{0}"))
                                 lstValues.Add(6, Format(.Item("BkgVoucher").ToString, "{0}"))
                                 ' bPerson is always True, so every row starts with Include
-                                ' checked.
-                                arrFields = New String() {CStr(bPerson), lstValues.Item(0).ToString, lstValues.Item(1).ToString, _
+                                ' checked; the check box cell takes it as a Boolean.
+                                arrFields = New Object() {bPerson, lstValues.Item(0).ToString, lstValues.Item(1).ToString, _
                                 lstValues.Item(2).ToString, lstValues.Item(3).ToString, lstValues.Item(4).ToString, _
                                 lstValues.Item(5).ToString, lstValues.Item(6).ToString}
 

@@ -30,6 +30,16 @@ Public Class RecordingTests
         Return g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(nCol).Value) = sValue)
     End Function
 
+    ' The user's click on a grid cell: pointer there, button down, up, click.
+    Private Shared Sub Tick(ByVal c As DataGridViewCell)
+        Dim g As DataGridView = c.DataGridView, rc As Drawing.Rectangle = g.GetCellDisplayRectangle(c.ColumnIndex, c.RowIndex, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
+        Cursor.Position = g.PointToScreen(e.Location)
+        For Each s As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(s, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(g, {e})
+        Next
+    End Sub
+
     ' Runs job answering message boxes with the button sAnswer (else OK) and file dialogs with
     ' sFile; returns the messages shown.
     Private Shared Function Boxes(ByVal job As Action, Optional ByVal sAnswer As String = "", Optional ByVal sFile As String = "") As List(Of String)
@@ -110,27 +120,37 @@ Public Class RecordingTests
     ' until a date.
     Private Shared Sub Account(ByVal sCode As String, ByVal bTransient As Boolean, Optional ByVal dLockedUntil As Date = Nothing)
         StartFixture.Start()
-        StartFixture.OnUi(
-            Sub()
-                If Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'C13'").Length = 0 Then X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('C13', 'AC013', 1, 1, 'C13', 1)")
-                Global.cymerix.My.MyProject.Forms.frmMain.cmd713.PerformClick()
-                Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
-                StartFixture.Answers("frmChartAccount") =
-                    Sub(f)
-                        With CType(f, frmChartAccount)
-                            .txt0.Text = sCode : .txt1.Text = "A" & sCode : .chk3.Checked = bTransient
-                            If dLockedUntil <> Nothing Then .dtp0.Value = dLockedUntil : .dtp0.Checked = True
-                            .cmd1.PerformClick()
-                        End With
-                    End Sub
-                Try
-                    c.sstv.SelectedNode = c.sstv.Nodes.Find(Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'C13'")(0), True)(0)
-                    c.tsm1.PerformClick()
-                Finally
-                    StartFixture.Answers.Remove("frmChartAccount")
-                    c.btn0.PerformClick()
-                End Try
-            End Sub)
+        StartFixture.OnUi(Sub() AccountDialog(sCode, bTransient, dLockedUntil))
+    End Sub
+    ' On the UI thread; an account there already is changed (btn2). The date's tick box is clicked
+    ' where it has to change: locked until dLockedUntil, or not locked without one.
+    Private Shared Sub AccountDialog(ByVal sCode As String, ByVal bTransient As Boolean, ByVal dLockedUntil As Date)
+        If Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'C13'").Length = 0 Then X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('C13', 'AC013', 1, 1, 'C13', 1)")
+        Dim sNr() As String = Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = '" & sCode & "'"), bNew As Boolean = sNr.Length = 0
+        Global.cymerix.My.MyProject.Forms.frmMain.cmd713.PerformClick()
+        Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
+        StartFixture.Answers("frmChartAccount") =
+            Sub(f)
+                With CType(f, frmChartAccount)
+                    If bNew Then .txt0.Text = sCode : .txt1.Text = "A" & sCode
+                    .chk3.Checked = bTransient
+                    If .dtp0.Checked = (dLockedUntil = Nothing) Then
+                        For Each s As String In {"OnMouseDown", "OnMouseUp"}
+                            GetType(Control).GetMethod(s, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(.dtp0, {New MouseEventArgs(MouseButtons.Left, 1, 6, .dtp0.Height \ 2, 0)})
+                        Next
+                    End If
+                    If dLockedUntil <> Nothing Then .dtp0.Value = dLockedUntil
+                    .cmd1.PerformClick()
+                    If .Visible Then .cmd0.PerformClick()
+                End With
+            End Sub
+        Try
+            c.sstv.SelectedNode = c.sstv.Nodes.Find(If(bNew, Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'C13'")(0), sNr(0)), True)(0)
+            If bNew Then c.tsm1.PerformClick() Else c.btn2.PerformClick()
+        Finally
+            StartFixture.Answers.Remove("frmChartAccount")
+            c.btn0.PerformClick()
+        End Try
     End Sub
 
     ' Types a booking as the user does, leaving each account field; Save is the OK button.
@@ -194,6 +214,15 @@ Public Class RecordingTests
                 Enter(r, "1013", "3113", "100", "J13 after lock", "04/01/2026")
                 Assert.Empty(Save(r))
                 Assert.Equal({"1|04/01/2026 00:00:00|1013|3113|100|0|", "2|04/01/2026 00:00:00|3113|1013|0|100|"}, Lines("J13 after lock"))
+                ' Unticked in the dialog, the date is saved as none; the journal, opened again after the
+                ' chart, takes the booking on it.
+                AccountDialog("3113", False, Nothing)
+                modCCGL.GLNavigationButtons("cmd70")
+                r = Global.cymerix.My.MyProject.Forms.frmRecording
+                Assert.Equal({"|"}, Rows("SELECT c.LockedUntil, m.LockedUntil FROM [Chart of Accounts] c, MLG001 m WHERE c.Code = '3113' AND m.Chanum = '3113'"))
+                Enter(r, "1013", "3113", "100", "J13 unlocked", "03/31/2026")
+                Assert.Empty(Save(r))
+                Assert.Equal(2, Lines("J13 unlocked").Length)
             End Sub)
     End Sub
 
@@ -408,15 +437,22 @@ Public Class RecordingTests
                 Assert.Equal({True, True}, r.grd0.Rows.Cast(Of DataGridViewRow).Select(Function(x) x.Cells(6).FormattedValue))
                 Dim sQueue As String = "SELECT BkgText FROM RecurForBooking ORDER BY BkgText"
                 Assert.Equal({"J13 monthly", "J13 quarterly"}, Rows(sQueue))
+                ' Unticked in the list by a click, the quarterly order leaves the overview and the
+                ' queue; ticked again, it is back in both.
+                For Each sQueued As String() In {({"J13 monthly"}), ({"J13 monthly", "J13 quarterly"})}
+                    Tick(Row(r.grd1, 3, "J13 quarterly ").Cells(4))
+                    Assert.Equal(sQueued, Rows(sQueue))
+                    Assert.Equal(sQueued, Grid(r.grd0, 3))
+                Next
+                ' A click on the monthly order's text, the quarterly one selected, loads the monthly.
+                Tick(Row(r.grd1, 3, "J13 monthly ").Cells(3))
+                Assert.Equal({"J13 monthly", "Edit"}, {r.txtR3.Text, r.lblMode.Text})
+                Click(r, "cmdR_Click", r.cmd5)
                 ' The user clicks the quarterly order's box (pointer there, button down, up, click): it
                 ' unticks and leaves the queue, comes back ticked, and unticks again.
-                Dim c As DataGridViewCell = Row(r.grd0, 3, "J13 quarterly").Cells(6), rc As Drawing.Rectangle = r.grd0.GetCellDisplayRectangle(6, c.RowIndex, False)
-                Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
-                Cursor.Position = r.grd0.PointToScreen(e.Location)
+                Dim c As DataGridViewCell = Row(r.grd0, 3, "J13 quarterly").Cells(6)
                 For Each bTicked As Boolean In {False, True, False}
-                    For Each s As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
-                        GetType(DataGridView).GetMethod(s, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(r.grd0, {e})
-                    Next
+                    Tick(c)
                     Assert.Equal(CObj(bTicked), c.EditedFormattedValue)
                     Assert.Equal(If(bTicked, {"J13 monthly", "J13 quarterly"}, {"J13 monthly"}), Rows(sQueue))
                 Next
@@ -471,17 +507,23 @@ Public Class RecordingTests
     End Sub
 
     ' Transient clearing: frmTranscientBooking (toolbar 18) lists the entries on a clearing account
-    ' (made transient in the account dialog) and books them back on the date given, linking both
-    ' through TFlag.
+    ' (made transient in the account dialog), ticked, and books the ticked ones back on the date
+    ' given, linking both through TFlag.
     <Fact>
     Public Sub TransientClearing()
+        Dim sListed() As String = Nothing
         Account("1913", True)
         Journal(
             Sub(r)
                 Accounts("", "1013")
                 Enter(r, "1913", "1013", "250", "J13 transfer")
                 Save(r)
+                Enter(r, "1913", "1013", "40", "J13 fee")
+                Save(r)
                 Click(r, "btn_Click", r.btn18)
+                ' The fee was listed ticked and unticked by a click: it is not booked back.
+                Assert.Equal({"True", "True"}, sListed)
+                Assert.Equal({"1|03/15/2026 00:00:00|1913|1013|40|0|", "2|03/15/2026 00:00:00|1013|1913|0|40|"}, Lines("J13 fee"))
                 Dim l = Rows("SELECT Bkgentrydate, Bkgacctnum, BkgacctnumOpp, BkgamountDebit, Bkgtext, BkgTranNr, TFlag FROM MLG005T WHERE Bkgtext LIKE '%J13 transfer' AND Bkgvouchseq = 1 ORDER BY BkgTranNr").Select(Function(s) s.Split("|"c)).ToArray()
                 Assert.Equal({"03/15/2026 00:00:00|1913|1013|250|J13 transfer", "04/30/2026 00:00:00|1013|1913|250|RB J13 transfer"}, l.Select(Function(v) String.Join("|", v.Take(5))))
                 Assert.Equal({l(1)(5), l(0)(5)}, {l(0)(6), l(1)(6)})
@@ -489,8 +531,9 @@ Public Class RecordingTests
             "frmTranscientBooking", New Action(Of Form)(
                 Sub(f)
                     Dim d = CType(f, frmTranscientBooking)
+                    sListed = d.grd0.Rows.Cast(Of DataGridViewRow).Where(Function(x) CStr(x.Cells("BkgText").Value).Contains("J13")).Select(Function(x) CStr(x.Cells("Include").FormattedValue)).ToArray()
                     For Each rw As DataGridViewRow In d.grd0.Rows
-                        rw.Cells("Include").Value = CStr(rw.Cells("BkgText").Value).EndsWith("J13 transfer")
+                        If Not CStr(rw.Cells("BkgText").Value).EndsWith("J13 transfer") Then Tick(rw.Cells("Include"))
                     Next
                     d.msk2.Text = "04/30/2026"
                     Click(d, "cmd_Click", d.cmd2)

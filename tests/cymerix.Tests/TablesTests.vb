@@ -241,7 +241,8 @@ Public Class TablesTests
     ' The currency, settlement and depreciation of an account in frmChartAccount (#23): an unknown
     ' currency (360), an unknown settlement account (296) and one of another currency (367) are
     ' refused; saved to both tables, the rate as a fraction, and shown again as a percent. The
-    ' transient flag and the locked until date too; an account without a date keeps none.
+    ' transient flag and the locked until date too, shown where the dialog can be read; an account
+    ' without a date keeps none.
     <Fact>
     Public Sub ChartAccountCurrencyAndDepreciation()
         Ui(Sub()
@@ -269,11 +270,11 @@ Public Class TablesTests
                Dim shown As String = ""
                c.sstv.SelectedNode = node("F100")
                Answer(Of frmChartAccount)(Sub(a)
-                   shown = String.Join("|", a.cbo0.Text, a.chk2.Checked, a.txt5.Text, a.txt6.Text, a.txt7.Text, a.chk3.Checked, a.dtp0.Checked, a.dtp0.Value.Date)
+                   shown = String.Join("|", a.cbo0.Text, a.chk2.Checked, a.txt5.Text, a.txt6.Text, a.txt7.Text, a.chk3.Checked, a.dtp0.Checked, a.dtp0.Value.Date, {a.dtp0, a.chk3}.All(Function(x) x.Bottom < a.ClientSize.Height))
                    a.cmd0.PerformClick()
                End Sub)
                c.btn2.PerformClick()
-               Assert.Equal("NOK|False|F690|20|F690|True|True|" & #3/31/2026#.ToString(), shown)
+               Assert.Equal("NOK|False|F690|20|F690|True|True|" & #3/31/2026#.ToString() & "|True", shown)
                X("DELETE FROM [Chart of Accounts] WHERE Class = 'F10'") : X("DELETE FROM MLG001 WHERE Chagroup = 'F10'")
                c.btn0.PerformClick()
            End Sub)
