@@ -88,7 +88,7 @@ namespace CCCOClass
                         {
                             mvarMainAccountDescription = dv[0]["Description"].ToString();
                             // ToBoolean throws on text that is not a boolean or a number; that
-                            // lands in the catch, which still returns true.
+                            // lands in the catch, which returns false.
                             mvarCCRequired = Conversions.ToBoolean(dv[0]["CC Needed"].ToString());
                             mvarCCFixed = Conversions.ToBoolean(dv[0]["CC Fixed"].ToString());
                             mvarCCNotAllowed = Conversions.ToBoolean(dv[0]["CC Not Allowed"].ToString());
@@ -165,12 +165,12 @@ namespace CCCOClass
             }
             catch (Exception e)
             {
-                // Any exception is swallowed and reported as true, so callers cannot tell a failed
-                // lookup from success by the return value; Valid may still be false.
+                // Any exception is swallowed and reported as false, so callers see a failed
+                // lookup through the return value; Valid may still be false.
                 ProjectData.SetProjectError(e);
                 System.Exception exc = e;
                 ProjectData.ClearProjectError();
-                return true;
+                return false;
             }
 
             // Reached when no row matches the code or the row is not a postable Kind and Type.

@@ -36,7 +36,8 @@ namespace CCCOClass.Tests
         [Fact]
         public void SetClassInfo_AppliesCostCentreAndCostObjectRules()
         {
-            var cc = new mivelorCCCO(OpenChart());
+            var bl = OpenChart();
+            var cc = new mivelorCCCO(bl);
             bool bResult;
 
             Lookup(cc, "1000", out bResult);
@@ -62,6 +63,11 @@ namespace CCCOClass.Tests
             Lookup(cc, "9999", out bResult);
             Assert.False(bResult);
             Assert.False(cc.Valid);
+
+            // A query that throws makes the lookup fail.
+            bl.ExecuteSQL(1, "DROP TABLE [Chart of Accounts]");
+            Lookup(cc, "1000", out bResult);
+            Assert.False(bResult);
         }
     }
 }
