@@ -239,6 +239,7 @@ namespace zalnoRex
 			}
 			catch (Exception excep)
 			{
+				result = dWhatNum;
 			}
             return result;
 		}

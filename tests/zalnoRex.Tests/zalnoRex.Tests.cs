@@ -39,6 +39,8 @@ namespace zalnoRex.Tests
             Assert.Equal(5.0, gl.GetRoundVal(4.7), 10);        // rule 3: whole number
             bl.ExecuteSQL(0, "UPDATE [MLB001] SET [Cpyround] = 2 WHERE [Cpynum] = 1");
             Assert.Equal(4.7, gl.GetRoundVal(4.66), 10);       // rule 2: 0.1
+            bl.ExecuteSQL(0, "DROP TABLE [MLB001]");
+            Assert.Equal(4.66, gl.GetRoundVal(4.66), 10);      // no rule to read: the amount stays
             Assert.Equal(3.46, gl.GetRoundValA(3.456), 10);    // always 0.01
             Assert.Equal(-3.46, gl.GetRoundValA(-3.456), 10);
         }
