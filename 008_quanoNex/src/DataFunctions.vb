@@ -433,7 +433,7 @@ Public Class DataFunctions
 
         Try
             ' Needs the parameterised constructor and SetCompanyCurrency. With c_DFDB Nothing the
-            ' call fails before the sign is set, and 0 is returned.
+            ' call fails and the amount is returned unrounded.
             sTemp = CStr(c_DFDB.ReturnCurrencyInfo(g_sCompanyCurrency, 4))
             nDecPlaces = c_DFDB.ReturnFormatInfo(CLng(sTemp), 0)
 
@@ -474,6 +474,7 @@ Public Class DataFunctions
             End With
 
         Catch ex As Exception
+            Return dWhatNum
         End Try
 
         Return ((dblIntPart + dblIntDecPlaces) * nSignOfVariable)

@@ -31,7 +31,7 @@ Public Class UtilityTests
         Assert.Equal(-3.46, d.GetRoundValA(-3.456))
         Assert.Equal(0.12, d.GetRoundValA(0.125))
         Assert.Equal(12.0, d.GetRoundValA(12))
-        Assert.Equal(0.0, d.GetRoundVal(12.37))
+        Assert.Equal(12.37, d.GetRoundVal(12.37))
         Assert.Equal(12.5, d.GetValue("12.5"))
         Assert.Equal(-1.0, d.GetValue("True"))
         Assert.Equal(0.0, d.GetValue("abc"))
