@@ -168,7 +168,6 @@ namespace CCCOClass
                 // Any exception is swallowed and reported as false, so callers see a failed
                 // lookup through the return value; Valid may still be false.
                 ProjectData.SetProjectError(e);
-                System.Exception exc = e;
                 ProjectData.ClearProjectError();
                 return false;
             }
@@ -265,7 +264,6 @@ namespace CCCOClass
             catch (Exception e)
             {
                 ProjectData.SetProjectError(e);
-                System.Exception exc = e;
                 ProjectData.ClearProjectError();
             }
 

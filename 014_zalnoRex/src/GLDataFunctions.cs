@@ -196,7 +196,7 @@ namespace zalnoRex
 			
 			try
 			{
-				string sql = "SELECT [MLB001].* " + "FROM [MLB001] " + "WHERE (([Cpynum]=" + Conversions.ToString((int) g_lCompanyNr) + ")) ";
+				string sql = "SELECT [MLB001].* " + "FROM [MLB001] " + "WHERE (([Cpynum]=" + Conversions.ToString(g_lCompanyNr) + ")) ";
                 DataView dv = BLLDF.ExecuteDataTable(0, sql).DefaultView;
 				
 				if (dv.Count > 0)
@@ -207,7 +207,7 @@ namespace zalnoRex
 				// The sign is taken off and applied again at the end, so negatives round the same
 				// way as positives: -2.437 gives -2.45. Zero is given the sign 1 so the product is
 				// not forced to zero.
-				nSign = (int) Math.Sign(dWhatNum);
+				nSign = Math.Sign(dWhatNum);
 				if (nSign == 0)
 				{
 					nSign = 1;
@@ -256,7 +256,7 @@ namespace zalnoRex
 			
 			try
 			{
-				nSign = (int) Math.Sign(dWhatNum);
+				nSign = Math.Sign(dWhatNum);
 				if (nSign == 0)
 				{
 					nSign = 1;
