@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports cymerix
 Imports Xunit
 
-' Jobs of the booking journal frmRecording (#13) on the fixture's company, through the handlers its
+' Jobs of the booking journal frmRecording on the fixture's company, through the handlers its
 ' buttons and fields are joined to. Bookings carry "J13" in their text and go after each test.
 Public Class RecordingTests
     Private Shared Function Run(ByVal o As Object, ByVal name As String, ParamArray a() As Object) As Object

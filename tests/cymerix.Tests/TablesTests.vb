@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports cymerix
 Imports Xunit
 
-' Jobs of the Tables group in frmMain's navigation (issue 16), on the company the fixture opened.
+' Jobs of the Tables group in frmMain's navigation, on the company the fixture opened.
 Public Class TablesTests
     Private Const NP As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
     ' Texts of the message boxes answered meanwhile (Mono's message box form has no name).
@@ -238,7 +238,7 @@ Public Class TablesTests
            End Sub)
     End Sub
 
-    ' The currency, settlement and depreciation of an account in frmChartAccount (#23): an unknown
+    ' The currency, settlement and depreciation of an account in frmChartAccount: an unknown
     ' currency (360), an unknown settlement account (296) and one of another currency (367) are
     ' refused; saved to both tables, the rate as a fraction, and shown again as a percent. The
     ' transient flag and the locked until date too, shown where the dialog can be read; an account
@@ -310,8 +310,8 @@ Public Class TablesTests
            End Sub)
     End Sub
 
-    ' The VAT table (cmd714) and the standard texts (cmd716), a list unbound and one bound, by mouse
-    ' (#23): in the empty list a right-click on the new-row placeholder, then Add; a row changed by
+    ' The VAT table (cmd714) and the standard texts (cmd716), a list unbound and one bound, by mouse:
+    ' in the empty list a right-click on the new-row placeholder, then Add; a row changed by
     ' double-click; in the VAT table a code added by right-click on the current row. Each list
     ' shows every saved row at once, keeps its columns, and the next list opens.
     <Fact>
