@@ -47,11 +47,11 @@ Module LibraryExample
         Console.WriteLine("ctsFA: RunTableStructure done")
 
         ' Rows for the library entries.
-        BL.AddData(0, F("Company", "1", "Description", "'PostFinance'", "VESRNr", "'01-12345-6'"), "ESRInfo")
-        BL.AddData(1, F("Orhnum", "1001", "Orhcusnum", "7"), "MLO002")
-        BL.AddData(1, F("Adrname", "'Meier AG'", "Adrzipc", "'8000'", "Adrplace", "'Zurich'"), "MLA001")
-        BL.AddData(1, F("Code", "'APINV'", "Text", "'420'"), "MLCTF")
-        BL.AddData(1, F("Code", "'ARINV'", "Text", "'1250'"), "MLCTF")
+        BL.AddData(0, Fields("Company", "1", "Description", "'PostFinance'", "VESRNr", "'01-12345-6'"), "ESRInfo")
+        BL.AddData(1, Fields("Orhnum", "1001", "Orhcusnum", "7"), "MLO002")
+        BL.AddData(1, Fields("Adrname", "'Meier AG'", "Adrzipc", "'8000'", "Adrplace", "'Zurich'"), "MLA001")
+        BL.AddData(1, Fields("Code", "'APINV'", "Text", "'420'"), "MLCTF")
+        BL.AddData(1, Fields("Code", "'ARINV'", "Text", "'1250'"), "MLCTF")
 
         Dim ODF As New drareRio.OrderDataFunctions
         Dim sVESR As String = BL.ExecuteDataTable(1, "SELECT VESRNr FROM ESRInfo").Rows(0)(0).ToString
@@ -60,13 +60,13 @@ Module LibraryExample
         Console.WriteLine("002 order {0}: VESR number {1}, reference {2} check digit {3}", sOrder, ODF.PrepareVESRNr(sVESR), sRef, ODF.ReturnCheckDigit(sRef))
 
         Dim sField As String = New zalroTix.CRMDataFunctions(False, "", 0).GetAdrsFieldName1(3)
-        Console.WriteLine("010 CRM address field 3: {0} = {1}", sField, BL.SelectDataTable(1, F(sField, ""), "MLA001", F(), F()).Rows(0)(0))
+        Console.WriteLine("010 CRM address field 3: {0} = {1}", sField, BL.SelectDataTable(1, Fields(sField, ""), "MLA001", Fields(), Fields()).Rows(0)(0))
 
         Console.WriteLine("011 AP counter APINV: " & New priveNor.APFunctionsDB(0, BL, DF, DFDB).GetCounterValue("APINV", ""))
         Console.WriteLine("017 AR counter ARINV: " & New zenraRo.ARFunctionsDB(0, BL, DF, DFDB).GetCounterValue("ARINV", ""))
 
         Dim Filter As New landeTia.SALEmpFilters With {.ZipCode = "8000"}
-        Dim nFound As Integer = BL.SelectDataTable(1, F("Adrzipc", ""), "MLA001", F(), F()).Rows.Cast(Of DataRow).Count(Function(r) r(0).ToString = Filter.ZipCode)
+        Dim nFound As Integer = BL.SelectDataTable(1, Fields("Adrzipc", ""), "MLA001", Fields(), Fields()).Rows.Cast(Of DataRow).Count(Function(r) r(0).ToString = Filter.ZipCode)
         Console.Write("012 SALEmpFilters ZipCode {0}: {1} address(es);", Filter.ZipCode, nFound)
         Filter.ClearValues()
         Console.WriteLine(" after ClearValues ZipCode = '{0}'", Filter.ZipCode)
@@ -109,7 +109,7 @@ Module LibraryExample
         Return TypeName(cts) & ": " & nSteps & " steps" & If(sFailed = "", ", all True", ", False:" & sFailed)
     End Function
 
-    Function F(ByVal ParamArray nv() As String) As utField()
+    Function Fields(ByVal ParamArray nv() As String) As utField()
         Dim a(nv.Length \ 2 - 1) As utField
         For i As Integer = 0 To a.Length - 1
             a(i).Name = nv(2 * i) : a(i).Value = nv(2 * i + 1)

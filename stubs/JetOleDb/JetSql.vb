@@ -15,7 +15,7 @@ Friend Module JetSql
     Private ReadOnly Tokens As New Regex("\[[^\]]*\]|'(?:[^']|'')*'|""(?:[^""]|"""")*""|#[^#']*#|[^\W\d][\w$]*|\d+(?:\.\d*)?(?:[eE][-+]?\d+)?|\.\d+|<>|<=|>=|\S")
     Private ReadOnly Functions As String() = {"IIF", "ISNULL", "FORMAT", "VAL", "LEFT", "LEN", "DATEDIFF", "DATEADD", "YEAR", "FIRST"}
 
-    Private Function U(ByVal s As String) As String
+    Private Function Upper(ByVal s As String) As String
         Return s.ToUpperInvariant()
     End Function
 
@@ -39,7 +39,7 @@ Friend Module JetSql
             If t(i) = "(" Then depth += 1
             If t(i) = ")" Then depth -= 1
             If depth < 0 Then Return -1
-            If depth = 0 AndAlso U(t(i)) = w Then Return i
+            If depth = 0 AndAlso Upper(t(i)) = w Then Return i
         Next
         Return -1
     End Function
@@ -63,7 +63,7 @@ Friend Module JetSql
     Friend Function Translate(ByVal sql As String, ByVal con As SqliteConnection) As String
         Dim t As List(Of String) = Tokens.Matches(sql).Cast(Of Match).Select(Function(m) m.Value).ToList()
         For i As Integer = 0 To t.Count - 1
-            Dim s As String = t(i), us As String = U(s)
+            Dim s As String = t(i), us As String = Upper(s)
             If s.StartsWith("""") Then
                 t(i) = "'" & s.Substring(1, s.Length - 2).Replace("""""", """").Replace("'", "''") & "'"
             ElseIf s.StartsWith("#") Then
@@ -74,7 +74,7 @@ Friend Module JetSql
                 t(i) = "Jet" & s
             ElseIf s.StartsWith("[") AndAlso s.IndexOf("["c, 1) > 0 Then
                 Throw New JetException("Invalid bracketing of name '" & s & "'")
-            ElseIf s <> "" AndAlso Char.IsDigit(s(0)) AndAlso i > 1 AndAlso (t(i - 1) = "," OrElse U(t(i - 1)) = "BY") AndAlso (i + 1 = t.Count OrElse t(i + 1) = "," OrElse t(i + 1) = ";" OrElse U(t(i + 1)) = "HAVING") AndAlso InGroupBy(U(Span(t, 0, i))) Then
+            ElseIf s <> "" AndAlso Char.IsDigit(s(0)) AndAlso i > 1 AndAlso (t(i - 1) = "," OrElse Upper(t(i - 1)) = "BY") AndAlso (i + 1 = t.Count OrElse t(i + 1) = "," OrElse t(i + 1) = ";" OrElse Upper(t(i + 1)) = "HAVING") AndAlso InGroupBy(Upper(Span(t, 0, i))) Then
                 ' Jet groups by a number as by a constant; SQLite would read it as a column number.
                 t(i) = s & "+0"
             ElseIf us = "IN" AndAlso i > 0 AndAlso i + 1 < t.Count AndAlso t(i + 1).StartsWith("'") Then
@@ -83,14 +83,14 @@ Friend Module JetSql
                 t(i) = "" : t(i + 1) = ""
             End If
         Next
-        t.RemoveAll(Function(x) x = "" OrElse U(x) = "DISTINCTROW")
+        t.RemoveAll(Function(x) x = "" OrElse Upper(x) = "DISTINCTROW")
         While t.Count > 0 AndAlso t(t.Count - 1) = ";"
             t.RemoveAt(t.Count - 1)
         End While
         If t.Count = 0 Then Throw Unknown()
         TopToLimit(t)
 
-        Select Case U(t(0))
+        Select Case Upper(t(0))
             Case "SELECT"
                 Return MakeTable(t, con)
             Case "INSERT"
@@ -113,16 +113,16 @@ Friend Module JetSql
     ''' <summary>SELECT [DISTINCT] TOP n … becomes SELECT [DISTINCT] … LIMIT n at the end of that SELECT.</summary>
     Private Sub TopToLimit(ByVal t As List(Of String))
         For i As Integer = 0 To t.Count - 1
-            If U(t(i)) <> "SELECT" Then Continue For
-            Dim j As Integer = If(i + 1 < t.Count AndAlso U(t(i + 1)) = "DISTINCT", i + 2, i + 1)
-            If j + 1 >= t.Count OrElse U(t(j)) <> "TOP" Then Continue For
+            If Upper(t(i)) <> "SELECT" Then Continue For
+            Dim j As Integer = If(i + 1 < t.Count AndAlso Upper(t(i + 1)) = "DISTINCT", i + 2, i + 1)
+            If j + 1 >= t.Count OrElse Upper(t(j)) <> "TOP" Then Continue For
             Dim n As String = t(j + 1)
             t.RemoveRange(j, 2)
             Dim k As Integer = j, depth As Integer = 0
             While k < t.Count
                 If t(k) = "(" Then depth += 1
                 If t(k) = ")" Then depth -= 1
-                If depth < 0 OrElse (depth = 0 AndAlso U(t(k)) = "UNION") Then Exit While
+                If depth < 0 OrElse (depth = 0 AndAlso Upper(t(k)) = "UNION") Then Exit While
                 k += 1
             End While
             t.InsertRange(k, {"LIMIT", n})
@@ -139,7 +139,7 @@ Friend Module JetSql
         Using c As New SqliteCommand("SELECT * FROM (" & Span(t) & ") LIMIT 0", con), r As SqliteDataReader = c.ExecuteReader()
             For k As Integer = 0 To r.FieldCount - 1
                 Dim decl As String = r.GetDataTypeName(k)
-                cols.Add("[" & r.GetName(k) & "] " & ColType(If(U(decl) = "INTEGER", "LONG", decl)))
+                cols.Add("[" & r.GetName(k) & "] " & ColType(If(Upper(decl) = "INTEGER", "LONG", decl)))
             Next
         End Using
         Return "CREATE TABLE " & target & " (" & String.Join(", ", cols) & "); INSERT INTO " & target & " " & Span(t)
@@ -163,13 +163,13 @@ Friend Module JetSql
             vals.Add(Span(a, eq + 1))
             quals.Add(If(eq >= 3 AndAlso a(eq - 2) = ".", Bare(a(eq - 3)), ""))
         Next
-        If Not src.Exists(Function(x) U(x) = "JOIN" OrElse x = ",") Then
+        If Not src.Exists(Function(x) Upper(x) = "JOIN" OrElse x = ",") Then
             Return "UPDATE " & Span(src) & " SET " & String.Join(", ", cols.Select(Function(c, k) c & " = " & vals(k))) & " " & where
         End If
         If quals.Distinct(StringComparer.OrdinalIgnoreCase).Count > 1 Then Throw Unknown()
         Dim als As String = If(quals(0) = "", FirstTable(src), quals(0)), table As String = als
         For k As Integer = 2 To src.Count - 1
-            If U(src(k - 1)) = "AS" AndAlso Bare(src(k)).Equals(als, StringComparison.OrdinalIgnoreCase) Then table = Bare(src(k - 2))
+            If Upper(src(k - 1)) = "AS" AndAlso Bare(src(k)).Equals(als, StringComparison.OrdinalIgnoreCase) Then table = Bare(src(k - 2))
         Next
         Return "UPDATE [" & table & "] SET " & String.Join(", ", cols.Select(Function(c, k) c & " = _j.c" & k)) &
             " FROM (SELECT [" & als & "].rowid AS _r, " & String.Join(", ", vals.Select(Function(v, k) v & " AS c" & k)) &
@@ -185,23 +185,23 @@ Friend Module JetSql
         Dim src As List(Of String) = t.GetRange(f + 1, w - f - 1)
         Dim target As String = If(f > 1 AndAlso t(1) <> "*", Bare(t(1)), FirstTable(src))
         If src.Count = 1 Then Return "DELETE FROM " & src(0) & " " & Span(t, w)
-        If src.Exists(Function(x) U(x) = "SELECT") Then
+        If src.Exists(Function(x) Upper(x) = "SELECT") Then
             Return "DELETE FROM [" & target & "] WHERE EXISTS (SELECT 1 FROM " & Span(t, f + 1) & ")"
         End If
         Return "DELETE FROM [" & target & "] WHERE rowid IN (SELECT [" & target & "].rowid FROM " & Span(t, f + 1) & ")"
     End Function
 
     Private Function Ddl(ByVal t As List(Of String), ByVal con As SqliteConnection) As String
-        Dim verb As String = U(t(0)), unique As Boolean = U(t(1)) = "UNIQUE"
+        Dim verb As String = Upper(t(0)), unique As Boolean = Upper(t(1)) = "UNIQUE"
         Dim k As Integer = If(unique, 2, 1)
-        Select Case verb & " " & U(t(k))
+        Select Case verb & " " & Upper(t(k))
             Case "CREATE TABLE"
                 Dim defs As List(Of List(Of String)) = Items(t, 4, t.Count - 1)
-                Return "CREATE TABLE " & t(2) & " (" & String.Join(", ", defs.Select(Function(d) If(U(d(0)) = "CONSTRAINT" OrElse U(d(0)) = "PRIMARY", Span(d), ColDef(d)))) & ")"
+                Return "CREATE TABLE " & t(2) & " (" & String.Join(", ", defs.Select(Function(d) If(Upper(d(0)) = "CONSTRAINT" OrElse Upper(d(0)) = "PRIMARY", Span(d), ColDef(d)))) & ")"
             Case "CREATE INDEX"
                 ' CREATE [UNIQUE] INDEX i ON t (…) [WITH PRIMARY | DISALLOW NULL | IGNORE NULL]
                 Dim close As Integer = t.IndexOf(")", k)
-                Dim primary As Boolean = t.Skip(close).Any(Function(x) U(x) = "PRIMARY")
+                Dim primary As Boolean = t.Skip(close).Any(Function(x) Upper(x) = "PRIMARY")
                 Return "CREATE " & If(unique OrElse primary, "UNIQUE ", "") & "INDEX [" & Bare(t(k + 3)) & "$" & Bare(t(k + 1)) & "] ON " & Span(t, k + 3, close + 1)
             Case "CREATE PROC", "CREATE PROCEDURE", "CREATE VIEW"
                 Return "CREATE VIEW " & Span(t, 2)
@@ -212,11 +212,11 @@ Friend Module JetSql
             Case "DROP PROC", "DROP PROCEDURE", "DROP VIEW"
                 Return "DROP VIEW " & t(2)
             Case "ALTER TABLE"
-                Dim table As String = t(2), op As String = U(t(3))
-                k = If(U(t(4)) = "COLUMN", 5, 4)
-                If op = "ADD" AndAlso U(t(4)) = "CONSTRAINT" AndAlso (U(t(6)) = "PRIMARY" OrElse U(t(6)) = "UNIQUE") Then
+                Dim table As String = t(2), op As String = Upper(t(3))
+                k = If(Upper(t(4)) = "COLUMN", 5, 4)
+                If op = "ADD" AndAlso Upper(t(4)) = "CONSTRAINT" AndAlso (Upper(t(6)) = "PRIMARY" OrElse Upper(t(6)) = "UNIQUE") Then
                     Return "CREATE UNIQUE INDEX [" & Bare(table) & "$" & Bare(t(5)) & "] ON " & table & " " & Span(t, t.IndexOf("("))
-                ElseIf op = "ADD" AndAlso U(t(4)) <> "CONSTRAINT" Then
+                ElseIf op = "ADD" AndAlso Upper(t(4)) <> "CONSTRAINT" Then
                     Return String.Join("; ", Items(t, k, t.Count).Select(Function(d) "ALTER TABLE " & table & " ADD COLUMN " & ColDef(d)))
                 ElseIf op = "DROP" AndAlso k = 5 Then
                     Return "ALTER TABLE " & table & " DROP COLUMN " & t(5)
@@ -230,7 +230,7 @@ Friend Module JetSql
     ''' <summary>A Jet type (TEXT(n), MEMO, BIT, LONG, …) as the SQLite declared type that keeps it.</summary>
     Private Function ColType(ByVal jetType As String) As String
         Dim m As Match = Regex.Match(jetType, "^\s*(\w*)\s*(?:\(\s*(\d+))?")
-        Select Case U(m.Groups(1).Value)
+        Select Case Upper(m.Groups(1).Value)
             Case "TEXT", "VARCHAR", "CHAR"
                 Return "TEXT(" & If(m.Groups(2).Success, m.Groups(2).Value, "255") & ") COLLATE NOCASE"
             Case "MEMO", "LONGTEXT"
@@ -259,7 +259,7 @@ Friend Module JetSql
     Private Function ColDef(ByVal d As List(Of String)) As String
         Dim k As Integer = If(d.Count > 2 AndAlso d(2) = "(", d.IndexOf(")") + 1, 2)
         Dim type As String = ColType(Span(d, 1, k))
-        If type = "BIT" AndAlso Not d.Exists(Function(x) U(x) = "DEFAULT") Then type &= " DEFAULT 0"
+        If type = "BIT" AndAlso Not d.Exists(Function(x) Upper(x) = "DEFAULT") Then type &= " DEFAULT 0"
         Return d(0) & " " & type & " " & Span(d, k)
     End Function
 
@@ -280,7 +280,7 @@ Friend Module JetSql
                     names.Add("[" & name & "]")
                     If Not name.Equals(col, StringComparison.OrdinalIgnoreCase) Then
                         defs.Add("[" & name & "] " & ColType(type) & If(r.GetInt32(4) = 1, " NOT NULL", "") & def)
-                    ElseIf U(spec(1)) = "SET" AndAlso U(spec(2)) = "DEFAULT" Then
+                    ElseIf Upper(spec(1)) = "SET" AndAlso Upper(spec(2)) = "DEFAULT" Then
                         defs.Add("[" & name & "] " & ColType(type) & " DEFAULT " & Span(spec, 3))
                     Else
                         defs.Add(ColDef(spec))
@@ -327,7 +327,7 @@ Friend Module JetSql
     Friend Function Schema(ByVal con As SqliteConnection, ByVal collection As String, ByVal r() As String) As DataTable
         Dim dt As New DataTable(collection)
         Dim sql As String
-        Select Case U(collection)
+        Select Case Upper(collection)
             Case "TABLES"
                 dt.Columns.Add("TABLE_NAME") : dt.Columns.Add("TABLE_TYPE")
                 sql = "SELECT name, upper(type) FROM sqlite_master WHERE type IN ('table', 'view') AND name NOT LIKE 'sqlite%'"
@@ -343,14 +343,14 @@ Friend Module JetSql
         End Select
         Using c As New SqliteCommand(sql, con), rd As SqliteDataReader = c.ExecuteReader()
             While rd.Read()
-                Select Case U(collection)
+                Select Case Upper(collection)
                     Case "TABLES"
                         If Allowed(r, 2, rd.GetString(0)) AndAlso Allowed(r, 3, rd.GetString(1)) Then dt.Rows.Add(rd.GetString(0), rd.GetString(1))
                     Case "COLUMNS"
                         If Not (Allowed(r, 2, rd.GetString(0)) AndAlso Allowed(r, 3, rd.GetString(1))) Then Continue While
                         Dim m As Match = Regex.Match(rd.GetString(2), "^(\w*)(?:\((\d+))?")
-                        Dim counter As Boolean = U(m.Groups(1).Value) = "INTEGER" AndAlso rd.GetInt32(3) > 0
-                        Dim code As Integer = Array.IndexOf({"", "SMALLINT", "INT", "DOUBLE", "CURRENCY", "DATETIME", "BIT", "TEXT", "LONGTEXT", "INTEGER"}, U(m.Groups(1).Value))
+                        Dim counter As Boolean = Upper(m.Groups(1).Value) = "INTEGER" AndAlso rd.GetInt32(3) > 0
+                        Dim code As Integer = Array.IndexOf({"", "SMALLINT", "INT", "DOUBLE", "CURRENCY", "DATETIME", "BIT", "TEXT", "LONGTEXT", "INTEGER"}, Upper(m.Groups(1).Value))
                         code = {0, 2, 3, 5, 6, 7, 11, 130, 203, 3}(Math.Max(code, 0))
                         Dim length As Object = If(code = 130, CObj(CLng(If(m.Groups(2).Success, m.Groups(2).Value, "255"))), If(code = 203, CObj(536870910L), DBNull.Value))
                         dt.Rows.Add(rd.GetString(0), rd.GetString(1), code, length, rd.GetBoolean(4), If(counter, 90L, 106L))

@@ -16,7 +16,7 @@ Public Class GLProcessingTests
     Private Shared Function Msg(ByVal n As Integer) As String
         Return modDeclares.g_Messages.ShowMessage(n)
     End Function
-    Private Shared Sub X(ByVal sql As String)
+    Private Shared Sub Execute(ByVal sql As String)
         modDeclares.BLLDF.ExecuteSQL(1, sql)
     End Sub
     ' The rows of sql as "a b|c d" (numbers as numbers, dates as MM/dd/yyyy).
@@ -44,13 +44,13 @@ Public Class GLProcessingTests
                  Texts.Clear()
                  year = modDeclares.BLLDF.ExecuteDataTable(1, "SELECT * FROM MLG000")
                  For Each t In {"MLG005", "MLG005T", "MLG010"} ' other tests' bookings are set aside
-                     X("SELECT * INTO T14" & t & " FROM " & t)
-                     X("DELETE FROM " & t)
+                     Execute("SELECT * INTO T14" & t & " FROM " & t)
+                     Execute("DELETE FROM " & t)
                  Next
                  ' number;type;depreciation account;rate;currency;settlement account
                  For Each s In {"1014;1", "2014;2", "6814;3"}
                      Dim v() As String = (s & ";;0;;").Split(";"c)
-                     X("INSERT INTO MLG001 (Chanum, Chatext, Chatype, Chanumdep, Chadeprp, ChaFCCode, ChaSettAcct, Chagroup) VALUES ('" & v(0) & "', 'T14', '" & v(1) & "', '" & v(2) & "', " & v(3) & ", '" & v(4) & "', '" & v(5) & "', 'T14')")
+                     Execute("INSERT INTO MLG001 (Chanum, Chatext, Chatype, Chanumdep, Chadeprp, ChaFCCode, ChaSettAcct, Chagroup) VALUES ('" & v(0) & "', 'T14', '" & v(1) & "', '" & v(2) & "', " & v(3) & ", '" & v(4) & "', '" & v(5) & "', 'T14')")
                  Next
              End Sub)
         Try
@@ -60,16 +60,16 @@ Public Class GLProcessingTests
                      StartFixture.Answers.Clear()
                      For Each k In keep : StartFixture.Answers.Add(k.Key, k.Value) : Next
                      For Each t In {"MLG005", "MLG005T", "MLG010"}
-                         X("DELETE FROM " & t)
-                         X("INSERT INTO " & t & " SELECT * FROM T14" & t)
-                         X("DROP TABLE T14" & t)
+                         Execute("DELETE FROM " & t)
+                         Execute("INSERT INTO " & t & " SELECT * FROM T14" & t)
+                         Execute("DROP TABLE T14" & t)
                      Next
-                     X("DELETE FROM MLG001 WHERE Chagroup = 'T14'")
-                     X("DELETE FROM [Chart of Accounts] WHERE Class = 'T14'")
+                     Execute("DELETE FROM MLG001 WHERE Chagroup = 'T14'")
+                     Execute("DELETE FROM [Chart of Accounts] WHERE Class = 'T14'")
                      Dim r As DataRow = year.Rows(0)
                      Dim c = year.Columns.Cast(Of DataColumn).Where(Function(k) Not IsDBNull(r(k)))
-                     X("DELETE FROM MLG000")
-                     X("INSERT INTO MLG000 ([" & String.Join("], [", c.Select(Function(k) k.ColumnName)) & "]) VALUES (" & String.Join(", ", c.Select(
+                     Execute("DELETE FROM MLG000")
+                     Execute("INSERT INTO MLG000 ([" & String.Join("], [", c.Select(Function(k) k.ColumnName)) & "]) VALUES (" & String.Join(", ", c.Select(
                          Function(k) If(TypeOf r(k) Is Date, CDate(r(k)).ToString("#MM\/dd\/yyyy#"), If(TypeOf r(k) Is String, "'" & r(k).ToString() & "'", CStr(If(TypeOf r(k) Is Boolean, CInt(r(k)), r(k))))))) & ")")
                      modGLFunctions.InitAcctInfo()
                  End Sub)
@@ -79,7 +79,7 @@ Public Class GLProcessingTests
     ' Accounts made in the chart of accounts (cmd713) with frmChartAccount, under a class T14 of type
     ' 1, each as code;currency;allow FC;settlement account;depreciation %;depreciation account.
     Private Shared Sub Accounts(ParamArray accounts() As String)
-        X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('T14', 'T14', 1, 1, 'T14', 1)")
+        Execute("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('T14', 'T14', 1, 1, 'T14', 1)")
         Dim nr As String = Cells("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'T14'")
         Main.cmd713.PerformClick()
         Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
@@ -264,18 +264,18 @@ Public Class GLProcessingTests
             If f.Visible Then f.Close()
         End Sub}}, Sub()
             Book("A14", 1, #6/1/2026#, "1014", "2014", 80)
-            X("UPDATE MLG005T SET BkgamountCredit = 79 WHERE Bkgacctnum = '2014'")
+            Execute("UPDATE MLG005T SET BkgamountCredit = 79 WHERE Bkgacctnum = '2014'")
             Main.cmd730.PerformClick()
             Assert.Equal({Msg(646), Msg(394)}, Texts)
             Assert.Equal("2", Cells("SELECT Count(*) FROM MLG005T"))
-            X("UPDATE MLG005T SET BkgamountCredit = 80 WHERE Bkgacctnum = '2014'")
+            Execute("UPDATE MLG005T SET BkgamountCredit = 80 WHERE Bkgacctnum = '2014'")
             Texts.Clear()
             Main.cmd730.PerformClick()
             Assert.Equal({Msg(646), Msg(303), Msg(581) & " 2026 " & Msg(582)}, Texts)
             Assert.Equal("0", Cells("SELECT Count(*) FROM MLG005T"))
             Assert.Equal("6 80 0", Cells("SELECT ChanumMonthperiod, CharbalDebit, CharbalCredit FROM MLG010 WHERE Chanum = '1014' AND ChanumYearperiod = '2026'"))
             Assert.Equal("12", Cells("SELECT AccClosedUntil FROM MLG000"))
-            X("UPDATE MLG000 SET AccyearP = Accyear, AccPeriodsP = AccPeriods, AccCalendarStartP = AccCalendarStart, AccCalendarEndP = AccCalendarEnd, AccClosedUntilP = 0, " &
+            Execute("UPDATE MLG000 SET AccyearP = Accyear, AccPeriodsP = AccPeriods, AccCalendarStartP = AccCalendarStart, AccCalendarEndP = AccCalendarEnd, AccClosedUntilP = 0, " &
               "Accyear = '2027', AccCalendarStart = #01/01/2027#, AccCalendarEnd = #12/31/2027#, AccClosedUntil = 0, AccWorkOnPrevious = True")
             modGLFunctions.InitAcctInfo()
             Main.cmd730.PerformClick()
@@ -411,7 +411,7 @@ Public Class GLProcessingTests
             Book("A14", 1, #7/3/2026#, "1014", "2014", 30, bVATFixed:=True)
             modGLFunctions1.TransferTrial("", "", #7/31/2026#, True)
             Book("A14", 2, #7/4/2026#, "1014", "2014", 4, bVATFixed:=True)
-            X("DELETE FROM MLG010 WHERE Chanum = '1014'")
+            Execute("DELETE FROM MLG010 WHERE Chanum = '1014'")
             Main.cmd734.PerformClick()
             Assert.Equal("7 30 0", Cells("SELECT ChanumMonthperiod, CharbalDebit, CharbalCredit FROM MLG010 WHERE Chanum = '1014' AND ChanumYearperiod = '2026'"))
             Main.cmd735.PerformClick()

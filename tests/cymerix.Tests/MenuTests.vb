@@ -9,7 +9,7 @@ Imports A = System.Collections.Generic.Dictionary(Of String, System.Action(Of Sy
 Public Class MenuTests
     Private Shared ReadOnly Texts As New List(Of String)
 
-    Private Shared Function M() As frmMain
+    Private Shared Function MainForm() As frmMain
         Return Global.cymerix.My.MyProject.Forms.frmMain
     End Function
     Private Shared Function Cell(ByVal nDB As Integer, ByVal sql As String) As String
@@ -51,7 +51,7 @@ Public Class MenuTests
             c.cmd0.PerformClick()
         End Sub}}, Sub()
             sAddr = Cell(0, "SELECT Cpyaddr1 FROM MLB001 WHERE Cpynum = " & globalvars.g_lCompanyNr)
-            M.mnu0_0.PerformClick()
+            MainForm.mnu0_0.PerformClick()
         End Sub)
         Assert.Equal("Test AG|" & sAddr, s)
     End Sub
@@ -67,7 +67,7 @@ Public Class MenuTests
             d.cmd0.PerformClick()
         End Sub}}, Sub()
             sMain = Cell(0, "SELECT COUNT(*) FROM MLB001")
-            M.mnu0_1.PerformClick()
+            MainForm.mnu0_1.PerformClick()
         End Sub)
         Assert.Equal("Test_AG.MDB|INNTACT.MDB|1|" & sMain, s)
     End Sub
@@ -90,8 +90,8 @@ Public Class MenuTests
             y.cmd1.PerformClick()
         End Sub}}, Sub()
             nTest = globalvars.g_lCompanyNr
-            M.mnu0_2.PerformClick()
-            s = globalvars.g_sCompanyName & "|" & M.Text.EndsWith("[Zweite AG]") & "|" & Cell(1, "SELECT AccYear FROM MLG000")
+            MainForm.mnu0_2.PerformClick()
+            s = globalvars.g_sCompanyName & "|" & MainForm.Text.EndsWith("[Zweite AG]") & "|" & Cell(1, "SELECT AccYear FROM MLG000")
         End Sub)
         Assert.Equal("Zweite AG|True|2026", s)
         Modal(New A From {{"frmCompanies", Sub(f)
@@ -100,8 +100,8 @@ Public Class MenuTests
             c.lst.SelectedIndex = c.lst.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith("Test AG "))
             c.cmd1.PerformClick()
         End Sub}}, Sub()
-            Toolbar_Click(M.btn0)
-            s = globalvars.g_lCompanyNr & "|" & globalvars.g_sCompanyName & "|" & M.Text.EndsWith("[Test AG]")
+            Toolbar_Click(MainForm.btn0)
+            s = globalvars.g_lCompanyNr & "|" & globalvars.g_sCompanyName & "|" & MainForm.Text.EndsWith("[Test AG]")
         End Sub)
         Assert.Equal(nTest & "|Test AG|True", s)
     End Sub
@@ -115,7 +115,7 @@ Public Class MenuTests
         Modal(New A From {{"", Sub(f)
             If New Diagnostics.StackTrace().GetFrames().Any(Function(fr) fr.GetMethod().DeclaringType Is GetType(PageSetupDialog)) Then n += 1
             f.Close()
-        End Sub}}, Sub() M.mnu0_3.PerformClick())
+        End Sub}}, Sub() MainForm.mnu0_3.PerformClick())
         Assert.Equal(1, n)
     End Sub
 
@@ -132,13 +132,13 @@ Public Class MenuTests
                                                End Sub
             BLLDF.ExecuteSQL(1, "CREATE TABLE TmpMenu (Nr INTEGER)")
             g_DataFunctions.SaveTemp2INI("TmpMenu", sKey)
-            AddHandler M.FormClosing, h
+            AddHandler MainForm.FormClosing, h
             Try
-                M.mnu0_4.PerformClick()
+                MainForm.mnu0_4.PerformClick()
                 Assert.True(BLLDF.TableExists(1, "TmpMenu"))
-                Toolbar_Click(M.btn1)
+                Toolbar_Click(MainForm.btn1)
             Finally
-                RemoveHandler M.FormClosing, h
+                RemoveHandler MainForm.FormClosing, h
             End Try
             Assert.Equal("2|False|", n & "|" & BLLDF.TableExists(1, "TmpMenu") & "|" & profile.ReadProfileString("TempTables", sKey, ""))
         End Sub)
@@ -162,23 +162,23 @@ Public Class MenuTests
             r.tabc1.SelectedIndex = 0
             r.CancelRecording()
             r.btn8.Enabled = False
-            EditMenu_Click(M.mnu1_0)
-            Toolbar_Click(M.btn4)
-            s = M.ActiveMdiChild.Name & "|" & r.btn8.Enabled & "|" & String.Join("/", Texts)
+            EditMenu_Click(MainForm.mnu1_0)
+            Toolbar_Click(MainForm.btn4)
+            s = MainForm.ActiveMdiChild.Name & "|" & r.btn8.Enabled & "|" & String.Join("/", Texts)
             r.msk0.Text = "03/15/2026"
             r.txt0.Text = "1010" : r.txt1.Text = "3010" : r.txt3.Text = "Menu" : r.txt4.Text = "100"
-            Toolbar_Click(M.btn4)
+            Toolbar_Click(MainForm.btn4)
             s &= "|" & n("Menu")
             pick("Menu")
-            EditMenu_Click(M.mnu1_1)
+            EditMenu_Click(MainForm.mnu1_1)
             r.txt3.Text = "Menu 2"
-            EditMenu_Click(M.mnu1_2)
+            EditMenu_Click(MainForm.mnu1_2)
             s &= "|" & n("Menu 2")
             pick("Menu 2")
-            Toolbar_Click(M.btn5)
+            Toolbar_Click(MainForm.btn5)
             s &= "|" & n("Menu 2")
             r.grd0.Columns(6).Width = 33
-            Toolbar_Click(M.btn8)
+            Toolbar_Click(MainForm.btn8)
             s &= "|" & (r.grd0.Columns(6).Width = If(r.txtS10.Text = "", 200, 150))
         End Sub)
         Assert.Equal("frmRecording|True|" & g_Messages.ShowMessage(501) & "|2|2|0|True", s)
@@ -213,7 +213,7 @@ Public Class MenuTests
                 d.cmd1.PerformClick()
             End If
         End Sub}}, Sub()
-            M.mnu2_0.PerformClick()
+            MainForm.mnu2_0.PerformClick()
             s &= "|" & Cell(1, "SELECT Filename FROM [Report Names] WHERE Name = 'Kontenplan 2' AND Remarks = 'geprueft'")
             s &= "|" & String.Join("/", Texts) & "|" & (Texts(0) = g_Messages.ShowMessage(270))
         End Sub)
@@ -238,21 +238,21 @@ Public Class MenuTests
         Dim sql As String = "SELECT Cpyaddr1 FROM MLB001 WHERE Cpyname = 'Test AG'", sOld As String = ""
         OnUi(Sub() sOld = g_DataFunctionsDB.GetCTF("CNTR10", "") & "|" & profile.ReadProfileString("G/L Options", "Listpage", "") & "|" & profile.ReadProfileString("G/L Options", "Use Voucher Date", ""))
         Modal(fill("ZZ"), Sub()
-            M.mnu2_5.PerformClick()
+            MainForm.mnu2_5.PerformClick()
             s = Cell(0, sql) & "|" & String.Join("/", Texts)
         End Sub)
         Assert.Equal("|Please enter a valid Country code.", s.Replace("Strasse 1", ""))
         Modal(fill(""), Sub()
-            M.mnu2_5.PerformClick()
+            MainForm.mnu2_5.PerformClick()
             s = g_DataFunctionsDB.GetCTF("CNTR10", "") & "|" & profile.ReadProfileString("G/L Options", "Listpage", "") & "|" & Cell(0, sql) & "|" & Global.cymerix.My.MyProject.Forms.frmRecording.txt2.Text
         End Sub)
         Modal(New A From {{"", Box()}, {"frmFinancialOptions", Sub(f)
             CType(f, frmFinancialOptions).chk8.Checked = Not CType(f, frmFinancialOptions).chk8.Checked
             CType(f, frmFinancialOptions).cmd0.PerformClick()
         End Sub}}, Sub()
-            M.mnu2_5.PerformClick()
+            MainForm.mnu2_5.PerformClick()
             s &= "|" & profile.ReadProfileString("G/L Options", "Use Voucher Date", "")
-            M.mnu2_5.PerformClick()
+            MainForm.mnu2_5.PerformClick()
             s &= "|" & profile.ReadProfileString("G/L Options", "Use Voucher Date", "")
         End Sub)
         ' The voucher counter, list page and voucher-date option go back for the other tests.
@@ -283,7 +283,7 @@ Public Class MenuTests
             walk(o)
             s = String.Join("|", o.tbp2.Text, o.tbp14.Text, o.lbl5.Text, o.chk8.Text, o.lbl120.Text, o.lbl59.Text, o.cmd0.Text)
             o.cmd1.PerformClick()
-        End Sub}}, Sub() M.mnu2_5.PerformClick())
+        End Sub}}, Sub() MainForm.mnu2_5.PerformClick())
         Assert.Empty(empty)
         Assert.Equal("G/L Options|Company|Records per page:|Voucher date as booking date for newly saved vouchers|Linked company:|Company name:|OK", s)
     End Sub
@@ -296,11 +296,11 @@ Public Class MenuTests
         Dim sql As String = "SELECT COUNT(*) FROM [Open Forms]"
         Modal(New A From {{"", Box(DialogResult.No)}}, Sub()
             BLLDF.ExecuteSQL(1, "INSERT INTO [Open Forms] ([ID Nr], [Record Nr]) VALUES ('MLG005', '-1')")
-            M.mnu2_10.PerformClick()
+            MainForm.mnu2_10.PerformClick()
             s = Cell(1, sql) & "|" & Texts.Count
         End Sub)
         Modal(New A From {{"", Box(DialogResult.Yes)}}, Sub()
-            M.mnu2_10.PerformClick()
+            MainForm.mnu2_10.PerformClick()
             s &= "|" & Cell(1, sql) & "|" & Texts.Count
         End Sub)
         Assert.Equal("1|1|0|2", s)
@@ -316,11 +316,11 @@ Public Class MenuTests
             g.sLNGPath = Folder & Path.DirectorySeparatorChar
             File.WriteAllLines(g.sLNGPath & "cymerix.1FL", {"[frmMain]", "mnu0=&Datei", "mnu0_0=Firmen&info..."})
             Try
-                M.mnu2_13_0.PerformClick()
+                MainForm.mnu2_13_0.PerformClick()
                 Assert.Equal(g.sLNGPath & "cymerix.1FL|" & g.sLNGPath & "cymerix.1ML|1|1", g.g_sFrmLngFile & "|" & g.g_sMessLngFile & "|" & g.g_nLangNr & "|" & profile.ReadProfileString("Language", "UserLang", ""))
-                Assert.Equal("&Datei|Firmen&info...|True|False", M.mnu0.Text & "|" & M.mnu0_0.Text & "|" & M.mnu2_13_0.Checked & "|" & M.mnu2_13_3.Checked)
-                M.mnu2_13_3.PerformClick()
-                Assert.Equal("4|False|True", profile.ReadProfileString("Language", "UserLang", "") & "|" & M.mnu2_13_0.Checked & "|" & M.mnu2_13_3.Checked)
+                Assert.Equal("&Datei|Firmen&info...|True|False", MainForm.mnu0.Text & "|" & MainForm.mnu0_0.Text & "|" & MainForm.mnu2_13_0.Checked & "|" & MainForm.mnu2_13_3.Checked)
+                MainForm.mnu2_13_3.PerformClick()
+                Assert.Equal("4|False|True", profile.ReadProfileString("Language", "UserLang", "") & "|" & MainForm.mnu2_13_0.Checked & "|" & MainForm.mnu2_13_3.Checked)
             Finally
                 File.Delete(g.sLNGPath & "cymerix.1FL")
                 g.sLNGPath = sOld
@@ -339,8 +339,8 @@ Public Class MenuTests
             s = a.lbl5.Visible & "|" & a.cmd0.Visible
             a.cmd0.PerformClick()
         End Sub}}, Sub()
-            M.mnu6_0.PerformClick()
-            M.mnu6.PerformClick()
+            MainForm.mnu6_0.PerformClick()
+            MainForm.mnu6.PerformClick()
         End Sub)
         Assert.Equal("True|True", s)
     End Sub

@@ -15,7 +15,7 @@ Public Class RecordingTests
     Private Shared Function Rows(ByVal sql As String) As String()
         Return modDeclares.BLLDF.ExecuteDataTable(1, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)))).ToArray()
     End Function
-    Private Shared Sub X(ParamArray sql() As String)
+    Private Shared Sub Execute(ParamArray sql() As String)
         For Each s As String In sql
             modDeclares.BLLDF.ExecuteSQL(1, s)
         Next
@@ -94,7 +94,7 @@ Public Class RecordingTests
                     For i As Integer = 0 To dialogs.Length - 1 Step 2
                         StartFixture.Answers.Remove(CStr(dialogs(i)))
                     Next
-                    X("DELETE FROM MLG005T WHERE Bkgtext LIKE '%J13%'", "DELETE FROM MLG004 WHERE Vatcat LIKE '_13'",
+                    Execute("DELETE FROM MLG005T WHERE Bkgtext LIKE '%J13%'", "DELETE FROM MLG004 WHERE Vatcat LIKE '_13'",
                       "DELETE FROM MLG001 WHERE Chatext LIKE 'A__13'", "DELETE FROM [Chart of Accounts] WHERE Description LIKE 'A__13'")
                     Threading.Thread.CurrentThread.CurrentCulture = before
                 End Try
@@ -106,12 +106,12 @@ Public Class RecordingTests
     Private Shared Sub Accounts(ByVal sVAT As String, ParamArray sCodes() As String)
         For Each s As String In sCodes.Where(Function(c) Rows("SELECT Chanum FROM MLG001 WHERE Chanum = '" & c & "'").Length = 0)
             Dim v As String = "'" & s & "', 'A" & s & "', 1, '" & sVAT & "', " & (s <> "3913") & ", False, False, False)"
-            X("INSERT INTO [Chart of Accounts] (Kind, Category, Code, Description, Type, VatCat, Locked, [Allow FC], [CC Needed], [CO Needed]) VALUES (4, 1, " & v,
+            Execute("INSERT INTO [Chart of Accounts] (Kind, Category, Code, Description, Type, VatCat, Locked, [Allow FC], [CC Needed], [CO Needed]) VALUES (4, 1, " & v,
               "INSERT INTO MLG001 (Chanum, Chatext, ChaType, Chavatcat, Chalock, ChaAllowFC, [CC Needed], [CO Needed]) VALUES (" & v)
         Next
         If sVAT <> "" AndAlso Rows("SELECT Vatcat FROM MLG004 WHERE Vatcat = '" & sVAT & "'").Length = 0 Then
             Accounts("", "2213")
-            X("INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, Vatpercent2, Vattype, Vatnumvat, Vatinclu) VALUES ('" & sVAT & "', 'VAT 8%', 0.08, 0, '1', '2213', False)")
+            Execute("INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, Vatpercent2, Vattype, Vatnumvat, Vatinclu) VALUES ('" & sVAT & "', 'VAT 8%', 0.08, 0, '1', '2213', False)")
         End If
     End Sub
 
@@ -125,7 +125,7 @@ Public Class RecordingTests
     ' On the UI thread; an account there already is changed (btn2). The date's tick box is clicked
     ' where it has to change: locked until dLockedUntil, or not locked without one.
     Private Shared Sub AccountDialog(ByVal sCode As String, ByVal bTransient As Boolean, ByVal dLockedUntil As Date)
-        If Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'C13'").Length = 0 Then X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('C13', 'AC013', 1, 1, 'C13', 1)")
+        If Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'C13'").Length = 0 Then Execute("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('C13', 'AC013', 1, 1, 'C13', 1)")
         Dim sNr() As String = Rows("SELECT Nr FROM [Chart of Accounts] WHERE Code = '" & sCode & "'"), bNew As Boolean = sNr.Length = 0
         Global.cymerix.My.MyProject.Forms.frmMain.cmd713.PerformClick()
         Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
@@ -235,11 +235,11 @@ Public Class RecordingTests
                 Assert.True(modDeclares.globalvars.bDemoFlag)
                 Dim n As Integer = 101 - CInt(modDeclares.BLLDF.ExecuteDataTable(1, "SELECT Count(*) FROM MLG005T").Rows(0)(0))
                 For i As Integer = 0 To n
-                    X("INSERT INTO MLG005T (BkgTranNr, Bkgvoucher, Bkgvouchseq, Bkgtext) VALUES (" & 913000 + i & ", 1, 1, 'J13 demo')")
+                    Execute("INSERT INTO MLG005T (BkgTranNr, Bkgvoucher, Bkgvouchseq, Bkgtext) VALUES (" & 913000 + i & ", 1, 1, 'J13 demo')")
                 Next
                 Click(r, "cmd_Click", r.cmd1)
                 Assert.Equal({False, False, False}, {r.pnl.Enabled, r.tlbr.Enabled, r.grd0.Enabled})
-                X("DELETE FROM MLG005T WHERE Bkgtext = 'J13 demo'")
+                Execute("DELETE FROM MLG005T WHERE Bkgtext = 'J13 demo'")
                 Click(r, "cmd_Click", r.cmd1)
                 Assert.Equal({True, True, True}, {r.pnl.Enabled, r.tlbr.Enabled, r.grd0.Enabled})
             End Sub)
@@ -269,7 +269,7 @@ Public Class RecordingTests
                 Assert.Equal(3, Lines("J13 twice").Length)
                 Enter(r, "1013", "3013", "100", "J13 fixed")
                 Save(r)
-                X("UPDATE MLG005T SET BkgVATFixed = True, BkgVATFixedDateF = #01/01/2026#, BkgVATFixedDateT = #03/31/2026# WHERE Bkgtext = 'J13 fixed'")
+                Execute("UPDATE MLG005T SET BkgVATFixed = True, BkgVATFixedDateF = #01/01/2026#, BkgVATFixedDateT = #03/31/2026# WHERE Bkgtext = 'J13 fixed'")
                 Pick(r, "J13 fixed")
                 r.txt4.Text = "120"
                 Save(r)
@@ -401,7 +401,7 @@ Public Class RecordingTests
                 Click(r, "btn_Click", r.btn13)
                 Assert.Equal({"1|01/31/2026 00:00:00|6013|2013|1000|0|", "2|01/31/2026 00:00:00|2013|6013|0|1000|"}, Lines("J13 rent"))
                 Assert.Equal({"False", "True"}, Rows(sOrders).Select(Function(s) s.Split("|"c)(4)))
-                X("DELETE FROM RecurBookStanding WHERE BkgText = 'J13 rent'", "DELETE FROM RecurBooking WHERE RecText = 'J13 rent'")
+                Execute("DELETE FROM RecurBookStanding WHERE BkgText = 'J13 rent'", "DELETE FROM RecurBooking WHERE RecText = 'J13 rent'")
             End Sub,
             "frmBookStanding", New Action(Of Form)(
                 Sub(f)
@@ -465,7 +465,7 @@ Public Class RecordingTests
                 Assert.Equal({"01/01/2026|J13 quarterly|300.00|True"}, Grid(r.grd0, 0, 3, 4, 6))
                 Assert.Equal({"J13 quarterly"}, Rows(sQueue))
                 Assert.Equal({"01/01/2026 00:00:00|False", "02/01/2026 00:00:00|True"}, Rows("SELECT BkgEntryDate, BkgInactive FROM RecurBookStanding WHERE BkgText = 'J13 monthly' ORDER BY BkgEntryDate"))
-                X("DELETE FROM RecurBookStanding WHERE BkgText LIKE 'J13 %'", "DELETE FROM RecurBooking WHERE RecText LIKE 'J13 %'", "DELETE FROM RecurForBooking")
+                Execute("DELETE FROM RecurBookStanding WHERE BkgText LIKE 'J13 %'", "DELETE FROM RecurBooking WHERE RecText LIKE 'J13 %'", "DELETE FROM RecurForBooking")
                 r.tabc1.SelectedIndex = 0
             End Sub)
     End Sub
@@ -565,7 +565,7 @@ Public Class RecordingTests
                 Assert.Equal({"1013|J13 F300|300.00", "1013|J13 F100|100.00"}, Grid(r.grd0, 1, 6, 7))
                 r.chk11.Checked = False
                 Click(r, "btn_Click", r.btn11)
-                X("DELETE FROM FilterDef WHERE FLTName = 'J13 cash'", "DELETE FROM SortDef WHERE SRTName = 'J13 by amount'")
+                Execute("DELETE FROM FilterDef WHERE FLTName = 'J13 cash'", "DELETE FROM SortDef WHERE SRTName = 'J13 by amount'")
             End Sub,
             "frmSortlist", New Action(Of Form)(
                 Sub(f)
@@ -655,7 +655,7 @@ Public Class RecordingTests
                 Save(r)
                 Dim sLinked As String = IO.Path.Combine(StartFixture.Folder, "data", "Linked13.MDB")
                 IO.File.Copy(modDeclares.globalvars.g_sCompanyCatalog, sLinked, True)
-                X("DELETE FROM MLG005T WHERE Bkgtext = 'J13 linked'")
+                Execute("DELETE FROM MLG005T WHERE Bkgtext = 'J13 linked'")
                 modDeclares.BLLDF.ExecuteSQL(0, "INSERT INTO MLB001 (Cpynum, Cpyname, Cpymdb) VALUES (1313, 'Linked 13', '" & sLinked & "')")
                 Try
                     Global.cymerix.My.MyProject.Forms.frmMain.mnu2_5.PerformClick()

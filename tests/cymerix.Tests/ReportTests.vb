@@ -9,14 +9,14 @@ Public Class ReportTests
     Private Shared sRpt, sApp, sPreview As String
     Private Shared ReadOnly Msgs As New List(Of String)
 
-    Private Shared Sub X(ByVal sql As String)
+    Private Shared Sub Execute(ByVal sql As String)
         modDeclares.BLLDF.ExecuteSQL(1, sql)
     End Sub
 
     ' Account as frmChartAccount saves it: [Chart of Accounts] and, for ledger accounts, MLG001.
     Private Shared Sub Acct(ByVal sCode As String, ByVal sText As String, ByVal nCat As Integer, ByVal nType As Integer, Optional ByVal sVAT As String = "")
-        X("INSERT INTO [Chart of Accounts] (Code, Description, Category, Kind, Type, VatCat) VALUES ('" & sCode & "', '" & sText & "', " & nCat & ", 4, " & nType & ", '" & sVAT & "')")
-        If nCat = 1 Then X("INSERT INTO MLG001 (Chanum, Chatext, ChaType, Chavatcat, Chalock) VALUES ('" & sCode & "', '" & sText & "', '" & nType & "', '" & sVAT & "', False)")
+        Execute("INSERT INTO [Chart of Accounts] (Code, Description, Category, Kind, Type, VatCat) VALUES ('" & sCode & "', '" & sText & "', " & nCat & ", 4, " & nType & ", '" & sVAT & "')")
+        If nCat = 1 Then Execute("INSERT INTO MLG001 (Chanum, Chatext, ChaType, Chavatcat, Chalock) VALUES ('" & sCode & "', '" & sText & "', '" & nType & "', '" & sVAT & "', False)")
     End Sub
 
     ' A booking line as frmRecording's SaveMotherBookings and SaveVATEntries write it to MLG005T
@@ -24,7 +24,7 @@ Public Class ReportTests
     Private Shared Sub Line(ByVal sTable As String, ByVal nTr As Integer, ByVal nSeq As Integer, ByVal sDate As String, ByVal sAcct As String, ByVal sOpp As String,
                             ByVal dDebit As Double, ByVal dCredit As Double, Optional ByVal sCC As String = "NULL", Optional ByVal sVAT As String = ";NULL;NULL")
         Dim v() As String = sVAT.Split(";"c)
-        X("INSERT INTO " & sTable & " (BkgTranNr, Bkgvouchseq, Bkgvouchergr, Bkgvoucher, Bkgentrydate, Bkgvoudate, Bkgacctnum, BkgacctnumOpp, Bkgtext, BkgamountDebit, BkgamountCredit, " &
+        Execute("INSERT INTO " & sTable & " (BkgTranNr, Bkgvouchseq, Bkgvouchergr, Bkgvoucher, Bkgentrydate, Bkgvoudate, Bkgacctnum, BkgacctnumOpp, Bkgtext, BkgamountDebit, BkgamountCredit, " &
           "BkgCC, BkgCO, BkgVATCode, BkgVATPercent, BkgVATBase, Bkgvouseqvat, BkgVATIncl, BkgVATFixed, BkgVATPaid, BkgVATPaidDate, BkgOrigin, [Entered By]) VALUES (" & nTr & ", " & nSeq &
           ", 'RT', " & nTr & ", #" & sDate & "#, #" & sDate & "#, '" & sAcct & "', '" & sOpp & "', 'T" & nTr & "', " & dDebit & ", " & dCredit & ", " & sCC & ", " & sCC.Replace("CC", "CO") &
           ", '" & v(0) & "', " & If(v(0) = "", "NULL", "0.08") & ", " & v(1) & ", " & v(2) & ", False, False, " & (v(0) <> "") & ", " & If(v(0) = "", "NULL", "#" & sDate & "#") & ", 2, 'NTGL')")
@@ -43,10 +43,10 @@ Public Class ReportTests
                  Directory.CreateDirectory(sRpt)
                  File.WriteAllText(Path.Combine(sRpt, "MWSt_Abrechnung_2011.crd"), "")
                  modDeclares.profile.SaveProfileString("Path Settings", "LLTempPath", sRpt & "/")
-                 X("UPDATE [Report Names] SET [Path] = '" & sRpt & "' WHERE [Module] = 77")
+                 Execute("UPDATE [Report Names] SET [Path] = '" & sRpt & "' WHERE [Module] = 77")
                  Acct("1091", "Bank", 1, 1) : Acct("2291", "VAT due", 1, 2) : Acct("3491", "Sales", 1, 4, "U8") : Acct("4491", "Purchases", 1, 3)
                  Acct("CC1", "Workshop", 3, 0) : Acct("CO1", "Project", 4, 0)
-                 X("INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, VatPercent2, Vattype, Vatnumvat, VATKZ, Vattext2, Vattext3, Vatinclu, Vatinvest, Vatdeduct, Vatdeductp, VatUrproduktion) " &
+                 Execute("INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, VatPercent2, Vattype, Vatnumvat, VATKZ, Vattext2, Vattext3, Vatinclu, Vatinvest, Vatdeduct, Vatdeductp, VatUrproduktion) " &
                    "VALUES ('U8', 'Sales 8%', 0.08, 0, '1', '2291', '200', '', '', False, False, False, 0, False)")
                  Line("MLG005", 9101, 1, "03/10/2026", "1091", "3491", 1000, 0)
                  Line("MLG005", 9101, 2, "03/10/2026", "3491", "1091", 0, 1000)
@@ -57,13 +57,13 @@ Public Class ReportTests
                  Line("MLG005T", 9103, 3, "06/15/2026", "3491", "1091", 0, 500, , "U8;40;2")
                  Line("MLG005T", 9103, 2, "06/15/2026", "2291", "3491", 0, 40, , "U8;540;NULL")
                  For m As Integer = 1 To 12
-                     X("INSERT INTO Budget (BudgetAcctNum, BudgetPeriod, BudgetAmount, BudgetOption) VALUES ('3491', #" & m & "/01/2026#, 100, 1)")
+                     Execute("INSERT INTO Budget (BudgetAcctNum, BudgetPeriod, BudgetAmount, BudgetOption) VALUES ('3491', #" & m & "/01/2026#, 100, 1)")
                  Next
                  ' Box 200 (turnover) takes the base of U8, as frmVATIDDetails saves it; the PH
                  ' ATC WC100.
-                 X("DELETE FROM VAT_ID_swiss WHERE VAT_ID = '200'")
-                 X("INSERT INTO VAT_ID_swiss (VAT_ID, VAT_Code, VAT_Base, VAT_BaseNew, [Entered By]) VALUES ('200', 'U8', True, 0, 'NTGL')")
-                 X("INSERT INTO MLGATC (ATC, ATCnature, TaxTypeCode, ATCTaxRate, ATCAccount) VALUES ('WC100', 'Professional fees', 'WE', 10, '4491')")
+                 Execute("DELETE FROM VAT_ID_swiss WHERE VAT_ID = '200'")
+                 Execute("INSERT INTO VAT_ID_swiss (VAT_ID, VAT_Code, VAT_Base, VAT_BaseNew, [Entered By]) VALUES ('200', 'U8', True, 0, 'NTGL')")
+                 Execute("INSERT INTO MLGATC (ATC, ATCnature, TaxTypeCode, ATCTaxRate, ATCAccount) VALUES ('WC100', 'Professional fees', 'WE', 10, '4491')")
              End Sub)
     End Sub
 
@@ -246,7 +246,7 @@ Public Class ReportTests
             Dim s As String = Run("cmd710", "frmPrintBox5GL", "cmd0")
             Assert.Equal({"9104 4491 70 0"}, Rows(s, "Unbal 3", False, "Bkgvoucher", "Bkgacctnum", "BkgamountDebit", "BkgamountCredit").Where(Function(r) r.StartsWith("910")))
         Finally
-            OnUi(Sub() X("DELETE FROM MLG005T WHERE BkgTranNr = 9104"))
+            OnUi(Sub() Execute("DELETE FROM MLG005T WHERE BkgTranNr = 9104"))
         End Try
     End Sub
 

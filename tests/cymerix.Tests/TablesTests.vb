@@ -15,7 +15,7 @@ Public Class TablesTests
     Private Shared Function Rows(ByVal sql As String, Optional ByVal nDB As Integer = 1) As DataTable
         Return modDeclares.BLLDF.ExecuteDataTable(nDB, sql)
     End Function
-    Private Shared Sub X(ByVal sql As String, Optional ByVal nDB As Integer = 1)
+    Private Shared Sub Execute(ByVal sql As String, Optional ByVal nDB As Integer = 1)
         modDeclares.BLLDF.ExecuteSQL(nDB, sql)
     End Sub
     Private Shared Function Col(ByVal sql As String) As String
@@ -48,12 +48,12 @@ Public Class TablesTests
 
     ' The shipped main catalog holds CHF in format 1; the exchange rates take NOK as well.
     Private Shared Sub Currencies()
-        If Rows("SELECT * FROM Currencies WHERE Currency = 'NOK'", 0).Rows.Count = 0 Then X("INSERT INTO Currencies (Currency, Unit, [Text], ISO, Format) VALUES ('NOK', 1, 'NOK', 'NOK', 1)", 0)
+        If Rows("SELECT * FROM Currencies WHERE Currency = 'NOK'", 0).Rows.Count = 0 Then Execute("INSERT INTO Currencies (Currency, Unit, [Text], ISO, Format) VALUES ('NOK', 1, 'NOK', 'NOK', 1)", 0)
     End Sub
     Private Shared Sub Accounts()
         For Each s As String In {"1020|Bank|1", "3200|Sales|4", "3210|Services|4", "2201|VAT due|2", "1171|Input VAT|1"}
             Dim a() As String = s.Split("|"c)
-            If Rows("SELECT * FROM MLG001 WHERE Chanum = '" & a(0) & "'").Rows.Count = 0 Then X("INSERT INTO MLG001 (Chanum, Chatext, Chatype) VALUES ('" & a(0) & "', '" & a(1) & "', '" & a(2) & "')")
+            If Rows("SELECT * FROM MLG001 WHERE Chanum = '" & a(0) & "'").Rows.Count = 0 Then Execute("INSERT INTO MLG001 (Chanum, Chatext, Chatype) VALUES ('" & a(0) & "', '" & a(1) & "', '" & a(2) & "')")
         Next
     End Sub
     ' Runs a job on the open company; message boxes are answered Yes and their texts kept.
@@ -177,7 +177,7 @@ Public Class TablesTests
                c.btn2.PerformClick()
                Assert.Equal("Cash CHF", Col("SELECT Chatext FROM MLG001 WHERE Chanum = 'T1000'"))
                Assert.Equal(sCat & " - Assets", c.sstv.Nodes(0).Text)
-               X("INSERT INTO MLG005 (Bkgacctnum, Bkgentrydate) VALUES ('T1000', #01/15/2026#)")
+               Execute("INSERT INTO MLG005 (Bkgacctnum, Bkgentrydate) VALUES ('T1000', #01/15/2026#)")
                Dim n1010 As String = nr("T1010"), n110 As String = nr("T110")
                For Each s As String In {nr("T1000"), n1010, n110}
                    c.sstv.SelectedNode = c.sstv.Nodes.Find(s, True)(0)
@@ -188,7 +188,7 @@ Public Class TablesTests
                Assert.Equal("T1000", Col("SELECT Code FROM [Chart of Accounts] WHERE Code IN ('T1000', 'T1010', 'T110')") & Col("SELECT * FROM MLG001 WHERE Chanum = 'T1010'"))
                c.btn0.PerformClick()
                Assert.Equal("T10|Assets|T100|Cash", Col("SELECT Class, [Class Text], [Group], [Group Text] FROM MLGTree WHERE Chanum = 'T1000'"))
-               X("DELETE FROM MLG005 WHERE Bkgacctnum = 'T1000'")
+               Execute("DELETE FROM MLG005 WHERE Bkgacctnum = 'T1000'")
            End Sub)
     End Sub
 
@@ -199,9 +199,9 @@ Public Class TablesTests
     <Fact>
     Public Sub ChartLinkGroup()
         Ui(Sub()
-               X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category) VALUES ('KA', 'Cost accounting', 0, 5)")
-               X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('L20', 'Loans', 1, 2, 'L20', 4)")
-               X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('L2000', 'Bank loan', 4, 2, 'L20', 4)")
+               Execute("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category) VALUES ('KA', 'Cost accounting', 0, 5)")
+               Execute("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('L20', 'Loans', 1, 2, 'L20', 4)")
+               Execute("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('L2000', 'Bank loan', 4, 2, 'L20', 4)")
                modDeclares.globalvars.g_bCCCOFlag = True
                Try
                    Nav("cmd713")
@@ -230,7 +230,7 @@ Public Class TablesTests
                    c.btn7.PerformClick()
                    Assert.Equal({"L20" & vbTab & "Loans"}, linked)
                    Assert.Equal("0", Col("SELECT LinkKA FROM [Chart of Accounts] WHERE Code = 'L20'"))
-                   X("DELETE FROM [Chart of Accounts] WHERE Code IN ('KA', 'KS', 'L20', 'L2000')")
+                   Execute("DELETE FROM [Chart of Accounts] WHERE Code IN ('KA', 'KS', 'L20', 'L2000')")
                    c.btn0.PerformClick()
                Finally
                    modDeclares.globalvars.g_bCCCOFlag = False
@@ -247,7 +247,7 @@ Public Class TablesTests
     Public Sub ChartAccountCurrencyAndDepreciation()
         Ui(Sub()
                Accounts()
-               X("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('F10', 'Assets', 1, 1, 'F10', 1)")
+               Execute("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('F10', 'Assets', 1, 1, 'F10', 1)")
                Nav("cmd713")
                Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
                Dim node = Function(s As String) c.sstv.Nodes.Find(Col("SELECT Nr FROM [Chart of Accounts] WHERE Code = '" & s & "'"), True)(0)
@@ -275,7 +275,7 @@ Public Class TablesTests
                End Sub)
                c.btn2.PerformClick()
                Assert.Equal("NOK|False|F690|20|F690|True|True|" & #3/31/2026#.ToString() & "|True", shown)
-               X("DELETE FROM [Chart of Accounts] WHERE Class = 'F10'") : X("DELETE FROM MLG001 WHERE Chagroup = 'F10'")
+               Execute("DELETE FROM [Chart of Accounts] WHERE Class = 'F10'") : Execute("DELETE FROM MLG001 WHERE Chagroup = 'F10'")
                c.btn0.PerformClick()
            End Sub)
     End Sub
@@ -318,7 +318,7 @@ Public Class TablesTests
     Public Sub ListsByMouse()
         Ui(Sub()
                Accounts()
-               X("DELETE FROM MLG004") : X("DELETE FROM StandardText")
+               Execute("DELETE FROM MLG004") : Execute("DELETE FROM StandardText")
                Dim t As frmTablesList = List("cmd714")
                Dim add = Sub(sCode As String, sText As String)
                              Answer(Of frmVAT)(Sub(d)
@@ -353,7 +353,7 @@ Public Class TablesTests
                Assert.Equal("Office rent,Salary", Col("SELECT Description FROM StandardText ORDER BY Nr"))
                Assert.Equal("Office rent,Salary", Shown(t, "Description"))
                Assert.Equal("R2,S8", Shown(List("cmd714"), "Vatcat"))
-               X("DELETE FROM MLG004") : X("DELETE FROM StandardText")
+               Execute("DELETE FROM MLG004") : Execute("DELETE FROM StandardText")
                Assert.Empty(Msgs)
            End Sub)
     End Sub
@@ -362,7 +362,7 @@ Public Class TablesTests
     <Fact>
     Public Sub VatId()
         Ui(Sub()
-               X("INSERT INTO MLG004 (Vatcat, Vattype, Vatpercent, Vattext) VALUES ('R2', '1', 0.026, 'Reduced')")
+               Execute("INSERT INTO MLG004 (Vatcat, Vattype, Vatpercent, Vattext) VALUES ('R2', '1', 0.026, 'Reduced')")
                Dim t As frmTablesList = List("cmd715")
                Dim sId As String = CStr(t.grd("VAT_ID", 0).Value)
                Sel(t, "VAT_ID", sId)
@@ -373,7 +373,7 @@ Public Class TablesTests
                t.EditMenu()
                Assert.Equal({Msg(218)}, Msgs)
                Assert.Equal("True", Col("SELECT VAT_Base FROM VAT_ID_swiss WHERE VAT_ID = '" & sId & "' AND VAT_Code = 'R2'"))
-               X("DELETE FROM MLG004 WHERE Vatcat = 'R2'")
+               Execute("DELETE FROM MLG004 WHERE Vatcat = 'R2'")
            End Sub)
     End Sub
 
@@ -539,7 +539,7 @@ Public Class TablesTests
                Assert.Equal("", Col(sLines))
                Assert.Equal({Msg(501), Msg(6)}, Msgs)
                ' Its standing bookings (due from January) would show on the journal's recurring page.
-               X("DELETE FROM RecurBookStanding WHERE RecurNr = " & nr) : X("DELETE FROM RecurBooking WHERE Nr = " & nr)
+               Execute("DELETE FROM RecurBookStanding WHERE RecurNr = " & nr) : Execute("DELETE FROM RecurBooking WHERE Nr = " & nr)
            End Sub)
     End Sub
 

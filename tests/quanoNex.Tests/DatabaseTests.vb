@@ -14,7 +14,7 @@ Public Class DatabaseTests
         IO.Directory.CreateDirectory(Folder)
         BL.InitDB(0, 2, "", IO.Path.Combine(Folder, "main.mdb"), "", "", False)
         BL.InitDB(1, 2, "", IO.Path.Combine(Folder, "co.mdb"), "", "", False)
-        X(0, "CREATE TABLE Currencies ([Currency] TEXT(3), [Format] LONG, [Unit] LONG)",
+        Execute(0, "CREATE TABLE Currencies ([Currency] TEXT(3), [Format] LONG, [Unit] LONG)",
           "CREATE TABLE [Currency Formats] ([Nr] LONG, [Rounding] LONG, [Decimal Digits] LONG, [Show Thousands] BIT, [Thousands Separator] TEXT(1), [Show Decimals] BIT, [Decimal Separator] TEXT(1))",
           "CREATE TABLE MLB010 (CurExchCode TEXT(3), CurExchDate DATETIME, CurExchRate DOUBLE, CurExchActive BIT)",
           "INSERT INTO Currencies VALUES ('CHF', 1, 1)", "INSERT INTO Currencies VALUES ('JPY', 1, 100)",
@@ -26,7 +26,7 @@ Public Class DatabaseTests
         Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
     End Sub
 
-    Private Sub X(ByVal nDB As Integer, ParamArray sql() As String)
+    Private Sub Execute(ByVal nDB As Integer, ParamArray sql() As String)
         For Each s As String In sql
             BL.ExecuteSQL(nDB, s)
         Next
@@ -51,7 +51,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub CTFRoundTripAndCurrencyFormatting()
         EnUs()
-        X(1, "CREATE TABLE MLCTF ([Code] TEXT(20), [Text] MEMO, [Text1] MEMO)")
+        Execute(1, "CREATE TABLE MLCTF ([Code] TEXT(20), [Text] MEMO, [Text1] MEMO)")
         Dim db As New DataFunctionsDB(False, "", 0, BL)
         Assert.True(db.SaveCTF("SALCTR", "it's"))
         Assert.Equal("it's", db.GetCTF("SALCTR", "none"))
@@ -71,13 +71,13 @@ Public Class DatabaseTests
     <Fact>
     Public Sub ExchangeRates()
         EnUs()
-        X(0, "INSERT INTO MLB010 VALUES ('EUR', #01/01/2024#, 1.26, True)", "INSERT INTO MLB010 VALUES ('EUR', #02/01/2024#, 9, False)",
+        Execute(0, "INSERT INTO MLB010 VALUES ('EUR', #01/01/2024#, 1.26, True)", "INSERT INTO MLB010 VALUES ('EUR', #02/01/2024#, 9, False)",
           "INSERT INTO MLB010 VALUES ('EUR', #06/01/2024#, 7, True)", "INSERT INTO MLB010 VALUES ('CHF', #01/01/2024#, 0.84, True)")
         Dim db As New DataFunctionsDB(False, "", 0, BL)
         Assert.Equal(1.0, db.ReturnExchRate("", "CHF", #3/1/2024#, "CHF"))
         Assert.Equal(1.5, db.ReturnExchRate("", "EUR", #3/1/2024#, "CHF"))
         ' A group rate of the day in MLF010 comes first, per currency unit.
-        X(1, "CREATE TABLE MLF010 (CurExchGrp TEXT(5), CurExchCode TEXT(3), CurExchDate DATETIME, CurExchRate DOUBLE, CurExchActive BIT)",
+        Execute(1, "CREATE TABLE MLF010 (CurExchGrp TEXT(5), CurExchCode TEXT(3), CurExchDate DATETIME, CurExchRate DOUBLE, CurExchActive BIT)",
           "INSERT INTO MLF010 VALUES ('G', 'JPY', #03/01/2024#, 7.45, True)")
         Assert.Equal(0.0745, db.ReturnExchRate("G", "JPY", #3/1/2024#, "CHF"), 10)
         Assert.Equal(1.5, db.ReturnExchRate("G", "EUR", #3/1/2024#, "CHF"))
@@ -86,7 +86,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub AccessRight()
         EnUs()
-        X(1, "CREATE TABLE MLB006 (AcrUserNr LONG, AcrFormNr TEXT(20))", "INSERT INTO MLB006 VALUES (5, '1.2')")
+        Execute(1, "CREATE TABLE MLB006 (AcrUserNr LONG, AcrFormNr TEXT(20))", "INSERT INTO MLB006 VALUES (5, '1.2')")
         Dim de As New DataExclussion(False, "", BL) With {.SetAppTitle = "T"}
         Dim b As Boolean
         Assert.Empty(Boxes(Sub() b = de.AccessRight(0, "1.2", 1, 1)))
@@ -101,7 +101,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub OpenFormsLocking()
         EnUs()
-        X(1, "CREATE TABLE [Open Forms] ([ID Nr] TEXT(50), [Record Nr] TEXT(50), [UserName] TEXT(50), [DateEntered] DATETIME)")
+        Execute(1, "CREATE TABLE [Open Forms] ([ID Nr] TEXT(50), [Record Nr] TEXT(50), [UserName] TEXT(50), [DateEntered] DATETIME)")
         Dim de As New DataExclussion(False, "", BL) With {.SetAppTitle = "T"}
         Dim b As Boolean
         Assert.Empty(Boxes(Sub() b = de.IsItOkayToEnter("frmX", "5")))

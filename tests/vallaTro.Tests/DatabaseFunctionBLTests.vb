@@ -13,7 +13,7 @@ Public Class DatabaseFunctionBLTests
         BL.InitDB(1, 2, "", IO.Path.Combine(Folder, "co.mdb"), "", "pw", False)
     End Sub
 
-    Private Shared Function F(ParamArray nv() As String) As innGlobal.utField()
+    Private Shared Function Fields(ParamArray nv() As String) As innGlobal.utField()
         Dim a(nv.Length \ 2 - 1) As innGlobal.utField
         For i As Integer = 0 To a.Length - 1
             a(i).Name = nv(2 * i) : a(i).Value = nv(2 * i + 1)
@@ -21,8 +21,8 @@ Public Class DatabaseFunctionBLTests
         Return a
     End Function
 
-    Private Shared Function Fd(ByVal name As String, ByVal type As Integer, Optional ByVal autoInc As Boolean = False) As innGlobal.FieldType
-        Fd.Name = name : Fd.Type = type : Fd.Len = 20 : Fd.AuotoInc = autoInc
+    Private Shared Function Field(ByVal name As String, ByVal type As Integer, Optional ByVal autoInc As Boolean = False) As innGlobal.FieldType
+        Field.Name = name : Field.Type = type : Field.Len = 20 : Field.AuotoInc = autoInc
     End Function
 
     Private Function Rows(ByVal sql As String, Optional ByVal slot As Integer = 1) As Object()
@@ -33,7 +33,7 @@ Public Class DatabaseFunctionBLTests
     Public Sub TablesAndRowsInSlotsZeroAndOne()
         Dim tt As innGlobal.TableType
         tt.Name = "Open Items"
-        tt.Fields = {Fd("Nr", 3, True), Fd("Name", 130), Fd("Due", 7), Fd("Paid", 11), Fd("Amount", 5)}
+        tt.Fields = {Field("Nr", 3, True), Field("Name", 130), Field("Due", 7), Field("Paid", 11), Field("Amount", 5)}
         ReDim tt.Indexes(1)
         tt.Indexes(0).Name = "PrimaryKey" : tt.Indexes(0).PrimaryKey = True : tt.Indexes(0).Fields = {tt.Fields(1)}
         tt.Indexes(1).Name = "DueKey" : tt.Indexes(1).Fields = {tt.Fields(2)}
@@ -42,13 +42,13 @@ Public Class DatabaseFunctionBLTests
         Assert.False(BL.TableExists(1, "Missing"))
         BL.CheckOpenFormsTable(0)
         Assert.True(BL.TableExists(1, "Open Forms"))
-        BL.AddData(1, F("Name", "'Smith'", "Due", "#01/31/2024#", "Paid", "0", "Amount", "12.5"), "Open Items")
-        BL.AddData(1, F("Name", "'Jones'", "Due", "#02/15/2024#", "Paid", "-1", "Amount", "3"), "Open Items")
-        BL.AddData(1, F("Name", "'SMITH'", "Amount", "1"), "Open Items")
-        BL.AddData(0, F("Name", "'Main'"), "Open Items")
-        BL.UpdateData(1, F("Paid", "-1", "Amount", "20"), "Open Items", F("Name", "= 'smith'"))
-        BL.DeleteData(1, "Open Items", F("Due", "> #02/01/2024#"))
-        Dim dt As DataTable = BL.SelectDataTable(1, F("Nr", "", "Name", "", "Due", "", "Paid", "", "Amount", ""), "Open Items", F("Paid", "= -1"), F("Name", ""))
+        BL.AddData(1, Fields("Name", "'Smith'", "Due", "#01/31/2024#", "Paid", "0", "Amount", "12.5"), "Open Items")
+        BL.AddData(1, Fields("Name", "'Jones'", "Due", "#02/15/2024#", "Paid", "-1", "Amount", "3"), "Open Items")
+        BL.AddData(1, Fields("Name", "'SMITH'", "Amount", "1"), "Open Items")
+        BL.AddData(0, Fields("Name", "'Main'"), "Open Items")
+        BL.UpdateData(1, Fields("Paid", "-1", "Amount", "20"), "Open Items", Fields("Name", "= 'smith'"))
+        BL.DeleteData(1, "Open Items", Fields("Due", "> #02/01/2024#"))
+        Dim dt As DataTable = BL.SelectDataTable(1, Fields("Nr", "", "Name", "", "Due", "", "Paid", "", "Amount", ""), "Open Items", Fields("Paid", "= -1"), Fields("Name", ""))
         Assert.Equal(New Object() {1, "Smith", #1/31/2024#, True, 20.0}, dt.Rows.Cast(Of DataRow).Single().ItemArray)
         Assert.Equal(New Object() {"Main"}, Rows("SELECT Name FROM [Open Items]", 0))
         BL.ExecuteSQL(0, "DROP TABLE [Open Items]")
