@@ -122,9 +122,11 @@ Public Class DatabaseFunctionDA
                 DB.ExecuteSQL(SQL)
                 ' Indexes
                 IndexUBound = -1
-                IndexUBound = UBound(WhatTable.Indexes)
+                If WhatTable.Indexes IsNot Nothing Then IndexUBound = UBound(WhatTable.Indexes)
                 If IndexUBound >= 0 Then
                     For i = 0 To UBound(WhatTable.Indexes)
+                        ' A slot that the layout leaves unnamed holds no index.
+                        If WhatTable.Indexes(i).Name = "" Then Continue For
                         If WhatTable.Indexes(i).PrimaryKey Then
                             SQL = "CREATE UNIQUE NONCLUSTERED "
                         Else
@@ -144,7 +146,7 @@ Public Class DatabaseFunctionDA
                     Next
                 End If
                 IndexUBound = -1
-                IndexUBound = UBound(WhatTable.BitDefault)
+                If WhatTable.BitDefault IsNot Nothing Then IndexUBound = UBound(WhatTable.BitDefault)
                 If IndexUBound >= 0 Then
                     i = 0
                     For i = 0 To UBound(WhatTable.BitDefault)
@@ -155,8 +157,8 @@ Public Class DatabaseFunctionDA
                             SQL = SQL & ", " & "CONSTRAINT [DF_" & WhatTable.Name & "_" & WhatTable.BitDefault(i) & "] DEFAULT (0) " & "FOR [" & WhatTable.BitDefault(i) & "]"
                         End If
                     Next
+                    DB.ExecuteSQL(SQL)
                 End If
-                DB.ExecuteSQL(SQL)
             Else
                 SQL = "CREATE TABLE " & "[" & WhatTable.Name & "] ( "
                 For i = 0 To UBound(WhatTable.Fields)
@@ -196,10 +198,12 @@ Public Class DatabaseFunctionDA
                 DB.ExecuteSQL(SQL)
                 ' Indexes
                 IndexUBound = -1
-                IndexUBound = UBound(WhatTable.Indexes)
+                If WhatTable.Indexes IsNot Nothing Then IndexUBound = UBound(WhatTable.Indexes)
                 If IndexUBound >= 0 Then
                     i = 0
                     For i = 0 To UBound(WhatTable.Indexes)
+                        ' A slot that the layout leaves unnamed holds no index.
+                        If WhatTable.Indexes(i).Name = "" Then Continue For
                         If WhatTable.Indexes(i).PrimaryKey Then
                             SQL = "CREATE UNIQUE "
                         Else
@@ -221,6 +225,7 @@ Public Class DatabaseFunctionDA
                 End If
             End If
         Catch ex As Exception
+            Return False
         End Try
 
         Return True
@@ -249,6 +254,7 @@ Public Class DatabaseFunctionDA
 
             sSQL = "DROP TABLE " & Table & ""
             DB.ExecuteSQL(sSQL)
+            Return True
         Catch ex As Exception
         End Try
     End Function
@@ -437,6 +443,7 @@ Public Class DatabaseFunctionDA
                     End If
             End Select
         Catch ex As Exception
+            Return False
         End Try
         Return True
     End Function
@@ -477,7 +484,11 @@ Public Class DatabaseFunctionDA
 
             sSQL = "EXEC sp_setapprole " & "@rolename='" & MivelorAppName & "', " & "@password={Encrypt N'" & MivelorAppPassword & "'}, " & "@encrypt='Odbc'"
             Err.Clear()
-            DB.ExecuteSQL(sSQL)
+            Try
+                DB.ExecuteSQL(sSQL)
+            Catch
+                SetMivelorAppRole = False
+            End Try
             If Err.Number <> 0 Then
                 SetMivelorAppRole = False
             End If
@@ -892,9 +903,9 @@ Public Class DatabaseFunctionDA
             SQL = "SELECT TOP 1 * FROM [" & sTablename & "]"
             Reader = DB.ReadData(SQL)
             DBTable = Reader.GetSchemaTable()
+            Reader.Close()
             dRows = DBTable.Select("ColumnName=" & "'" & sField & "'")
             Size = dRows(0)("ColumnSize")
-            Reader.Close()
         Catch ex As Exception
         End Try
         Return Size

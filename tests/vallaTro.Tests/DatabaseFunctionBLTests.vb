@@ -38,6 +38,8 @@ Public Class DatabaseFunctionBLTests
         tt.Indexes(0).Name = "PrimaryKey" : tt.Indexes(0).PrimaryKey = True : tt.Indexes(0).Fields = {tt.Fields(1)}
         tt.Indexes(1).Name = "DueKey" : tt.Indexes(1).Fields = {tt.Fields(2)}
         Assert.True(BL.CreateTable(1, tt) And BL.CreateTable(0, tt))
+        ' A table that is there already can't be made again: CreateTable says so.
+        Assert.False(BL.CreateTable(1, tt))
         Assert.True(BL.TableExists(1, "Open Items"))
         Assert.False(BL.TableExists(1, "Missing"))
         BL.CheckOpenFormsTable(0)
@@ -53,5 +55,7 @@ Public Class DatabaseFunctionBLTests
         Assert.Equal(New Object() {"Main"}, Rows("SELECT Name FROM [Open Items]", 0))
         BL.ExecuteSQL(0, "DROP TABLE [Open Items]")
         Assert.False(BL.TableExists(0, "Open Items"))
+        Assert.True(BL.DeleteTable(1, "[Open Items]"))
+        Assert.False(BL.TableExists(1, "Open Items"))
     End Sub
 End Class
