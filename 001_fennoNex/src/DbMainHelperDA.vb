@@ -39,6 +39,7 @@ Public Class DbMainHelperDA
 			' chosen provider. It must be set before any query method runs, because they all
 			' use Con directly.
 			oProviderFactory = DbProviderFactories.GetFactory(GetFactoryByProvider(_factory))
+			If Con IsNot Nothing Then Con.Dispose()
 			Con = oProviderFactory.CreateConnection
 		End Set
 	End Property
@@ -280,11 +281,6 @@ Public Class DbMainHelperDA
 			' the provider.
 			Dim oReader As DbDataReader = oCommand.ExecuteReader()
 			oCommand.Parameters.Clear()
-			If Not IsNothing(cmdParms) Then
-				For Each MyDbParameter As DbParameter In cmdParms
-					oCommand.Parameters.Add(MyDbParameter)
-				Next
-			End If
 			Return oReader
 		Catch DbEx As DbException
 			Throw New Exception("SQL Exception ", DbEx)
@@ -364,7 +360,10 @@ Public Class DbMainHelperDA
 			' so far in this call.
 			da.Update(oTable)
 			da.SelectCommand.CommandText = "SELECT @@IDENTITY"
+			Dim oID As Object = da.SelectCommand.ExecuteScalar()
+			If oID IsNot Nothing AndAlso Not IsDBNull(oID) Then lngMaxID = CLng(oID)
 			_mTranscation.Commit()
+			ExcuteAdapter = True
 		Catch odbcDbEx As DbException
 			If Not IsNothing(_mTranscation) Then _mTranscation.Rollback()
 			Throw New Exception("DB Exception ", odbcDbEx)
