@@ -44,6 +44,7 @@ Public Class DbResHelperDA
             ' connection that every method below reads.
             oProviderFactory = DbProviderFactories.GetFactory(GetFactoryByProvider(_factory))
             ' Each assignment replaces the shared connection for every instance.
+            If Con IsNot Nothing Then Con.Dispose()
             Con = oProviderFactory.CreateConnection()
 
         End Set
@@ -327,11 +328,6 @@ Public Class DbResHelperDA
 
             ' Detach the SqlParameters from the command object, so they can be used again.
             cmd.Parameters.Clear()
-            If Not IsNothing(cmdParms) Then
-                For Each parm As DbParameter In cmdParms
-                    cmd.Parameters.Add(parm)
-                Next
-            End If
             Return reader
         Catch ex As Data.Common.DbException 'Hande DB Exceptions
             Throw New Exception("SQL Exception ", ex)
@@ -422,8 +418,11 @@ Public Class DbResHelperDA
             ' On success, Update accepts the changes on each row it saved.
             oDBAdapter.Update(oTable)
             oDBAdapter.SelectCommand.CommandText = "SELECT @@IDENTITY"
+            Dim oID As Object = oDBAdapter.SelectCommand.ExecuteScalar()
+            If oID IsNot Nothing AndAlso Not IsDBNull(oID) Then lngMaxID = CLng(oID)
 
             trans.Commit()
+            Return True
         Catch ex As Data.Common.DbException  'Handling DataBase Exceptions
             If trans IsNot Nothing Then trans.Rollback()
             Throw New Exception("DB Exception ", ex)
