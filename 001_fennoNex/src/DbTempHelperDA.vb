@@ -40,8 +40,8 @@ Public Class DbTempHelperDA
             ' This setter is the only place the connection is created. Factory must be set before
             ' any Execute call or CreateParameter, because Con is Nothing until then.
             oProviderFactory = DbProviderFactories.GetFactory(GetFactoryByProvider(_factory))
-            ' Setting Factory again replaces the shared connection without closing the previous
-            ' one.
+            ' Setting Factory again closes the previous shared connection before replacing it.
+            If Con IsNot Nothing Then Con.Close()
             Con = oProviderFactory.CreateConnection
         End Set
     End Property
@@ -303,11 +303,6 @@ Public Class DbTempHelperDA
             DR = cmd.ExecuteReader()
 
             cmd.Parameters.Clear()
-            If Not IsNothing(cmdParms) Then
-                For Each parm As DbParameter In cmdParms
-                    cmd.Parameters.Add(parm)
-                Next
-            End If
 
             Return DR
         Catch exl As DbException
@@ -392,7 +387,10 @@ Public Class DbTempHelperDA
             da.Update(oTable)
 
             da.SelectCommand.CommandText = "SELECT @@IDENTITY"
+            Dim oID As Object = da.SelectCommand.ExecuteScalar()
+            If oID IsNot Nothing AndAlso Not IsDBNull(oID) Then lngMaxID = CLng(oID)
             trans.Commit()
+            Return True
         Catch emp As DbException
 
             If trans IsNot Nothing Then trans.Rollback()
