@@ -38,8 +38,8 @@ Public Class DbCompanyHelperDA
 
     ''' <summary>
     ''' Must be set before any other member is used, because it creates the shared connection.
-    ''' Setting it again replaces that connection for every caller, including a reader still open on
-    ''' the old one.
+    ''' Setting it again disposes that connection and replaces it for every caller, so a reader still
+    ''' open on the old one ends.
     ''' </summary>
     Public Property Factory() As Providers
         Get
@@ -50,6 +50,9 @@ Public Class DbCompanyHelperDA
             ' The provider named here must be registered with DbProviderFactories. Enum values
             ' outside 1 to 5 fall to Case Else.
             oProviderFactory = DbProviderFactories.GetFactory(GetFactoryByProvider(_factory))
+            If Con IsNot Nothing Then
+                Con.Dispose()
+            End If
             Con = oProviderFactory.CreateConnection()
         End Set
     End Property
@@ -354,16 +357,6 @@ Public Class DbCompanyHelperDA
             Dim drData As DbDataReader = cmd.ExecuteReader
             cmd.Parameters.Clear()
 
-            If Not IsNothing(cmdParms) Then
-
-                For Each oParm As DbParameter In cmdParms
-
-                    cmd.Parameters.Add(oParm)
-
-                Next
-
-            End If
-
             ExecuteReader = drData
 
         Catch ex As DbException
@@ -465,8 +458,13 @@ Public Class DbCompanyHelperDA
             ' a rollback, rows written before the failure no longer show as changed in oTable.
             adapter.Update((oTable))
             adapter.SelectCommand.CommandText = "SELECT @@IDENTITY"
+            Dim oID As Object = adapter.SelectCommand.ExecuteScalar()
+            If oID IsNot Nothing AndAlso Not IsDBNull(oID) Then
+                lngMaxID = CLng(oID)
+            End If
             transaction.Commit()
 
+            ExcuteAdapter = True
             Exit Function
 
         Catch ex As DbException
