@@ -254,6 +254,7 @@ Public Class OrderDataFunctions : Inherits OrderFilters
             c_INI.SaveProfileString("Order Recent", "Order1", sWhatNr & ";" & sWhatName, "")
 
             '3. Save former recent files
+            If nCounter > 10 Then nCounter = 10
             For nCounter1 = 1 To nCounter - 1
                 ' Each earlier entry moves down one slot so that Order1 is free for the new entry
                 ' written above.
@@ -827,12 +828,11 @@ Public Class OrderDataFunctions : Inherits OrderFilters
         Dim sDate As String = String.Empty
         Try
 
-            ' Year, month and day are joined without zero padding. The length therefore varies,
-            ' and different dates can give the same text: month 1 with day 12 and month 11 with
-            ' day 2 both add "112".
-            sDate = sDate & dDate.Year.ToString
-            sDate = sDate & dDate.Month.ToString
-            sDate = sDate & dDate.Day.ToString
+            ' Year, month and day are joined with zero padding, so the text is always eight
+            ' digits long in the form YYYYMMDD.
+            sDate = sDate & dDate.Year.ToString("0000")
+            sDate = sDate & dDate.Month.ToString("00")
+            sDate = sDate & dDate.Day.ToString("00")
 
         Catch excD As Exception
             sDate = ""
