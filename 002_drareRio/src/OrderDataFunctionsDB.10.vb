@@ -183,7 +183,7 @@ Partial Public Class OrderDataFunctionsDB
                     sBackLabel = "Comment 09"
                     sType = "1"
                 Case "Artcomm10"
-                    lIndex = 41
+                    lIndex = 42
                     sBackLabel = "Comment 10"
                     sType = "1"
                 Case "ArtStockItem"
