@@ -50,6 +50,7 @@ Partial Public Class OrderDataFunctionsDB
                 BLLDF.DeleteData(1, "MLA004", arrWhere)
             End If
         Catch myException As Exception
+            Throw
         End Try
     End Sub
 
