@@ -53,7 +53,7 @@ Partial Public Class OrderDataFunctionsDB
 
                         'now check here if the reason for this PI already created is that the VAT has changed
                         'IF SO this is NOT a problem
-                        If Not FindADORecord(0, 1, rsADO, "Deliveries", "Invoice", CStr(lInvoice), "", False) Then
+                        If FindADORecord(0, 1, rsADO, "Deliveries", "Invoice", CStr(lInvoice), "", False) Then
                             CheckDelNotes1 = F.GVal(Format(rsADO.Item(0).Item("Nr").ToString, "{0}"))
                         End If
 
@@ -309,6 +309,7 @@ Partial Public Class OrderDataFunctionsDB
             End If
 
         Catch e As Exception
+            Throw
 
         End Try
 
@@ -341,6 +342,7 @@ Partial Public Class OrderDataFunctionsDB
             End If
 
         Catch e As Exception
+            Throw
 
         End Try
 
@@ -521,7 +523,7 @@ Partial Public Class OrderDataFunctionsDB
                 ' The memo is copied only for group lines. For other lines, the ByRef sGroup keeps
                 ' the caller's value.
                 If Format(rsADOwh(0).Item("Ordgroup").ToString, "{0}") Then
-                    If Not IsNothing(rsADOwh(0).Item("Ordartmemo")) Then
+                    If Not IsDBNull(rsADOwh(0).Item("Ordartmemo")) Then
                         sGroup = rsADOwh(0).Item("Ordartmemo")
                     Else
                         sGroup = ""
@@ -543,8 +545,7 @@ Partial Public Class OrderDataFunctionsDB
         Dim rsADOwh As DataView
 
         Try
-            ' An order with no lines gets key 1. On an exception, the value reached so far is
-            ' returned.
+            ' An order with no lines gets key 1. An exception goes to the caller.
             GetNextKeyMLI003 = 1
 
             If g_nDatabaseType = 2 Then
@@ -576,6 +577,7 @@ Partial Public Class OrderDataFunctionsDB
             End If
 
         Catch e As Exception
+            Throw
 
         End Try
 
@@ -611,6 +613,7 @@ Partial Public Class OrderDataFunctionsDB
             End If
 
         Catch e As Exception
+            Throw
 
         End Try
 
@@ -676,7 +679,7 @@ Partial Public Class OrderDataFunctionsDB
 
     End Function
 
-    Public Function LookEntries(ByVal lOrder As Integer, ByVal nStatus As Short, ByVal bPartial As Boolean) As Short
+    Public Function LookEntries(ByVal lOrder As Integer, ByRef nStatus As Short, ByRef bPartial As Boolean) As Short
         Dim sSQLADO As String
         Dim rsADOwh As DataView
         Dim rsADO As DataView = Nothing

@@ -40,4 +40,31 @@ Public Class DrareRioTests
         Assert.Equal("", db.GetCustomerName(8))
         Assert.Equal("", db.GetCustomerName(9))
     End Sub
+
+    Private Function OrderDB(ParamArray sSQL As String()) As drareRio.OrderDataFunctionsDB
+        Dim BL As New DatabaseFunctionBL(0)
+        BL.InitDB(1, 2, "", IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb"), "", "", False)
+        For Each s As String In sSQL
+            BL.ExecuteSQL(1, s)
+        Next
+        Return New drareRio.OrderDataFunctionsDB(BL)
+    End Function
+
+    <Fact>
+    Public Sub SingleDeliveryOfAnInvoiceIsReturned()
+        Dim db = OrderDB("CREATE TABLE Deliveries (Nr LONG, Invoice LONG)", "INSERT INTO Deliveries VALUES (5, 100)",
+                         "INSERT INTO Deliveries VALUES (6, 200)", "INSERT INTO Deliveries VALUES (7, 200)")
+        Assert.Equal(5, db.CheckDelNotes1(100))
+        Assert.Equal(-1, db.CheckDelNotes1(200))
+        Assert.Equal(0, db.CheckDelNotes1(300))
+    End Sub
+
+    <Fact>
+    Public Sub GroupLineWithoutMemoClearsTheGroupText()
+        Dim db = OrderDB("CREATE TABLE MLO003 (Ordnum LONG, Ordkey LONG, Ordgroup BIT, OrdEndOfGroup BIT, Ordartmemo MEMO)",
+                         "INSERT INTO MLO003 VALUES (5, 2, True, False, NULL)")
+        Dim sGroup As String = "old"
+        Assert.True(db.CheckIfEndGFroup(5, 2, False, sGroup))
+        Assert.Equal("", sGroup)
+    End Sub
 End Class
