@@ -33,7 +33,7 @@ Partial Public Class Messages
 							' the result empty.
 							Select Case nLevel
 								Case 0
-									sID = "4.10.00.00:::" & ShowMessage(2397)
+									sID = "4.10.00.000:::" & ShowMessage(2397)
 								Case 1
 									sID = "4.10.02.000:::" & ShowMessage(3483)
 								Case 2
@@ -501,7 +501,7 @@ Partial Public Class Messages
 							
 							Select Case nLevel
 								Case 0
-									sID = "7.11.00.00:::" & ShowMessage(3464)
+									sID = "7.11.00.000:::" & ShowMessage(3464)
 							End Select
 							
 						Case 1 ' Kein Datenbank Objekt

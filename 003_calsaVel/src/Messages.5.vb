@@ -27,7 +27,7 @@ Partial Public Class Messages
                         Case 0 'gestione retribuzioni
                             Select Case nLevel
                                 Case 0
-                                    sReturn = "17.10.00.00:::" & ShowMessage(3159)
+                                    sReturn = "17.10.00.000:::" & ShowMessage(3159)
                                 Case 1
                                     ' Only this entry has a level 1. Its label is two messages
                                     ' joined by one space: ShowMessage(3159) & " " &

@@ -11,6 +11,9 @@ Public Class MessagesTests
         Assert.Equal("An error occurred while opening the Company Catatalog:C1. Please contact the Database Administrator.  (7) - Timeout",
                      m.ShowMessage(404, "7", "Timeout", "C1"))
         Assert.Equal("", m.ShowMessage(999999))
+        ' Right codes end in three digits, as the program's checks (e.g. "7.11.00.000") read them.
+        Assert.StartsWith("17.10.00.000:::", m.GetAccessRightsSalary(0, 0, 0))
+        Assert.StartsWith("7.11.00.000:::", m.GetAccessRightsGL(0, 0, 0))
     End Sub
 
     <Fact>
