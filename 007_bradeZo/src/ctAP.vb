@@ -643,7 +643,8 @@ Public Class ctAP
             MLG004.Fields(19).Name = "Date Updated"
             MLG004.Fields(19).Type = adDate
             MLG004.Fields(20).Name = "Updated By"
-            MLG004.Fields(20).Type = adDate
+            MLG004.Fields(20).Type = adWChar
+            MLG004.Fields(20).Len = 10
 
             ' The only index is not a primary key, so MLG004 is declared without one.
             MLG004.Indexes(0).Name = "VatcatKey"
@@ -2039,6 +2040,7 @@ Public Class ctAP
                     MakeTempPayWiz3()
                     bCreated = BLLDF.CreateTable(innGlobal.MDBType.MDBC_AP, TempPayWiz3)
             End Select
+            Return bCreated
 
         Catch ex As Exception
         End Try
@@ -2059,6 +2061,7 @@ Public Class ctAP
                     MakeAP03b(sTable)
                     bCreated = BLLDF.CreateTable(innGlobal.MDBType.MDBC_AP, AP03b)
             End Select
+            Return bCreated
 
         Catch ex As Exception
         End Try

@@ -70,6 +70,8 @@ Public Class TableTests
         names.AddRange(CheckCompanyTables(New ctSalary(0, BL), New landeTia.SALGlobalVars().SAL_NUM_TABLES_ML))
         Assert.Equal(18 + 20 + 39, names.Count)
         Assert.Empty(Missing(1, names))
+        ' Work tables, made on request under the name asked for.
+        Assert.True(New ctAP(0, BL).CreateTempTable("TempPayWiz3"))
     End Sub
 
     ' The module 7 upgrade of the program's structure check: steps 0 to 55, then RunTableStructureAlways.
