@@ -1441,7 +1441,8 @@ Public Class ctAR
 
             Dim sSQL As String = "ALTER TABLE [OD Table] WITH NOCHECK ADD "
 
-            sSQL = sSQL & "CONSTRAINT [DF_OD Table_Print] DEFAULT (0) FOR [Print]"
+            sSQL = sSQL & "CONSTRAINT [DF_OD Table_Print] DEFAULT (0) FOR [Print], "
+            sSQL = sSQL & "CONSTRAINT [DF_OD Table_NoRound] DEFAULT (0) FOR [NoRound]"
             Err.Number = 0
             BLLDF.ExecuteSQL(2, sSQL)
 
@@ -2922,13 +2923,13 @@ Public Class ctAR
          MLD005.SetDefault = False
          If g_nDatabaseType = 1 And Err.Number = 0 Then
 
-            Dim sSQL As String = "ALTER TABLE [MLD005] WITH NOCHECK ADD "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debbookcode] DEFAULT (0) FOR [Debbookcode], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debsplitflag] DEFAULT (0) FOR [Debsplitflag], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debvatinclu] DEFAULT (0) FOR [Debvatinclu], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debexchfixed] DEFAULT (0) FOR [Debexchfixed], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debpartial] DEFAULT (0) FOR [Debpartial], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_DebspecialVAT] DEFAULT (0) FOR [DebspecialVAT]"
+            Dim sSQL As String = "ALTER TABLE [MLDReservedInvoice] WITH NOCHECK ADD "
+            sSQL = sSQL & "CONSTRAINT [DF_MLDReservedInvoice_Debbookcode] DEFAULT (0) FOR [Debbookcode], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLDReservedInvoice_Debsplitflag] DEFAULT (0) FOR [Debsplitflag], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLDReservedInvoice_Debvatinclu] DEFAULT (0) FOR [Debvatinclu], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLDReservedInvoice_Debexchfixed] DEFAULT (0) FOR [Debexchfixed], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLDReservedInvoice_Debpartial] DEFAULT (0) FOR [Debpartial], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLDReservedInvoice_DebspecialVAT] DEFAULT (0) FOR [DebspecialVAT]"
             Err.Number = 0
             BLLDF.ExecuteSQL(2, sSQL)
 
@@ -3386,13 +3387,15 @@ Public Class ctAR
          MLD005.SetDefault = False
          If g_nDatabaseType = 1 And Err.Number = 0 Then
 
-            Dim sSQL As String = "ALTER TABLE [MLD005] WITH NOCHECK ADD "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debbookcode] DEFAULT (0) FOR [Debbookcode], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debsplitflag] DEFAULT (0) FOR [Debsplitflag], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debvatinclu] DEFAULT (0) FOR [Debvatinclu], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debexchfixed] DEFAULT (0) FOR [Debexchfixed], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_Debpartial] DEFAULT (0) FOR [Debpartial], "
-            sSQL = sSQL & "CONSTRAINT [DF_MLD005_DebspecialVAT] DEFAULT (0) FOR [DebspecialVAT]"
+            Dim sSQL As String = "ALTER TABLE [MLD005_WBooking] WITH NOCHECK ADD "
+            sSQL = sSQL & "CONSTRAINT [DF_MLD005_WBooking_Debbookcode] DEFAULT (0) FOR [Debbookcode], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLD005_WBooking_Debsplitflag] DEFAULT (0) FOR [Debsplitflag], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLD005_WBooking_Debvatinclu] DEFAULT (0) FOR [Debvatinclu], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLD005_WBooking_Debexchfixed] DEFAULT (0) FOR [Debexchfixed], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLD005_WBooking_Debpartial] DEFAULT (0) FOR [Debpartial], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLD005_WBooking_DebspecialVAT] DEFAULT (0) FOR [DebspecialVAT], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLD005_WBooking_DebsplitCCCO] DEFAULT (0) FOR [DebsplitCCCO], "
+            sSQL = sSQL & "CONSTRAINT [DF_MLD005_WBooking_DebNoRound] DEFAULT (0) FOR [DebNoRound]"
             Err.Number = 0
             BLLDF.ExecuteSQL(2, sSQL)
 
