@@ -581,7 +581,7 @@ Partial Public Class ctCRM
         MLA005.Indexes(2).Fields(0).Name = "Agmnum"
         MLA005.Indexes(2).PrimaryKey = False
 
-        Defaults.SetDefault = False
+        MLA005.SetDefault = False
 
     End Sub
     
@@ -633,7 +633,7 @@ Partial Public Class ctCRM
         HeaderImpDef.Indexes(2).Fields(0).Name = "Module"
         HeaderImpDef.Indexes(2).PrimaryKey = False
 
-        Defaults.SetDefault = False
+        HeaderImpDef.SetDefault = False
 
     End Sub
 
@@ -673,7 +673,7 @@ Partial Public Class ctCRM
         DetailImpDef.Indexes(0).Fields(0).Name = "Detnum"
         DetailImpDef.Indexes(0).PrimaryKey = True
 
-        Defaults.SetDefault = False
+        DetailImpDef.SetDefault = False
 
     End Sub
 
