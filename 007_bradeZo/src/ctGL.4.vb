@@ -276,7 +276,7 @@ Partial Public Class ctGL
             ' 12) match the 13 adBoolean fields below, so adding a boolean field means raising
             ' this bound first.
             ReDim ChartofAccounts.BitDefault(12)
-            ChartofAccounts.Name = "Chart of Accounts"
+            ChartofAccounts.Name = sNewTable
             '------------------------------------------------------
 
             ChartofAccounts.Fields(0).Name = "Nr"
@@ -423,6 +423,8 @@ Partial Public Class ctGL
             ChartofAccounts.Indexes(1).PrimaryKey = False
             'ChartofAccounts is not created at the customers database.
             ChartofAccounts.SetDefault = False
+            ' CreateTempTable creates ChartofAccounts1.
+            ChartofAccounts1 = ChartofAccounts
 
         Catch exc As Exception
         End Try

@@ -72,6 +72,7 @@ Public Class TableTests
         Assert.Empty(Missing(1, names))
         ' Work tables, made on request under the name asked for.
         Assert.True(New ctAP(0, BL).CreateTempTable("TempPayWiz3"))
+        Assert.True(New ctGL(0, BL).CreateTempTable("Chart of Accounts_1", "TmpCOA") And BL.TableExists(1, "TmpCOA"))
     End Sub
 
     ' The module 7 upgrade of the program's structure check: steps 0 to 55, then RunTableStructureAlways.
