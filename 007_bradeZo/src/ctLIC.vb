@@ -82,6 +82,7 @@ Public Class ctLIC
             End Select
 
         Catch ex As Exception
+            System.Diagnostics.Trace.WriteLine("CreateCompanyTable(" & sTable & "): " & ex.ToString())
 
         End Try
     End Function
