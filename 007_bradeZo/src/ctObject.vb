@@ -265,7 +265,7 @@ Public Class ctObject
 
             End Select
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError("CreateCompanyTable(" & sTable & "): " & ex.ToString())
         End Try
 
     End Function
