@@ -76,7 +76,7 @@ Partial Public Class ctOrder
 			tempComp.Indexes(2).Fields(1).Name = "TableName"
 			tempComp.Indexes(2).Fields(2).Name = "Type"
 			tempComp.Indexes(2).Fields(3).Name = "RecordNr"
-			tempComp.Indexes(2).PrimaryKey = True
+			tempComp.Indexes(2).PrimaryKey = False
 			tempComp.SetDefault = False
 		Catch exp As Exception
 
