@@ -252,7 +252,7 @@ Partial Public Class ctOrder
             tempComp.Indexes(0).Name = "PrimaryKey"
             tempComp.Indexes(0).Fields(0).Name = "Code"
             tempComp.Indexes(0).PrimaryKey = True
-            tempComp.SetDefault = False
+            tempComp.SetDefault = True
             
         Catch excep As Exception
             
