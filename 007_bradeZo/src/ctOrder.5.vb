@@ -31,7 +31,7 @@ Partial Public Class ctOrder
             ' ReDim Preserve grows BitDefault by one slot and keeps the entries already written.
             ' Its bound tracks the boolean columns added so far in this table.
             ReDim Preserve tempComp.BitDefault(0)
-            tempComp.BitDefault(0) = "adBoolean"
+            tempComp.BitDefault(0) = "bLastInv"
 
             tempComp.Fields(1).Name = "bSelected"
             tempComp.Fields(1).Type = adBoolean
