@@ -558,6 +558,10 @@ Public Class ctPOS
 
         Salesmen_Extension()
         Stocks_Extension()
+        POS_MoneyCount()
+        CreatePOSFavorites()
+        CreatePOSTableplan()
+        CreatePOSGuest()
         CreatePOSDrawer()
         CreatePOSGastroStyle()
         CreatePOSDiscount()
@@ -647,7 +651,7 @@ Public Class ctPOS
     End Function
 
     ''' <summary>
-    ''' Unlike CheckPOSTables, this also fills the layouts for numbers 12 to 15 (POSMoneyCount,
+    ''' Like CheckPOSTables, this also fills the layouts for numbers 12 to 15 (POSMoneyCount,
     ''' POSFavorites, POSTableplan, POSGuest), so every number from 1 to 25 has a layout before
     ''' creation. It returns False as soon as one creation fails, and True when every missing
     ''' table was created.

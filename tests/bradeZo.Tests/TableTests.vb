@@ -154,5 +154,8 @@ Public Class TableTests
         Dim lic As New ctLIC(0, BL)
         Assert.True(lic.CreateCompanyTable("MLA006") And lic.CreateCompanyTable("LicFile"))
         Assert.Empty(Missing(1, {"Address Documents", "LicFile"}))
+        ' CheckPOSTables fills every layout it creates, on a company of its own.
+        Company("pos")
+        Assert.True(New ctPOS(0, BL).CheckPOSTables(25))
     End Sub
 End Class
