@@ -2180,13 +2180,13 @@ Public Class ctSalary
     SalBase.Indexes(0).Fields(1).Name = "SalBase"
     SalBase.Indexes(0).PrimaryKey = True
 
-    SalBase.Indexes(0).Name = "SalCodeKey"
-    SalBase.Indexes(0).Fields(0).Name = "SalCode"
-    SalBase.Indexes(0).PrimaryKey = True
+    SalBase.Indexes(1).Name = "SalCodeKey"
+    SalBase.Indexes(1).Fields(0).Name = "SalCode"
+    SalBase.Indexes(1).PrimaryKey = False
 
-    SalBase.Indexes(0).Name = "SalBaseKey"
-    SalBase.Indexes(0).Fields(0).Name = "SalBase"
-    SalBase.Indexes(0).PrimaryKey = True
+    SalBase.Indexes(2).Name = "SalBaseKey"
+    SalBase.Indexes(2).Fields(0).Name = "SalBase"
+    SalBase.Indexes(2).PrimaryKey = False
     SalBase.SetDefault = False
   End Sub
 
