@@ -50,6 +50,7 @@ Partial Public Class ctService
             ' The key names its column by string, so renaming Nr above needs the same change
             ' here.
             Scan2PDF.Indexes(0).Fields(0).Name = "Nr"
+            Scan2PDF.Indexes(0).PrimaryKey = True
 
             ' SetDefault is False in every layout here except MLB001.
             Scan2PDF.SetDefault = False
