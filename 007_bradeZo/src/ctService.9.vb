@@ -60,7 +60,7 @@ Partial Public Class ctService
         tblSTKWebUserRights.Indexes(2).Name = "TechPersonCode_Module_NameKey"
         tblSTKWebUserRights.Indexes(2).Fields(0).Name = "TechPersonCode"
         tblSTKWebUserRights.Indexes(2).Fields(1).Name = "Module_Name"
-        tblSTKWebUserRights.Indexes(2).PrimaryKey = True
+        tblSTKWebUserRights.Indexes(2).PrimaryKey = False
 
         tblSTKWebUserRights.Indexes(3).Name = "TechPersonCodeKey"
         tblSTKWebUserRights.Indexes(3).Fields(0).Name = "TechPersonCode"
