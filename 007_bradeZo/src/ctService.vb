@@ -192,9 +192,9 @@ Partial Public Class ctService
                     Case 44
                         bRet = BLLDF.CreateTable(nWhat, ServiceDAQTY)
                     Case 45
-                        bRet = BLLDF.CreateTable(nWhat, ServicePerfGroup)
-                    Case 46
                         bRet = BLLDF.CreateTable(nWhat, CTF)
+                    Case 46
+                        bRet = BLLDF.CreateTable(nWhat, ServicePerfGroup)
                     Case 47
                         bRet = BLLDF.CreateTable(nWhat, ServiceHoliday)
                     Case 48
