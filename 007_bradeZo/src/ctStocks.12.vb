@@ -395,7 +395,7 @@ Partial Public Class ctStocks
 
         tempComp.Indexes(2).Name = "NrKey"
         tempComp.Indexes(2).Fields(0).Name = "Nr"
-        tempComp.Indexes(2).PrimaryKey = True
+        tempComp.Indexes(2).PrimaryKey = False
 
         tempComp.Indexes(3).Name = "SubCodeKey"
         tempComp.Indexes(3).Fields(0).Name = "SubCode"
