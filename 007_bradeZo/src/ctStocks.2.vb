@@ -16,7 +16,8 @@ Partial Public Class ctStocks
         Dim bReturn As Boolean
         Dim sSQL As String
 
-        ' Any exception from a Make call, CreateTable or ExecuteSQL ends up in the empty Catch.
+        ' Any exception from a Make call, CreateTable or ExecuteSQL ends up in the Catch, which
+        ' writes it to the trace output.
         ' The function then returns whatever bReturn held at that point. That is False if the
         ' failure came before or inside CreateTable, and True if the table was created and a later
         ' statement threw.
@@ -542,6 +543,7 @@ Partial Public Class ctStocks
                     bReturn = BLLDF.CreateTable(1, tempComp)
             End Select
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError("CreateCompanyTable(" & sTable & "): " & ex.ToString())
         End Try
 
         ' Reached on every path, including unknown names and caught exceptions, so callers always
