@@ -186,10 +186,9 @@ Partial Public Class ctStocks
 
             With MLIRicCategories
                 ReDim .Fields(3)
-                ReDim .Indexes(0)
+                ' No index: the key named a column Nr that the table lacks, so Jet never made it.
+                ReDim .Indexes(-1)
                 ReDim .BitDefault(0)
-
-                ReDim .Indexes(0).Fields(0)
 
                 .Name = "MLIRicCategories"
 
@@ -204,10 +203,6 @@ Partial Public Class ctStocks
 
                 .Fields(3).Name = "ParentID"
                 .Fields(3).Type = DAO.DataTypeEnum.dbInteger
-
-                .Indexes(0).Name = "PrimaryKey"
-                .Indexes(0).Fields(0).Name = "Nr"
-                .Indexes(0).PrimaryKey = True
 
                 .SetDefault = False
             End With
