@@ -398,6 +398,9 @@ Partial Public Class ctOrder
     Private Sub MakeMLA007()
         Try
             ReDim tempComp.Fields(3)
+            ' No index, as in ctObject: the index left by the previous layout names columns this
+            ' table lacks.
+            ReDim tempComp.Indexes(-1)
             tempComp.Name = "MLA007"
             'Add Fields
             tempComp.Fields(0).Name = "Adrgroup"                 'Adresse

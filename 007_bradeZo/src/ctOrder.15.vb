@@ -104,9 +104,9 @@ Partial Public Class ctOrder
     End Sub
     Private Sub MakeMLONAKAT()
         Try
-            ' Four columns, indices 0 to 3. This layout sets no index and no SetDefault, so those
-            ' members keep whatever tempComp already held.
+            ' Four columns, indices 0 to 3, and no index.
             ReDim tempComp.Fields(3)
+            ReDim tempComp.Indexes(-1)
 
             tempComp.Name = "MLONAKAT"
 
@@ -290,9 +290,9 @@ Partial Public Class ctOrder
 
     Private Sub MakeMLOTempWebAddress()
         Try
-            ' Seventeen columns, indices 0 to 16. Like MLONAKAT, this layout sets no index, so
-            ' Indexes keeps whatever tempComp already held.
+            ' Seventeen columns, indices 0 to 16. Like MLONAKAT, this layout has no index.
             ReDim tempComp.Fields(16)
+            ReDim tempComp.Indexes(-1)
 
             tempComp.Name = "MLOTempWebAddress"
 

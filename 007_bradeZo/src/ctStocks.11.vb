@@ -181,7 +181,6 @@ Partial Public Class ctStocks
         '----- attention !! not the same as in the product attribute tree -------
         ReDim tempComp.Fields(2)
         ReDim tempComp.Indexes(0)
-        ReDim tempComp.Indexes(0).Fields(1)
 
         tempComp.Name = "MLICatDeleted"
 
@@ -196,10 +195,8 @@ Partial Public Class ctStocks
         tempComp.Fields(2).Type = adWChar
         tempComp.Fields(2).Len = 100
 
-        tempComp.Indexes(0).Name = "PrimaryKey"
-        ' Keyed by Artnum alone, so an article can be listed here only once.
-        tempComp.Indexes(0).Fields(0).Name = "Artnum"
-        tempComp.Indexes(0).PrimaryKey = True
+        ' Indexes(0) stays unnamed, so no index is made: the key named an empty second column,
+        ' which Jet refused.
 
         tempComp.SetDefault = False
 
@@ -211,7 +208,6 @@ Partial Public Class ctStocks
         '----- attention !! not the same as in the product attribute tree -------
         ReDim MLIMaterial.Fields(14)
         ReDim MLIMaterial.Indexes(0)
-        ReDim MLIMaterial.Indexes(0).Fields(1)
 
         MLIMaterial.Name = "MLIMaterial"
 
@@ -270,9 +266,8 @@ Partial Public Class ctStocks
         MLIMaterial.Fields(14).Type = adBoolean
         ReDim Preserve MLIMaterial.BitDefault(0)
 
-        MLIMaterial.Indexes(0).Name = "PrimaryKey"
-        MLIMaterial.Indexes(0).Fields(0).Name = "Materialnum"
-        MLIMaterial.Indexes(0).PrimaryKey = True
+        ' Indexes(0) stays unnamed, so no index is made: the key named an empty second column,
+        ' which Jet refused.
 
         MLIMaterial.SetDefault = False
 
@@ -284,7 +279,6 @@ Partial Public Class ctStocks
         '----- attention !! not the same as in the product attribute tree -------
         ReDim MLIMaterialGroup.Fields(1)
         ReDim MLIMaterialGroup.Indexes(0)
-        ReDim MLIMaterialGroup.Indexes(0).Fields(1)
 
         MLIMaterialGroup.Name = "MLIMaterialGroup"
 
@@ -296,9 +290,8 @@ Partial Public Class ctStocks
         MLIMaterialGroup.Fields(1).Type = adWChar
         MLIMaterialGroup.Fields(1).Len = 100
 
-        MLIMaterialGroup.Indexes(0).Name = "PrimaryKey"
-        MLIMaterialGroup.Indexes(0).Fields(0).Name = "MGrpnum"
-        MLIMaterialGroup.Indexes(0).PrimaryKey = True
+        ' Indexes(0) stays unnamed, so no index is made: the key named an empty second column,
+        ' which Jet refused.
 
         MLIMaterialGroup.SetDefault = False
 

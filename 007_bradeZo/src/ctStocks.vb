@@ -510,7 +510,7 @@ Partial Public Class ctStocks
         tempComp.Fields(28).Len = 100
 
         tempComp.Indexes(0).Name = "PrimaryKey"
-        tempComp.Indexes(0).Fields(0).Name = "Artnum"
+        tempComp.Indexes(0).Fields(0).Name = "ItemNr"
 
         tempComp.SetDefault = False
     End Sub
@@ -577,7 +577,7 @@ Partial Public Class ctStocks
         tempComp.Fields(16).Len = 100
 
         tempComp.Indexes(0).Name = "PrimaryKey"
-        tempComp.Indexes(0).Fields(0).Name = "Artnum"
+        tempComp.Indexes(0).Fields(0).Name = "ItemNr"
 
         tempComp.SetDefault = False
     End Sub
