@@ -654,9 +654,9 @@ Public Class ctWebPanel
             ReDim tempComp.Indexes(0).Fields(0)
 
 
-            ' This Name is the table that gets created. It is not the string used in
-            ' CreateCompanyTable or GetTableNames.
-            tempComp.Name = "eav_enity_attribute"
+            ' This Name is the table that gets created. It must match the string used in
+            ' CreateCompanyTable and GetTableNames.
+            tempComp.Name = "eav_entity_attribute"
 
             With tempComp
                 'new table

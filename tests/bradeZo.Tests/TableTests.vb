@@ -146,9 +146,8 @@ Public Class TableTests
             names.AddRange(CheckCompanyTables(ct, 121))
         Next
         Assert.Equal(56 + 104 + 121 + 54 + 25 + 7 + 3 + 37 + 9, names.Count)
-        ' ctWebPanel makes its table 7 under the name eav_enity_attribute.
-        Assert.Equal({"eav_entity_attribute"}, Missing(1, names))
-        Assert.True(BL.TableExists(1, "eav_enity_attribute"))
+        Assert.Empty(Missing(1, names))
+        Assert.False(BL.TableExists(1, "eav_enity_attribute"))
         ' ctLIC takes MLA006 as the key of Address Documents; on a company of its own.
         Company("lic")
         Dim lic As New ctLIC(0, BL)
