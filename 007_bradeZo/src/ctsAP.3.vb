@@ -150,7 +150,7 @@ Partial Public Class ctsAP
                         If VatInclu Then
                             'Vat always calculated like this
                             CalcVatGross = g_DataFunctionsDB.ReturnRoundedNum(VatPercent * curAmount / (1 + VatPercent), sCurr)
-                            AmountNoVat = CalcVatGross
+                            AmountNoVat = g_DataFunctionsDB.ReturnRoundedNum(curAmount - CalcVatGross, sCurr)
                         Else
                             'NON-Vat calculated like this
                             CalcVatGross = g_DataFunctionsDB.ReturnRoundedNum(VatPercent * curAmount, sCurr)
@@ -810,10 +810,9 @@ Partial Public Class ctsAP
 
                             If Len(dDiscDueDate) <> 0 Then
 
-                                ' The update is keyed only by voucher number, so every matching
-                                ' first line with that number gets this date, whatever its
-                                ' supplier.
-                                sSQL = "UPDATE MLK005 SET MLK005.Krediscduedate = #" & CDate(dDiscDueDate) & "# WHERE (((MLK005.Kreopcode) Is Null Or (MLK005.Kreopcode)='') AND ((MLK005.Krebookcode)=0) And ((MLK005.Krevouchseq)=1) AND ((MLK005.Krevoucher)='" & Replace(sVoucher, "'", "''") & "'));"
+                                ' The update is keyed by supplier and voucher number, so only
+                                ' this supplier's matching first lines get this date.
+                                sSQL = "UPDATE MLK005 SET MLK005.Krediscduedate = #" & CDate(dDiscDueDate) & "# WHERE (((MLK005.Kreopcode) Is Null Or (MLK005.Kreopcode)='') AND ((MLK005.Krebookcode)=0) And ((MLK005.Krevouchseq)=1) AND ((MLK005.Kresupnum)=" & Val(rscheck(lSeq).Item("Kresupnum").ToString) & ") AND ((MLK005.Krevoucher)='" & Replace(sVoucher, "'", "''") & "'));"
                                 Err.Number = 0
                                 ' A failed update is skipped so the remaining vouchers are still
                                 ' processed.

@@ -105,6 +105,29 @@ Public Class TableTests
         Assert.Equal(full, Columns(1, "MLG000"))
     End Sub
 
+    ' The module 6 upgrade of the program's structure check, one named step.
+    Private Function UpdateAP(ByVal sStep As String, ByVal sOld As String) As Boolean
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Dim cts As New ctsAP(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))
+        cts.DateFormat = "yyyy-MM-dd" : cts.CompanyCurrency = "CHF"
+        cts.OldVersion = sOld : cts.CurVersion = "0006.0002.0015"
+        cts.dtIndex = con.GetSchema("Indexes") : cts.dtColumn = con.GetSchema("Columns")
+        Return cts.RunTableStructure(sStep)
+    End Function
+
+    <Fact>
+    Public Sub DiscountDueDatePerSupplier()
+        ' Two suppliers with the same voucher number and other payment conditions each get their own date.
+        CheckCompanyTables(New ctAP(0, BL), New priveNor.APGlobalVars().AP_NUM_TABLES_ML)
+        BL.ExecuteSQL(1, "INSERT INTO Conditions (Code, [Days 1], [Percent 1]) VALUES ('C10', 10, 2)")
+        BL.ExecuteSQL(1, "INSERT INTO Conditions (Code, [Days 1], [Percent 1]) VALUES ('C30', 30, 1)")
+        For Each r As String In {"1, 'C10'", "2, 'C30'"}
+            BL.ExecuteSQL(1, "INSERT INTO MLK005 (Kresupnum, Krecondcode, Krevoucher, Krevouchseq, Krebookcode, Krevoudate) VALUES (" & r & ", 'V1', 1, 0, #2024-01-01#)")
+        Next
+        Assert.True(UpdateAP("Check37", "0006.0002.0014"))
+        Assert.Equal(New Object() {#2024-01-11#, #2024-01-31#}, BL.ExecuteDataTable(1, "SELECT Krediscduedate FROM MLK005 ORDER BY Kresupnum").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+    End Sub
+
     <Fact>
     Public Sub BitDefaultsWhereMissing()
         Dim gl As New ctGL(0, BL)
