@@ -497,10 +497,17 @@ Partial Public Class ctsAP
                     sAction = "Updating field"
                     strColumnName = "Krewizard"
 
-                    strSQL = "UPDATE [PW Details] INNER JOIN MLK005 ON ([PW " & _
-                            "Details].Krevoucher = MLK005.Krevoucher) AND " & _
-                            "([PW Details].Kresupnum = MLK005.Kresupnum) SET " & _
-                            "MLK005.Krewizard= [PW Details].[Key];"
+                    If g_nDatabaseType = DatabaseType.Access Then
+                        strSQL = "UPDATE [PW Details] INNER JOIN MLK005 ON ([PW " & _
+                                "Details].Krevoucher = MLK005.Krevoucher) AND " & _
+                                "([PW Details].Kresupnum = MLK005.Kresupnum) SET " & _
+                                "MLK005.Krewizard= [PW Details].[Key];"
+                    Else
+                        strSQL = "UPDATE MLK005 SET MLK005.Krewizard = [PW Details].[Key] " & _
+                                "FROM MLK005 INNER JOIN [PW Details] ON ([PW " & _
+                                "Details].Krevoucher = MLK005.Krevoucher) AND " & _
+                                "([PW Details].Kresupnum = MLK005.Kresupnum);"
+                    End If
 
                     BLLDF.ExecuteSQL(1, strSQL)
 
@@ -619,10 +626,18 @@ Partial Public Class ctsAP
             sAction = "Updating field"
             strColumnName = "Bkgvoucher1"
 
-            sSQL = "UPDATE MLG005T SET MLG005T.Bkgvoucher1 = Format(MLG005T.[Bkgvoucher],'@') WHERE (((MLG005T.Bkgvoucher1) Is Null Or (MLG005T.Bkgvoucher1)=''));"
+            If g_nDatabaseType = DatabaseType.Access Then
+                sSQL = "UPDATE MLG005T SET MLG005T.Bkgvoucher1 = Format(MLG005T.[Bkgvoucher],'@') WHERE (((MLG005T.Bkgvoucher1) Is Null Or (MLG005T.Bkgvoucher1)=''));"
+            Else
+                sSQL = "UPDATE MLG005T SET MLG005T.Bkgvoucher1 = CONVERT(NVARCHAR(10), MLG005T.[Bkgvoucher]) WHERE (((MLG005T.Bkgvoucher1) Is Null Or (MLG005T.Bkgvoucher1)=''));"
+            End If
             BLLDF.ExecuteSQL(1, sSQL)
 
-            sSQL = "UPDATE MLG005 SET MLG005.Bkgvoucher1 = Format(MLG005.[Bkgvoucher],'@') WHERE (((MLG005.Bkgvoucher1) Is Null Or (MLG005.Bkgvoucher1)=''));"
+            If g_nDatabaseType = DatabaseType.Access Then
+                sSQL = "UPDATE MLG005 SET MLG005.Bkgvoucher1 = Format(MLG005.[Bkgvoucher],'@') WHERE (((MLG005.Bkgvoucher1) Is Null Or (MLG005.Bkgvoucher1)=''));"
+            Else
+                sSQL = "UPDATE MLG005 SET MLG005.Bkgvoucher1 = CONVERT(NVARCHAR(10), MLG005.[Bkgvoucher]) WHERE (((MLG005.Bkgvoucher1) Is Null Or (MLG005.Bkgvoucher1)=''));"
+            End If
             BLLDF.ExecuteSQL(1, sSQL)
 
             Check29 = True
