@@ -322,10 +322,10 @@ Partial Public Class ctsAP
     End Function
 
     ''' <summary>
-    ''' Rebuilds MLS001.Supzipc at exactly 10 characters whenever its length differs, wider or
-    ''' narrower. The steps are: copy the values into Dummy, drop the index, drop the column, re-add
-    ''' it at the new size, copy back, drop Dummy, and recreate SupzipcKey. SupzipcKey must be
-    ''' dropped before Supzipc can be, and it can only be rebuilt once the new column exists.
+    ''' Rebuilds MLS001.Supzipc at 10 characters when it is narrower; a wider column is left as it
+    ''' is, so no value is cut. The steps are: copy the values into Dummy, drop the index, drop the
+    ''' column, re-add it at the new size, copy back, drop Dummy, and recreate SupzipcKey. SupzipcKey
+    ''' must be dropped before Supzipc can be, and it can only be rebuilt once the new column exists.
     ''' </summary>
     Private Function Check5() As Boolean
 
@@ -352,9 +352,9 @@ Partial Public Class ctsAP
                     sOriginalLength = oColumns(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
 
-                ' A missing SupZipc leaves the length at 0. That differs from 10 and starts the
+                ' A missing SupZipc leaves the length at 0. That is below 10 and starts the
                 ' rebuild.
-                bFieldDoesntExist1 = (sOriginalLength <> 10)
+                bFieldDoesntExist1 = (sOriginalLength < 10)
 
                 If bFieldDoesntExist1 Then
                     ' A failing step jumps to the Catch and the later steps don't run. After step
@@ -754,7 +754,11 @@ Partial Public Class ctsAP
                     ' MLK005.Krecurrency = 'EUR'.
                     sStepValue = "Updating field"
                     sField = "Krecurrency"
-                    sTmpstr = "UPDATE DISTINCTROW MLK005 SET MLK005.Krecurrency = '" & Replace(CompanyCurrency1, "'", "''") & "' "
+                    If g_nDatabaseType = DatabaseTypeConstants.RDOENGINE Then
+                        sTmpstr = "UPDATE DISTINCTROW MLK005 SET MLK005.Krecurrency = '" & Replace(CompanyCurrency1, "'", "''") & "' "
+                    Else
+                        sTmpstr = "UPDATE MLK005 SET MLK005.Krecurrency = '" & Replace(CompanyCurrency1, "'", "''") & "' "
+                    End If
                     sTmpstr = sTmpstr & "WHERE ((MLK005.Krecurrency Is Null)) OR ((MLK005.Krecurrency=''));"
                     BLLDF.ExecuteSQL(DatabaseTypeConstants.SQLSERVER, sTmpstr)
 
@@ -830,7 +834,11 @@ Partial Public Class ctsAP
                     ' there and all receive the company currency.
                     sStepValue = "Updating field"
                     sField = "Supcurrency"
-                    sTmpstr = "UPDATE DISTINCTROW MLS001 SET MLS001.Supcurrency = '" & Replace(CompanyCurrency1, "'", "''") & "' "
+                    If g_nDatabaseType = DatabaseTypeConstants.RDOENGINE Then
+                        sTmpstr = "UPDATE DISTINCTROW MLS001 SET MLS001.Supcurrency = '" & Replace(CompanyCurrency1, "'", "''") & "' "
+                    Else
+                        sTmpstr = "UPDATE MLS001 SET MLS001.Supcurrency = '" & Replace(CompanyCurrency1, "'", "''") & "' "
+                    End If
                     sTmpstr = sTmpstr & "WHERE ((MLS001.Supcurrency Is Null)) OR ((MLS001.Supcurrency=''));"
                     BLLDF.ExecuteSQL(DatabaseTypeConstants.SQLSERVER, sTmpstr)
 

@@ -156,6 +156,15 @@ Public Class TableTests
     End Sub
 
     <Fact>
+    Public Sub SupplierZipCodeKeptByUpgrade()
+        ' ctAP makes Supzipc 30 wide; the upgrade keeps a 12-character zip code whole.
+        CheckCompanyTables(New ctAP(0, BL), New priveNor.APGlobalVars().AP_NUM_TABLES_ML)
+        BL.ExecuteSQL(1, "INSERT INTO MLS001 (Supnum, Supzipc) VALUES (1, 'D-12345-6789')")
+        Assert.True(UpdateAP("Check5", "0006.0002.0014"))
+        Assert.Equal("D-12345-6789", BL.ExecuteDataTable(1, "SELECT Supzipc FROM MLS001").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub TablesOfTheOtherModules()
         ' Every number each GetTableNames lists (ctStocks has the most, 121), on one company.
         Dim names As New List(Of String)
