@@ -271,7 +271,7 @@ Partial Public Class ctsAP
     End Function
 
     ''' <summary>
-    ''' Adds DefaultPayCenter to Supplier Pay Centers, but only when FieldExists ends up True. All
+    ''' Adds DefaultPayCenter to Supplier Pay Centers, but only when FieldExists ends up False. All
     ''' errors are swallowed and nothing is returned.
     ''' </summary>
     Private Sub SupplierPay()
@@ -284,7 +284,7 @@ Partial Public Class ctsAP
             ' FieldExists at its default of False.
             sSQLString = "SELECT [Supplier Pay Centers].[DefaultPayCenter] FROM [Supplier Pay Centers];"
             udtFieldRows = BLLDF.ExecuteDataTable(1, sSQLString).DefaultView
-            FieldExists = (udtFieldRows Is Nothing)
+            FieldExists = (udtFieldRows IsNot Nothing)
             sSQLString = String.Empty
         Catch ex As Exception
         End Try
@@ -293,7 +293,7 @@ Partial Public Class ctsAP
         Err.Clear()
         Try
 
-            If FieldExists Then
+            If Not FieldExists Then
                 If g_nDatabaseType = 0 Then
                     ' Only the server column is NOT NULL. The file database column accepts Null.
                     sSQLString = "ALTER TABLE [Supplier Pay Centers] ADD COLUMN [DefaultPayCenter] BIT DEFAULT 0 NULL;"
@@ -321,14 +321,14 @@ Partial Public Class ctsAP
             ' FieldExists at its default of False.
             sSQLString = "SELECT [Supplier Pay Centers].[BranchIDNr] FROM [Supplier Pay Centers];"
             udtFieldRows = BLLDF.ExecuteDataTable(1, sSQLString).DefaultView
-            FieldExists = (udtFieldRows Is Nothing)
+            FieldExists = (udtFieldRows IsNot Nothing)
             sSQLString = String.Empty
         Catch ex As Exception
         End Try
         Err.Clear()
         Try
 
-            If FieldExists Then
+            If Not FieldExists Then
                 If g_nDatabaseType = 0 Then
                     ' LONG on the file database and INT on the server are both 32-bit integers.
                     sSQLString = "ALTER TABLE [Supplier Pay Centers] ADD COLUMN [BranchIDNr] LONG;"
