@@ -56,6 +56,7 @@ Partial Public Class ctsAP
             End If
 
             Dim bFound As Boolean = False
+            Dim bInactiveFailed As Boolean = False
             Dim sTable1 As String
             sTable1 = "MLS001"
             ' The MLS001 block also holds the MLAFTPDocuments change, so that change runs only
@@ -128,8 +129,8 @@ Partial Public Class ctsAP
                     BLLDF.ExecuteSQL(1, sSQL)
                 End If
 
-                ' A failure here is swallowed, so the MLAFTPDocuments change still runs and the
-                ' method can still return True.
+                ' A failure here is recorded, so the MLAFTPDocuments change still runs but the
+                ' method returns False.
                 Try
                     sTableT = "MLS001"
                     sField = "Inactive"
@@ -143,7 +144,7 @@ Partial Public Class ctsAP
                         BLLDF.ExecuteSQL(1, sSQL)
                     End If
                 Catch ex
-
+                    bInactiveFailed = True
                 End Try
                 Try
 
@@ -163,11 +164,12 @@ Partial Public Class ctsAP
                         End If
                     End If
                 Catch oExcept
+                    Throw
                 End Try
             End If
 
             ' Only reached when no exception escaped the inner Try blocks.
-            bOK = True
+            bOK = Not bInactiveFailed
         Catch ex
         End Try
 
