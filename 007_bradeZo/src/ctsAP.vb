@@ -331,7 +331,7 @@ Partial Public Class ctsAP
     ''' <summary>
     ''' Needs the four-argument constructor, because it reads g_DataFunctionsDB. With the
     ''' two-argument constructor that field is Nothing, and the resulting exception is caught
-    ''' silently with no message and no version save.
+    ''' and reported with an error message, and the version is not saved.
     ''' </summary>
     Public Sub RunTableStructureSQLAP()
         '------------------------------------------------------------------------------------
@@ -380,7 +380,9 @@ Partial Public Class ctsAP
                 bResult = g_DataFunctionsDB.SaveCTF("FAP6", szVer)
             End If
         Catch ex As Exception
-
+            sMsg = "There was an error encountered while changing the database structure.  The application might not behave correctly if you go on in using it." & vbCrLf & ex.Message
+            Beep()
+            MsgBox(sMsg, MsgBoxStyle.Critical)
         Finally
             ' The connection is closed even when a check or the version save raises.
             CloseConnection()
