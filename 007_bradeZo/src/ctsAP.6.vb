@@ -856,15 +856,15 @@ Partial Public Class ctsAP
 
                 udtFieldRows = SchemaTableT.Select("TABLE_NAME = 'MLS001' AND COLUMN_NAME = 'Supvatnum'")
 
-                ' If Supvatnum is missing, nExistingLength stays 0, so the widening below is still
-                ' attempted. A DBNull length makes the CType call throw, which returns False.
+                ' If Supvatnum is missing, nothing is altered. A DBNull length makes the CType call
+                ' throw, which returns False.
                 If udtFieldRows.Length > 0 Then
                     nExistingLength = CType(udtFieldRows(0)("CHARACTER_MAXIMUM_LENGTH"), Integer)
                 End If
 
                 ' A length of 30 or more is left alone. For example, a column of 20 characters is
                 ' altered to 30.
-                bExtendField = nExistingLength < 30
+                bExtendField = udtFieldRows.Length > 0 AndAlso nExistingLength < 30
 
                 If bExtendField Then
 

@@ -732,6 +732,7 @@ Partial Public Class ctsAP
             ' ESRInfo statements go to DBTYPE_MASTER, while every other step sends its statement
             ' to DBTYPE_IBSDB.
             BLLDF.ExecuteSQL(DBTYPE_MASTER, l_SQL)
+            If Err.Number <> 0 Then Exit Function
 
         End If
 
@@ -936,17 +937,15 @@ Partial Public Class ctsAP
                 End If
 
                 ' Only widens: a length of 15 becomes 20, while 20 or 40 is left alone. With no
-                ' Supvatnum row, nFieldLength keeps its initial 0 and the ALTER COLUMN is still
-                ' issued.
-                bString_Invalid = nFieldLength < 20
+                ' Supvatnum row, no ALTER COLUMN is issued.
+                bString_Invalid = lFieldRows.Length > 0 AndAlso nFieldLength < 20
                 If bString_Invalid Then
                     If g_nDatabaseType = DBTYPE_ACCESS Then
                         l_SQL = "ALTER TABLE MLS001 " & "ALTER COLUMN Supvatnum TEXT(20);"
                     Else
                         l_SQL = "ALTER TABLE dbo.MLS001 " & "ALTER COLUMN Supvatnum [NVARCHAR](20);"
                     End If
-                    ' An ALTER COLUMN that fails, for example because the column does not exist,
-                    ' is caught below and gives False.
+                    ' An ALTER COLUMN that fails is caught below and gives False.
                     BLLDF.ExecuteSQL(DBTYPE_IBSDB, l_SQL)
                 End If
             End If
