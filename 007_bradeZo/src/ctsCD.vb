@@ -106,7 +106,7 @@ Public Class ctsCD
                 End If
                 ' Type code 5 is the OLE DB double type, so the column is only altered when it is
                 ' stored as some other type.
-                bCreate = Not i = 5
+                bCreate = r.Length > 0 AndAlso Not i = 5
                 If bCreate Then
                     ' Type 0 is Access and type 1 is SQL Server.
                     If g_nDatabaseType = 0 Then 'Access
