@@ -17,8 +17,8 @@ Partial Public Class ctsAP
     '*** Global File Variables ***
 
     ''' <summary>
-    ''' Runs one upgrade step, chosen by exact name, only when the third dot-separated part of
-    ''' OldVer1 is lower than that of CurVer1. The first two parts are never compared.
+    ''' Runs one upgrade step, chosen by exact name, only when OldVer1 is lower than CurVer1, compared
+    ''' part by part from the left over the three dot-separated parts.
     ''' </summary>
     Public Function RunTableStructure(ByVal sName As String) As Boolean
 
@@ -28,14 +28,18 @@ Partial Public Class ctsAP
 
         Try
 
-            ' Example: old "3.1.12" and current "3.1.15" give 12 < 15, so the step runs. Equal
-            ' third parts run nothing.
+            ' Example: old "3.1.12" and current "3.1.15" give 12 < 15, and old "3.1.40" and current
+            ' "3.2.10" give 1 < 2, so the step runs. Equal versions run nothing.
             sCurVer = Split(CurVer1, ".")
             sOldVer = Split(OldVer1, ".")
 
             Try
                 lOldVer = Val(sOldVer(2).ToString)
                 lCurVer = Val(sCurVer(2).ToString)
+                ' The first of the three parts that differs, from the left, decides.
+                For i As Integer = 1 To 0 Step -1
+                    If Val(sOldVer(i)) <> Val(sCurVer(i)) Then lOldVer = Val(sOldVer(i)) : lCurVer = Val(sCurVer(i))
+                Next
             Catch Err
                 ' A version with fewer than three parts throws here. Both numbers then end at 0, 0
                 ' < 0 is false, and no step runs.

@@ -359,14 +359,21 @@ Partial Public Class ctsCRM
 
         Try
             Try
-                ' Only the third dotted part of each version is compared. With old
+                ' The first dotted part that differs between the versions is compared. With old
                 ' "0003.0001.0072" and current "0003.0001.0080", 72 < 80 and the step runs. With
-                ' old "0003.0001.0072" and current "0003.0002.0010", 72 > 10 and nothing runs.
+                ' old "0003.0001.0072" and current "0003.0002.0010", 1 < 2 and the step runs.
                 tmpVer = Split(CurVer1, ".")
                 tmpOldVer = Split(OldVer1, ".")
 
                 val2 = Val(tmpOldVer(2).ToString)
                 val1 = Val(tmpVer(2).ToString)
+                If Val(tmpOldVer(0).ToString) <> Val(tmpVer(0).ToString) Then
+                    val2 = Val(tmpOldVer(0).ToString)
+                    val1 = Val(tmpVer(0).ToString)
+                ElseIf Val(tmpOldVer(1).ToString) <> Val(tmpVer(1).ToString) Then
+                    val2 = Val(tmpOldVer(1).ToString)
+                    val1 = Val(tmpVer(1).ToString)
+                End If
             Catch ex As Exception
                 val2 = 0
             End Try

@@ -25,8 +25,7 @@ Module LibraryExample
         Next
 
         ' The structure update, as TableStructure drives ctsGL: the column and index rowsets, an old
-        ' and a current version stamp (only their third parts are compared), every named step, then
-        ' RunTableStructureAlways.
+        ' and a current version stamp, every named step, then RunTableStructureAlways.
         Dim dtIndex, dtColumn As DataTable
         Using con = Common.DbProviderFactories.GetFactory("JetOleDb").CreateConnection()
             con.ConnectionString = sConn : con.Open()
