@@ -583,8 +583,8 @@ Partial Public Class ctsCRM
     'Zuletzt geändert: 23.02.2009
     '*******************************************************************************
     Public Function CheckTblStruc40() As Boolean
-        ' Adds EntryID with 250 characters to FilterDef. bCreate is only ever set to True here,
-        ' never cleared.
+        ' Adds EntryID with 250 characters to MLA001, as ctCRM makes it. bCreate is only ever set
+        ' to True here, never cleared.
         Try
             CheckTblStruc40 = False
 
@@ -601,9 +601,9 @@ Partial Public Class ctsCRM
 
             If (bCreateNewField) Then
                 If g_nDatabaseType = 0 Then 'MSAccess
-                    sSQLAlter = "ALTER TABLE FilterDef ADD COLUMN EntryID TEXT (250);"
+                    sSQLAlter = "ALTER TABLE MLA001 ADD COLUMN EntryID TEXT (250);"
                 Else
-                    sSQLAlter = "ALTER TABLE FilterDef ADD EntryID [nvarchar] (250);"
+                    sSQLAlter = "ALTER TABLE MLA001 ADD EntryID [nvarchar] (250);"
                 End If
 
                 BLLDF.ExecuteSQL(1, sSQLAlter)
@@ -664,7 +664,7 @@ Partial Public Class ctsCRM
             '----------------------------------------------------------------------------
             'Tabelle MLS001 --> bevorzugte Währung
             brows = dtColumns.Select("TABLE_NAME = 'MLS001' AND COLUMN_NAME = 'Suppocurrency'")
-            If (brows.Length <= 0) Then bCreateNewField = True
+            bCreateNewField = (brows.Length <= 0)
 
             'ggf Ergänzungen von Tabellenfeldwerten
             sVersion = "39"
@@ -783,7 +783,7 @@ Partial Public Class ctsCRM
             '----------------------------------------------------------------------------
             'Tabelle "Report Names" --> Filiale
             brows = dtColumns.Select("TABLE_NAME = 'Report Names' AND COLUMN_NAME = 'Branch'")
-            If (brows.Length <= 0) Then bCreateNewField = True
+            bCreateNewField = (brows.Length <= 0)
 
             'ggf Ergänzungen von Tabellenfeldwerten
             sVersion = "37"
