@@ -421,7 +421,7 @@ Partial Public Class ctsCRM
                 If g_nDatabaseType = 0 Then
                     vSQL = "CREATE UNIQUE INDEX Adrnum2Key ON MLA001 (Adrnum2);"
                 Else
-                    vSQL = "CREATE UNIQUE NONCLUSTERED INDEX Adrnum2Key ON MLA001 (Adrnum2) ON [PRIMARY];"
+                    vSQL = "CREATE UNIQUE NONCLUSTERED INDEX Adrnum2Key ON MLA001 (Adrnum2) WHERE Adrnum2 IS NOT NULL ON [PRIMARY];"
                 End If
                 Call BLLDF.ExecuteSQL(1, vSQL)
             End If
