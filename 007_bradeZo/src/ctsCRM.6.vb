@@ -89,7 +89,7 @@ Partial Public Class ctsCRM
             End If
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'CRM_Emails' AND COLUMN_NAME = 'Campaign'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             If bBadStructure = True Then
                 If g_nDatabaseType = 0 Then
@@ -103,7 +103,7 @@ Partial Public Class ctsCRM
             End If
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'CampaignRelation' AND COLUMN_NAME = 'Acokey'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             If bBadStructure = True Then
                 If g_nDatabaseType = 0 Then
@@ -117,7 +117,7 @@ Partial Public Class ctsCRM
             End If
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'MLB001' AND COLUMN_NAME = 'CpyBankBC'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             If bBadStructure Then
                 If g_nDatabaseType = 0 Then
@@ -133,7 +133,7 @@ Partial Public Class ctsCRM
             ' database types.
             rwColumns = dtColumns.Select("TABLE_NAME = 'Report Names' AND COLUMN_NAME = 'DocType'")
 
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             If bBadStructure Then
                 If g_nDatabaseType = 0 Then
@@ -147,7 +147,7 @@ Partial Public Class ctsCRM
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'Report Names' AND COLUMN_NAME = 'DefESR'")
 
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             If bBadStructure Then
                 If g_nDatabaseType = 0 Then
@@ -160,7 +160,7 @@ Partial Public Class ctsCRM
             End If
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'HubspotContacts' AND COLUMN_NAME = 'lastmodifieddate'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             If bBadStructure = True Then
                 If g_nDatabaseType = 0 Then
@@ -252,7 +252,7 @@ Partial Public Class ctsCRM
             End If
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'MLB002' AND COLUMN_NAME = 'UsrLst'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             sUpgradeNo = "71"
             If bBadStructure Then
@@ -267,7 +267,7 @@ Partial Public Class ctsCRM
             End If
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'MLB002' AND COLUMN_NAME = 'UsrChangeTitle'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             sUpgradeNo = "71"
             If bBadStructure Then
@@ -282,7 +282,7 @@ Partial Public Class ctsCRM
             End If
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'MLB002' AND COLUMN_NAME = 'UsrEmail'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             sUpgradeNo = "71"
             If bBadStructure Then
@@ -299,7 +299,7 @@ Partial Public Class ctsCRM
             End If
 
             rwColumns = dtColumns.Select("TABLE_NAME = 'MLB002' AND COLUMN_NAME = 'UsrSync'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             sUpgradeNo = "71"
             If bBadStructure Then
@@ -313,10 +313,8 @@ Partial Public Class ctsCRM
                 BLLDF.ExecuteSQL(1, sSqlTxt)
             End If
 
-            CheckTblStruc71 = True
-
             rwColumns = dtColumns.Select("TABLE_NAME = 'MLB002' AND COLUMN_NAME = 'UsrDocuments'")
-            If rwColumns.Length <= 0 Then bBadStructure = True
+            bBadStructure = (rwColumns.Length <= 0)
 
             sUpgradeNo = "71"
             If bBadStructure Then
@@ -329,6 +327,8 @@ Partial Public Class ctsCRM
                 End If
                 BLLDF.ExecuteSQL(1, sSqlTxt)
             End If
+
+            CheckTblStruc71 = True
             Exit Function
 
         Catch ex As Exception
@@ -359,6 +359,7 @@ Partial Public Class ctsCRM
 
                 ' A column missing from the snapshot does not set the flag here, because ALTER
                 ' COLUMN can only change a column that exists.
+                bBadStructure = False
                 rwColumns = dtColumns.Select("TABLE_NAME = 'MLA001' AND COLUMN_NAME = 'Adrnumfield" & CStr(iCol) & "'")
                 If rwColumns.Length > 0 Then
                     ' The stored type code is compared with 5. Any other code marks the column for
@@ -393,7 +394,7 @@ Partial Public Class ctsCRM
             For iCol = 11 To 30
 
                 rwColumns = dtColumns.Select("TABLE_NAME = 'MLA001' AND COLUMN_NAME = 'Adrcbofield" & CStr(iCol) & "'")
-                If rwColumns.Length <= 0 Then bBadStructure = True
+                bBadStructure = (rwColumns.Length <= 0)
 
                 sUpgradeNo = "72"
                 If bBadStructure Then
