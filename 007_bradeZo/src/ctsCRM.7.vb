@@ -471,7 +471,7 @@ Partial Public Class ctsCRM
                 ' Any stored length other than 50 triggers the ALTER, so the column ends at
                 ' exactly 50 either way. For example, 30 becomes 50, 50 is skipped and 60 becomes
                 ' 50.
-                blnFound = Not (intCurrentSize = intNewSize)
+                blnFound = drArray.Length > 0 AndAlso Not (intCurrentSize = intNewSize)
                 If blnFound Then
                     If g_nDatabaseType = 0 Then
                         strSQL = "ALTER TABLE [" & strTable & "] ALTER COLUMN [" & strColumn & "] TEXT(" & intNewSize & ");"
@@ -489,7 +489,7 @@ Partial Public Class ctsCRM
                 If drArray.Length > 0 Then
                     intCurrentSize = CInt(drArray(0)("CHARACTER_MAXIMUM_LENGTH"))
                 End If
-                blnFound = Not (intCurrentSize = intNewSize)
+                blnFound = drArray.Length > 0 AndAlso Not (intCurrentSize = intNewSize)
                 If blnFound Then
                     If g_nDatabaseType = 0 Then
                         strSQL = "ALTER TABLE [" & strTable & "] ALTER COLUMN [" & strColumn & "] TEXT(" & intNewSize & ");"
@@ -507,7 +507,7 @@ Partial Public Class ctsCRM
                 If drArray.Length > 0 Then
                     intCurrentSize = CInt(drArray(0)("CHARACTER_MAXIMUM_LENGTH"))
                 End If
-                blnFound = Not (intCurrentSize = intNewSize)
+                blnFound = drArray.Length > 0 AndAlso Not (intCurrentSize = intNewSize)
                 If blnFound Then
                     If g_nDatabaseType = 0 Then
                         strSQL = "ALTER TABLE [" & strTable & "] ALTER COLUMN [" & strColumn & "] TEXT(" & intNewSize & ");"
@@ -525,7 +525,7 @@ Partial Public Class ctsCRM
                 If drArray.Length > 0 Then
                     intCurrentSize = CInt(drArray(0)("CHARACTER_MAXIMUM_LENGTH"))
                 End If
-                blnFound = Not (intCurrentSize = intNewSize)
+                blnFound = drArray.Length > 0 AndAlso Not (intCurrentSize = intNewSize)
                 If blnFound Then
                     If g_nDatabaseType = 0 Then
                         strSQL = "ALTER TABLE [" & strTable & "] ALTER COLUMN [" & strColumn & "] TEXT(" & intNewSize & ");"
@@ -543,7 +543,7 @@ Partial Public Class ctsCRM
                 If drArray.Length > 0 Then
                     intCurrentSize = CInt(drArray(0)("CHARACTER_MAXIMUM_LENGTH"))
                 End If
-                blnFound = Not (intCurrentSize = intNewSize)
+                blnFound = drArray.Length > 0 AndAlso Not (intCurrentSize = intNewSize)
                 If blnFound Then
                     If g_nDatabaseType = 0 Then
                         strSQL = "ALTER TABLE [" & strTable & "] ALTER COLUMN [" & strColumn & "] TEXT(" & intNewSize & ");"
@@ -590,7 +590,7 @@ Partial Public Class ctsCRM
                 ' The threshold of 150 is separate from the target size. A length of 149 or less
                 ' becomes TEXT(2000) on Access or NVARCHAR(MAX) on SQL Server, and 150 or more is
                 ' left as it is.
-                blnFound = intColumnSize < 150
+                blnFound = drArray.Length > 0 AndAlso intColumnSize < 150
                 If blnFound Then
                     If g_nDatabaseType = 0 Then
                         strSQL = "ALTER TABLE MLA010 ALTER COLUMN DeviceId TEXT(2000);"
