@@ -175,7 +175,7 @@ Partial Public Class ctsGL
 					' returns False.
 					nFldLenBefore = FoundRows(0)("CHARACTER_MAXIMUM_LENGTH")
 				End If
-				bExecute = (nFldLenBefore < 4)
+				bExecute = (FoundRows.Length > 0 AndAlso nFldLenBefore < 4)
 
 				If bExecute Then
 					If g_nDatabaseType = DatabaseType.Access Then
@@ -216,7 +216,7 @@ Partial Public Class ctsGL
 				If FoundRows.Length > 0 Then
 					nFldLenBefore = FoundRows(0)("CHARACTER_MAXIMUM_LENGTH")
 				End If
-				bExecute = (nFldLenBefore < 4)
+				bExecute = (FoundRows.Length > 0 AndAlso nFldLenBefore < 4)
 
 				If bExecute Then
 
@@ -258,7 +258,7 @@ Partial Public Class ctsGL
 				If FoundRows.Length > 0 Then
 					nFldLenBefore = FoundRows(0)("CHARACTER_MAXIMUM_LENGTH")
 				End If
-				bExecute = (nFldLenBefore < 4)
+				bExecute = (FoundRows.Length > 0 AndAlso nFldLenBefore < 4)
 
 				If bExecute Then
 
@@ -301,7 +301,7 @@ Partial Public Class ctsGL
 				If FoundRows.Length > 0 Then
 					nFldLenBefore = FoundRows(0)("CHARACTER_MAXIMUM_LENGTH")
 				End If
-				bExecute = (nFldLenBefore < 4)
+				bExecute = (FoundRows.Length > 0 AndAlso nFldLenBefore < 4)
 
 				If bExecute Then
 
@@ -343,7 +343,7 @@ Partial Public Class ctsGL
 				If FoundRows.Length > 0 Then
 					nFldLenBefore = FoundRows(0)("CHARACTER_MAXIMUM_LENGTH")
 				End If
-				bExecute = (nFldLenBefore < 4)
+				bExecute = (FoundRows.Length > 0 AndAlso nFldLenBefore < 4)
 
 				If bExecute Then
 
@@ -549,7 +549,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG001 ADD COLUMN ChaAllowFC BOOLEAN;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG001 ADD ChaAllowFC BOOLEAN"
+						strSQL = "ALTER TABLE dbo.MLG001 ADD ChaAllowFC BIT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -623,7 +623,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005T ADD COLUMN BkgFCAmount DOUBLE;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgFCAmount DOUBLE"
+						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgFCAmount FLOAT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -632,7 +632,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005T ADD COLUMN BkgExchRate DOUBLE;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgExchRate DOUBLE"
+						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgExchRate FLOAT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -641,7 +641,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005T ADD COLUMN BkgVATBase DOUBLE;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATBase DOUBLE"
+						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATBase FLOAT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -661,7 +661,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005T ADD COLUMN BkgVATPercent DOUBLE;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATPercent DOUBLE"
+						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATPercent FLOAT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -670,7 +670,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005T ADD COLUMN BkgVATIncl BOOLEAN;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATIncl BOOLEAN"
+						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATIncl BIT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -679,7 +679,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005T ADD COLUMN BkgVATFixed BOOLEAN;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATFixed BOOLEAN"
+						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATFixed BIT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -699,7 +699,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005T ADD COLUMN BkgVATPaid BOOLEAN;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATPaid BOOLEAN"
+						strSQL = "ALTER TABLE dbo.MLG005T ADD BkgVATPaid BIT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -725,7 +725,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005 ADD COLUMN BkgFCAmount DOUBLE;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgFCAmount DOUBLE"
+						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgFCAmount FLOAT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -734,7 +734,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005 ADD COLUMN BkgExchRate DOUBLE;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgExchRate DOUBLE"
+						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgExchRate FLOAT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -743,7 +743,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005 ADD COLUMN BkgVATBase DOUBLE;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATBase DOUBLE"
+						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATBase FLOAT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -761,7 +761,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005 ADD COLUMN BkgVATPercent DOUBLE;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATPercent DOUBLE"
+						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATPercent FLOAT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -770,7 +770,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005 ADD COLUMN BkgVATIncl BOOLEAN;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATIncl BOOLEAN"
+						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATIncl BIT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -779,7 +779,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005 ADD COLUMN BkgVATFixed BOOLEAN;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATFixed BOOLEAN"
+						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATFixed BIT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
@@ -797,7 +797,7 @@ Partial Public Class ctsGL
 					If g_nDatabaseType = DatabaseType.Access Then
 						strSQL = "ALTER TABLE MLG005 ADD COLUMN BkgVATPaid BOOLEAN;"
 					ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATPaid BOOLEAN"
+						strSQL = "ALTER TABLE dbo.MLG005 ADD BkgVATPaid BIT"
 					End If
 
 					BLLDF.ExecuteSQL(1, strSQL)
