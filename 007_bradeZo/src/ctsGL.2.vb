@@ -91,7 +91,7 @@ Partial Public Class ctsGL
                 End If
                 ' Any recorded LinkKA type code other than 3 triggers the conversion below. A
                 ' column whose code is already 3 is left alone.
-                bResult = lDType <> 3
+                bResult = FieldRows.Length > 0 AndAlso lDType <> 3
                 If bResult Then
                     ' Type 0 uses Access SQL (LONG, ADD COLUMN, trailing semicolon). Type 1
                     ' uses SQL Server syntax with the dbo schema. LONG and INT are both 4-byte
@@ -136,7 +136,7 @@ Partial Public Class ctsGL
             End If
             ' Columns are only widened. A column that is already 50 characters or longer is
             ' never shrunk.
-            bResult = lLen < 50
+            bResult = FieldRows.Length > 0 AndAlso lLen < 50
             ' Any database type other than 0 takes the SQL Server form here. The LinkKA
             ' statements above build SQL only for types 0 and 1.
             If bResult Then
@@ -157,7 +157,7 @@ Partial Public Class ctsGL
                 If FieldRows.Length > 0 Then
                     lLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
-                bResult = lLen < 50
+                bResult = FieldRows.Length > 0 AndAlso lLen < 50
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE [MLG001] " & _
@@ -177,7 +177,7 @@ Partial Public Class ctsGL
                 If FieldRows.Length > 0 Then
                     lLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
-                bResult = lLen < 50
+                bResult = FieldRows.Length > 0 AndAlso lLen < 50
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE [MLG003] " & _
@@ -194,7 +194,7 @@ Partial Public Class ctsGL
             If FieldRows.Length > 0 Then
                 lLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
             End If
-            bResult = lLen < 50
+            bResult = FieldRows.Length > 0 AndAlso lLen < 50
             If bResult Then
                 If g_nDatabaseType = 0 Then
                     sSQL = "ALTER TABLE [Chart Categories] " & _
@@ -211,7 +211,7 @@ Partial Public Class ctsGL
             If FieldRows.Length > 0 Then
                 lLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
             End If
-            bResult = lLen < 50
+            bResult = FieldRows.Length > 0 AndAlso lLen < 50
             If bResult Then
                 If g_nDatabaseType = 0 Then
                     ' Column names containing spaces must be bracketed in both Access and SQL
@@ -230,7 +230,7 @@ Partial Public Class ctsGL
             If FieldRows.Length > 0 Then
                 lLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
             End If
-            bResult = lLen < 50
+            bResult = FieldRows.Length > 0 AndAlso lLen < 50
             If bResult Then
                 If g_nDatabaseType = 0 Then
                     sSQL = "ALTER TABLE [MLGTree] " & _
@@ -247,7 +247,7 @@ Partial Public Class ctsGL
             If FieldRows.Length > 0 Then
                 lLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
             End If
-            bResult = lLen < 50
+            bResult = FieldRows.Length > 0 AndAlso lLen < 50
             If bResult Then
                 If g_nDatabaseType = 0 Then
                     sSQL = "ALTER TABLE [MLGTree] " & _
@@ -581,7 +581,7 @@ Partial Public Class ctsGL
                 End If
                 ' Same widening rule: a column already 30 characters or longer is left
                 ' unchanged.
-                bResult = nLen < 30
+                bResult = FieldRows.Length > 0 AndAlso nLen < 30
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLG005 " & _
@@ -604,7 +604,7 @@ Partial Public Class ctsGL
                 End If
                 ' The MLG003 code columns are widened only when shorter than 10 characters,
                 ' never shrunk.
-                bResult = nLen < 10
+                bResult = FieldRows.Length > 0 AndAlso nLen < 10
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLG003 " & _
@@ -623,7 +623,7 @@ Partial Public Class ctsGL
                 If FieldRows.Length > 0 Then
                     nLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
-                bResult = nLen < 10
+                bResult = FieldRows.Length > 0 AndAlso nLen < 10
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLG003 " & _
@@ -642,7 +642,7 @@ Partial Public Class ctsGL
                 If FieldRows.Length > 0 Then
                     nLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
-                bResult = nLen < 10
+                bResult = FieldRows.Length > 0 AndAlso nLen < 10
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLG003 " & _
@@ -660,7 +660,7 @@ Partial Public Class ctsGL
                 If FieldRows.Length > 0 Then
                     nLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
-                bResult = nLen < 10
+                bResult = FieldRows.Length > 0 AndAlso nLen < 10
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLG003 " & _
@@ -702,7 +702,7 @@ Partial Public Class ctsGL
                 If FieldRows.Length > 0 Then
                     nLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
-                bResult = nLen < 30
+                bResult = FieldRows.Length > 0 AndAlso nLen < 30
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLG005T " & _
@@ -741,7 +741,7 @@ Partial Public Class ctsGL
                 If FieldRows.Length > 0 Then
                     nLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
-                bResult = nLen < 30
+                bResult = FieldRows.Length > 0 AndAlso nLen < 30
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLG005 " & _
@@ -780,7 +780,7 @@ Partial Public Class ctsGL
                 If FieldRows.Length > 0 Then
                     nLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                 End If
-                bResult = nLen < 30
+                bResult = FieldRows.Length > 0 AndAlso nLen < 30
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLG005T " & _
@@ -806,7 +806,7 @@ Partial Public Class ctsGL
                         nLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                     End If
                     ' Chatext is widened only when shorter than 50 characters.
-                    bResult = nLen < 50
+                    bResult = FieldRows.Length > 0 AndAlso nLen < 50
                     If bResult Then
                         If g_nDatabaseType = 0 Then
                             sSQL = "ALTER TABLE MLGAccountsF " & _
@@ -830,7 +830,7 @@ Partial Public Class ctsGL
                     If FieldRows.Length > 0 Then
                         nLen = FieldRows(0)("CHARACTER_MAXIMUM_LENGTH")
                     End If
-                    bResult = nLen < 30
+                    bResult = FieldRows.Length > 0 AndAlso nLen < 30
                     If bResult Then
                         If g_nDatabaseType = 0 Then
                             sSQL = "ALTER TABLE MLGCostLinking " & _
