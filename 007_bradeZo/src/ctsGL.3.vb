@@ -51,6 +51,7 @@ Partial Public Class ctsGL
                 sSQL = "SELECT * FROM MLG005T Where BkgTranNr= " & lTranNr & " AND Bkgvoucher = " & lVoucher & " AND Bkgvouchseq = " & j & " Order By BkgVouchseq;"
 
                 BLLDF.UpdateDataWithValidation(1,arrField, "MLG005T", arrWhere, sSQL)
+                ProcessNonSplit_Step3 = True
                 Exit Function
             End If
 
@@ -94,12 +95,11 @@ Partial Public Class ctsGL
                 dim oUtilityRow = new quanonex.createutfield(g_ndatabasetype,globalvars.g_sDateFormat)
                 If bSplit Then
                     If iDebitCredit = 1 Then
-                        dDebit = g_DataFunctions.GetValue(Format(dvMLG005T(0).Item("BkgAmountDebit").ToString(), "{0}"), False)
+                        dDebit = g_DataFunctions.GetValue(Format(dvMLG005T(i).Item("BkgAmountDebit").ToString(), "{0}"), False)
                     Else
-                        dDebit = g_DataFunctions.GetValue(Format(dvMLG005T(0).Item("BkgAmountcredit").ToString(), "{0}"), False)
+                        dDebit = g_DataFunctions.GetValue(Format(dvMLG005T(i).Item("BkgAmountcredit").ToString(), "{0}"), False)
                     End If
-                    ' The test uses row 0's amount on the side found above, not the current row's
-                    ' amount.
+                    ' The test uses the current row's amount on the side found above.
                     If dDebit <> 0 And dDebit <> dVatBase Then
                         ' A zero sequence means no VAT line was found, and the row is left
                         ' unchanged.
@@ -262,6 +262,7 @@ Partial Public Class ctsGL
             sSQL = "UPDATE MLG005T " & _
                     "SET MLG005T.Bkgvouseqvat = 0 " & _
                     "WHERE (((MLG005T.BkgacctnumOpp) Is Null Or (MLG005T.BkgacctnumOpp)='') AND ((MLG005T.BkgVATPercent)=0) AND ((MLG005T.Bkgvouseqvat)<>0 And Not (MLG005T.Bkgvouseqvat) Is Null) AND ((MLG005T.BkgVATBase)<>0));"
+            BLLDF.ExecuteSQL(1,sSQL)
 
             Step5_CorrectVATSeq = True
         Catch ex As Exception
