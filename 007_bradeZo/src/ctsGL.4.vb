@@ -74,6 +74,7 @@ Partial Public Class ctsGL
 				'Update MLG005T with 0 for Vouchseqvat
 				BLLDF.UpdateDataWithValidation(1, arrField, "MLG005T", arrWhere, strSQLString)
 
+				Success = True
 				Exit Try
 			End If
 
