@@ -50,6 +50,7 @@ Partial Public Class ctsGL
 
             For iRow = 0 To dvMLG005T.Count - 1
                 iRowOpp = iRow + 1
+                Dim lRowSeq As Long = F.GVal(Format(dvMLG005T(iRow)("Bkgvouchseq").ToString, "{0}"))
 
                 Dim bSplitUK As Boolean
 
@@ -127,15 +128,13 @@ Partial Public Class ctsGL
 
                                     ReDim Preserve arrWhere(2)
                                     arrWhere(2).Name = "Bkgvouchseq"
-                                    ' The row is selected by view position plus one, not by its
-                                    ' own Bkgvouchseq. This hits the current row only while the
-                                    ' view's sequence numbers run 1, 2, 3… without gaps.
-                                    arrWhere(2).Value = " = " & iRowOpp
+                                    ' The row is selected by its own Bkgvouchseq.
+                                    arrWhere(2).Value = " = " & lRowSeq
 
                                     sSQL = "SELECT * FROM MLG005T" & _
                                         " Where BkgTranNr= " & lTranNr & _
                                         " AND Bkgvoucher = " & lVoucher & _
-                                        " AND Bkgvouchseq = " & iRowOpp & _
+                                        " AND Bkgvouchseq = " & lRowSeq & _
                                         " Order By BkgVouchseq;"
                                     BLLDF.UpdateDataWithValidation(vallaTro.DatabaseFunctionBL.lta_Ledger,
                                               arrField, "MLG005T", arrWhere, sSQL)
@@ -192,12 +191,12 @@ Partial Public Class ctsGL
 
                                     ReDim Preserve arrWhere(2)
                                     arrWhere(2).Name = "Bkgvouchseq"
-                                    arrWhere(2).Value = " = " & iRowOpp
+                                    arrWhere(2).Value = " = " & lRowSeq
 
                                     sSQL = "SELECT * FROM MLG005T" & _
                                         " Where BkgTranNr= " & lTranNr & _
                                         " AND Bkgvoucher = " & lVoucher & _
-                                        " AND Bkgvouchseq = " & iRowOpp & _
+                                        " AND Bkgvouchseq = " & lRowSeq & _
                                         " Order By BkgVouchseq;"
                                     BLLDF.UpdateDataWithValidation(vallaTro.DatabaseFunctionBL.lta_Ledger,
                                                arrField, "MLG005T", arrWhere, sSQL)
@@ -226,12 +225,12 @@ Partial Public Class ctsGL
 
                         ReDim Preserve arrWhere(2)
                         arrWhere(2).Name = "Bkgvouchseq"
-                        arrWhere(2).Value = " = " & iRowOpp
+                        arrWhere(2).Value = " = " & lRowSeq
 
                         sSQL = "SELECT * FROM MLG005T" & _
                             " Where BkgTranNr= " & lTranNr & _
                             " AND Bkgvoucher = " & lVoucher & _
-                            " AND Bkgvouchseq = " & iRowOpp & _
+                            " AND Bkgvouchseq = " & lRowSeq & _
                             " Order By BkgVouchseq;"
                         BLLDF.UpdateDataWithValidation(vallaTro.DatabaseFunctionBL.lta_Ledger,
                                    arrField, "MLG005T", arrWhere, sSQL)
@@ -472,7 +471,7 @@ Partial Public Class ctsGL
 
                         ReDim Preserve arrWhere(2)
                         arrWhere(2).Name = "Bkgvouchseq"
-                        ' Unlike ProcessSplit, this uses the row's own sequence number.
+                        ' Like ProcessSplit, this uses the row's own sequence number.
                         arrWhere(2).Value = " = " & lSeq
 
                         sSQL = "SELECT * FROM MLG005T" & _
@@ -552,7 +551,7 @@ Partial Public Class ctsGL
 #Region "VAT Lines without VAT code"
     ''' <summary>
     ''' Access only. Rebuilds the booking tables when BkgVoucher is a text column. The result is
-    ''' True unless an exception occurs, whatever the rebuild returns.
+    ''' False when an exception occurs or the rebuild fails.
     ''' </summary>
     Public Function CheckBkgVoucher() As Boolean
         Dim bDBisUnicode As Boolean
@@ -592,11 +591,12 @@ Partial Public Class ctsGL
 
                 If bDBisUnicode = True Or bMLG005 = True Then
 
-                    bCreate = Step1_Voucher(bDBisUnicode, bMLG005)
+                    bCreate = Step1_Voucher(bMLG005, bDBisUnicode)
 
                     If bCreate = True Then
-                        bCreate = Step2_Voucher(bDBisUnicode, bMLG005)
+                        bCreate = Step2_Voucher(bMLG005, bDBisUnicode)
                     End If
+                    If bCreate = False Then Exit Function
 
                 End If
 
