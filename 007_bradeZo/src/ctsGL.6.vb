@@ -1,4 +1,5 @@
 Imports System.Data.OleDb
+Imports System.Globalization
 Imports vallaTro.DatabaseFunctionBL
 
 Partial Public Class ctsGL
@@ -154,12 +155,10 @@ Partial Public Class ctsGL
         If Len(sFrom) > 0 Then
           'Check if table exists
           If BLLDF.TableExists(1, sFrom) Then
-            ' Cleared before the call so an earlier error is not read as a failure of this drop.
-            Err.Number = 0
-            BLLDF.DeleteTable(1, sFrom)
+            bInUse = Not BLLDF.DeleteTable(1, sFrom)
             ' If the old backup cannot be dropped, its rows are deleted and the copy is appended
             ' with INSERT INTO, because SELECT INTO cannot create a table that still exists.
-            If Err.Number <> 0 Then
+            If bInUse = True Then
               ' Brackets are needed because the backup names contain a space.
               sSQL = "DELETE [" & sFrom & "].* FROM [" & sFrom & "];"
               BLLDF.ExecuteSQL(1, sSQL)
@@ -236,6 +235,7 @@ Partial Public Class ctsGL
     Dim dvData As DataView
     Dim nVoucher As Integer
     Dim nVouchSeq As Short
+    Dim nTranNr As Integer
     Dim sVatCode As String
     Try
 
@@ -252,9 +252,11 @@ Partial Public Class ctsGL
         For nCount As Short = 0 To dvData.Count - 1
           nVoucher = CInt(g_DataFunctions.GetValue(Format(dvData(nCount).Item("Bkgvoucher").ToString, "{0}"), False))
           nVouchSeq = CShort(g_DataFunctions.GetValue(Format(dvData(nCount).Item("Bkgvouchseq").ToString, "{0}"), False))
+          nTranNr = CInt(g_DataFunctions.GetValue(Format(dvData(nCount).Item("BkgTranNr").ToString, "{0}"), False))
           sSQL = "SELECT MLG005T.BkgVATCode "
           sSQL = sSQL & "FROM MLG005T "
           sSQL = sSQL & "WHERE ((MLG005T.[Bkgvoucher]=" & nVoucher & ")) "
+          sSQL = sSQL & "AND ((MLG005T.[BkgTranNr]=" & nTranNr & ")) "
           ' The VAT code comes from the line with the previous sequence number in the same
           ' voucher. A line with sequence 0, or one whose previous line is missing, keeps its
           ' blank code.
@@ -265,6 +267,7 @@ Partial Public Class ctsGL
             ' Quotes in the copied code are doubled so they stay inside the SQL string literal.
             sSQL = "UPDATE MLG005T SET MLG005T.BkgVATCode='" & Replace(sVatCode, "'", "''") & "' "
             sSQL = sSQL & "WHERE ((MLG005T.[Bkgvoucher]=" & nVoucher & ")) "
+            sSQL = sSQL & "AND ((MLG005T.[BkgTranNr]=" & nTranNr & ")) "
             sSQL = sSQL & "AND ((MLG005T.[Bkgvouchseq]=" & nVouchSeq & "))"
             BLLDF.ExecuteSQL(1, sSQL)
           End If
@@ -273,6 +276,8 @@ Partial Public Class ctsGL
 
       dvData = Nothing
       dvData1 = Nothing
+
+      Check36 = True
 
     Catch ex As Exception
 
@@ -297,7 +302,7 @@ Partial Public Class ctsGL
           nLength = CShort(afieldinfo(0)("CHARACTER_MAXIMUM_LENGTH"))
         End If
 
-        bIsConverted = nLength < 10
+        bIsConverted = afieldinfo.Length > 0 AndAlso nLength < 10
 
         If bIsConverted = True Then
 
@@ -322,9 +327,9 @@ Partial Public Class ctsGL
     End Try
   End Function
   ''' <summary>
-  ''' Cuts off the fraction by text. For 2015.3, CStr gives "2015.3", Left keeps "2015." and CDbl
-  ''' reads 2015. Zero or negative input returns 0. Under a culture that writes a comma as the
-  ''' decimal separator, no "." is found and the value comes back unchanged.
+  ''' Cuts off the fraction by text. For 2015.3, the invariant text is "2015.3", Left keeps "2015."
+  ''' and it is read back as 2015. Zero or negative input returns 0. The text is written and read
+  ''' with the invariant culture, so the current culture does not change the result.
   ''' </summary>
   Private Function ReturnWhole(ByVal dWhat As Double) As Double
     Dim dResult As Double
@@ -332,11 +337,11 @@ Partial Public Class ctsGL
 
     Try
       If dWhat > 0 Then
-        Dim sTemp As String = CStr(dWhat)
+        Dim sTemp As String = dWhat.ToString(CultureInfo.InvariantCulture)
         nPlace = InStr(sTemp, ".")
         If nPlace > 0 Then
           Dim sWhole As String = Left(sTemp, nPlace)
-          dResult = CDbl(sWhole)
+          dResult = Double.Parse(sWhole, NumberStyles.Float, CultureInfo.InvariantCulture)
         Else
           dResult = dWhat
         End If
@@ -347,6 +352,12 @@ Partial Public Class ctsGL
     Catch ex As Exception
     End Try
 
+  End Function
+  Private Function DateLiteral(ByVal dWhat As Date) As String
+    If g_nDatabaseType = 0 Then
+      Return "#" & dWhat.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) & "#"
+    End If
+    Return "'" & dWhat.ToString("yyyyMMdd", CultureInfo.InvariantCulture) & "'"
   End Function
   Private Function Check32() As Boolean
 
@@ -399,7 +410,7 @@ Partial Public Class ctsGL
                 ' CDate turns the period text into a date under the current culture. The row is
                 ' only added when the account has no row for that date yet, so running the check
                 ' again adds no duplicates.
-                sSQL = "SELECT * FROM Budget Where BudgetAcctNum= '" & Replace(sAcctNum, "'", "''") & "'  AND BudgetPeriod = " & CDate(sNewPeriod) & " "
+                sSQL = "SELECT * FROM Budget Where BudgetAcctNum= '" & Replace(sAcctNum, "'", "''") & "'  AND BudgetPeriod = " & DateLiteral(CDate(sNewPeriod)) & " "
                 dvData1 = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
                 If dvData1.Count = 0 Then
                   objActualfield.SetSQLFields("BudgetAcctNum", sAcctNum, 1)
@@ -414,7 +425,7 @@ Partial Public Class ctsGL
               Case 20, 30, 40, 50, 60, 70, 80, 90
                 sNewPeriod = CStr(ReturnWhole(dPeriod)) & "/" & Format(CLng(dTemp) \ 10, "00")
 
-                sSQL = "SELECT * FROM Budget Where BudgetAcctNum= '" & Replace(sAcctNum, "'", "''") & "'  AND BudgetPeriod = " & CDate(sNewPeriod) & " "
+                sSQL = "SELECT * FROM Budget Where BudgetAcctNum= '" & Replace(sAcctNum, "'", "''") & "'  AND BudgetPeriod = " & DateLiteral(CDate(sNewPeriod)) & " "
                 dvData1 = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
                 If dvData1.Count = 0 Then
                   objActualfield.SetSQLFields("Budgetperiod", CStr(CDate(sNewPeriod)), 2)
@@ -429,10 +440,10 @@ Partial Public Class ctsGL
 
                   ReDim Preserve arrWhere(1)
                   arrWhere(1).Name = "BudgetPeriod"
-                  arrWhere(1).Value = " = " & CDate(sNewPeriod)
+                  arrWhere(1).Value = " = " & dPeriod.ToString("R", CultureInfo.InvariantCulture)
 
                   '** Update data
-                  sWhere = "SELECT * FROM Budget Where BudgetAcctNum= '" & Replace(sAcctNum, "'", "''") & "'  AND BudgetPeriod = " & CDate(sNewPeriod) & " "
+                  sWhere = "SELECT * FROM Budget Where BudgetAcctNum= '" & Replace(sAcctNum, "'", "''") & "'  AND BudgetPeriod = " & dPeriod.ToString("R", CultureInfo.InvariantCulture) & " "
                   BLLDF.UpdateDataWithValidation(1, arrField, "Budget", arrWhere, sWhere)
                 End If
             End Select

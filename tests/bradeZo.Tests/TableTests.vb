@@ -129,6 +129,20 @@ Public Class TableTests
     End Sub
 
     <Fact>
+    Public Sub TextVoucherRebuiltOverOldBackup()
+        ' CheckBkgVoucher: MLG005T with BkgVoucher as text, and an "Old MLG005T" left by an earlier run.
+        CheckCompanyTables(New ctGL(0, BL), 35)
+        BL.ExecuteSQL(1, "ALTER TABLE MLG005T ALTER COLUMN Bkgvoucher TEXT(10)")
+        BL.ExecuteSQL(1, "SELECT * INTO [Old MLG005T] FROM MLG005T")
+        BL.ExecuteSQL(1, "INSERT INTO [Old MLG005T] (BkgTranNr, Bkgvoucher, Bkgvouchseq) VALUES (1, '1', 1)")
+        BL.ExecuteSQL(1, "INSERT INTO MLG005T (BkgTranNr, Bkgvoucher, Bkgvouchseq) VALUES (2, '2', 1)")
+        Assert.True(UpdateGL("0006.0002.0014"))
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Assert.Equal(3, CInt(con.GetSchema("Columns", {Nothing, Nothing, "MLG005T", "Bkgvoucher"}).Rows(0)("DATA_TYPE")))
+        Assert.Equal(2, CInt(BL.ExecuteDataTable(1, "SELECT BkgTranNr FROM MLG005T").Rows.Cast(Of DataRow).Single()(0)))
+    End Sub
+
+    <Fact>
     Public Sub BitDefaultsWhereMissing()
         Dim gl As New ctGL(0, BL)
         CheckCompanyTables(gl, 35)
