@@ -359,7 +359,7 @@ Partial Public Class ctsGL
     Private Function check27() As Boolean
         Dim SC27 As Boolean
         Dim SQLScript27 As String = String.Empty
-        Dim nSize As Short
+        Dim nSize As Integer
 
         Dim objRowsPurpose As DataView = Nothing
 
@@ -375,16 +375,15 @@ Partial Public Class ctsGL
 
                 If Rows.Length > 0 Then
 
-                    ' The length goes through CShort, so DBNull or a value outside the Short range
-                    ' raises and the method returns False.
-                    nSize = CShort(Rows(0)("CHARACTER_MAXIMUM_LENGTH"))
+                    ' The length goes through CInt, so DBNull raises and the method returns False.
+                    nSize = CInt(Rows(0)("CHARACTER_MAXIMUM_LENGTH"))
 
                 End If
 
-                ' nSize starts at 0, so a BkgText column that is missing from the schema also
-                ' counts as too short. Example: a reported length of 50 triggers the ALTER, while
-                ' 100 or more leaves the column alone.
-                SC27 = (nSize < 100)
+                ' A BkgText column that is missing from the schema is left alone. Example: a
+                ' reported length of 50 triggers the ALTER, while 100 or more, or -1 for an
+                ' unlimited column, leaves the column alone.
+                SC27 = (Rows.Length > 0 AndAlso nSize >= 0 AndAlso nSize < 100)
 
                 If SC27 Then
                     If g_nDatabaseType = 0 Then
@@ -415,7 +414,7 @@ Partial Public Class ctsGL
     Private Function check26() As Boolean
         Dim SC26 As Boolean
         Dim SQLScript26 As String = String.Empty
-        Dim nSize As Short
+        Dim nSize As Integer
 
         Dim objRowsPurpose As DataView = Nothing
 
@@ -431,12 +430,11 @@ Partial Public Class ctsGL
 
                 If Rows.Length > 0 Then
 
-                    nSize = CShort(Rows(0)("CHARACTER_MAXIMUM_LENGTH"))
+                    nSize = CInt(Rows(0)("CHARACTER_MAXIMUM_LENGTH"))
 
                 End If
 
-                ' If BkgText is not listed, nSize is still 0 and the ALTER is attempted.
-                SC26 = (nSize < 100)
+                SC26 = (Rows.Length > 0 AndAlso nSize >= 0 AndAlso nSize < 100)
 
                 If SC26 Then
                     If g_nDatabaseType = 0 Then
@@ -592,8 +590,8 @@ Partial Public Class ctsGL
 
                     Err.Clear()
 
-                    ' ReDim strSql(10) gives eleven pieces, indices 0 to 10. For MLG005T they join
-                    ' to: UPDATE MLG005T SET MLG005T.Bkgvoucher1 =
+                    ' ReDim strSql(10) gives eleven pieces, indices 0 to 10. For MLG005T on Access
+                    ' they join to: UPDATE MLG005T SET MLG005T.Bkgvoucher1 =
                     ' Format(MLG005T.[Bkgvoucher],'@') WHERE (((MLG005T.Bkgvoucher1) Is Null Or
                     ' (MLG005T.Bkgvoucher1)=''));
                     ReDim strSql(10)
@@ -601,9 +599,9 @@ Partial Public Class ctsGL
                     strSql(1) = TableBk
                     strSql(2) = " SET "
                     strSql(3) = TableBk
-                    strSql(4) = ".Bkgvoucher1 = Format("
+                    strSql(4) = If(g_nDatabaseType = 1, ".Bkgvoucher1 = CONVERT(NVARCHAR(10), ", ".Bkgvoucher1 = Format(")
                     strSql(5) = TableBk
-                    strSql(6) = ".[Bkgvoucher],'@') WHERE ((("
+                    strSql(6) = If(g_nDatabaseType = 1, ".[Bkgvoucher]) WHERE (((", ".[Bkgvoucher],'@') WHERE (((")
                     strSql(7) = TableBk
                     strSql(8) = ".Bkgvoucher1) Is Null Or ("
                     strSql(9) = TableBk
@@ -651,9 +649,9 @@ Partial Public Class ctsGL
                     strSql(1) = TableBk
                     strSql(2) = " SET "
                     strSql(3) = TableBk
-                    strSql(4) = ".Bkgvoucher1 = Format("
+                    strSql(4) = If(g_nDatabaseType = 1, ".Bkgvoucher1 = CONVERT(NVARCHAR(10), ", ".Bkgvoucher1 = Format(")
                     strSql(5) = TableBk
-                    strSql(6) = ".[Bkgvoucher],'@') WHERE ((("
+                    strSql(6) = If(g_nDatabaseType = 1, ".[Bkgvoucher]) WHERE (((", ".[Bkgvoucher],'@') WHERE (((")
                     strSql(7) = TableBk
                     strSql(8) = ".Bkgvoucher1) Is Null Or ("
                     strSql(9) = TableBk
