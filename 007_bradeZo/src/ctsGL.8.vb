@@ -165,6 +165,7 @@ Partial Public Class ctsGL
                 DFDFiles = BLLDF.ExecuteDataTable(eDataBaseType.isCompanyDB, SQL).DefaultView
 
                 If DFDFiles.Count = 0 Then
+                    objutField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                     objutField.SetSQLFields("Chrtype", CStr(6), FieldTypeSUP)
                     arrField = objutField.GetSQLFields
                     BLLDF.AddData(eDataBaseType.isCompanyDB, arrField, "MLG002")
@@ -243,15 +244,16 @@ Partial Public Class ctsGL
             If bError Then
 
                 CompanyMLG003()
+                MLG003.Name = "MLG003"
 
                 bError = BLLDF.CreateTable(eDataBaseType.isCompanyDB, MLG003)
 
                 If bError Then
 
-                    SQL = "SELECT MLG003.* From MLG003 ORDER BY MLG003.Chggroup;"
+                    SQL = "SELECT * From " & sMLG003Temp & " ORDER BY Chggroup;"
 
-                    ' Reads from the temp database, not the company database.
-                    MLG003Data = BLLDF.ExecuteDataTable(eDataBaseType.isTempDB, SQL).DefaultView
+                    ' Reads the rows from the temporary table in the company database.
+                    MLG003Data = BLLDF.ExecuteDataTable(eDataBaseType.isCompanyDB, SQL).DefaultView
 
                     If MLG003Data.Count <> 0 Then
                         For i = 0 To MLG003Data.Count - 1
@@ -281,7 +283,7 @@ Partial Public Class ctsGL
                     End If
                 End If
             End If
-            Step2_MLG003 = True
+            Step2_MLG003 = bError
 
         Catch ex As System.Exception
 
@@ -470,10 +472,12 @@ Partial Public Class ctsGL
     ''' </summary>
     Public Function Support_8_0() As Boolean
         Dim bError As Boolean
+        Dim bFixNeeded As Boolean
 
         Try
 
-            bError = Step1_Support()
+            bFixNeeded = Step1_Support()
+            bError = bFixNeeded
 
             If bError Then
                 bError = Step2_Support()
@@ -487,9 +491,9 @@ Partial Public Class ctsGL
                 bError = Step4_Support()
             End If
 
-            ' True is set even when a step returned False, and it is set before the temp-table
-            ' cleanup, so an exception there still reports success.
-            Support_8_0 = True
+            ' True is set when no fix was needed or every step succeeded, and it is set before
+            ' the temp-table cleanup, so an exception there still reports that result.
+            Support_8_0 = bError Or Not bFixNeeded
 
             g_DatafunctionsDB.DeleteTempTables(CType(globalvars, ixleNia.innDatabase).g_lCompanyNr.ToString & "7")
 
@@ -542,9 +546,8 @@ Partial Public Class ctsGL
                         ' then gets "V1" and 19.
                         sBkgVATCode = F.GetFieldContents(BKGTRANData.Item(0)("BkgVATCode").ToString)
                         dBkgVATPercent = g_DataFunctions.GetValue(F.GetFieldContents(BKGTRANData.Item(0)("BkgVATPercent").ToString), False)
-                        ' CBool throws on a DBNull BkgVATIncl. The catch then ends the whole
-                        ' loop, so later keys stay unfixed and the step returns False.
-                        bBkgVATIncl = CBool(BKGTRANData.Item(0)("BkgVATIncl"))
+                        ' A DBNull BkgVATIncl is taken as False.
+                        bBkgVATIncl = Not IsDBNull(BKGTRANData.Item(0)("BkgVATIncl")) AndAlso CBool(BKGTRANData.Item(0)("BkgVATIncl"))
 
                         'Die acualisierenWerte SETzen, denn evtl sind Veränderungen erfolgt
 

@@ -669,6 +669,7 @@ Public Class ctsUpdateGL
 				sMainLine = "SELECT * FROM [" & "MLG002" & "] " & "where Chrtype" & " = '" & sTemp & "'  "
 				dvTemp = BLLDF.ExecuteDataTable(1, sMainLine).DefaultView
 				If dvTemp.Count = 0 Then
+					mvarField = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
 					mvarField.SetSQLFields("Chrtype", CStr(6), 1)
 					arrField = mvarField.GetSQLFields()
 					Call BLLDF.AddData(1, arrField, "MLG002")
