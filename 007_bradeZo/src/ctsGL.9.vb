@@ -334,9 +334,10 @@ Partial Public Class ctsGL
                     nVatPercent = nVatPercent + nDifference
 
                     sFind = "Bkgvouchseq=" & nSeq
-                    oLocalDataView.Find(sFind)
+                    oLocalDataView.Sort = "Bkgvouchseq"
+                    lLoop1 = oLocalDataView.Find(nSeq)
 
-                    If oLocalDataView.Count <> 0 Then
+                    If lLoop1 >= 0 Then
                         oField = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
 
                         nVatSeqNr = Val(Format(oLocalDataView(lLoop1).Item("Bkgvouseqvat").ToString(), "{0}"))
@@ -379,8 +380,9 @@ Partial Public Class ctsGL
                             End If
                         Else
                             sFind = "Bkgvouseqvat=" & nSeq
-                            oLocalDataView.Find(sFind)
-                            If oLocalDataView.Count <> 0 Then
+                            oLocalDataView.Sort = "Bkgvouseqvat"
+                            lLoop1 = oLocalDataView.Find(nSeq)
+                            If lLoop1 >= 0 Then
                                 If nSide = 1 Then
                                     nAmount1 = g_DataFunctions.GetValue(Format(oLocalDataView(lLoop1).Item("BkgAmountcredit").ToString(), "{0}"), False)
                                 Else
@@ -398,9 +400,9 @@ Partial Public Class ctsGL
 
                                 ReDim Preserve arrWhere(1)
                                 arrWhere(1).Name = "Bkgvouchseq"
-                                arrWhere(1).Value = " = " & nVatSeqNr
+                                arrWhere(1).Value = " = " & nSeq
 
-                                sNestedWhereSQL = "SELECT * FROM MLG005T Where BkgTranNr= " & lTranNr & "  AND Bkgvouchseq = " & nVatSeqNr & " "
+                                sNestedWhereSQL = "SELECT * FROM MLG005T Where BkgTranNr= " & lTranNr & "  AND Bkgvouchseq = " & nSeq & " "
                                 BLLDF.UpdateDataWithValidation(innEnums.Databases.Company, arrField, "MLG005T", arrWhere,
                                     sNestedWhereSQL)
                             End If
@@ -486,6 +488,7 @@ Partial Public Class ctsGL
         Dim nFormat As Long
         Dim nDecimal As Integer
         Dim sSignificant As String
+        Dim bRetry As Boolean
 
 
         Try
@@ -498,7 +501,7 @@ Partial Public Class ctsGL
             If nDecimal = 0 Then
                 sSignificant = "0.000009"
             Else
-                sSignificant = "0." & CStr((nDecimal + 3)) & "9"
+                sSignificant = "0." & New String("0"c, nDecimal + 3) & "9"
             End If
 
             sSQL = sSQL & "SELECT DISTINCTROW " & sUnbal1A & ".Bkgvoucher, "
@@ -508,9 +511,13 @@ Partial Public Class ctsGL
             sSQL = sSQL & "FROM " & sUnbal1A & " "
             sSQL = sSQL & "WHERE (((Abs([SumOfBkgamountDebit]-[SumOfBkgamountCredit]))>="
             sSQL = sSQL & sSignificant & "));"
-            BLLDF.ExecuteSQL(innEnums.Databases.Company, sSQL)
+            Try
+                BLLDF.ExecuteSQL(innEnums.Databases.Company, sSQL)
+            Catch ex As Exception
+                bRetry = True
+            End Try
             ' The retry uses the fixed threshold 0.000009 instead of the currency-based one.
-            If Err.Number <> 0 Then
+            If bRetry Or Err.Number <> 0 Then
                 sSQL = "SELECT DISTINCTROW " & sUnbal1A & ".Bkgvoucher, " & sUnbal1A & ".BkgTranNr, " &
                        sUnbal1A & ".CountOfBkgamountDebit, " & sUnbal1A &
                        ".CountOfBkgamountCredit INTO " & sUnbal2A &
