@@ -287,6 +287,7 @@ Partial Public Class ctsGL
         Dim aCutOldVers() As String
         Dim nCurVersMajor As Integer
         Dim nOldVersMajor As Integer
+        Dim bRunSteps As Boolean
 
         Dim sStatement As String = String.Empty
         Dim sSt As String = String.Empty
@@ -302,16 +303,17 @@ Partial Public Class ctsGL
                 ' part becomes 0 and every step runs.
                 nCurVersMajor = Val(aCutCurVers(2).ToString)
                 nOldVersMajor = Val(aCutOldVers(2).ToString)
+                bRunSteps = IsVersionNewer(aCutOldVers, aCutCurVers)
             Catch ex As Exception
                 nOldVersMajor = 0
+                bRunSteps = nOldVersMajor < nCurVersMajor
             End Try
 
             RunTableStructure = True
-            ' Only the third dot-separated part of each version is compared, as read by Val.
-            ' "4.2.17" over "4.2.16" gives 17 > 16 and runs the step. "5.0.1" over "4.9.9" gives 1
-            ' < 9 and runs nothing. When both parts are equal, every step is skipped and True is
-            ' returned.
-            If nOldVersMajor < nCurVersMajor Then
+            ' The first three dot-separated parts of each version are compared in order, each as
+            ' read by Val. "4.2.17" over "4.2.16" runs the step, and so does "5.0.1" over "4.9.9".
+            ' When all three parts are equal, every step is skipped and True is returned.
+            If bRunSteps Then
                 Select Case sName
                     Case "CheckBkgVoucher"
                         RunTableStructure = CheckBkgVoucher()
@@ -435,6 +437,15 @@ Partial Public Class ctsGL
 
         End Try
 
+    End Function
+
+    Private Function IsVersionNewer(ByVal aOld() As String, ByVal aCur() As String) As Boolean
+        For i As Integer = 0 To 2
+            If Val(aOld(i)) <> Val(aCur(i)) Then
+                Return Val(aOld(i)) < Val(aCur(i))
+            End If
+        Next
+        Return False
     End Function
 
     ''' <summary>

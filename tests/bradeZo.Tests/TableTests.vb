@@ -95,13 +95,17 @@ Public Class TableTests
         Dim full As String() = Columns(1, "MLG000")
         Assert.True(UpdateGL("0006.0002.0014"))
         Assert.Equal(full, Columns(1, "MLG000"))
-        ' Check1 adds AccCalendarStart, only when the third version part has risen.
+        ' Check1 adds AccCalendarStart, only when the version has risen.
         Company("old")
         CheckCompanyTables(New ctGL(0, BL), 35)
         BL.ExecuteSQL(1, "ALTER TABLE MLG000 DROP COLUMN AccCalendarStart")
         Assert.True(UpdateGL("0006.0002.0015"))
         Assert.DoesNotContain("AccCalendarStart", Columns(1, "MLG000"))
         Assert.True(UpdateGL("0006.0002.0014"))
+        Assert.Equal(full, Columns(1, "MLG000"))
+        ' Also when an earlier part has risen and the third part has not.
+        BL.ExecuteSQL(1, "ALTER TABLE MLG000 DROP COLUMN AccCalendarStart")
+        Assert.True(UpdateGL("0005.0009.0016"))
         Assert.Equal(full, Columns(1, "MLG000"))
     End Sub
 
