@@ -170,10 +170,10 @@ Public Class ctsObject
 
         If bIsMissing Then
             If g_nDatabaseType = 0 Then
-                sTemp = "ALTER TABLE [MLA007] ADD COLUMN Type TEXT 50;"
+                sTemp = "ALTER TABLE [MLA007] ADD COLUMN Type TEXT (50);"
                 BLLDF.ExecuteSQL(1, sTemp)
             ElseIf g_nDatabaseType = 1 Then
-                sTemp = "ALTER TABLE dbo.[MLA007] ADD Type [ntext] 50"
+                sTemp = "ALTER TABLE dbo.[MLA007] ADD Type [nvarchar](50)"
                 BLLDF.ExecuteSQL(1, sTemp)
             End If
         End If
@@ -634,7 +634,7 @@ Public Class ctsObject
                 sTemp = "ALTER TABLE dbo.MLOBJ01 ADD bMemoUp bit NULL;"
                 BLLDF.ExecuteSQL(1, sTemp)
                 Err.Clear()
-                sTemp = "ALTER TABLE dbo.[MLOBJ01] ADD CONSTRAINT DF_[MLOBJ01]_bMemoUp DEFAULT (0) FOR bMemoUp "
+                sTemp = "ALTER TABLE dbo.[MLOBJ01] ADD CONSTRAINT DF_MLOBJ01_bMemoUp DEFAULT (0) FOR bMemoUp "
                 BLLDF.ExecuteSQL(1, sTemp)
                 Err.Clear()
             End If
@@ -706,7 +706,7 @@ Public Class ctsObject
                 ' rows only.
                 sTemp = "ALTER TABLE dbo.[Object Documents] ADD LinkFolder bit NULL"
                 BLLDF.ExecuteSQL(1, sTemp)
-                sTemp = "ALTER TABLE dbo.[Object Documents] ADD CONSTRAINT DF_[Object Documents]_LinkFolder DEFAULT (0) FOR LinkFolder"
+                sTemp = "ALTER TABLE dbo.[Object Documents] ADD CONSTRAINT DF_Object_Documents_LinkFolder DEFAULT (0) FOR LinkFolder"
                 BLLDF.ExecuteSQL(1, sTemp)
                 Err.Clear()
             End If
@@ -915,7 +915,7 @@ Public Class ctsObject
                 ' 0.
                 sTemp = "ALTER TABLE dbo.Object_Contacts ADD MOSent Bit NULL"
                 BLLDF.ExecuteSQL(1, sTemp)
-                sTemp = "ALTER TABLE dbo.[Object_Contacts] ADD CONSTRAINT DF_[Object_Contacts]_MOSent DEFAULT (0) FOR MOSent"
+                sTemp = "ALTER TABLE dbo.[Object_Contacts] ADD CONSTRAINT DF_Object_Contacts_MOSent DEFAULT (0) FOR MOSent"
                 BLLDF.ExecuteSQL(1, sTemp)
                 Err.Clear()
 
@@ -1160,11 +1160,19 @@ Public Class ctsObject
                 sCurVer = Split(CurVer1, ".")
                 sOldVer = Split(OldVer1, ".")
 
-                ' Only the third dot-separated part of each version is compared. For example, old
-                ' "2.1.40" and current "2.2.12" give 40 and 12, so no check runs. Val turns a
-                ' non-numeric part into 0.
+                ' The first of the three dot-separated parts that differs, from the left, is
+                ' compared. For example, old "2.1.40" and current "2.2.12" give 1 and 2, so the
+                ' check runs. Val turns a non-numeric part into 0.
                 nOldVersion = CInt(Val(sOldVer(2).ToString))
                 nCurVersion = CInt(Val(sCurVer(2).ToString))
+                If CInt(Val(sOldVer(1).ToString)) <> CInt(Val(sCurVer(1).ToString)) Then
+                    nOldVersion = CInt(Val(sOldVer(1).ToString))
+                    nCurVersion = CInt(Val(sCurVer(1).ToString))
+                End If
+                If CInt(Val(sOldVer(0).ToString)) <> CInt(Val(sCurVer(0).ToString)) Then
+                    nOldVersion = CInt(Val(sOldVer(0).ToString))
+                    nCurVersion = CInt(Val(sCurVer(0).ToString))
+                End If
             Catch excp As Exception
                 ' If either string is unset or has fewer than three parts, indexing throws here.
                 ' nCurVersion is then never assigned and stays 0, and nOldVersion is 0, so nothing
