@@ -27,11 +27,11 @@ Partial Public Class ctsOrder
             ' success.
             cdrow = dtColumn.Select("TABLE_NAME = '" & "Single Invoice" & "'")
             If cdrow.Length > 0 Then
-                ' Only CC1 is checked. Its absence stands for all eight columns on both Single
-                ' Invoice and Single Invoice Details. If any of those sixteen columns already
-                ' exists, its ADD throws and the Catch ends the step with the rest not applied.
-                ' Check79 then returns False.
-                cdrow = dtColumn.Select("TABLE_NAME = '" & "Single Invoice" & "' AND COLUMN_NAME = 'CC1'")
+                ' Only CO4 on Single Invoice Details, the last column added, is checked. Its
+                ' absence means some of the eight columns on Single Invoice and Single Invoice
+                ' Details may be missing. Each ADD below runs only for a column not yet present.
+                ' A failing ADD ends the step in the Catch and Check79 then returns False.
+                cdrow = dtColumn.Select("TABLE_NAME = '" & "Single Invoice Details" & "' AND COLUMN_NAME = 'CO4'")
                 If cdrow.Length <= 0 Then
                     m_bZAttriChg = True
                 End If
@@ -47,7 +47,7 @@ Partial Public Class ctsOrder
                     ' The order of the statements matters only for failure. Each ALTER is run on
                     ' its own, so a throw at any point leaves the columns before it added and
                     ' those after it missing.
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC2"
                     If g_nDatabaseType = 0 Then
@@ -55,7 +55,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC3"
                     If g_nDatabaseType = 0 Then
@@ -63,7 +63,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC4"
                     If g_nDatabaseType = 0 Then
@@ -71,7 +71,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO1"
                     If g_nDatabaseType = 0 Then
@@ -79,7 +79,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO2"
                     If g_nDatabaseType = 0 Then
@@ -87,7 +87,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO3"
                     If g_nDatabaseType = 0 Then
@@ -95,7 +95,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO4"
                     If g_nDatabaseType = 0 Then
@@ -103,7 +103,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     ' The details table gets the same eight columns with the same width, so they
                     ' line up with the header columns of the same names.
@@ -114,7 +114,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC2"
                     If g_nDatabaseType = 0 Then
@@ -122,7 +122,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC3"
                     If g_nDatabaseType = 0 Then
@@ -130,7 +130,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC4"
                     If g_nDatabaseType = 0 Then
@@ -138,7 +138,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO1"
                     If g_nDatabaseType = 0 Then
@@ -146,7 +146,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO2"
                     If g_nDatabaseType = 0 Then
@@ -154,7 +154,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO3"
                     If g_nDatabaseType = 0 Then
@@ -162,7 +162,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO4"
                     If g_nDatabaseType = 0 Then
@@ -170,7 +170,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
                 End If
             End If
             ' This is reached only when every statement ran or nothing was needed. Any exception
@@ -284,10 +284,10 @@ Partial Public Class ctsOrder
             Table83 = "83"
             cdrow = dtColumn.Select("TABLE_NAME = '" & "MLO002" & "'")
             If cdrow.Length > 0 Then
-                ' Only MLO002 is probed. MLO002A gets the same column whenever MLO002 lacks it, so
-                ' the two tables are expected to change together. If MLO002A already has it, that
-                ' ADD throws and the step returns False.
-                cdrow = dtColumn.Select("TABLE_NAME = '" & "MLO002" & "' AND COLUMN_NAME = 'Orhdelcontact'")
+                ' Only MLO002A, altered last, is probed. Whenever it lacks the column, MLO002 gets
+                ' it too unless MLO002 already has it, so the two tables end up changed together.
+                ' A failing ADD ends the step and it returns False.
+                cdrow = dtColumn.Select("TABLE_NAME = '" & "MLO002A" & "' AND COLUMN_NAME = 'Orhdelcontact'")
                 If cdrow.Length <= 0 Then
                     m_bZAttriChg = True
                 End If
@@ -301,7 +301,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [int];"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     TabName = "MLO002A"
                     sColumnName = "Orhdelcontact"
@@ -331,9 +331,9 @@ Partial Public Class ctsOrder
             Table84 = "84"
             cdrow = dtColumn.Select("TABLE_NAME = '" & "MLO003A" & "'")
             If cdrow.Length > 0 Then
-                ' MLO003A is the only table checked for the main tables. MLO003 receives both
-                ' columns whenever MLO003A lacks them.
-                cdrow = dtColumn.Select("TABLE_NAME = '" & "MLO003A" & "' AND COLUMN_NAME = 'OrdDQDateEntered'")
+                ' MLO003, altered after MLO003A, is the only table checked for the main tables.
+                ' Whenever MLO003 lacks a column, MLO003A receives it too unless it already has it.
+                cdrow = dtColumn.Select("TABLE_NAME = '" & "MLO003" & "' AND COLUMN_NAME = 'OrdDQDateEntered'")
                 If cdrow.Length <= 0 Then
                     m_bdataTypeChg = True
                 End If
@@ -343,9 +343,9 @@ Partial Public Class ctsOrder
                 If cdrow.Length <= 0 Then
                     m_bdataTypeChgSS = True
                 End If
-                cdrow = dtColumn.Select("TABLE_NAME = '" & "MLO003A" & "' AND COLUMN_NAME = 'Schedule Should'")
+                cdrow = dtColumn.Select("TABLE_NAME = '" & "MLO003" & "' AND COLUMN_NAME = 'Schedule Should'")
                 If cdrow.Length <= 0 Then
-                    ' m_bAlreadyChg is set when 'Schedule Should' is absent from MLO003A.
+                    ' m_bAlreadyChg is set when 'Schedule Should' is absent from MLO003.
                     ' m_bAlreadyChgSS does the same for SplitSchedule.
                     m_bAlreadyChg = True
                 End If
@@ -364,7 +364,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [datetime];"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     TabName = "MLO003"
                     sColumnName = "OrdDQDateEntered"
@@ -400,7 +400,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [datetime];"
                     End If
-                    BLLDF.ExecuteSQL(1, SqlCommand)
+                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     TabName = "MLO003"
                     sColumnName = "Schedule Should"
