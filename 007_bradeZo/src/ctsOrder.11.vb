@@ -423,7 +423,7 @@ Partial Public Class ctsOrder
                    sSQL = sSQL & "SET  MLO002.Orhinvok='R' "
                    sSQL = sSQL & "WHERE ((MLO002.Orhstatus=50)) "
 
-                   dateTemp = CDate("01/03/2001")
+                   dateTemp = New DateTime(2001, 1, 3)
                    If g_nDatabaseType = 0 Then
                        ' The backslash in the format escapes "/", so the separator stays a slash
                        ' whatever the culture's date separator is. 20 March 2002 is written as
@@ -435,7 +435,7 @@ Partial Public Class ctsOrder
                        sSQL = sSQL & "AND ((date(MLO002.Orhdateor)>=date('" & Format(dateTemp, "yyyy-MM-dd") & "'))) "
                    End If
 
-                   dateTemp = CDate("03/20/2002")
+                   dateTemp = New DateTime(2002, 3, 20)
                    If g_nDatabaseType = 0 Then
                        sSQL = sSQL & "AND ((MLO002.Orhdateor<=#" & Format(dateTemp, "MM\/dd\/yyyy") & "#)); "
                    ElseIf g_nDatabaseType = 1 Then
