@@ -123,13 +123,14 @@ Partial Public Class ctsOrder
                    End If
                End If
                ' This is reached only when every statement above ran without throwing. On any
-               ' exception the Catch discards it and the function returns False, the Boolean
-               ' default. This method issues no rollback, so statements already run stay applied.
+               ' exception the Catch traces it with version, table and column, and the function
+               ' returns False, the Boolean default. This method issues no rollback, so
+               ' statements already run stay applied.
                ' Because each add is gated by a column lookup, a rerun adds only what is still
                ' missing.
                Check104 = True
            Catch ex As Exception
-
+               System.Diagnostics.Trace.WriteLine("Update " & strVersion & " failed on table [" & strTable & "], column [" & strColumn & "]: " & ex.ToString())
            End Try
 
        End Function
