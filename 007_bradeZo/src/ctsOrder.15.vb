@@ -71,6 +71,7 @@ Partial Public Class ctsOrder
 
         Catch ex As Exception
             ErrEx = ex
+            System.Diagnostics.Trace.TraceError("Update step " & sUpdateVersion & " failed: " & ex.ToString())
         Finally
 
         End Try
