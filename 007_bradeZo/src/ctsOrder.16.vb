@@ -453,7 +453,7 @@ Partial Public Class ctsOrder
 				If g_nDatabaseType = DatabaseTypes.Access Then
 					sSQL = "ALTER TABLE [" & sTable & "] ADD COLUMN [" & sColumnName & "] TEXT(2);"
 				ElseIf g_nDatabaseType = DatabaseTypes.SQLServer Then 
-					sSQL = "ALTER TABLE dbo.[" & sTable & "] ADD [" & sColumnName & "] [nvarchar];"
+					sSQL = "ALTER TABLE dbo.[" & sTable & "] ADD [" & sColumnName & "] [nvarchar](2);"
 				End If
 				BLLDF.ExecuteSQL(DBConnection.Current, sSQL)
 			End If
@@ -529,6 +529,7 @@ Partial Public Class ctsOrder
 			
 			sTable = "MLO002A"
 			
+			nTest = False
 			foundRows = dtColumn.Select("TABLE_NAME = 'MLO002A' AND COLUMN_NAME = 'OrhzusatzCheck6'")
 			
 			If foundRows.Length <= 0 Then
@@ -597,6 +598,7 @@ Partial Public Class ctsOrder
 			
 			sTable = "MLO002A"
 			
+			nTest = False
 			foundRows = dtColumn.Select("TABLE_NAME = 'MLO002A' AND COLUMN_NAME = 'OrhzusatzNum1'")
 			If foundRows.Length <= 0 Then
 				nTest = True
@@ -666,6 +668,7 @@ Partial Public Class ctsOrder
 			
 			sTable = "MLO003"
 			
+			nTest = False
 			foundRows = dtColumn.Select("TABLE_NAME = 'MLO003' AND COLUMN_NAME = 'Ordnumfield6'")
 			
 			If foundRows.Length <= 0 Then
