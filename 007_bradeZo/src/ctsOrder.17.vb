@@ -71,6 +71,12 @@ Partial Public Class ctsOrder
 					' The index is created only when dtIndex does not already list DebTranNr1Key.
 					blnIndex = arrRows.Length <= 0
 					
+					arrRows = dtColumn.Select("TABLE_NAME = 'MLD005' AND COLUMN_NAME = 'DebTranNr1'")
+					blnField = arrRows.Length <= 0
+					
+					arrRows = dtColumn.Select("TABLE_NAME = 'MLD005' AND COLUMN_NAME = 'DebTranNr2'")
+					blnField2 = arrRows.Length <= 0
+					
 					sCheck = "26"
 					sTable = "MLD005"
 					If blnField Then
@@ -647,6 +653,7 @@ Partial Public Class ctsOrder
                     BLLDF.ExecuteSQL(1, sSQL)
 
                     blnError = Check95()
+                    If Not blnError Then Exit Function
 
                     sName = "Adding Field"
 					sMessage = "TranLocBalance"
@@ -686,6 +693,7 @@ Partial Public Class ctsOrder
                                 nLocation = nLastLocation
                                 sLastItem = sItemNumber
                                 dblBalance = 0
+                                blnInsert = False
                                 sSQL = "SELECT Item, Location, Quantity FROM [Alternate Location] WHERE Item = '" & CheckForQuote(sItemNumber) & "' AND Location = " & nLastLocation
                                 dvLocation = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
                                 If dvLocation.Count > 0 Then
@@ -720,9 +728,8 @@ Partial Public Class ctsOrder
                                 ' next older row.
                                 dblBalance = dblBalance - (g_DataFunctions.GetValue(dvDownload.Item(nCount)("TranInwards").ToString, False) - g_DataFunctions.GetValue(dvDownload.Item(nCount)("TranOutwards").ToString, False))
                             End If
-                            ' blnInsert is cleared after every row, so it only skips the row that
-                            ' opened its group.
-                            blnInsert = False
+                            ' blnInsert is cleared only when a group opens, so it skips every row
+                            ' of its group.
                             nCount = nCount + 1
                             If nCount >= dvDownload.Count Then Exit Do
                         Loop
