@@ -445,7 +445,7 @@ Loop1:
 
                                                         nLoop1 = nLoop1 + 1
                                                         If nLoop1 = dvwOutput.Count Then
-                                                            GoTo LoadedMoved
+                                                            GoTo RestartSearch
                                                         End If
                                                         If sItem <> dvwOutput.Item(nLoop1)("TranItemNumber").ToString Or nOrderNumber <> g_DataFunctions.GetValue(dvwOutput.Item(nLoop1)("TranOrderNumber").ToString, False) Then
                                                             GoTo Loop1
@@ -483,7 +483,7 @@ LoadedMoved:
 
 RestartSearch:
                         nLoop1 = nLoop1 + 1
-                        If nLoop1 = dvwOutput.Count Then
+                        If nLoop1 >= dvwOutput.Count Then
                             Exit While
                         End If
                         If sItem <> dvwOutput.Item(nLoop1)("TranItemNumber").ToString Or nOrderNumber <> g_DataFunctions.GetValue(dvwOutput.Item(nLoop1)("TranOrderNumber").ToString, False) Then
@@ -558,7 +558,7 @@ RestartSearch:
                     End While
 
 LoadedMoved2:
-                    If g_DataFunctions.GetValue(dvwOutput.Item(nLoop1)("TranOutwards").ToString, False) > 0 Then
+                    If nLoop1 < dvwOutput.Count AndAlso g_DataFunctions.GetValue(dvwOutput.Item(nLoop1)("TranOutwards").ToString, False) > 0 Then
                         For nDetnum = 1 To nLoop2
                             nLoop1 = nLoop1 + 1
                             If nLoop1 = dvwOutput.Count Then
