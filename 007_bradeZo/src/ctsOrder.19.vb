@@ -313,7 +313,8 @@ Partial Public Class ctsOrder
 
                                         strSQL = "SELECT [Delivery Details].Delivery, "
                                         strSQL = strSQL & "[Delivery Details].[Order], "
-                                        strSQL = strSQL & "[Delivery Details].[Order Key] "
+                                        strSQL = strSQL & "[Delivery Details].[Order Key], "
+                                        strSQL = strSQL & "[Delivery Details].Quantity "
                                         strSQL = strSQL & "FROM [Delivery Details] "
                                         strSQL = strSQL & "WHERE (([Delivery Details].[Order]=" & lOrdnum & "))"
                                         strSQL = strSQL & "AND (([Delivery Details].Delivery=" & lDelNumber & "))"
@@ -335,7 +336,8 @@ Partial Public Class ctsOrder
 
                                                 strSQL = "SELECT [MLO003A].Ordnum, "
                                                 strSQL = strSQL & "[MLO003A].Ordinvoice, "
-                                                strSQL = strSQL & "[MLO003A].Ordkey "
+                                                strSQL = strSQL & "[MLO003A].Ordkey, "
+                                                strSQL = strSQL & "[MLO003A].Ordqtyord "
                                                 strSQL = strSQL & "FROM [MLO003A] "
                                                 strSQL = strSQL & "WHERE (([MLO003A].Ordnum=" & lOrdnum & "))"
                                                 strSQL = strSQL & "AND (([MLO003A].Ordinvoice=" & lOrdnumInv & "))"
@@ -377,12 +379,12 @@ Partial Public Class ctsOrder
                                             End While
                                         End If
 
-                                        ' A match only decides whether the delivery is marked
-                                        ' invoiced. The invoice number written is the order
-                                        ' header's Orhnuminv, not the matched one.
+                                        ' A match decides whether the delivery is marked
+                                        ' invoiced. The invoice number written is the matched
+                                        ' invoice.
                                         If Not lOrdnumInv2 = 0 Then
                                             Fields.SetSQLFields("bSelected", "True", 3)
-                                            Fields.SetSQLFields("Invoice", DT22(0).Item("Orhnuminv").ToString, 0)
+                                            Fields.SetSQLFields("Invoice", lOrdnumInv2.ToString, 0)
                                             ' lLastOrdnum holds the previous row's order, so
                                             ' bLastInv is set only on the first, highest-numbered
                                             ' delivery of each order. Example: order 500 with
