@@ -253,6 +253,7 @@ Partial Public Class ctsOrder
 
 
 		Catch ex As Exception
+			bResult = False
 		End Try
 
 		Return bResult
