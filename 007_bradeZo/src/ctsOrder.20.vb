@@ -156,10 +156,13 @@ Partial Public Class ctsOrder
                 sDescription = "Adding Field"
                 sFieldOrIndexToBeAdded = "Description1"
                 ' Description1Key covers Description1, which is altered below, so the index is
-                ' dropped first and recreated at the end of this block. This DROP statement is the
-                ' same for both database types.
-                sSQL = "DROP INDEX Description1Key ON Units;"
-                BLLDF.ExecuteSQL(1, sSQL)
+                ' dropped first when it exists and recreated at the end of this block. This DROP
+                ' statement is the same for both database types.
+                rows = dtIndex.Select("TABLE_NAME = '" & "Units" & "' AND INDEX_NAME = 'Description1Key'")
+                If rows.Length() > 0 Then
+                    sSQL = "DROP INDEX Description1Key ON Units;"
+                    BLLDF.ExecuteSQL(1, sSQL)
+                End If
                 If g_nDatabaseType = 0 Then 'Access
                     sSQL = "ALTER TABLE [Units] ALTER COLUMN [Description1] TEXT(20);"
                 Else 'SQL
