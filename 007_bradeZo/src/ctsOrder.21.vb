@@ -270,28 +270,30 @@ Partial Public Class ctsOrder
 
                 ' PrimaryKey is dropped before Code is widened and recreated right after, so the
                 ' column is never altered while that index covers it. These three statements must
-                ' keep this order, and the index comes back only if the ALTER before it gets
-                ' through.
+                ' keep this order, and the index is recreated even if the ALTER before it
+                ' fails.
                 sScript = "DROP INDEX PrimaryKey ON [Conditions];"
                 BLLDF.ExecuteSQL(1, sScript)
 
-                If g_nDatabaseType = 0 Then
-                    sScript = "ALTER TABLE [Conditions] ALTER COLUMN [Code] TEXT(4);"
-                Else
-                    sScript = "ALTER TABLE [dbo].[Conditions] ALTER COLUMN [Code] [NVARCHAR](4);"
-                End If
-                BLLDF.ExecuteSQL(1, sScript)
-
-                If g_nDatabaseType = 0 Then
-                    sScript = "CREATE UNIQUE INDEX PrimaryKey ON Conditions (Code) WITH PRIMARY"
-                Else
-                    ' In SQL Server, ON [PRIMARY] names the filegroup. This creates a unique
-                    ' nonclustered index called PrimaryKey, not a primary key constraint. The
-                    ' Access branch above uses WITH PRIMARY, which does make the index the table's
-                    ' primary key.
-                    sScript = "CREATE UNIQUE NONCLUSTERED INDEX PrimaryKey ON Conditions (Code) ON [PRIMARY]"
-                End If
-                BLLDF.ExecuteSQL(1, sScript)
+                Try
+                    If g_nDatabaseType = 0 Then
+                        sScript = "ALTER TABLE [Conditions] ALTER COLUMN [Code] TEXT(4);"
+                    Else
+                        sScript = "ALTER TABLE [dbo].[Conditions] ALTER COLUMN [Code] [NVARCHAR](4);"
+                    End If
+                    BLLDF.ExecuteSQL(1, sScript)
+                Finally
+                    If g_nDatabaseType = 0 Then
+                        sScript = "CREATE UNIQUE INDEX PrimaryKey ON Conditions (Code) WITH PRIMARY"
+                    Else
+                        ' In SQL Server, ON [PRIMARY] names the filegroup. This creates a unique
+                        ' nonclustered index called PrimaryKey, not a primary key constraint. The
+                        ' Access branch above uses WITH PRIMARY, which does make the index the table's
+                        ' primary key.
+                        sScript = "CREATE UNIQUE NONCLUSTERED INDEX PrimaryKey ON Conditions (Code) ON [PRIMARY]"
+                    End If
+                    BLLDF.ExecuteSQL(1, sScript)
+                End Try
 
             End If
 
@@ -1158,12 +1160,13 @@ Partial Public Class ctsOrder
             ' The table name contains spaces, so it is bracketed in the DDL and quoted in the
             ' filter.
             fRow = dtColumn.Select("TABLE_NAME = 'ABC Codes 2' AND COLUMN_NAME = 'Code'")
+            scriptExists = False
 
             If fRow.Length > 0 Then
                 nsize = fRow(0)("CHARACTER_MAXIMUM_LENGTH")
             End If
 
-            If nsize < 4 Then
+            If fRow.Length > 0 AndAlso nsize < 4 Then
 
                 scriptExists = True
 
