@@ -252,6 +252,7 @@ Partial Public Class ctsOrder
             drFC2 = dtColumn.Select("TABLE_NAME = 'Packing'")
             If drFC2.Length > 0 Then
                 drFC2 = dtColumn.Select("TABLE_NAME = 'Packing' AND COLUMN_NAME = 'bLastInv'")
+                lDelRecs = False
                 If drFC2.Length <= 0 Then
                     lDelRecs = True
                 End If
@@ -770,7 +771,7 @@ Partial Public Class ctsOrder
                         ' brackets in both dialects.
                         sSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sFieldname & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = 1 Then
-                        sSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
+                        sSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sFieldname & "] [bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sFieldname & "];"
                     End If
 
                     'Execute SQL
@@ -781,7 +782,7 @@ Partial Public Class ctsOrder
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sFieldname & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = 1 Then
-                        sSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
+                        sSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sFieldname & "] [bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sFieldname & "];"
                     End If
 
                     'Execute SQL
@@ -792,7 +793,7 @@ Partial Public Class ctsOrder
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sFieldname & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = 1 Then
-                        sSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
+                        sSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sFieldname & "] [bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sFieldname & "];"
                     End If
 
                     'Execute SQL
@@ -803,7 +804,7 @@ Partial Public Class ctsOrder
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sFieldname & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = 1 Then
-                        sSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
+                        sSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sFieldname & "] [bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sFieldname & "];"
                     End If
 
                     'Execute SQL
