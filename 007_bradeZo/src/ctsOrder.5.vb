@@ -51,7 +51,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
           End If
 
           ' Each statement is executed on its own. If this one throws, bSelected is not altered,
@@ -63,7 +63,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
           End If
 
           Call BLLDF.ExecuteSQL(1, stSQL)
@@ -92,7 +92,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -103,7 +103,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
           Call BLLDF.ExecuteSQL(1, stSQL)
@@ -116,7 +116,7 @@ Partial Public Class ctsOrder
       Check32 = True
 
     Catch ex As Exception
-
+      System.Diagnostics.Trace.TraceError("Check" & sVersion & " failed on " & sTableName & "." & sColumnName & ": " & ex.Message)
     End Try
 
   End Function
@@ -156,7 +156,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
           End If
 
           Call BLLDF.ExecuteSQL(1, stSQL)
@@ -210,7 +210,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -221,7 +221,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -232,7 +232,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -288,7 +288,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -299,7 +299,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -310,7 +310,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -321,7 +321,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -332,7 +332,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -343,7 +343,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -354,7 +354,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -365,7 +365,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -376,7 +376,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -387,7 +387,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -442,7 +442,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -453,7 +453,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -464,7 +464,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -475,7 +475,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -486,7 +486,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -497,7 +497,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -508,7 +508,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -519,7 +519,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -530,7 +530,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -541,7 +541,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -595,7 +595,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -606,7 +606,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -617,7 +617,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -628,7 +628,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
@@ -639,7 +639,7 @@ Partial Public Class ctsOrder
           If g_nDatabaseType = 0 Then 'SQL SERVER
             stSQL = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "BIT DEFAULT 0 NULL;"
           ElseIf g_nDatabaseType = 1 Then 'ORACLE
-            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL DEFAULT 0;"
+            stSQL = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & sColumnName & "];"
 
           End If
 
