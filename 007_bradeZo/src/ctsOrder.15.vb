@@ -541,7 +541,7 @@ Partial Public Class ctsOrder
                     If g_nDatabaseType = CType(DatabaseType.Access, Short) Then
                         sSql = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & strFieldDescription & "]" & " BIT" & " DEFAULT 0" & " NULL;"
                     ElseIf g_nDatabaseType = CType(DatabaseType.SQLServer, Short) Then
-                        sSql = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN" & " [" & strFieldDescription & "]" & " [bit] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN" & " [" & strFieldDescription & "]" & " [bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & strFieldDescription & "];"
                     End If
                     BLLDF.ExecuteSQL(DatabaseType.SQLServer, sSql)
                 End If
@@ -592,7 +592,7 @@ Partial Public Class ctsOrder
                     If g_nDatabaseType = CType(DatabaseType.Access, Short) Then
                         sSql = "ALTER TABLE [" & sTableName & "] ALTER COLUMN [" & strFieldDescription & "]" & " BIT" & " DEFAULT 0" & " NULL;"
                     ElseIf g_nDatabaseType = CType(DatabaseType.SQLServer, Short) Then
-                        sSql = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN" & " [" & strFieldDescription & "]" & " [bit] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN" & " [" & strFieldDescription & "]" & " [bit] NOT NULL; ALTER TABLE dbo.[" & sTableName & "] ADD DEFAULT 0 FOR [" & strFieldDescription & "];"
                     End If
                     BLLDF.ExecuteSQL(DatabaseType.SQLServer, sSql)
                 End If

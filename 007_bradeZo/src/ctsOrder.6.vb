@@ -71,7 +71,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
                         ' SQL Server statements qualify the table with dbo, while the Access form
                         ' at 69 uses the bare name in brackets.
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -154,7 +154,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -167,7 +167,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -180,7 +180,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -193,7 +193,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -206,7 +206,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -219,7 +219,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -315,7 +315,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -328,7 +328,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -341,7 +341,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -354,7 +354,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -422,7 +422,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -494,7 +494,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -507,7 +507,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -520,7 +520,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -533,7 +533,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -546,7 +546,7 @@ Partial Public Class ctsOrder
                         strSQLAdd = "ALTER TABLE [" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] BIT DEFAULT 0 NULL;"
                         strSQL = strSQLAdd
                     ElseIf g_nDatabaseType = DatabaseType.SQLServer Then
-                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL DEFAULT 0;"
+                        strSQLAdd = "ALTER TABLE dbo.[" & strTable & "] " & "ALTER COLUMN [" & strNewField & "] [bit] NOT NULL; " & "ALTER TABLE dbo.[" & strTable & "] " & "ADD DEFAULT 0 FOR [" & strNewField & "];"
                         strSQL = strSQLAdd
                     End If
 
@@ -654,7 +654,7 @@ Partial Public Class ctsOrder
     End Function
 
     ''' <summary>
-    ''' Adds Code as six characters to Shipment Codes, copies Nr into it on Access only, then builds
+    ''' Adds Code as six characters to Shipment Codes, copies Nr into it on Access and SQL Server, then builds
     ''' index CodeKey on it. Nothing here runs when Code already exists.
     ''' </summary>
     Private Function Check44() As Boolean
@@ -714,9 +714,9 @@ Partial Public Class ctsOrder
                     Call Me.BLLDF.ExecuteSQL(DataAccessType.Admin, strSQL)
 
                     'Update ShipmentCodes with values from the old Nr field
-                    If g_nDatabaseType = DatabaseType.Access Then
-                        ' The copy from Nr runs only for Access, so for every other type the new
-                        ' Code column gets no values here.
+                    If g_nDatabaseType = DatabaseType.Access Or g_nDatabaseType = DatabaseType.SQLServer Then
+                        ' The copy from Nr runs only for Access and SQL Server, so for every other
+                        ' type the new Code column gets no values here.
                         strSQL = "UPDATE [Shipment Codes] SET [Shipment Codes].Code=[Shipment Codes].Nr "
                         Call Me.BLLDF.ExecuteSQL(DataAccessType.Admin, strSQL)
                     End If
