@@ -279,6 +279,7 @@ Partial Public Class ctsOrder
                     End If
                     Call BLLDF.ExecuteSQL(Process.ePurgeProcessing, sSQL)
                 End If
+                bCheckOK = False
                 drwTableData = dtColumn.Select("TABLE_NAME = 'MLO002' AND COLUMN_NAME = 'OrhZeiter'")
                 If drwTableData.Length <= 0 Then
                     bCheckOK = True
@@ -293,6 +294,7 @@ Partial Public Class ctsOrder
                     End If
                     Call BLLDF.ExecuteSQL(Process.ePurgeProcessing, sSQL)
                 End If
+                bCheckOK = False
                 drwTableData = dtColumn.Select("TABLE_NAME = 'MLO002' AND COLUMN_NAME = 'OrhZeitStatus'")
                 If drwTableData.Length <= 0 Then
                     bCheckOK = True
@@ -310,6 +312,7 @@ Partial Public Class ctsOrder
                 End If
                 ' MLO002A gets OrhZeiter and OrhZeitStatus but not Orhusevatcat.
                 sTable = "MLO002A"
+                bCheckOK = False
                 drwTableData = dtColumn.Select("TABLE_NAME = 'MLO002A' AND COLUMN_NAME = 'OrhZeiter'")
                 If drwTableData.Length <= 0 Then
                     bCheckOK = True
@@ -324,6 +327,7 @@ Partial Public Class ctsOrder
                     End If
                     Call BLLDF.ExecuteSQL(Process.ePurgeProcessing, sSQL)
                 End If
+                bCheckOK = False
                 drwTableData = dtColumn.Select("TABLE_NAME = 'MLO002A' AND COLUMN_NAME = 'OrhZeitStatus'")
                 If drwTableData.Length <= 0 Then
                     bCheckOK = True
@@ -507,9 +511,9 @@ Partial Public Class ctsOrder
                     ' statement.
                     sColumn = "SecondaryKey"
                     If (g_nDatabaseType = 0) Then
-                        sSQL = "CREATE INDEX SecondaryKey on [CustDocument] (Cusnum,ReportType,Default)"
+                        sSQL = "CREATE INDEX SecondaryKey on [CustDocument] (Cusnum,ReportType,[Default])"
                     Else
-                        sSQL = "CREATE NONCLUSTERED INDEX SecondaryKey ON [CustDocument] (Cusnum,ReportType,Default) ON [PRIMARY]"
+                        sSQL = "CREATE NONCLUSTERED INDEX SecondaryKey ON [CustDocument] (Cusnum,ReportType,[Default]) ON [PRIMARY]"
                     End If
                     Call BLLDF.ExecuteSQL(Process.ePurgeProcessing, sSQL)
                 End If
