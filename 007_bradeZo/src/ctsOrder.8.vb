@@ -125,8 +125,8 @@ Partial Public Class ctsOrder
     End Function
 
     ''' <summary>
-    ''' Adds Grpbudget and Salesmargin to MLI007 and Artdispqty to MLI001 when missing, and fills
-    ''' Artdispqty through Check60. Missing columns are detected from dtColumn, so each step only
+    ''' Adds Grpbudget and Salesmargin to MLI007 and Artdispqty, Inactive and ArtNodispqty to MLI001
+    ''' when missing, and fills Artdispqty through Check60. Missing columns are detected from dtColumn, so each step only
     ''' runs when its column is absent.
     ''' </summary>
     Private Function Check61() As Boolean
@@ -215,6 +215,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldName & "] [bit] NOT NULL DEFAULT 0;"
                     End If
+                    BLLDF.ExecuteSQL(1, sSQL)
                 End If
 
                 If bArtNoDispQty Then
@@ -225,6 +226,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldName & "] [bit] NOT NULL DEFAULT 0;"
                     End If
+                    BLLDF.ExecuteSQL(1, sSQL)
                 End If
 
                 If bAddSalesMargin Then
