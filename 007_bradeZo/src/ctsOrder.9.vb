@@ -16,8 +16,8 @@ Partial Public Class ctsOrder
         Dim sTable As String
         Dim sSQL As String
         ' Statements run one by one. A failure stops the remaining ones, but earlier changes stay
-        ' applied. True is returned only when every statement completes. Any exception lands in
-        ' the empty Catch, and the function then returns its default, False.
+        ' applied. True is returned only when every statement completes. Any exception is traced
+        ' in the Catch with the field name, and the function then returns its default, False.
         Try
             sIndex = "72"
             sTable = "MLO002A"
@@ -71,7 +71,7 @@ Partial Public Class ctsOrder
 
             Return True
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError("Check72 MLO002A." & sFieldName & ": " & ex.ToString())
         End Try
 
     End Function
@@ -440,7 +440,7 @@ Partial Public Class ctsOrder
 
             Return True
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError("Check" & sIndex & " " & sTable & "." & sFieldName & ": " & ex.ToString())
         End Try
 
     End Function
