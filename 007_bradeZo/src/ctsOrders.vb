@@ -107,11 +107,11 @@ Partial Public Class ctsOrder
 
             '37
             If bCheckField4 = True Then
-                g_sField = "Orhjouum"
+                g_sField = "Orhjounum"
                 If g_nDatabaseType = 0 Then
-                    g_sSql = "ALTER TABLE MLO002 ADD COLUMN Orhjouum LONG;"
+                    g_sSql = "ALTER TABLE MLO002 ADD COLUMN Orhjounum LONG;"
                 Else
-                    g_sSql = "ALTER TABLE MLO002 ADD Orhjouum [int];"
+                    g_sSql = "ALTER TABLE MLO002 ADD Orhjounum [int];"
                 End If
                 BLLDF.ExecuteSQL(First, g_sSql)
             End If
@@ -812,10 +812,14 @@ Partial Public Class ctsOrder
                 If drTemp.Length > 0 Then
                     ' CInt on a DBNull type code throws, which ends the step with False.
                     nArttext2Type = CInt(drTemp(0).Item("DATA_TYPE"))
+                    ' Short text and memo both report 130; only a long column (flag &H80) counts.
+                    If nArttext2Type = 130 AndAlso (CLng(drTemp(0).Item("COLUMN_FLAGS")) And &H80L) = 0 Then
+                        nArttext2Type = 0
+                    End If
                 End If
-                ' Any type code other than 130 causes the conversion. If the column is missing
-                ' from the snapshot, the code stays 0 and the conversion is still attempted. Once
-                ' the reported code is 130, the step skips it.
+                ' Any type code other than 130, or a 130 column that is not long, causes the
+                ' conversion. If the column is missing from the snapshot, the code stays 0 and the
+                ' conversion is still attempted. Once the column is a long 130, the step skips it.
                 bCheckField1 = Not (nArttext2Type = 130)
                 '------------
                 drTemp = dtColumn.Select("TABLE_NAME = 'MLO003' AND COLUMN_NAME = 'Ordoption'")

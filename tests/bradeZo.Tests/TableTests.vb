@@ -207,4 +207,35 @@ Public Class TableTests
         Company("pos")
         Assert.True(New ctPOS(0, BL).CheckPOSTables(25))
     End Sub
+
+    ' The order update as the library example runs it (every step, then RunTableStructureAlways), on
+    ' a file that lacks what the updates add or convert.
+    <Fact>
+    Public Sub OrderUpdateOfAnOldFile()
+        ' The order tables (the update checks none of the three whose key names a missing column) and two of stocks.
+        Dim ord As New ctOrder(0, BL), st As New ctStocks(0, BL)
+        For Each s As String In Enumerable.Range(1, 121).Select(Function(i) ord.GetTableNames(1, i)).Where(Function(t) t <> "" AndAlso Not BL.TableExists(1, t))
+            ord.CreateCompanyTable(s)
+        Next
+        Assert.True(st.CreateCompanyTable("MLI001") And st.CreateCompanyTable("MLI007"))
+        For Each s As String In {"ALTER TABLE MLO002 DROP COLUMN Orhjounum", "ALTER TABLE MLI001 DROP COLUMN Inactive",
+                                 "ALTER TABLE MLI001 DROP COLUMN ArtNodispqty", "DROP INDEX SecondaryKey ON CustDocument",
+                                 "ALTER TABLE CustDocument DROP COLUMN [Default]", "ALTER TABLE Deliveries ALTER COLUMN bLastInv SMALLINT",
+                                 "ALTER TABLE MLO003 ALTER COLUMN Ordarttext2 TEXT(255)"}
+            BL.ExecuteSQL(1, s)
+        Next
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Dim cts As New ctsOrder(0, BL) With {.GlobalVariables = New ixleNia.innFormats With {.g_sDateFormat = Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern}, .DataFunctionsDB = New quanoNex.DataFunctionsDB(False, "", 0, BL), .DataFunctions = New quanoNex.DataFunctions(False, "", 0, BL)}
+        cts.OldVersion = "0000.0000.0000" : cts.CurVersion = "0001.0000.0001"
+        cts.dtIndex1 = con.GetSchema("Indexes") : cts.dtColumn1 = con.GetSchema("Columns")
+        For n As Short = 0 To 202
+            cts.RunTableStructure(cts.GetStructureName(n))
+        Next
+        cts.RunTableStructureAlways()
+        Dim dt As DataTable = con.GetSchema("Columns")
+        ' Orhjounum LONG, the bit flags, a bit bLastInv and a memo Ordarttext2.
+        Assert.Equal({"3", "11", "11", "11", "11", "203"}, {"MLO002.Orhjounum", "MLI001.Inactive", "MLI001.ArtNodispqty", "CustDocument.Default", "Deliveries.bLastInv", "MLO003.Ordarttext2"}.Select(
+                     Function(c) String.Join("", dt.Select("TABLE_NAME + '.' + COLUMN_NAME = '" & c & "'").Select(Function(r) r("DATA_TYPE").ToString))))
+        Assert.Single(con.GetSchema("Indexes").Select("TABLE_NAME = 'CustDocument' AND INDEX_NAME = 'SecondaryKey' AND COLUMN_NAME = 'Default'"))
+    End Sub
 End Class
