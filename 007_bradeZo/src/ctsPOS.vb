@@ -1723,9 +1723,10 @@ Public Class ctsPOS
             End If
 
         Catch ex As Exception
+            Return False
         End Try
 
-        ' Every path ends here, so callers always get True, even after an exception.
+        ' Every path without an exception ends here, so callers get True.
         Return True
 
     End Function
