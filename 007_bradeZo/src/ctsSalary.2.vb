@@ -178,6 +178,7 @@ Partial Public Class ctsSalary
                         SQL = "CREATE NONCLUSTERED INDEX EmpnumChildNameKey ON [Employees Children] " & "(ChildName) ON [PRIMARY]"
                     End If
                     BLLDF.ExecuteSQL(ADO, SQL)
+                    bExist = True
 
             End Select
 
@@ -211,9 +212,9 @@ Partial Public Class ctsSalary
 
                     Dim blnExists As Boolean = False
                     DataRowArray = SchemaTable.Select("TABLE_NAME = '" & TableName & "' AND " & "INDEX_NAME = '" & "EmpnumChildNameKey" & "'")
-                    ' blnExists reflects the snapshot only, so an EmpnumChildNameKey created
-                    ' earlier in this call does not set it.
-                    blnExists = DataRowArray.Length > 0
+                    ' blnExists reflects the snapshot, or an EmpnumChildNameKey created
+                    ' earlier in this call.
+                    blnExists = DataRowArray.Length > 0 OrElse bExist
 
                     ' Drop first, alter, then recreate under the same name, so the column change
                     ' does not run while the index still covers ChildName.
@@ -710,13 +711,14 @@ Partial Public Class ctsSalary
                         SQL = "CREATE NONCLUSTERED INDEX YearKey ON [Salary Info] " & "(Year) ON [PRIMARY]"
                     End If
                     BLLDF.ExecuteSQL(ADO, SQL)
+                    bExist = True
             End Select
 
             'Add the index
             DataRowArray = SchemaTable.Select("TABLE_NAME = '" & TableName & "' AND " & "INDEX_NAME = '" & "YearKey" & "'")
-            ' SchemaTable is the snapshot from before this step, so it does not see a YearKey
-            ' created in the branch above.
-            Select Case DataRowArray.Length
+            ' SchemaTable is the snapshot from before this step, so a YearKey created in the
+            ' branch above is tracked through bExist.
+            Select Case If(bExist, 1, DataRowArray.Length)
                 Case Is <= 0
                     If g_nDatabaseType = DAO Then
                         SQL = "CREATE UNIQUE INDEX YearKey ON [Salary Info] (Year) WITH PRIMARY"
