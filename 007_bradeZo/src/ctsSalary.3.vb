@@ -49,9 +49,9 @@ Partial Public Class ctsSalary
                 End If
                 BLLDF.ExecuteSQL(1, sStatement)
                 If g_nDatabaseType = eDatabaseType.Access Then
-                    sStatement = "CREATE INDEX SalaryTypeKey ON [Annual Table] (Salary Type) "
+                    sStatement = "CREATE INDEX SalaryTypeKey ON [Annual Table] ([Salary Type]) "
                 Else
-                    sStatement = "CREATE NONCLUSTERED INDEX SalaryTypeKey ON [Annual Table] (Salary Type) ON [PRIMARY]"
+                    sStatement = "CREATE NONCLUSTERED INDEX SalaryTypeKey ON [Annual Table] ([Salary Type]) ON [PRIMARY]"
                 End If
                 BLLDF.ExecuteSQL(1, sStatement)
             End If
@@ -83,7 +83,7 @@ Partial Public Class ctsSalary
             sTableName = "MLCTF"
             sTableDescription = "SALxx entries"
             ' SALVR1 matches SAL% but is excluded here, so it survives the cleanup.
-            sStatement = "SELECT * FROM " & sTableName & " WHERE Code <> 'SALVR1' AND Code LIKE 'SAL%'"
+            sStatement = "SELECT * FROM " & sTableName & " WHERE Code <> 'SALVR1' AND Code LIKE 'SAL%' ORDER BY Code"
             dv = BLLDF.ExecuteDataTable(1, sStatement).DefaultView
             If dv.Count > 0 Then
                 i = 0
@@ -213,11 +213,11 @@ Partial Public Class ctsSalary
                 RepTable(16).Name = "Tax Statement"
                 RepTable(16).Filename = "12tax1.crd"
 
-                sStatement = "SELECT * FROM [" & sTableName & "]"
+                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Module = 12"
                 dv = BLLDF.ExecuteDataTable(1, sStatement).DefaultView
-                ' The full list goes only into an empty table. A table that already has rows is
-                ' left as it is, but SALREP is still set below, so later runs take the Else
-                ' branch.
+                ' The full list goes only into a table with no module 12 rows. A table that
+                ' already has such rows is left as it is, but SALREP is still set below, so
+                ' later runs take the Else branch.
                 If dv.Count <= 0 Then
                     ' Data does not exists, insert them
                     Dim dr As CreateutField
@@ -245,10 +245,10 @@ Partial Public Class ctsSalary
             Else
                 ' Just Insert missing Data 
                 ' LineNrs 7 to 11
-                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Report = " & 7
+                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Module = 12 AND Report = " & 7
                 ' Reports 7 to 11 are checked one by one, and each is inserted only when no row
-                ' with that Report number exists. The match is on Report alone, not on Module, so
-                ' a row from another module with the same number stops the insert.
+                ' with that Report number exists. The match is on Module 12 and Report, so a row
+                ' from another module with the same number does not stop the insert.
                 dv = BLLDF.ExecuteDataTable(1, sStatement).DefaultView
                 If dv.Count <= 0 Then
                     ' Data does not exists, insert them
@@ -264,7 +264,7 @@ Partial Public Class ctsSalary
                     arrField = dr.GetSQLFields
                     BLLDF.AddData(1, arrField, sTableName)
                 End If
-                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Report = " & 8
+                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Module = 12 AND Report = " & 8
                 dv = BLLDF.ExecuteDataTable(1, sStatement).DefaultView
                 If dv.Count <= 0 Then
                     ' Data does not exists, insert them
@@ -281,7 +281,7 @@ Partial Public Class ctsSalary
                     BLLDF.AddData(1, arrField, sTableName)
                 End If
 
-                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Report = " & 9
+                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Module = 12 AND Report = " & 9
                 dv = BLLDF.ExecuteDataTable(1, sStatement).DefaultView
                 If dv.Count <= 0 Then
                     ' Data does not exists, insert them
@@ -298,7 +298,7 @@ Partial Public Class ctsSalary
                     BLLDF.AddData(1, arrField, sTableName)
                 End If
 
-                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Report = " & 10
+                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Module = 12 AND Report = " & 10
                 dv = BLLDF.ExecuteDataTable(1, sStatement).DefaultView
                 If dv.Count <= 0 Then
                     ' Data does not exists, insert them
@@ -314,7 +314,7 @@ Partial Public Class ctsSalary
                     arrField = dr.GetSQLFields
                     BLLDF.AddData(1, arrField, sTableName)
                 End If
-                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Report = " & 11
+                sStatement = "SELECT * FROM [" & sTableName & "] WHERE Module = 12 AND Report = " & 11
                 dv = BLLDF.ExecuteDataTable(1, sStatement).DefaultView
                 If dv.Count <= 0 Then
                     ' Data does not exists, insert them
