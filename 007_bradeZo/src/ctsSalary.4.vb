@@ -796,9 +796,9 @@ Partial Public Class ctsSalary
                 BLLDF.ExecuteSQL(DatabaseAccess.SQLexecute, sSql)
 
                 If g_nDatabaseType = DatabaseType.Access Then
-                    sSql = "CREATE INDEX EmpzipcKey ON KK (Empzipc) "
+                    sSql = "CREATE INDEX EmpzipcKey ON [Employee] (Empzipc) "
                 Else
-                    sSql = "CREATE NONCLUSTERED INDEX EmpzipcKey ON KK (Empzipc) ON [PRIMARY]"
+                    sSql = "CREATE NONCLUSTERED INDEX EmpzipcKey ON [Employee] (Empzipc) ON [PRIMARY]"
                 End If
 
                 BLLDF.ExecuteSQL(DatabaseAccess.SQLexecute, sSql)

@@ -173,6 +173,20 @@ Public Class TableTests
                      BL.ExecuteDataTable(1, "SELECT Nr, Code, Hidden FROM [Chart Categories] WHERE Nr > 3 ORDER BY Nr").Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray))
     End Sub
 
+    ' ctsSalary step 22 widens Employee.Empzipc to 10; the index it drops on the way must come back on Employee.
+    <Fact>
+    Public Sub SalaryZipCodeKeepsItsIndex()
+        CheckCompanyTables(New ctSalary(0, BL), New landeTia.SALGlobalVars().SAL_NUM_TABLES_ML)
+        BL.ExecuteSQL(1, "ALTER TABLE [Employee] ALTER COLUMN [Empzipc] TEXT(8)")
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Dim cts As New ctsSalary(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))
+        cts.OldVersion = "0001.0000.0015" : cts.CurVersion = "0001.0000.0016"
+        cts.dtIndex = con.GetSchema("Indexes") : cts.dtColumn = con.GetSchema("Columns")
+        Assert.True(cts.RunTableStructure("CheckTblStruc22"))
+        Assert.Equal(10, CInt(con.GetSchema("Columns", {Nothing, Nothing, "Employee", "Empzipc"}).Rows(0)("CHARACTER_MAXIMUM_LENGTH")))
+        Assert.Single(con.GetSchema("Indexes").Select("TABLE_NAME = 'Employee' AND INDEX_NAME = 'EmpzipcKey'"))
+    End Sub
+
     <Fact>
     Public Sub SupplierZipCodeKeptByUpgrade()
         ' ctAP makes Supzipc 30 wide; the upgrade keeps a 12-character zip code whole.
