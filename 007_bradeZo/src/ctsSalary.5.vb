@@ -24,13 +24,13 @@ Partial Public Class ctsSalary
       Dim strTableName As String
 
       strTableName = "Transaction Header"
-      ' Only ALV2_L is looked up. The four columns below are added together only when ALV2_L is
-      ' missing. If ALV2_L is present, the table is taken to already have all four.
+      ' Each of the four columns below is looked up on its own and added only when it is
+      ' missing, so a table that already has some of them receives only the rest.
       rowT = dtTemp.Select("TABLE_NAME = 'Transaction Header' AND COLUMN_NAME = 'ALV2_L'")
 
       ' An empty result from Select means the column is absent, and that is the only trigger for
       ' adding it.
-      bDoIt = (rowT.Length <= 0)
+      bDoIt = (rowT.Length <= 0) OrElse AnyColumnMissing(strTableName, "ALV2_B", "AHV Freibetrag", "NAHV Pflichtig")
       If bDoIt Then
         strColumn = "ALV2_L"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
@@ -39,7 +39,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Transaction Header" & "]" & " ADD" & " [ALV2_L]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "ALV2_B"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "Transaction Header" & "]" & " ADD COLUMN" & " [ALV2_B] DOUBLE;"
@@ -47,7 +47,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Transaction Header" & "]" & " ADD" & " [ALV2_B]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "AHV Freibetrag"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "Transaction Header" & "]" & " ADD COLUMN" & " [AHV Freibetrag] DOUBLE;"
@@ -55,7 +55,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Transaction Header" & "]" & " ADD" & " [AHV Freibetrag]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "NAHV Pflichtig"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "Transaction Header" & "]" & " ADD COLUMN" & " [NAHV Pflichtig] DOUBLE;"
@@ -63,7 +63,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Transaction Header" & "]" & " ADD" & " [NAHV Pflichtig]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
       End If
 
       strTableName = "H Transaction Header"
@@ -71,7 +71,7 @@ Partial Public Class ctsSalary
 
       ' This table is checked independently of Transaction Header, so each of the three tables
       ' can receive the columns on its own.
-      bDoIt = (rowT.Length <= 0)
+      bDoIt = (rowT.Length <= 0) OrElse AnyColumnMissing(strTableName, "ALV2_B", "AHV Freibetrag", "NAHV Pflichtig")
       If bDoIt Then
         strColumn = "ALV2_L"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
@@ -80,7 +80,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "H Transaction Header" & "]" & " ADD" & " [ALV2_L]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "ALV2_B"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "H Transaction Header" & "]" & " ADD COLUMN" & " [ALV2_B] DOUBLE;"
@@ -88,7 +88,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "H Transaction Header" & "]" & " ADD" & " [ALV2_B]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "AHV Freibetrag"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "H Transaction Header" & "]" & " ADD COLUMN" & " [AHV Freibetrag] DOUBLE;"
@@ -96,7 +96,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "H Transaction Header" & "]" & " ADD" & " [AHV Freibetrag]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "NAHV Pflichtig"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "H Transaction Header" & "]" & " ADD COLUMN" & " [NAHV Pflichtig] DOUBLE;"
@@ -104,7 +104,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "H Transaction Header" & "]" & " ADD" & " [NAHV Pflichtig]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
       End If
 
       strTableName = "H Transaction Header DeletedPeriod"
@@ -112,7 +112,7 @@ Partial Public Class ctsSalary
       ' SQL. It must therefore contain no apostrophe and no closing bracket.
       rowT = dtTemp.Select("TABLE_NAME = '" & strTableName & "' AND COLUMN_NAME = 'ALV2_L'")
 
-      bDoIt = (rowT.Length <= 0)
+      bDoIt = (rowT.Length <= 0) OrElse AnyColumnMissing(strTableName, "ALV2_B", "AHV Freibetrag", "NAHV Pflichtig")
       If bDoIt Then
         strColumn = "ALV2_L"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
@@ -121,7 +121,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & strTableName & "]" & " ADD" & " [ALV2_L]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "ALV2_B"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & strTableName & "]" & " ADD COLUMN" & " [ALV2_B] DOUBLE;"
@@ -129,7 +129,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & strTableName & "]" & " ADD" & " [ALV2_B]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "AHV Freibetrag"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & strTableName & "]" & " ADD COLUMN" & " [AHV Freibetrag] DOUBLE;"
@@ -137,7 +137,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & strTableName & "]" & " ADD" & " [AHV Freibetrag]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "NAHV Pflichtig"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & strTableName & "]" & " ADD COLUMN" & " [NAHV Pflichtig] DOUBLE;"
@@ -145,7 +145,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & strTableName & "]" & " ADD" & " [NAHV Pflichtig]" & " [float];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
       End If
 
       ' This line is reached only when every statement above succeeded. Any exception jumps to
@@ -727,8 +727,8 @@ Partial Public Class ctsSalary
   End Function
 
   ''' <summary>
-  ''' Adds eleven newer columns to Salary Types and drops fourteen older ones. All of this is
-  ''' gated on Grouping being absent.
+  ''' Adds eleven newer columns to Salary Types and drops fourteen older ones. Each column is
+  ''' added only while absent from the snapshot and dropped only while listed in it.
   ''' </summary>
   Private Function CheckTblStruc2() As Boolean
     ' An upper bound of 14 gives slots 0 to 14. Slot 0 stays unused and the loop reads 1 to 14,
@@ -759,10 +759,13 @@ Partial Public Class ctsSalary
       oColumnsNames(14) = "Estimate"
 
 
-      ' Grouping stands for the whole block. The eleven ADDs and the drops of the fourteen older
-      ' columns run only while Grouping is missing from the snapshot.
+      ' The block runs while any of the eleven newer columns is missing from the snapshot or any
+      ' of the fourteen older columns is still listed. Each ADD runs only for a missing column.
       row = dtTemp.Select("TABLE_NAME = 'Salary Types' AND COLUMN_NAME = 'Grouping'")
-      bDoIt = (row.Length <= 0)
+      bDoIt = (row.Length <= 0) OrElse AnyColumnMissing("Salary Types", "Type", "Type 1", "Type 2", "Change Sign", "Show in Report", "Show Amount", "Date Entered", "Entered By", "Date Updated", "Updated By")
+      For nIndex = 1 To 14
+        bDoIt = bDoIt OrElse Not ColumnMissing("Salary Types", oColumnsNames(nIndex))
+      Next nIndex
       If bDoIt Then
         Dim strColumn As String
         strTableName = "Salary Types"
@@ -774,7 +777,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Grouping] [int];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
 
         strColumn = "Type"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
@@ -783,7 +786,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Type] [int];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
 
         strColumn = "Type 1"
 
@@ -793,7 +796,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Type 1] [int];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
 
         strColumn = "Type 2"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
@@ -802,7 +805,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Type 2] [int];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "Change Sign"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           ' There is no default here, so on SQL Server existing rows get NULL in Change Sign.
@@ -812,7 +815,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Change Sign] [bit];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "Show in Report"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD COLUMN [Show in Report] BIT DEFAULT 0 NULL;"
@@ -820,7 +823,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Show in Report] [bit] NOT NULL DEFAULT 0;"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "Show Amount"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD COLUMN [Show Amount] BIT DEFAULT 0 NULL;"
@@ -828,7 +831,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Show Amount] [bit] NOT NULL DEFAULT 0;"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
 
         strColumn = "Date Entered"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
@@ -837,7 +840,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Date Entered] [datetime];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "Entered By"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD COLUMN [Entered By] TEXT(10);"
@@ -845,7 +848,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Entered By] [nvarchar](10);"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "Date Updated"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD COLUMN [Date Updated] DATETIME;"
@@ -853,7 +856,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Date Updated] [datetime];"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         strColumn = "Updated By"
         If (g_nDatabaseType = DatabaseTypeEnum.DBTYP_MSACCESS) Then
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD COLUMN [Updated By] TEXT(10);"
@@ -861,7 +864,7 @@ Partial Public Class ctsSalary
           strSQL = "ALTER TABLE [" & "Salary Types" & "]" & " ADD [Updated By] [nvarchar](10);"
         End If
 
-        BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
+        If ColumnMissing(strTableName, strColumn) Then BLLDF.ExecuteSQL(SQLQueryType.NoSelect, strSQL)
         ' Each old column is dropped only if the snapshot lists it. Columns that are already
         ' gone are skipped rather than sent to DROP COLUMN.
         For nIndex = 1 To 14
@@ -883,6 +886,17 @@ Partial Public Class ctsSalary
     Catch ex As Exception
 
     End Try
+  End Function
+
+  Private Function ColumnMissing(ByVal strTableName As String, ByVal strColumn As String) As Boolean
+    Return (dtTemp.Select("TABLE_NAME = '" & strTableName & "' AND COLUMN_NAME = '" & strColumn & "'").Length <= 0)
+  End Function
+
+  Private Function AnyColumnMissing(ByVal strTableName As String, ByVal ParamArray oColumns() As String) As Boolean
+    For Each strName As String In oColumns
+      If ColumnMissing(strTableName, strName) Then Return True
+    Next
+    Return False
   End Function
 
 #End Region
