@@ -246,7 +246,7 @@ Partial Public Class ctsSalary
             If bFound Then
                 strSQL = "ALTER TABLE dbo.[Salary Types] ADD [VAT allowed] bit null"
                 BLLDF.ExecuteSQL(1, strSQL)
-                strSQL = "ALTER TABLE dbo.[Salary Types] ADD CONSTRAINT DF_SalaryTypes_VAT allowed DEFAULT (0) FOR [VAT allowed]"
+                strSQL = "ALTER TABLE dbo.[Salary Types] ADD CONSTRAINT [DF_SalaryTypes_VAT allowed] DEFAULT (0) FOR [VAT allowed]"
                 BLLDF.ExecuteSQL(1, strSQL)
             End If
             foundRows = dtTemp.Select("TABLE_NAME = 'Salary Types' AND COLUMN_NAME = 'Remarks'")
@@ -416,11 +416,15 @@ Partial Public Class ctsSalary
             Try
                 sVersion = Split(CurVer1, ".")
                 sVersion1 = Split(OldVer1, ".")
-                ' Only the third dot-separated part of each version is compared. For CurVer
-                ' "2.1.45" and OldVer "2.1.44", 44 < 45 and the update runs. For CurVer
-                ' "3.0.1" and OldVer "2.9.50", 50 < 1 is false and it is skipped.
-                nOldVersion = Val(sVersion1(2).ToString)
-                nVersionNo = Val(sVersion(2).ToString)
+                ' The first three dot-separated parts are compared in order, and the first
+                ' part that differs decides. For CurVer "2.1.45" and OldVer "2.1.44", 44 < 45
+                ' and the update runs. For CurVer "3.0.1" and OldVer "2.9.50", 2 < 3 and it
+                ' runs as well. A missing part of OldVer counts as 0.
+                For i As Integer = 0 To 2
+                    nVersionNo = Val(sVersion(i).ToString)
+                    nOldVersion = Val(sVersion1(i).ToString)
+                    If nOldVersion <> nVersionNo Then Exit For
+                Next
             Catch ex As Exception
                 nOldVersion = 0
             End Try

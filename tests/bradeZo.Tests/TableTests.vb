@@ -180,7 +180,7 @@ Public Class TableTests
         BL.ExecuteSQL(1, "ALTER TABLE [Employee] ALTER COLUMN [Empzipc] TEXT(8)")
         Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
         Dim cts As New ctsSalary(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))
-        cts.OldVersion = "0001.0000.0015" : cts.CurVersion = "0001.0000.0016"
+        cts.OldVersion = "0001.0009.0050" : cts.CurVersion = "0002.0000.0001" ' a new major version with a lower third part
         cts.dtIndex = con.GetSchema("Indexes") : cts.dtColumn = con.GetSchema("Columns")
         Assert.True(cts.RunTableStructure("CheckTblStruc22"))
         Assert.Equal(10, CInt(con.GetSchema("Columns", {Nothing, Nothing, "Employee", "Empzipc"}).Rows(0)("CHARACTER_MAXIMUM_LENGTH")))
