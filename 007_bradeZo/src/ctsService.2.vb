@@ -752,6 +752,7 @@ Partial Public Class ctsService
             Check43 = True
 
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError("Check43: " & ex.ToString())
         End Try
 
     End Function
