@@ -15,7 +15,7 @@ Partial Public Class ctsService
 #Region "Check for Version 42.00.00.00"
 	''' <summary>
 	''' Brings the PlanSchedule and TechnicalPersonS tables up to version 42. It returns True when
-	''' every step runs and False when any step throws, since the empty Catch leaves the default
+	''' every step runs and False when any step throws, since the Catch only traces and leaves the default
 	''' return value. Every column step is skipped when the snapshot has no PlanSchedule table,
 	''' including the TechnicalPersonS steps.
 	''' </summary>
@@ -42,9 +42,9 @@ Partial Public Class ctsService
 					' gives False.
 					nCount = CType(datarow(0).Item("CHARACTER_MAXIMUM_LENGTH"), Short)
 				End If
-				' nCount starts at 0, so when PhoneIns is absent the check is True and the ALTER
-				' still runs.
-				bCheckNeeded = (nCount < 250)
+				' nCount starts at 0, so the check also requires that PhoneIns was found before
+				' the ALTER runs.
+				bCheckNeeded = (datarow.Length > 0 AndAlso nCount < 250)
 				If bCheckNeeded = True Then
 					If g_nDatabaseType = workstationType.ACCESS Then
 						SQLStr = "ALTER TABLE PlanSchedule ALTER COLUMN PhoneIns TEXT(250);"
@@ -60,7 +60,7 @@ Partial Public Class ctsService
 				If datarow.Length > 0 Then
 					nCount = CType(datarow(0).Item("CHARACTER_MAXIMUM_LENGTH"), Short)
 				End If
-				bCheckNeeded = (nCount < 250)
+				bCheckNeeded = (datarow.Length > 0 AndAlso nCount < 250)
 				If bCheckNeeded = True Then
 					If g_nDatabaseType = workstationType.ACCESS Then
 						SQLStr = "ALTER TABLE PlanSchedule ALTER COLUMN PhoneNr TEXT(250);"
@@ -281,7 +281,7 @@ Partial Public Class ctsService
 			Return True
 
 		Catch ex As Exception
-
+			System.Diagnostics.Trace.TraceError(csMODULE & " (" & sTable & "): " & ex.ToString())
 		End Try
 
 	End Function
