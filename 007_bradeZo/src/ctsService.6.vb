@@ -310,7 +310,7 @@ Partial Public Class ctsService
                     If (g_nDatabaseType = 0) Then
                         SQLtoExecute = "ALTER TABLE PlanSchedule ALTER COLUMN Check1 BIT DEFAULT 0 NULL;"
                     ElseIf (g_nDatabaseType = 1) Then
-                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check1 BIT NOT NULL DEFAULT 0;"
+                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check1 BIT NOT NULL; ALTER TABLE dbo.PlanSchedule ADD DEFAULT 0 FOR Check1;"
                     End If
                     ' Only types 0 and 1 fill SQLtoExecute; for any other value the empty string
                     ' is still passed to ExecuteSQL.
@@ -326,9 +326,9 @@ Partial Public Class ctsService
                 If bHasDefault = False Then
                     Dim SQLtoExecute As String = String.Empty
                     If (g_nDatabaseType = 0) Then
-                        SQLtoExecute = "ALTER TABLE PlanSchedule ADD Check2 BIT DEFAULT 0 NULL;"
+                        SQLtoExecute = "ALTER TABLE PlanSchedule ALTER COLUMN Check2 BIT DEFAULT 0 NULL;"
                     ElseIf (g_nDatabaseType = 1) Then
-                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check2 DEFAULT False;"
+                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check2 BIT NOT NULL; ALTER TABLE dbo.PlanSchedule ADD DEFAULT 0 FOR Check2;"
                     End If
                     BLLDF.ExecuteSQL(CommandType.Text, SQLtoExecute)
                 End If
@@ -342,7 +342,7 @@ Partial Public Class ctsService
                     If (g_nDatabaseType = 0) Then
                         SQLtoExecute = "ALTER TABLE PlanSchedule ALTER COLUMN Check3 BIT DEFAULT 0 NULL;"
                     ElseIf (g_nDatabaseType = 1) Then
-                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check3 BIT NOT NULL DEFAULT 0;"
+                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check3 BIT NOT NULL; ALTER TABLE dbo.PlanSchedule ADD DEFAULT 0 FOR Check3;"
                     End If
                     BLLDF.ExecuteSQL(CommandType.Text, SQLtoExecute)
                 End If
@@ -356,7 +356,7 @@ Partial Public Class ctsService
                     If (g_nDatabaseType = 0) Then
                         SQLtoExecute = "ALTER TABLE PlanSchedule ALTER COLUMN Check4 BIT DEFAULT 0 NULL;"
                     ElseIf (g_nDatabaseType = 1) Then
-                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check4 BIT NOT NULL DEFAULT 0;"
+                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check4 BIT NOT NULL; ALTER TABLE dbo.PlanSchedule ADD DEFAULT 0 FOR Check4;"
                     End If
                     BLLDF.ExecuteSQL(CommandType.Text, SQLtoExecute)
                 End If
@@ -370,7 +370,7 @@ Partial Public Class ctsService
                     If (g_nDatabaseType = 0) Then
                         SQLtoExecute = "ALTER TABLE PlanSchedule ALTER COLUMN Check5 BIT DEFAULT 0 NULL;"
                     ElseIf (g_nDatabaseType = 1) Then
-                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check5 BIT NOT NULL DEFAULT 0;"
+                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check5 BIT NOT NULL; ALTER TABLE dbo.PlanSchedule ADD DEFAULT 0 FOR Check5;"
                     End If
                     BLLDF.ExecuteSQL(CommandType.Text, SQLtoExecute)
                 End If
@@ -384,7 +384,7 @@ Partial Public Class ctsService
                     If (g_nDatabaseType = 0) Then
                         SQLtoExecute = "ALTER TABLE PlanSchedule ALTER COLUMN Check6 BIT DEFAULT 0 NULL;"
                     ElseIf (g_nDatabaseType = 1) Then
-                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check6 BIT NOT NULL DEFAULT 0;"
+                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check6 BIT NOT NULL; ALTER TABLE dbo.PlanSchedule ADD DEFAULT 0 FOR Check6;"
                     End If
                     BLLDF.ExecuteSQL(CommandType.Text, SQLtoExecute)
                 End If
@@ -398,7 +398,7 @@ Partial Public Class ctsService
                     If (g_nDatabaseType = 0) Then
                         SQLtoExecute = "ALTER TABLE PlanSchedule ALTER COLUMN Check7 BIT DEFAULT 0 NULL;"
                     ElseIf (g_nDatabaseType = 1) Then
-                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check7 BIT NOT NULL DEFAULT 0;"
+                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check7 BIT NOT NULL; ALTER TABLE dbo.PlanSchedule ADD DEFAULT 0 FOR Check7;"
                     End If
                     BLLDF.ExecuteSQL(CommandType.Text, SQLtoExecute)
                 End If
@@ -412,7 +412,7 @@ Partial Public Class ctsService
                     If (g_nDatabaseType = 0) Then
                         SQLtoExecute = "ALTER TABLE PlanSchedule ALTER COLUMN Check8 BIT DEFAULT 0 NULL;"
                     ElseIf (g_nDatabaseType = 1) Then
-                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check8 BIT NOT NULL DEFAULT 0;"
+                        SQLtoExecute = "ALTER TABLE dbo.PlanSchedule ALTER COLUMN Check8 BIT NOT NULL; ALTER TABLE dbo.PlanSchedule ADD DEFAULT 0 FOR Check8;"
                     End If
                     BLLDF.ExecuteSQL(CommandType.Text, SQLtoExecute)
                 End If
