@@ -316,9 +316,9 @@ Partial Public Class ctsService
                     nDataTypeText = CInt(schTblRow(0)("DATA_TYPE"))
                 End If
 
-                ' The ALTER runs whenever DATA_TYPE differs from 130. If ChartOfAccounts is not in
-                ' the schema, nDataTypeText stays 0 and the ALTER is still issued.
-                bExists = nDataTypeText <> 130
+                ' The ALTER runs when ChartOfAccounts is in the schema and its DATA_TYPE differs
+                ' from 130. If the column is not in the schema, no ALTER is issued.
+                bExists = schTblRow.Length > 0 AndAlso nDataTypeText <> 130
                 If bExists Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE [ServiceReporting] ALTER COLUMN [ChartOfAccounts] TEXT(10);"
