@@ -57,7 +57,7 @@ Partial Public Class ctsService
         End Set
     End Property
 	''' <summary>
-	''' Set this before RunTableStructure. Its third dot-separated part is compared with CurVersion.
+	''' Set this before RunTableStructure. Its first three dot-separated parts are compared with CurVersion.
 	''' </summary>
 	Public WriteOnly Property OldVersion() As String
 		Set(ByVal Value As String)
@@ -115,17 +115,20 @@ Partial Public Class ctsService
                 sSplit1 = Split(OldVer1, ".")
 
 
-                ' Only the third dot-separated segment of each version is compared, so "5.2.17"
-                ' against an old "5.2.9" gives 17 > 9 and the check runs. Major and minor parts
-                ' are ignored, so "6.0.3" against "5.9.8" gives 3 < 8 and nothing runs.
-                oldVersion1 = Val(sSplit1(2).ToString)
-                newversion1 = Val(sSplit(2).ToString)
+                ' The first three dot-separated segments are compared in order, and the first
+                ' that differs decides: "5.2.17" against an old "5.2.9" gives 17 > 9, and "6.0.3"
+                ' against "5.9.8" gives 6 > 5, so the check runs. A missing old segment counts as 0.
+                For i As Integer = 0 To 2
+                    newversion1 = Val(sSplit(i).ToString)
+                    oldVersion1 = Val(sSplit1(i).ToString)
+                    If oldVersion1 <> newversion1 Then Exit For
+                Next
             Catch ex1 As Exception
                 oldVersion1 = 0
 				
 			End Try
 			
-			' Strict less-than, so equal third segments skip the check.
+			' Strict less-than, so equal versions skip the check.
 			If oldVersion1 < newversion1 Then
 				' Each name must match a string from GetStructureName exactly. A name with no Case
 				' here does nothing and returns True.

@@ -187,6 +187,18 @@ Public Class TableTests
         Assert.Single(con.GetSchema("Indexes").Select("TABLE_NAME = 'Employee' AND INDEX_NAME = 'EmpzipcKey'"))
     End Sub
 
+    ' ctsService step 42 adds PlanSchedule.SynchOutlook, also when the module has no version stamp yet.
+    <Fact>
+    Public Sub ServiceUpdateWithoutVersionStamp()
+        CheckCompanyTables(New ctService(0, BL), 121)
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Dim cts As New ctsService(0, BL)
+        cts.OldVersion = "" : cts.CurVersion = "0001.0000.0001"
+        cts.dtIndex1 = con.GetSchema("Indexes") : cts.dtColumn1 = con.GetSchema("Columns")
+        Assert.True(cts.RunTableStructure("Check42"))
+        Assert.Contains("SynchOutlook", Columns(1, "PlanSchedule"))
+    End Sub
+
     <Fact>
     Public Sub SupplierZipCodeKeptByUpgrade()
         ' ctAP makes Supzipc 30 wide; the upgrade keeps a 12-character zip code whole.
