@@ -168,6 +168,9 @@ Partial Public Class ctsStocks
                                 End While
 
                                 If Not bInList Then
+                                    If i = UBound(arrQComplete) Then
+                                        ReDim Preserve arrQComplete(i * 2 + 1)
+                                    End If
                                     arrQComplete(i) = oExistOrderItemNumber
                                 End If
 
