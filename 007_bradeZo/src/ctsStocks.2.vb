@@ -33,12 +33,15 @@ Partial Public Class ctsStocks
             Try
                 versions = Split(CurVer1, ".")
                 versions2 = Split(OldVer1, ".")
-                ' Only the third dot-separated segment of each version is compared. For example,
-                ' CurVer1 "2.1.45" and OldVer1 "2.1.40" give 45 > 40, so the check runs. The old
-                ' version is parsed first. If either string has fewer than three segments,
-                ' nVersion stays at 0 and nothing runs.
-                nOldVersion = Val(versions2(2).ToString)
-                nVersion = Val(versions(2).ToString)
+                ' The first three dot-separated segments are compared in order, and the first
+                ' that differs decides. For example, CurVer1 "2.1.45" and OldVer1 "2.1.40" give
+                ' 45 > 40, and "3.0.1" against "2.9.50" gives 3 > 2, so the check runs. A missing
+                ' old segment counts as 0.
+                For i As Integer = 0 To 2
+                    nVersion = Val(versions(i).ToString)
+                    nOldVersion = Val(versions2(i).ToString)
+                    If nOldVersion <> nVersion Then Exit For
+                Next
             Catch ex As Exception
                 nOldVersion = 0
             End Try
