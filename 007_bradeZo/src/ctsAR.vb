@@ -300,18 +300,19 @@ Public Class ctsAR
 
         Try
             Try
-                ' Only the third dot-separated element is compared; the major and minor parts play
-                ' no part. Old "4.1.17" against current "4.1.20" gives 17 < 20, so the version
-                ' checks run. Old "4.1.20" against current "5.0.1" gives 20 < 1, so none of them
-                ' run.
+                ' The first three dot-separated elements are compared in order, and the first
+                ' that differs decides. Old "4.1.17" against current "4.1.20" gives 17 < 20, and
+                ' old "4.1.20" against current "5.0.1" gives 4 < 5, so the version checks run.
                 vCurVer = Split(CurVer1, ".")
                 vOldVer = Split(OldVer1, ".")
-                nOldVer = Val(vOldVer(2).ToString)
-                nCurVer = Val(vCurVer(2).ToString)
+                For i As Integer = 0 To 2
+                    nCurVer = Val(vCurVer(i).ToString)
+                    nOldVer = Val(vOldVer(i).ToString)
+                    If nOldVer <> nCurVer Then Exit For
+                Next
             Catch ex As Exception
-                ' A version string with fewer than three parts makes the indexing throw. nCurVer
-                ' is assigned after nOldVer, so it is still 0 here. The gate then compares 0 < 0
-                ' and every version-gated check is skipped.
+                ' A version string with fewer than three parts makes the indexing throw. A
+                ' missing part of the old version counts as 0.
                 nOldVer = 0
             End Try
 
