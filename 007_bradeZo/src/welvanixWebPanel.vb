@@ -108,16 +108,17 @@ Public Class welvanixWebPanel
             Try
                 CurVerArr = Split(CurVer1, ".")
                 OldVerArr = Split(OldVer1, ".")
-                ' Only the third dot-separated part of each version is compared, and the first two
-                ' parts are ignored. Val reads leading digits, so old "1.2.9" and current "1.2.15"
-                ' give 9 < 15 and the upgrade runs. Old "1.9.8" against current "2.0.3" gives 8 <
-                ' 3, which is false, so nothing runs.
-                CurVerInt = Val(CurVerArr(2).ToString)
-                OldVerInt = Val(OldVerArr(2).ToString)
+                ' The first three dot-separated parts are compared in order, and the first that
+                ' differs decides. Val reads leading digits, so old "1.2.9" and current "1.2.15"
+                ' give 9 < 15 and the upgrade runs, and so does old "1.9.8" against current "2.0.3".
+                For i As Integer = 0 To 2
+                    CurVerInt = Val(CurVerArr(i).ToString)
+                    OldVerInt = Val(OldVerArr(i).ToString)
+                    If OldVerInt <> CurVerInt Then Exit For
+                Next
             Catch ex As Exception
-                ' If the current version has fewer than three parts, CurVerInt stays 0 and nothing
-                ' runs. If only the old version is short or empty, it counts as 0, so any current
-                ' value above 0 runs the upgrade.
+                ' If either version has fewer than three parts, the old version counts as 0, so
+                ' any current value above 0 runs the upgrade.
                 OldVerInt = 0
             End Try
             If OldVerInt < CurVerInt Then
