@@ -113,7 +113,7 @@ Partial Public Class ctsStocks
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
                         ' On SQL Server, NOT NULL makes this ALTER fail while any existing row
                         ' holds NULL in the column.
-                        sSql = "ALTER TABLE dbo.MLG004 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLG004 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLG004 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     ' The three statements run in order. If one throws, the ones after it are
                     ' skipped and the method returns False.
@@ -122,14 +122,14 @@ Partial Public Class ctsStocks
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLG004 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLG004 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLG004 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLG004 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
                     sFieldName = "Vatinvest"
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLG004 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLG004 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLG004 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLG004 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
 
@@ -184,7 +184,7 @@ Partial Public Class ctsStocks
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI001 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI001 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI001 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI001 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     ' A failure here or in either statement below ends the method with False and
                     ' leaves the later columns unchanged.
@@ -193,14 +193,14 @@ Partial Public Class ctsStocks
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI001 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI001 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI001 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI001 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
                     sFieldName = "ArtSetmember"
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI001 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI001 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI001 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI001 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
 
@@ -254,21 +254,21 @@ Partial Public Class ctsStocks
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI002 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI002 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI002 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI002 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
                     sFieldName = "PohReceivedOK"
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI002 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI002 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI002 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI002 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
                     sFieldName = "PohbForCurr"
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI002 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI002 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI002 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI002 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
 
@@ -322,21 +322,21 @@ Partial Public Class ctsStocks
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI003 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI003 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI003 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI003 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
                     sFieldName = "Podprintmemo"
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI003 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI003 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI003 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI003 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
                     sFieldName = "Podfreetext"
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI003 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI003 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI003 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI003 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
 
@@ -389,7 +389,7 @@ Partial Public Class ctsStocks
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE MLI014 ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.MLI014 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.MLI014 ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.MLI014 ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
 
@@ -442,7 +442,7 @@ Partial Public Class ctsStocks
                     If g_nDatabaseType = DatabaseType.dbtAccess Then
                         sSql = "ALTER TABLE Status ALTER COLUMN [" & sFieldName & "] BIT DEFAULT 0 NULL;"
                     ElseIf g_nDatabaseType = DatabaseType.dbtSQLServer Then
-                        sSql = "ALTER TABLE dbo.Status ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL DEFAULT 0;"
+                        sSql = "ALTER TABLE dbo.Status ALTER COLUMN [" & sFieldName & "] [BIT] NOT NULL; ALTER TABLE dbo.Status ADD DEFAULT 0 FOR [" & sFieldName & "];"
                     End If
                     BLLDF.ExecuteSQL(ModuleEnums.DATABASECONNECTION, sSql)
 
