@@ -1,8 +1,8 @@
 Partial Public Class ctsOrder
 
 	''' <summary>
-	''' Runs the named upgrade step only when the stored version's third part is below the
-	''' program's. Returns True for obsolete, unlisted and skipped names, since nothing then
+	''' Runs the named upgrade step only when the stored version is below the program's, compared
+	''' part by part from the left. Returns True for obsolete, unlisted and skipped names, since nothing then
 	''' overwrites the starting value.
 	''' </summary>
 	Public Function RunTableStructure(ByVal sName As String) As Boolean
@@ -28,12 +28,15 @@ Partial Public Class ctsOrder
 				' Val reads the leading digits, so "45b" gives 45.
 				iOldNumber = Val(aryVersion2(2).ToString)
 				iNewNumber = Val(aryVersion1(2).ToString)
+				For i As Integer = 1 To 0 Step -1
+					If Val(aryVersion2(i)) <> Val(aryVersion1(i)) Then iOldNumber = Val(aryVersion2(i)) : iNewNumber = Val(aryVersion1(i))
+				Next
 			Catch ex As Exception
 				iOldNumber = 0
 			End Try
 
-			' Major and minor parts are ignored. Old "2.1.40" against new "2.1.45" runs the step.
-			' Old "2.9.10" against new "3.0.5" does not, because 10 is not below 5. Equal numbers
+			' The first part that differs, from the left, decides. Old "2.1.40" against new
+			' "2.1.45" runs the step, and so does old "2.9.10" against new "3.0.5". Equal versions
 			' run nothing.
 			If iOldNumber < iNewNumber Then
 
