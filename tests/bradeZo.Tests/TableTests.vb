@@ -95,6 +95,8 @@ Public Class TableTests
         Dim full As String() = Columns(1, "MLG000")
         Assert.True(UpdateGL("0006.0002.0014"))
         Assert.Equal(full, Columns(1, "MLG000"))
+        ' Check15 adds the report types 5 and 6.
+        Assert.Equal(2, BL.ExecuteDataTable(1, "SELECT * FROM MLG002 WHERE Chrtype IN ('5', '6')").Rows.Count)
         ' Check1 adds AccCalendarStart, only when the version has risen.
         Company("old")
         CheckCompanyTables(New ctGL(0, BL), 35)
@@ -107,6 +109,20 @@ Public Class TableTests
         BL.ExecuteSQL(1, "ALTER TABLE MLG000 DROP COLUMN AccCalendarStart")
         Assert.True(UpdateGL("0005.0009.0016"))
         Assert.Equal(full, Columns(1, "MLG000"))
+    End Sub
+
+    <Fact>
+    Public Sub TextVoucherRebuiltOverOldBackup()
+        ' CheckBkgVoucher: MLG005T with BkgVoucher as text, and an "Old MLG005T" left by an earlier run.
+        CheckCompanyTables(New ctGL(0, BL), 35)
+        BL.ExecuteSQL(1, "ALTER TABLE MLG005T ALTER COLUMN Bkgvoucher TEXT(10)")
+        BL.ExecuteSQL(1, "SELECT * INTO [Old MLG005T] FROM MLG005T")
+        BL.ExecuteSQL(1, "INSERT INTO [Old MLG005T] (BkgTranNr, Bkgvoucher, Bkgvouchseq) VALUES (1, '1', 1)")
+        BL.ExecuteSQL(1, "INSERT INTO MLG005T (BkgTranNr, Bkgvoucher, Bkgvouchseq) VALUES (2, '2', 1)")
+        Assert.True(UpdateGL("0006.0002.0014"))
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Assert.Equal(3, CInt(con.GetSchema("Columns", {Nothing, Nothing, "MLG005T", "Bkgvoucher"}).Rows(0)("DATA_TYPE")))
+        Assert.Equal(2, CInt(BL.ExecuteDataTable(1, "SELECT BkgTranNr FROM MLG005T").Rows.Cast(Of DataRow).Single()(0)))
     End Sub
 
     ' The module 6 upgrade of the program's structure check, one named step.
@@ -130,20 +146,6 @@ Public Class TableTests
         Next
         Assert.True(UpdateAP("Check37", "0006.0002.0014"))
         Assert.Equal(New Object() {#2024-01-11#, #2024-01-31#}, BL.ExecuteDataTable(1, "SELECT Krediscduedate FROM MLK005 ORDER BY Kresupnum").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
-    End Sub
-
-    <Fact>
-    Public Sub TextVoucherRebuiltOverOldBackup()
-        ' CheckBkgVoucher: MLG005T with BkgVoucher as text, and an "Old MLG005T" left by an earlier run.
-        CheckCompanyTables(New ctGL(0, BL), 35)
-        BL.ExecuteSQL(1, "ALTER TABLE MLG005T ALTER COLUMN Bkgvoucher TEXT(10)")
-        BL.ExecuteSQL(1, "SELECT * INTO [Old MLG005T] FROM MLG005T")
-        BL.ExecuteSQL(1, "INSERT INTO [Old MLG005T] (BkgTranNr, Bkgvoucher, Bkgvouchseq) VALUES (1, '1', 1)")
-        BL.ExecuteSQL(1, "INSERT INTO MLG005T (BkgTranNr, Bkgvoucher, Bkgvouchseq) VALUES (2, '2', 1)")
-        Assert.True(UpdateGL("0006.0002.0014"))
-        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
-        Assert.Equal(3, CInt(con.GetSchema("Columns", {Nothing, Nothing, "MLG005T", "Bkgvoucher"}).Rows(0)("DATA_TYPE")))
-        Assert.Equal(2, CInt(BL.ExecuteDataTable(1, "SELECT BkgTranNr FROM MLG005T").Rows.Cast(Of DataRow).Single()(0)))
     End Sub
 
     <Fact>
@@ -263,5 +265,19 @@ Public Class TableTests
         Assert.Equal({"3", "11", "11", "11", "11", "203"}, {"MLO002.Orhjounum", "MLI001.Inactive", "MLI001.ArtNodispqty", "CustDocument.Default", "Deliveries.bLastInv", "MLO003.Ordarttext2"}.Select(
                      Function(c) String.Join("", dt.Select("TABLE_NAME + '.' + COLUMN_NAME = '" & c & "'").Select(Function(r) r("DATA_TYPE").ToString))))
         Assert.Single(con.GetSchema("Indexes").Select("TABLE_NAME = 'CustDocument' AND INDEX_NAME = 'SecondaryKey' AND COLUMN_NAME = 'Default'"))
+    End Sub
+
+    <Fact>
+    Public Sub StructureUpdateRunsOnNewMinorVersion()
+        ' From 6.1.20 to 6.2.15 the third part falls, yet the version rose: the AP and CRM steps run.
+        CheckCompanyTables(New ctAP(0, BL), New priveNor.APGlobalVars().AP_NUM_TABLES_ML)
+        BL.ExecuteSQL(1, "ALTER TABLE MLK005 DROP COLUMN KreTranNr")
+        Assert.True(UpdateAP("Check4", "0006.0001.0020"))
+        Assert.Contains("KreTranNr", Columns(1, "MLK005"))
+        CheckCompanyTables(New ctCRM(0, BL), 121)
+        Dim crm As New ctsCRM(0, BL) With {.OldVersion = "0006.0001.0020", .CurVersion = "0006.0002.0015"}
+        crm.dtColumn1 = New fennoNex.DbCompanyHelperDA().ReturnCon.GetSchema("Columns")
+        Assert.True(crm.RunTableStructure("CheckTblStruc68"))
+        Assert.Contains("Text1", Columns(1, "MLCTF"))
     End Sub
 End Class
