@@ -117,10 +117,10 @@ Partial Public Class ctsStocks
                 If rowArray.Length > 0 Then
                     nMaxLength = CShort(rowArray(0)("CHARACTER_MAXIMUM_LENGTH"))
                 End If
-                ' Only InvFromNum is measured and decides for all four columns. If it already has
-                ' length 30, InvToNum, InvFromDesc and InvToDesc are left as they are, whatever
-                ' their lengths.
-                bSuccess = (nMaxLength = 30)
+                ' All four columns are measured. If any of them has another length, all four
+                ' ALTER statements run.
+                bSuccess = (nMaxLength = 30) AndAlso (GetSchemaColumnLength(sTableName, "InvToNum") = 30) AndAlso _
+                    (GetSchemaColumnLength(sTableName, "InvFromDesc") = 100) AndAlso (GetSchemaColumnLength(sTableName, "InvToDesc") = 100)
                 If Not bSuccess Then
                     sColumnName = "InvFromNum"
                     If g_nDatabaseType = 0 Then
@@ -129,8 +129,8 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[NVARCHAR](30)"
                     End If
                     ' The four statements run in order. An exception in one skips the rest and
-                    ' returns False. Because InvFromNum goes first, once it has reached 30 a later
-                    ' run no longer reaches the other three.
+                    ' returns False. A later run measures all four again and repeats the
+                    ' statements.
                     BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "InvToNum"
@@ -202,8 +202,9 @@ Partial Public Class ctsStocks
                 If rowArray.Length > 0 Then
                     nMaxLength = CShort(rowArray(0)("CHARACTER_MAXIMUM_LENGTH"))
                 End If
-                ' Subartnum alone decides for all three columns, as InvFromNum does in Check93.
-                bSuccess = (nMaxLength = 30)
+                ' All three columns are measured, as in Check93.
+                bSuccess = (nMaxLength = 30) AndAlso (GetSchemaColumnLength(sTableName, "Subsupartnum") = 30) AndAlso _
+                    (GetSchemaColumnLength(sTableName, "Subartdesc") = 100)
                 If Not bSuccess Then
                     sColumnName = "Subartnum"
                     If g_nDatabaseType = 0 Then
@@ -212,7 +213,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE dbo.[" & sTableName & "] ALTER COLUMN [" & sColumnName & "] " & "[NVARCHAR](30)"
                     End If
                     ' Runs before the other two. If it succeeds and a later statement throws, the
-                    ' next run finds Subartnum at 30 and skips the remaining columns.
+                    ' next run measures all three again and repeats the statements.
                     BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "Subsupartnum"
@@ -432,13 +433,12 @@ Partial Public Class ctsStocks
             rowArray = SchemaTableT.Select("TABLE_NAME = 'MLI015'")
             If rowArray.Length > 0 Then
 
-                ' The whole set of eighteen columns is added only when ArtPrice2FC3 is absent. Its
-                ' presence alone is taken to mean all eighteen exist; the others are not looked
-                ' up.
-                rowArray = SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & "ArtPrice2FC3" & "'")
+                ' All eighteen columns are looked up; when any of them is absent, the missing
+                ' ones are added.
+                rowArray = SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME IN ('ArtFC1Price2', 'ArtFC2Price2', 'ArtFC3Price2', 'ArtFC1Price3', 'ArtFC2Price3', 'ArtFC3Price3', 'ArtFC1Price4', 'ArtFC2Price4', 'ArtFC3Price4', 'ArtPrice2FC1', 'ArtPrice2FC2', 'ArtPrice2FC3', 'ArtPrice3FC1', 'ArtPrice3FC2', 'ArtPrice3FC3', 'ArtPrice4FC1', 'ArtPrice4FC2', 'ArtPrice4FC3')")
                 ' bSuccess means "columns must be added" here, the reverse of its use in the
                 ' length test further down.
-                bSuccess = (rowArray.Length <= 0)
+                bSuccess = (rowArray.Length < 18)
                 If bSuccess Then
                     sColumnName = "ArtFC1Price2"
                     ' Only type 0 gets ADD COLUMN ... DOUBLE. Every other type takes the Else
@@ -454,7 +454,7 @@ Partial Public Class ctsStocks
 
                     ' Each ADD runs on its own. If one throws, the Catch skips all later columns
                     ' and the Artnum step.
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC2Price2"
                     If g_nDatabaseType = 0 Then
@@ -463,7 +463,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC3Price2"
                     If g_nDatabaseType = 0 Then
@@ -472,7 +472,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC1Price3"
                     If g_nDatabaseType = 0 Then
@@ -481,7 +481,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC2Price3"
                     If g_nDatabaseType = 0 Then
@@ -490,7 +490,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC3Price3"
                     If g_nDatabaseType = 0 Then
@@ -499,7 +499,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC1Price4"
                     If g_nDatabaseType = 0 Then
@@ -508,7 +508,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC2Price4"
                     If g_nDatabaseType = 0 Then
@@ -517,7 +517,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC3Price4"
                     If g_nDatabaseType = 0 Then
@@ -526,7 +526,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice2FC1"
                     If g_nDatabaseType = 0 Then
@@ -535,7 +535,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice2FC2"
                     If g_nDatabaseType = 0 Then
@@ -544,11 +544,10 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
-                    ' The marker column ArtPrice2FC3 is added eleventh. If an earlier ADD throws,
-                    ' the marker is still missing, so the next run repeats all eighteen ADDs,
-                    ' including columns already added.
+                    ' ArtPrice2FC3 is added here. If an earlier ADD throws, the next run adds only
+                    ' the columns still missing.
                     sColumnName = "ArtPrice2FC3"
                     If g_nDatabaseType = 0 Then
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD COLUMN [" & sColumnName & "] DOUBLE;"
@@ -556,7 +555,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice3FC1"
                     If g_nDatabaseType = 0 Then
@@ -565,7 +564,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice3FC2"
                     If g_nDatabaseType = 0 Then
@@ -574,7 +573,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice3FC3"
                     If g_nDatabaseType = 0 Then
@@ -583,7 +582,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice4FC1"
                     If g_nDatabaseType = 0 Then
@@ -592,7 +591,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice4FC2"
                     If g_nDatabaseType = 0 Then
@@ -601,7 +600,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice4FC3"
                     If g_nDatabaseType = 0 Then
@@ -610,7 +609,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
                 End If
 
                 ' Runs whether or not columns were added above. It reuses bSuccess and nMaxLength,
@@ -748,6 +747,12 @@ Partial Public Class ctsStocks
 
 
     End Function ' Check100
+
+    Private Function GetSchemaColumnLength(ByVal sTable As String, ByVal sColumn As String) As Integer
+        Dim rowArray() As DataRow = SchemaTableT.Select("TABLE_NAME = '" & sTable & "' AND COLUMN_NAME = '" & sColumn & "'")
+        If rowArray.Length > 0 Then Return CInt(rowArray(0)("CHARACTER_MAXIMUM_LENGTH"))
+        Return 0
+    End Function
 
 #End Region
 
