@@ -213,7 +213,7 @@ Partial Public Class ctsStocks
                 ' The index is created after the ALTER COLUMN statements. SQL Server refuses to
                 ' alter a column that an index depends on, so this order must be kept.
                 If g_nDatabaseType = 0 Then
-                    sSQL = "CREATE INDEX Description1Key ON Units (Description1) WITH PRIMARY;"
+                    sSQL = "CREATE INDEX Description1Key ON Units (Description1);"
                 Else
                     sSQL = "CREATE NONCLUSTERED INDEX Description1Key ON Units (Description1) ON [PRIMARY];"
                 End If
@@ -832,8 +832,8 @@ Partial Public Class ctsStocks
 #Region "Updater MDB CheckeGroupcatIDMDB"
 
     ''' <summary>
-    ''' Create1 is never reset between the three checks. Once SortNr is missing, catID and the date
-    ''' columns are also added without regard to their own lookups.
+    ''' Create1 is reset before each of the three checks, so each column group is added only when
+    ''' its own lookup finds it missing.
     ''' </summary>
     Private Function CheckeGroupcatIDMDB() As Boolean
 
@@ -863,6 +863,7 @@ Partial Public Class ctsStocks
 
             End If
 
+            Create1 = False
             Rows = SchemaTableT.Select("TABLE_NAME = 'MLIeGroup' AND COLUMN_NAME = 'catID'")
 
             If Rows.Length <= 0 Then
@@ -881,6 +882,7 @@ Partial Public Class ctsStocks
 
             End If
 
+            Create1 = False
             Rows = SchemaTableT.Select("TABLE_NAME = 'MLIeGroup' AND COLUMN_NAME = 'DateEntered'")
 
             If Rows.Length <= 0 Then
