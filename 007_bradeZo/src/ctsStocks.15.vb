@@ -743,17 +743,20 @@ Partial Public Class ctsStocks
                 End If
                 BLLDF.ExecuteSQL(1, strSQL)
             End If
-            ' ArtGleHarten is added with no schema check and sits outside the inner Try below. Any
-            ' error from this statement goes to the outer Catch, which ends the upgrade at this
-            ' point and returns False.
+            ' ArtGleHarten is added only when the schema lookup shows it missing, and sits outside
+            ' the inner Try below. Any error from this statement goes to the outer Catch, which
+            ' ends the upgrade at this point and returns False.
             strTable = "MLI001"
-            If g_nDatabaseType = 0 Then
-                strSQL = "ALTER TABLE [" & strTable & "] ADD COLUMN [ArtGleHarten] BIT DEFAULT 0 NULL;"
-            Else
-                strSQL = "ALTER TABLE [dbo].[" & strTable & "] ADD [ArtGleHarten] [bit] NOT NULL DEFAULT 0;"
+            rows = SchemaTableT.Select("TABLE_NAME = 'MLI001' AND COLUMN_NAME = 'ArtGleHarten'")
+            If rows.Length <= 0 Then
+                If g_nDatabaseType = 0 Then
+                    strSQL = "ALTER TABLE [" & strTable & "] ADD COLUMN [ArtGleHarten] BIT DEFAULT 0 NULL;"
+                Else
+                    strSQL = "ALTER TABLE [dbo].[" & strTable & "] ADD [ArtGleHarten] [bit] NOT NULL DEFAULT 0;"
+                End If
+                BLLDF.ExecuteSQL(1, strSQL)
             End If
-            BLLDF.ExecuteSQL(1, strSQL)
-            ' The five adds in this block also skip the schema check. The empty Catch hides their
+            ' The five adds in this block skip the schema check. The empty Catch hides their
             ' errors, and the first statement that fails skips whichever adds follow it in the
             ' block.
             Try
