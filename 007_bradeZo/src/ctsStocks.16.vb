@@ -152,6 +152,7 @@ Partial Public Class ctsStocks
                     ' set stock level to current stock level
                     SearchStr = "SELECT Artnum, Artqtyonhand FROM MLI001 WHERE Artnum = '" & CheckForQuote(sItem) & "'"
                     GetStockDV = BLLDF.ExecuteDataTable(1, SearchStr).DefaultView
+                    Array.Clear(nLoc, 0, nLoc.Length)
                     ' The running balance starts from Artqtyonhand, and each location's balance
                     ' starts from its Alternate Location quantity.
                     If GetStockDV.Count > 0 Then
