@@ -12,6 +12,7 @@ Partial Public Class ctsStocks
         Dim dsData As DataView = Nothing
         Dim dtData As DataTable
         Dim drSchema() As DataRow
+        Dim bMoved As Boolean = True
 
 
         'MLI011 D0015
@@ -147,13 +148,14 @@ Partial Public Class ctsStocks
 
                         ' ColumnCreated is set only after the ALTER statement has run, so a
                         ' category is not retried on the next run. If a call in this loop throws,
-                        ' the Catch below ends the loop for all later categories.
+                        ' the Catch below ends the loop for all later categories, the later steps
+                        ' still run, and the method returns False.
                         sSQL = "UPDATE [MLICICategoriesP] SET [MLICICategoriesP].[ColumnCreated] = -1 " & "WHERE [MLICICategoriesP].[Nr] = " & row("Nr").ToString & " "
                         BLLDF.ExecuteSQL(vallaTro.mivelorConnection.eConnectionType_Data, sSQL)
 
                     Next row
                 Catch ex As Exception
-
+                    bMoved = False
                 End Try
 
                 'Deal with Values now
@@ -176,22 +178,22 @@ Partial Public Class ctsStocks
                         aList = Split(sTempSQL, ":;:")
 
                         For nCount = 0 To aList.Length - 1
-                            ' A piece without ";:;" leaves aTemp with one element, so aTemp(1)
-                            ' throws and the Catch ends the value move for all remaining rows, not
-                            ' just this one.
+                            ' A piece without ";:;" leaves aTemp with one element and is skipped.
                             aTemp = Split(aList(nCount), ";:;")
 
                             ' The WHERE matches on MainItem and LinkItem rather than Nr, so every
                             ' row sharing that pair gets the value and is flagged Updated. Columns
                             ' named in aTemp(0) must already exist, which is why the
                             ' column-creation loop runs first.
-                            sSQL = "UPDATE [MLIMainLinkCpyItem] SET [MLIMainLinkCpyItem].[" & aTemp(0) & "] = '" & CheckForQuote(aTemp(1)) & "', [MLIMainLinkCpyItem].[Updated] = -1 " & "WHERE [MLIMainLinkCpyItem].[MainItem] = '" & row("MainItem").ToString.Replace("'", "''") & "' AND [MLIMainLinkCpyItem].[LinkItem] = '" & row("LinkItem").ToString.Replace("'", "''") & "' "
-                            BLLDF.ExecuteSQL(vallaTro.mivelorConnection.eConnectionType_Data, sSQL)
+                            If aTemp.Length > 1 Then
+                                sSQL = "UPDATE [MLIMainLinkCpyItem] SET [MLIMainLinkCpyItem].[" & aTemp(0) & "] = '" & CheckForQuote(aTemp(1)) & "', [MLIMainLinkCpyItem].[Updated] = -1 " & "WHERE [MLIMainLinkCpyItem].[MainItem] = '" & row("MainItem").ToString.Replace("'", "''") & "' AND [MLIMainLinkCpyItem].[LinkItem] = '" & row("LinkItem").ToString.Replace("'", "''") & "' "
+                                BLLDF.ExecuteSQL(vallaTro.mivelorConnection.eConnectionType_Data, sSQL)
+                            End If
                         Next nCount
                     Next row
 
                 Catch ex As Exception
-
+                    bMoved = False
                 End Try
 
                 Try
@@ -393,9 +395,9 @@ Partial Public Class ctsStocks
 
             End Try
 
-            ' The function returns True only when every step got this far. Otherwise it returns
-            ' the default False with no error raised.
-            CheckMLI011SetDescription = True
+            ' The function returns True only when every step got this far and neither the column
+            ' loop nor the value move failed. Otherwise it returns False with no error raised.
+            CheckMLI011SetDescription = bMoved
 
         Catch ex As Exception
         End Try
@@ -435,11 +437,11 @@ Partial Public Class ctsStocks
             If drSchema.Length > 0 Then
                 drSchema = SchemaTableT.Select("TABLE_NAME = 'MLI003' AND COLUMN_NAME = 'Podunit'")
                 If drSchema.Length > 0 Then
-                    ' Here i_nLength holds the DATA_TYPE code rather than a length. Any Podunit
-                    ' whose code is not 130, including a missing column that leaves 0, is altered.
-                    i_nLength = CInt(drSchema(0).Item("DATA_TYPE"))
+                    ' Any Podunit whose length is not 20, including a missing column that leaves
+                    ' 0, is altered.
+                    i_nLength = CInt(drSchema(0).Item("CHARACTER_MAXIMUM_LENGTH"))
                 End If
-                bResult = (i_nLength <> 130)
+                bResult = (i_nLength <> 20)
                 If bResult Then
                     If g_nDatabaseType = 0 Then
                         sSQL = "ALTER TABLE MLI003 ALTER COLUMN [Podunit] TEXT(20);"
