@@ -234,7 +234,7 @@ Partial Public Class ctsStocks
 
 
     ''' <summary>
-    ''' Converts Grpnum on MLI007 to 10-character text unless DATA_TYPE is already 130, then ensures
+    ''' Converts Grpnum on MLI007 to 10-character text unless it is already text of at least 10 characters, then ensures
     ''' the GrpnumKey index.
     ''' </summary>
     Public Function Check23() As Boolean
@@ -260,14 +260,18 @@ Partial Public Class ctsStocks
             Dim rowsT As DataRow() = SchemaTableT.Select("TABLE_NAME = '" & sTdesc & "'")
             If rowsT.Length > 0 Then
 
+                Dim nLength As Integer = 0
                 rowsT = SchemaTableT.Select("TABLE_NAME = '" & sTdesc & "' AND COLUMN_NAME = 'Grpnum'")
                 If rowsT.Length > 0 Then
                     ' If Grpnum is missing, nDType stays 0, which differs from 130, so the ALTER
                     ' runs against a missing column and the check returns False.
                     nDType = CType(rowsT(0)("DATA_TYPE"), Integer)
+                    If Not IsDBNull(rowsT(0)("CHARACTER_MAXIMUM_LENGTH")) Then
+                        nLength = CType(rowsT(0)("CHARACTER_MAXIMUM_LENGTH"), Integer)
+                    End If
                 End If
 
-                bDType = (nDType <> 130)
+                bDType = (nDType <> 130) OrElse (nLength < 10)
 
                 If bDType Then
 
@@ -447,14 +451,18 @@ Partial Public Class ctsStocks
             Dim rowsT As DataRow() = SchemaTableT.Select("TABLE_NAME = '" & sTdesc & "'")
             If rowsT.Length > 0 Then
 
+                Dim nLength As Integer = 0
                 rowsT = SchemaTableT.Select("TABLE_NAME = '" & sTdesc & "' AND COLUMN_NAME = 'Artgroup'")
                 If rowsT.Length > 0 Then
                     ' If Artgroup is missing, nDType stays 0, so the ALTER runs against a missing
                     ' column and the check returns False.
                     nDType = CType(rowsT(0)("DATA_TYPE"), Integer)
+                    If Not IsDBNull(rowsT(0)("CHARACTER_MAXIMUM_LENGTH")) Then
+                        nLength = CType(rowsT(0)("CHARACTER_MAXIMUM_LENGTH"), Integer)
+                    End If
                 End If
 
-                bDType = (nDType <> 130)
+                bDType = (nDType <> 130) OrElse (nLength < 10)
 
                 If bDType Then
 
@@ -529,13 +537,17 @@ Partial Public Class ctsStocks
 
             If rowsT.Length > 0 Then
 
+                Dim nLength As Integer = 0
                 rowsT = SchemaTableT.Select("TABLE_NAME = '" & sTdesc & "' AND COLUMN_NAME = 'Artdesl1ex'")
                 If rowsT.Length > 0 Then
-                    ' Only Artdesl1ex's type decides; Artdesl2ex and Artdesl3ex are converted
-                    ' along with it whenever it differs from 130.
+                    ' Only Artdesl1ex's type and length decide; Artdesl2ex and Artdesl3ex are
+                    ' converted along with it whenever it is not already a long text column.
                     nDType = CType(rowsT(0)("DATA_TYPE"), Integer)
+                    If Not IsDBNull(rowsT(0)("CHARACTER_MAXIMUM_LENGTH")) Then
+                        nLength = CType(rowsT(0)("CHARACTER_MAXIMUM_LENGTH"), Integer)
+                    End If
                 End If
-                bDType = (nDType <> 130)
+                bDType = (nDType <> 130) OrElse (nLength > 0 AndAlso nLength <= 20)
                 If bDType Then
                     'Changing Artdesl1ex,Artdesl2ex,Artdesl3ex datatype from TEXT(20) to MEMO(255)
                     sTmp = "Checking DATATYPE"
