@@ -176,7 +176,7 @@ Check75_3:
 
                                                             nPosn = nPosn + 1
                                                             If nPosn = rsRecalc.Count Then
-                                                                GoTo Check75_1
+                                                                GoTo Check75_9
                                                             Else
                                                                 If sItemNumber <> rsRecalc(nPosn)("TranItemNumber").ToString Or nOrdNum <> g_DataFunctions.GetValue(rsRecalc(nPosn)("TranOrderNumber").ToString, False) Then
                                                                     GoTo Check75_3
@@ -214,7 +214,7 @@ Check75_1:
 ' Moves on by exactly one row, whatever nTotalCount is.
 Check75_2:
                         nPosn = nPosn + 1
-                        If nPosn = rsRecalc.Count Then
+                        If nPosn >= rsRecalc.Count Then
                             GoTo Check75_9
                         Else
                             If sItemNumber <> rsRecalc(nPosn)("TranItemNumber").ToString Or nOrdNum <> g_DataFunctions.GetValue(rsRecalc(nPosn)("TranOrderNumber").ToString, False) Then
@@ -288,7 +288,7 @@ Check75_98:
 
                                 nPosn = nPosn + 1
                                 If nPosn = rsRecalc.Count Then
-                                    GoTo Check75_4
+                                    GoTo Check75_9
                                 Else
                                     If sItemNumber <> rsRecalc(nPosn)("TranItemNumber").ToString Or nOrdNum <> g_DataFunctions.GetValue(rsRecalc(nPosn)("TranOrderNumber").ToString, False) Then
                                         GoTo Check75_3
@@ -352,7 +352,7 @@ Check75_10:
             ' Both stocktake quantities are set in one statement.
             sSQL = "UPDATE [Alternate Location] SET "
             sSQL = sSQL & "[Alternate Location].[Artqtylastcou]=0, [Alternate Location].[Artqtyfreeze]=0 "
-            sSQL = sSQL & "WHERE (([Alternate Location].[Artqtylastcou]=NULL)) OR (([Alternate Location].[Artqtyfreeze]=NULL));"
+            sSQL = sSQL & "WHERE (([Alternate Location].[Artqtylastcou] Is Null)) OR (([Alternate Location].[Artqtyfreeze] Is Null));"
 
             BLLDF.ExecuteSQL(1, sSQL)
 
