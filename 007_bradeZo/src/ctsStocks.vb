@@ -511,7 +511,7 @@ Partial Public Class ctsStocks
 
             ' When no schema row matches, nMaxChar keeps its default of 0, so the ALTER is still
             ' issued. Existing lengths of 100 or more leave the column untouched.
-            bDB_Exists = nMaxChar < 100
+            bDB_Exists = nMaxChar >= 0 AndAlso nMaxChar < 100
 
             If bDB_Exists = True Then
                 ' Type 0 takes the Access TEXT(n) syntax. Every other value gets the SQL Server
