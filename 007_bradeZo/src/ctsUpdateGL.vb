@@ -199,7 +199,7 @@ Public Class ctsUpdateGL
 			
 			sCorrect = sCorrect And Check23()
 			
-			sCorrect = S129Routines()
+			sCorrect = sCorrect And S129Routines()
 			' Check19 This check commonwized
 			sCorrect = sCorrect And Check19()
 			
@@ -360,7 +360,7 @@ Public Class ctsUpdateGL
 								sDateString = ReturnWhole(dPeriod) & "/01"
 								sMainLine = "SELECT * FROM Budget " _
 															& "Where BudgetAcctNum= '" & Replace(stemp, "'", "''") & "' " _
-															& " AND BudgetPeriod = " & CDate(sDateString) & " "
+															& " AND BudgetPeriod = " & SqlDateLiteral(CDate(sDateString)) & " "
 								dvtemp1 = BLLDF.ExecuteDataTable(1, sMainLine).DefaultView
 								' A row is added only when none exists yet for this account
 								' and date. Running this on every session therefore does not
@@ -406,6 +406,11 @@ Public Class ctsUpdateGL
 			
 		End Try
 		
+	End Function
+	
+	Private Function SqlDateLiteral(ByVal dWhat As Date) As String
+		If g_nDatabaseType = 1 Then Return "'" & Format(dWhat, "yyyyMMdd") & "'"
+		Return "#" & Format(dWhat, "yyyy-MM-dd") & "#"
 	End Function
 	
 	Private Function ReturnWhole(ByVal dWhat As Double) As Double
@@ -818,7 +823,7 @@ Public Class ctsUpdateGL
 			
 			sMainLine = "SELECT Count(MLG003.Chggroup) AS CountOfChggroup "
 			sMainLine = sMainLine & "From MLG003 "
-			sMainLine = sMainLine & "WHERE (((MLG003.Chggroup) Is Not Null Or (MLG003.Chggroup)<>''));"
+			sMainLine = sMainLine & "WHERE (((MLG003.Chggroup) Is Not Null And (MLG003.Chggroup)<>''));"
 			dvTemp = BLLDF.ExecuteDataTable(1, sMainLine).DefaultView
 			
 			If dvTemp.Count <> 0 Then
@@ -829,7 +834,7 @@ Public Class ctsUpdateGL
 			
 			sMainLine = "SELECT Count(MLG003.ChgCode) AS CountOfChgCode "
 			sMainLine = sMainLine & "From MLG003 "
-			sMainLine = sMainLine & "WHERE (((MLG003.ChgCode) Is Not Null Or (MLG003.ChgCode)<>''));"
+			sMainLine = sMainLine & "WHERE (((MLG003.ChgCode) Is Not Null And (MLG003.ChgCode)<>''));"
 			dvTemp = BLLDF.ExecuteDataTable(1, sMainLine).DefaultView
 			
 			If dvTemp.Count <> 0 Then
@@ -864,13 +869,14 @@ Public Class ctsUpdateGL
 			
 			If bCheck Then
 				CompanyMLG003()
+				MLG003.Name = "MLG003"
 				bCheck = BLLDF.CreateTable(1, MLG003)
 				
 				If bCheck Then
-					sMainLine = "SELECT MLG003.* From MLG003 ORDER BY MLG003.Chggroup;"
-					' Rows are read through connection 2, not 1, so that source must still
-					' hold MLG003 after the drop above.
-					dvTemp = BLLDF.ExecuteDataTable(2, sMainLine).DefaultView
+					sMainLine = "SELECT * From [" & sMLG003Temp & "] ORDER BY Chggroup;"
+					' Rows are read back from the temporary table that Step1_MLG003 filled on
+					' connection 1.
+					dvTemp = BLLDF.ExecuteDataTable(1, sMainLine).DefaultView
 					If dvTemp.Count <> 0 Then
 						For nCount = 0 To dvTemp.Count - 1
 							
@@ -1459,8 +1465,9 @@ Public Class ctsUpdateGL
 				If dDiff <> 0 Then
 					dMax = dMax + dDiff
 					sLine = "Bkgvouchseq=" & lMaxLine
-					dvTemp.Find(sLine)
-					If dvTemp.Count <> 0 Then
+					dvTemp.Sort = "Bkgvouchseq"
+					nLine = dvTemp.Find(lMaxLine)
+					If nLine >= 0 Then
 						mvarField = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
 						nLinevat = Val(Format(dvTemp(CInt(nLine)).Item("Bkgvouseqvat").ToString, "{0}"))
 						
@@ -1476,8 +1483,7 @@ Public Class ctsUpdateGL
 						Err.Number = 0
 						If nLinevat <> 0 Then
 							sLine = "Bkgvouchseq=" & nLinevat
-							dvTemp.Find(sLine)
-							If dvTemp.Count <> 0 Then
+							If dvTemp.Find(nLinevat) >= 0 Then
 								mvarField.SetSQLFields("BkgVATBase", CStr(dValue + dMax), 0)
 								arrField = Nothing
 								arrField = mvarField.GetSQLFields()
@@ -1495,8 +1501,9 @@ Public Class ctsUpdateGL
 							End If
 						Else
 							sLine = "Bkgvouseqvat=" & lMaxLine
-							dvTemp.Find(sLine)
-							If dvTemp.Count <> 0 Then
+							dvTemp.Sort = "Bkgvouseqvat"
+							nLine = dvTemp.Find(lMaxLine)
+							If nLine >= 0 Then
 								If nSide = 1 Then
 									dValue = g_DataFunctions.GetValue(Format(dvTemp(CInt(nLine)).Item("BkgAmountcredit").ToString, "{0}"), False)
 								Else
@@ -1514,9 +1521,9 @@ Public Class ctsUpdateGL
 								
 								ReDim Preserve arrWhere(1)
 								arrWhere(1).Name = "Bkgvouchseq"
-								arrWhere(1).Value = " = " & nLinevat
+								arrWhere(1).Value = " = " & lMaxLine
 								
-								sSQL1 = "SELECT * FROM MLG005T Where BkgTranNr= " & lTranNr & "  AND Bkgvouchseq = " & nLinevat & " "
+								sSQL1 = "SELECT * FROM MLG005T Where BkgTranNr= " & lTranNr & "  AND Bkgvouchseq = " & lMaxLine & " "
 								Call BLLDF.UpdateDataWithValidation(1, arrField, "MLG005T", arrWhere, sSQL1)
 							End If
 						End If
@@ -1566,10 +1573,10 @@ Public Class ctsUpdateGL
 			If nDebitCount > nCreditCount Then
 				bSide = True
 			Else
-				bSide = True
+				bSide = False
 			End If
 			
-			ValidateAB = bSide
+			ValidateAB = If(bSide, 2, 1)
 		Catch
 			
 		End Try
@@ -1593,7 +1600,7 @@ Public Class ctsUpdateGL
 			If nDigits = 0 Then
 				nCheck = "0.000009"
 			Else
-				nCheck = "0." & nDigits + 3 & "9"
+				nCheck = "0." & New String("0"c, nDigits + 3) & "9"
 			End If
 			
 			sSQL = sSQL & "SELECT DISTINCTROW " & sUnbal1A & ".Bkgvoucher, "
