@@ -244,7 +244,7 @@ Public Class dBitField
 			
 			' The SQL Server statement always targets [dbo], so rows from other schemas are
 			' skipped.
-			If g_nDatabaseType = 1 Then
+			If g_nDatabaseType <> 0 Then
 				'Task=2785
 				drSelect = dtTable.Select("DATA_TYPE = '11' AND TABLE_SCHEMA = 'dbo'")
 				'End task=2785
