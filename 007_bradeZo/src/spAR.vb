@@ -1653,12 +1653,13 @@ ExitTheFunction:
                         "IF @CurrUnit_FL<=0  " & vbNewLine & _
                         "     SET @CurrUnit_FL = 1 " & vbNewLine & vbNewLine & _
                         "-- Get Exchange Rate " & vbNewLine & _
-                        "SELECT @A_ExchRate_FL=CurExchRate" & vbNewLine & _
+                        "SELECT TOP 1 @A_ExchRate_FL=CurExchRate" & vbNewLine & _
                         "FROM MLF010 " & vbNewLine & _
                         "WHERE CurExchCode=@A_Currency_VC  " & vbNewLine & _
                         "     AND CurExchGrp=@A_Group_VC " & vbNewLine & _
                         "     AND CurExchActive=1 " & vbNewLine & _
-                        "     AND CurExchDate<=@A_Date_DT " & vbNewLine
+                        "     AND CurExchDate<=@A_Date_DT " & vbNewLine & _
+                        "ORDER BY CurExchDate DESC " & vbNewLine
             SQL = SQL & vbNewLine & "-- don't allow Exchange Rate<=0 " & vbNewLine & _
                         "IF @A_ExchRate_FL>0  " & vbNewLine & _
                         "     SET @A_ExchRate_FL=@A_ExchRate_FL/@CurrUnit_FL " & vbNewLine & _
@@ -1730,10 +1731,11 @@ ExitTheFunction:
             SQL = SQL & vbNewLine & "-- Create Cursor " & vbNewLine & _
                         "EXECUTE (@Cursor_VC) " & vbNewLine & vbNewLine & _
                         "-- Exit if cursor can't be created " & vbNewLine & _
-                        "If @@ERROR<>0 " & vbNewLine & _
+                        "SET @Return=@@ERROR " & vbNewLine & _
+                        "If @Return<>0 " & vbNewLine & _
                         "     BEGIN " & vbNewLine & _
                         "     SET @A_ExchRate_FL=1 " & vbNewLine & _
-                        "     RETURN @@ERROR " & vbNewLine & _
+                        "     RETURN @Return " & vbNewLine & _
                         "     END " & vbNewLine & vbNewLine & _
                         "OPEN cur_Currencies  " & vbNewLine & vbNewLine & _
                         "FETCH FROM cur_Currencies " & vbNewLine & _
@@ -1788,7 +1790,8 @@ ExitTheFunction:
                         "SET NOCOUNT ON " & vbNewLine & vbNewLine & _
                         "-- Set default return " & vbNewLine & _
                         "SET @A_Unit_FL = 1 " & vbNewLine & vbNewLine & _
-                        "DECLARE @Cursor_VC varchar(1000) " & vbNewLine & vbNewLine & _
+                        "DECLARE @Cursor_VC varchar(1000) " & vbNewLine & _
+                        "DECLARE @Err_IN int " & vbNewLine & vbNewLine & _
                         "-- Dynamically create Cursor statement " & vbNewLine
             SQL = SQL & vbNewLine & "SET @Cursor_VC = ' " & vbNewLine & _
                         "DECLARE cur_Currencies CURSOR GLOBAL " & vbNewLine & _
@@ -1797,8 +1800,9 @@ ExitTheFunction:
                         "-- Create Cursor " & vbNewLine & _
                         "EXECUTE (@Cursor_VC) " & vbNewLine & vbNewLine & _
                         "-- Exit if cursor can't be created " & vbNewLine & _
-                        "If @@ERROR<>0 " & vbNewLine & _
-                        "     RETURN @@ERROR " & vbNewLine & vbNewLine & _
+                        "SET @Err_IN=@@ERROR " & vbNewLine & _
+                        "If @Err_IN<>0 " & vbNewLine & _
+                        "     RETURN @Err_IN " & vbNewLine & vbNewLine & _
                         "DECLARE @Curr_VC varchar(3) " & vbNewLine & _
                         "DEClARE @CurrUnit_FL float " & vbNewLine & vbNewLine & _
                         "OPEN cur_Currencies " & vbNewLine & vbNewLine & _
@@ -1870,6 +1874,10 @@ ExitTheFunction:
             SQL = SQL & _
                         "-- SET Default Return Value " & _
                         vbNewLine & "SET @Return_IN = 0 " & vbNewLine & _
+                        vbNewLine & "-- Hold [Open Forms] until the entry is written " & _
+                        vbNewLine & "SET XACT_ABORT ON " & _
+                        vbNewLine & "BEGIN TRAN " & _
+                        vbNewLine & "SELECT @RecordNr_IN=COUNT(*) FROM [Open Forms] WITH (TABLOCKX, HOLDLOCK) " & vbNewLine & _
                         vbNewLine & "-- Declare Cursor from [Open Forms] " & _
                         vbNewLine & "DECLARE Records_CUR CURSOR LOCAL " & _
                         vbNewLine & "SCROLL KEYSET OPTIMISTIC " & _
@@ -1894,7 +1902,7 @@ ExitTheFunction:
             SQL = SQL & "                CASE @Record_VC " & _
                         vbNewLine & "                    WHEN '-1' THEN 1    -- table locked " & _
                         vbNewLine & "                    WHEN @A_RecordNr_VC THEN 2  -- same record already locked " & _
-                        vbNewLine & "                    ELSE 0 " & _
+                        vbNewLine & "                    ELSE @Return_IN " & _
                         vbNewLine & "                END " & _
                         vbNewLine & "            END " & _
                         vbNewLine & "        IF @RecordNr_IN=-1  -- Lock table " & _
@@ -1905,14 +1913,14 @@ ExitTheFunction:
                         vbNewLine & "                    WHEN '-1' THEN 1    -- table locked " & _
                         vbNewLine & "                    WHEN '-2' THEN 2    -- another user is adding a record with lock " & _
                         vbNewLine & "                    WHEN '-3' THEN 2    -- another user is adding a record " & _
-                        vbNewLine & "                    ELSE 0 " & _
+                        vbNewLine & "                    ELSE @Return_IN " & _
                         vbNewLine & "                END " & vbNewLine
             SQL = SQL & "        IF @RecordNr_IN=-3  -- Add record " & _
                         vbNewLine & "            SELECT @Return_IN = " & _
                         vbNewLine & "                CASE @Record_VC " & _
                         vbNewLine & "                    WHEN '-1' THEN 1    -- table locked " & _
                         vbNewLine & "                    WHEN '-2' THEN 2    -- another user is adding a record with lock " & _
-                        vbNewLine & "                    ELSE 0 " & _
+                        vbNewLine & "                    ELSE @Return_IN " & _
                         vbNewLine & "                END " & _
                         vbNewLine & "        END " & vbNewLine
             SQL = SQL & "    IF @ID_VC>@A_IDNr_VC " & _
@@ -1927,7 +1935,8 @@ ExitTheFunction:
                         "    BEGIN " & vbNewLine & _
                         "    INSERT INTO [Open Forms] ([ID Nr], [Record Nr]) " & vbNewLine & _
                         "    VALUES  (@A_IDNr_VC, @A_RecordNr_VC) " & vbNewLine & _
-                        "    END " & vbNewLine
+                        "    END " & vbNewLine & _
+                        "COMMIT TRAN " & vbNewLine
             BLLDF.ExecuteSQL(1, SQL)
             CreateSP1 = True
         Catch ex As Exception
@@ -1951,7 +1960,7 @@ ExitTheFunction:
 
             ProcExists = iRows > 0
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -2259,9 +2268,9 @@ ExitTheFunction:
             SQL = SQL & "                             @vn = @value_name, " & vbNewLine
             SQL = SQL & "                             @s = @regInstanceKey OUTPUT; " & vbNewLine + vbNewLine
 
+            SQL = SQL & "    IF @regInstanceKey = @instance_name SET @regInstanceKey = NULL " & vbNewLine
             SQL = SQL & "    INSERT INTO #directories " & vbNewLine
             SQL = SQL & "    VALUES ('BackupDirectory', @regInstanceKey) " & vbNewLine
-            SQL = SQL & "    IF @regInstanceKey = @instance_name SET @regInstanceKey = NULL " & vbNewLine
             SQL = SQL & "End " & vbNewLine + vbNewLine
 
             SQL = SQL & "SELECT * FROM #directories " & vbNewLine
