@@ -600,7 +600,7 @@ Public Class spGL
             SQL = SQL & " " & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorUpdateMLG003 " & vbNewLine
             SQL = SQL & "    End " & vbNewLine
             SQL = SQL & " " & vbNewLine
@@ -622,7 +622,7 @@ Public Class spGL
             SQL = SQL & " " & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorUpdateMLG003 " & vbNewLine
             SQL = SQL & "    End " & vbNewLine
             SQL = SQL & " " & vbNewLine
@@ -682,7 +682,7 @@ Public Class spGL
             SQL = SQL & " " & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorUpdateMLG001 " & vbNewLine
             SQL = SQL & "    End " & vbNewLine
             SQL = SQL & " " & vbNewLine
@@ -705,7 +705,7 @@ Public Class spGL
             SQL = SQL & " " & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorUpdateMLG001 " & vbNewLine
             SQL = SQL & "    End " & vbNewLine
             SQL = SQL & " " & vbNewLine
@@ -765,7 +765,7 @@ Public Class spGL
             SQL = SQL & " " & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorUpdateChartCategories " & vbNewLine
             SQL = SQL & "    End " & vbNewLine
             SQL = SQL & " " & vbNewLine
@@ -782,7 +782,7 @@ Public Class spGL
             SQL = SQL & " " & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorUpdateChartCategories " & vbNewLine
             SQL = SQL & "    End " & vbNewLine
             SQL = SQL & " " & vbNewLine
@@ -869,7 +869,7 @@ Public Class spGL
             SQL = SQL & "-- be a good citizen and deallocate the memory used by the cursor" & vbNewLine
             SQL = SQL & "DEALLOCATE Fields_cursor" & vbNewLine & vbNewLine
             SQL = SQL & "-- exit and return success!" & vbNewLine
-            SQL = SQL & "IF @@ERROR=0" & vbNewLine
+            SQL = SQL & "IF @@ERROR<>0" & vbNewLine
             SQL = SQL & "    RETURN -1" & vbNewLine
             SQL = SQL & "Else" & vbNewLine
             SQL = SQL & "    RETURN 0" & vbNewLine
@@ -1149,7 +1149,7 @@ Public Class spGL
             SQL = SQL & "        ChanumYearPeriod = @A_Year_VC " & vbNewLine
             SQL = SQL & "    End " & vbNewLine & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
-            SQL = SQL & "    RETURN  @@ERROR -- ERROR " & vbNewLine
+            SQL = SQL & "    RETURN  -1 -- ERROR " & vbNewLine
             SQL = SQL & "Else " & vbNewLine
             SQL = SQL & "    RETURN 0"
 
@@ -1190,10 +1190,10 @@ Public Class spGL
             SQL = SQL & "-- drop temporary tables " & vbNewLine
             SQL = SQL & "--DROP TABLE ##Unbal1 " & vbNewLine
             SQL = SQL & "--DROP TABLE ##Unbal2 " & vbNewLine & vbNewLine
-            SQL = SQL & "-- Populate ##Unbal1 from MLG005T " & vbNewLine
+            SQL = SQL & "-- Populate #Unbal1 from MLG005T " & vbNewLine
             SQL = SQL & "SELECT Bkgvoucher, Sum(BkgamountDebit) AS SumOfBkgamountDebit, " & vbNewLine
             SQL = SQL & "    Sum(BkgamountCredit) AS SumOfBkgamountCredit, BkgTranNr, 0 As Source " & vbNewLine
-            SQL = SQL & "INTO ##Unbal1 " & vbNewLine
+            SQL = SQL & "INTO #Unbal1 " & vbNewLine
             SQL = SQL & "From MLG005T " & vbNewLine
             SQL = SQL & "GROUP BY Bkgvoucher, BkgTranNr " & vbNewLine
             SQL = SQL & "Having (((Bkgvoucher) <> 0)) " & vbNewLine
@@ -1202,8 +1202,8 @@ Public Class spGL
             SQL = SQL & "-- or there is no record found in vw_GL_MLG005wT " & vbNewLine
             SQL = SQL & "IF @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    Return " & vbNewLine & vbNewLine
-            SQL = SQL & "-- Populate ##Unbal1 from MLG005 " & vbNewLine
-            SQL = SQL & "INSERT INTO ##Unbal1 (Bkgvoucher, SumOfBkgamountDebit, SumOfBkgamountCredit, BkgTranNr, [Source]) " & vbNewLine
+            SQL = SQL & "-- Populate #Unbal1 from MLG005 " & vbNewLine
+            SQL = SQL & "INSERT INTO #Unbal1 (Bkgvoucher, SumOfBkgamountDebit, SumOfBkgamountCredit, BkgTranNr, [Source]) " & vbNewLine
             SQL = SQL & "SELECT Bkgvoucher, Sum(BkgamountDebit) AS SumOfBkgamountDebit, " & vbNewLine
             SQL = SQL & "    Sum(BkgamountCredit) AS SumOfBkgamountCredit, BkgTranNr, 1 " & vbNewLine
             SQL = SQL & "From MLG005 " & vbNewLine
@@ -1214,11 +1214,11 @@ Public Class spGL
             SQL = SQL & "-- or there is no record found in vw_GL_MLG005wT " & vbNewLine
             SQL = SQL & "IF @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    Return " & vbNewLine & vbNewLine
-            SQL = SQL & "-- Populate ##Unbal2 from ##Unbal1 " & vbNewLine
+            SQL = SQL & "-- Populate #Unbal2 from #Unbal1 " & vbNewLine
             SQL = SQL & "-- where SumOfBkgamountDebit<>SumOfBkgamountCredit " & vbNewLine
             SQL = SQL & "SELECT * " & vbNewLine
-            SQL = SQL & "INTO ##Unbal2 " & vbNewLine
-            SQL = SQL & "FROM ##Unbal1 " & vbNewLine
+            SQL = SQL & "INTO #Unbal2 " & vbNewLine
+            SQL = SQL & "FROM #Unbal1 " & vbNewLine
             SQL = SQL & "Where (((Abs((CASE WHEN [SumOfBkgamountDebit] <> 0 THEN [SumOfBkgamountDebit] ELSE 0 END - CASE WHEN [SumOfBkgamountCredit] <> 0 THEN [SumOfBkgamountCredit] ELSE 0 END))) >= 0.01)) " & vbNewLine
             SQL = SQL & "ORDER BY Bkgvoucher " & vbNewLine & vbNewLine
 
@@ -1228,10 +1228,10 @@ Public Class spGL
             SQL = SQL & "    Return " & vbNewLine & vbNewLine
             SQL = SQL & "-- return recordset " & vbNewLine
             SQL = SQL & "SELECT vw_GL_MLG005wT.*, Source " & vbNewLine
-            SQL = SQL & "FROM ##Unbal2 INNER JOIN vw_GL_MLG005wT ON " & vbNewLine
-            SQL = SQL & "(##Unbal2.BkgTranNr = vw_GL_MLG005wT.BkgTranNr) " & vbNewLine
+            SQL = SQL & "FROM #Unbal2 INNER JOIN vw_GL_MLG005wT ON " & vbNewLine
+            SQL = SQL & "(#Unbal2.BkgTranNr = vw_GL_MLG005wT.BkgTranNr) " & vbNewLine
             SQL = SQL & "AND " & vbNewLine
-            SQL = SQL & "(##Unbal2.Bkgvoucher = vw_GL_MLG005wT.Bkgvoucher);"
+            SQL = SQL & "(#Unbal2.Bkgvoucher = vw_GL_MLG005wT.Bkgvoucher);"
 
             BLLDF.ExecuteSQL(1, SQL)
             CreateSP11 = True
@@ -1502,7 +1502,7 @@ Public Class spGL
             SQL = SQL & "From [Chart Categories] " & vbNewLine & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorFillInChartOfAccounts " & vbNewLine
             SQL = SQL & "    End " & vbNewLine & vbNewLine
             SQL = SQL & "-- #2 Add records from MLG003 " & vbNewLine
@@ -1523,7 +1523,7 @@ Public Class spGL
             SQL = SQL & "ORDER BY LEN(ChgCode), ChgCode " & vbNewLine & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorFillInChartOfAccounts " & vbNewLine
             SQL = SQL & "    End " & vbNewLine & vbNewLine
             SQL = SQL & "-- #3 Add records from MLG001/3 " & vbNewLine
@@ -1552,7 +1552,7 @@ Public Class spGL
             SQL = SQL & "ORDER BY MLG001.Chanum " & vbNewLine & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
             SQL = SQL & "    BEGIN " & vbNewLine
-            SQL = SQL & "    SET @RETURN=@@ERROR " & vbNewLine
+            SQL = SQL & "    SET @RETURN=-1 " & vbNewLine
             SQL = SQL & "    GoTo ErrorFillInChartOfAccounts " & vbNewLine
             SQL = SQL & "    End " & vbNewLine & vbNewLine
             SQL = SQL & "COMMIT TRANSACTION " & vbNewLine & vbNewLine
@@ -1649,7 +1649,7 @@ Public Class spGL
             SQL = SQL & "    SumOfPrevPrevamountDebit FLOAT NULL," & vbNewLine
             SQL = SQL & ")" & vbNewLine & vbNewLine
             SQL = SQL & "--Declare Variables" & vbNewLine
-            SQL = SQL & "DECLARE @SQL_VC varchar(999)" & vbNewLine
+            SQL = SQL & "DECLARE @SQL_VC varchar(8000)" & vbNewLine
             SQL = SQL & "DECLARE @Date1_VC varchar(20)" & vbNewLine
             SQL = SQL & "DECLARE @Date2_VC varchar(20)" & vbNewLine
             SQL = SQL & "DECLARE @PPStart_DT datetime" & vbNewLine
@@ -1748,7 +1748,7 @@ Public Class spGL
             SQL = SQL & "            + 'FROM ' + @TableName_VC + ' INNER JOIN dbo.MLG001 ON '" & vbNewLine
             SQL = SQL & "            + @TableName_VC + '.Bkgacctnum = dbo.MLG001.Chanum '" & vbNewLine
             SQL = SQL & "        IF @A_Filter_VC<>''" & vbNewLine
-            SQL = SQL & "            SET @SQL_VC = @SQL_VC + @A_Filter_VC" & vbNewLine
+            SQL = SQL & "            SET @SQL_VC = @SQL_VC + @A_Filter_VC + ' AND '" & vbNewLine
             SQL = SQL & "        Else" & vbNewLine
             SQL = SQL & "            SET @SQL_VC = @SQL_VC + ' WHERE'" & vbNewLine
             SQL = SQL & "        IF @A_IsIncome_BT<>0" & vbNewLine
@@ -2105,7 +2105,7 @@ Public Class spGL
             SQL = SQL & "DECLARE @BkgVouSeq_IN int " & vbNewLine
             SQL = SQL & "DECLARE @Side_IN int " & vbNewLine
             SQL = SQL & "DECLARE @BkgVouSeqVat_IN int " & vbNewLine
-            SQL = SQL & "DECLARE @BkgVATBase_FL int " & vbNewLine
+            SQL = SQL & "DECLARE @BkgVATBase_FL float " & vbNewLine
             SQL = SQL & "DECLARE @DebitBiggestVATBase_FL float " & vbNewLine
             SQL = SQL & "DECLARE @CreditBiggestVATBase_FL float " & vbNewLine
             SQL = SQL & "DECLARE @DebitVatSeq_IN int " & vbNewLine
@@ -2202,11 +2202,11 @@ Public Class spGL
             SQL = SQL & "        Close Unbal2_CUR " & vbNewLine & vbNewLine
             SQL = SQL & "        DEALLOCATE Unbal2_CUR " & vbNewLine & vbNewLine
             SQL = SQL & "        IF @DebitCount_IN=0 or @CreditCount_IN=0 " & vbNewLine
-            SQL = SQL & "            BREAK " & vbNewLine & vbNewLine
+            SQL = SQL & "            GOTO NextUnbal1 " & vbNewLine & vbNewLine
             SQL = SQL & "        IF @DebitCount_IN=@CreditCount_IN " & vbNewLine
-            SQL = SQL & "            BREAK " & vbNewLine & vbNewLine
+            SQL = SQL & "            GOTO NextUnbal1 " & vbNewLine & vbNewLine
             SQL = SQL & "        IF @DebitCount_IN<>1 AND @CreditCount_IN<>1 " & vbNewLine
-            SQL = SQL & "            BREAK " & vbNewLine & vbNewLine
+            SQL = SQL & "            GOTO NextUnbal1 " & vbNewLine & vbNewLine
             SQL = SQL & "        IF @DebitCount_IN>@CreditCount_IN " & vbNewLine
             SQL = SQL & "            BEGIN " & vbNewLine
             SQL = SQL & "            SET @Side_IN=2 " & vbNewLine
@@ -2262,6 +2262,7 @@ Public Class spGL
             SQL = SQL & "                End " & vbNewLine & vbNewLine
             SQL = SQL & "            End " & vbNewLine & vbNewLine
             SQL = SQL & "        End " & vbNewLine
+            SQL = SQL & "    NextUnbal1: " & vbNewLine
             SQL = SQL & "    FETCH NEXT FROM Unbal1_CUR " & vbNewLine
             SQL = SQL & "        INTO @TranNr_IN, @Diff_FL " & vbNewLine
             SQL = SQL & "    End " & vbNewLine & vbNewLine
