@@ -4,6 +4,8 @@ Public Class spOrder
 
     'user declarations 
     Private BLLDF As DatabaseFunctionBL = Nothing
+    'operation that ProcExists looks in
+    Private iProcExistsOp As Integer = 1
 
     Sub New(ByVal blldf1 As DatabaseFunctionBL)
         BLLDF = blldf1
@@ -30,7 +32,7 @@ Public Class spOrder
             'the value 1 above is set because of a tested fact found from 
             'Microsoft support center... it is meant to make sure the object identified
             'is a stored procedure and not a table, view , or some other object.
-            Dv = BLLDF.ExecuteDataTable(1, sSql).DefaultView
+            Dv = BLLDF.ExecuteDataTable(iProcExistsOp, sSql).DefaultView
             ' Object ids are unique, so the view holds zero or one row and a count above zero is
             ' enough.
             Return Dv.Count > 0
@@ -53,6 +55,7 @@ Public Class spOrder
             'Operation 1 = ml operations
 
             'this below is database specific on the databases that are connected to main database
+            iProcExistsOp = 0
             If ProcExists("inn_Currencies_PrimaryKey") = False Then
                 ' CREATE PROCEDURE must be the only statement in its batch. That is why each
                 ' procedure goes out in its own ExecuteSQL call rather than as one joined script.
@@ -138,6 +141,7 @@ Public Class spOrder
 
         Catch Ex As Exception
         Finally
+            iProcExistsOp = 1
         End Try
     End Sub
 
@@ -476,7 +480,7 @@ Public Class spOrder
             End If
             If ProcExists("inn_DeliveryLocation_OrderNrKey") = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_DeliveryLocation_OrderNrKey] " & _
-                           "@Order datetime, @Nr int AS "
+                           "@Order int, @Nr int AS "
                 sSql &= " SELECT [DeliveryLocation].* FROM [DeliveryLocation] WHERE " & _
                         "[OrderNr]=@Order AND [Nr]=@Nr "
                 BLLDF.ExecuteSQL(1, sSql)
