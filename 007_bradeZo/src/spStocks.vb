@@ -7,8 +7,8 @@ Public Class spStocks
 #Region "Variables"
     ''' <summary>
     ''' Set only by the constructor. If Nothing is passed in, the first StoredProExists call
-    ''' throws a NullReferenceException. The empty Catch in each method swallows it, so neither
-    ''' method creates anything and the caller gets no sign of it.
+    ''' throws a NullReferenceException. The Catch in each method passes it on, so neither
+    ''' method creates anything and the caller receives the exception.
     ''' </summary>
     Private BLLDF As vallaTro.DatabaseFunctionBL = Nothing
 #End Region
@@ -31,8 +31,8 @@ Public Class spStocks
     ''' </summary>
     Public Sub CreateMainSearchStoredProcedure()
         ' All blocks share this one Try. An exception from any call leaves the Try at once, so
-        ' every block after the failing one is skipped for this run. The empty Catch hides the
-        ' failure from the caller. A later run picks up the missing ones, since the existing
+        ' every block after the failing one is skipped for this run. The Catch passes the
+        ' failure on to the caller. A later run picks up the missing ones, since the existing
         ' ones are skipped.
         Try
 
@@ -130,6 +130,7 @@ Public Class spStocks
             End If
 
         Catch ex As System.Exception
+            Throw
         End Try
     End Sub
 
@@ -880,6 +881,7 @@ Public Class spStocks
             End If
 
         Catch ex As System.Exception
+            Throw
         End Try
     End Sub
 
