@@ -36,7 +36,7 @@ Public Class CreateutField
 
         Try
             ' Grows the array by one slot per call; a call that fails before nCount advances
-            ' leaves its slot to be overwritten by the next call.
+            ' has its slot removed again.
             ReDim Preserve arrField(nCount)
             arrField(nCount).Name = sField
 
@@ -82,7 +82,7 @@ Public Class CreateutField
                         End If
 
                     Else
-                        MsgBox("Date Format not set for adding data in table " & m_sTable, MsgBoxStyle.Information, "Debugging for Developers")
+                        Throw New InvalidOperationException("Date Format not set for adding data in table " & m_sTable)
                     End If
 
                 Case 3 'nDType = 3: Value is Boolean.
@@ -103,7 +103,11 @@ Public Class CreateutField
             nCount += 1
 
         Catch ex As Exception
-
+            If nCount > 0 Then
+                ReDim Preserve arrField(nCount - 1)
+            Else
+                arrField = Nothing
+            End If
         End Try
     End Sub
 
