@@ -143,6 +143,7 @@ Public Class DataExclussion
             End If
             'END OF NORMAL TABLES-----------------------------------------------------------<<<<<<<<<<<<
         Catch ex As Exception
+            IsItOkayToEnter = False
 
         End Try
 
@@ -290,6 +291,7 @@ Public Class DataExclussion
             End If
             'END OF NORMAL TABLES-----------------------------------------------------------<<<<<<<<<<<<
         Catch ex As Exception
+            IsItOkayToEnterWithUser = False
 
         End Try
 
@@ -351,6 +353,7 @@ Public Class DataExclussion
             End If
 
         Catch ex As Exception
+            Throw
 
         End Try
 
