@@ -17,7 +17,7 @@ Public Class DataFunctions
 
     Public Declare Ansi Function GetDriveType Lib "kernel32" Alias "GetDriveTypeA" (ByVal nDrive As String) As Integer
 
-    Public Declare Ansi Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByVal lpszLocalName As String, ByVal lpszRemoteName As String, ByVal cbRemoteName As Integer) As Integer
+    Public Declare Ansi Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByVal lpszLocalName As String, ByVal lpszRemoteName As String, ByRef cbRemoteName As Integer) As Integer
 
 
     Dim g_sCompanyCurrency As String
@@ -347,6 +347,7 @@ Public Class DataFunctions
                         ' five characters are tested instead. Example: "report.xlsx" is matched as
                         ' ".XLSX" and gives 3.
                         sWhere = F.Right(sWhat, 5)
+                        If (UCase(F.Right(sWhat, 7)) = ".FPHTML") Then sWhere = F.Right(sWhat, 7)
                         Select Case UCase(sWhere)
                             Case ".MDB", ".MDBX"     '.mdb, .mdbx
                                 nImg = 0
@@ -625,6 +626,7 @@ Public Class DataFunctions
                 sName = sTemp
                 Do Until (ValDir(sName))
                     nPos = InStr(nLastPos, sName, "\")
+                    If (nPos = 0) Then Exit Do
 
                     If (Not ValDir(Left(sName, nPos))) Then
                         If (bTemp = True) Then
@@ -644,6 +646,7 @@ Public Class DataFunctions
                 sName = sTemp
                 Do Until (ValDir(sName))
                     nPos = InStr(nLastPos, sName, "\")
+                    If (nPos = 0) Then Exit Do
 
                     If (Not ValDir(Left(sName, nPos))) Then
                         If (bTemp = True) Then
