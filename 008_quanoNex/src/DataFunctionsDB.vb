@@ -210,6 +210,7 @@ Public Class DataFunctionsDB
             Exit Function
         Finally
             objCommand = Nothing
+            If objConnection IsNot Nothing Then objConnection.Dispose()
             objConnection = Nothing
             objProviderFactory = Nothing
         End Try
@@ -1843,7 +1844,7 @@ Public Class DataFunctionsDB
                     sTable = pTables(nCount).ToString
                     If F.Left(sTable, 1) <> "[" Then sTable = "[" & sTable
                     If F.Right(sTable, 1) <> "]" Then sTable = sTable & "]"
-                    If sTable <> "" Then
+                    If pTables(nCount) <> "" Then
                         BLLDF.DeleteTable(DatabaseFunctionBL.DB_COMPANY, sTable)
                     End If
                 Next
@@ -1964,9 +1965,9 @@ Public Class DataFunctionsDB
                         End If
                     Else
                         sAllValues.Add(nCount, sTemp(nCount * 2 + 1))
-                        ' String values are quoted only when c_nDB is 0 or 1; numeric ones pass
-                        ' through F.GVal unquoted.
-                        If c_nDB = 1 Or c_nDB = 0 Then
+                        ' String values are quoted only for a plain SELECT with c_nDB 0 or 1;
+                        ' numeric ones pass through F.GVal unquoted.
+                        If c_nDB = 0 Or (c_nDB = 1 And nProcedureType = 0) Then
                             sVal = ""
                             sVal = sAllValues(nCount)
                             sAllValues(nCount) = "'" & F.CheckForQuote(sVal) & "'"
@@ -1995,7 +1996,7 @@ Public Class DataFunctionsDB
                             sAllValues(0) = sValues
                             sVal = ""
                             sVal = sAllValues(0)
-                            sAllValues(0) = "'" & F.CheckForQuote(sVal) & "'"
+                            If c_nDB = 0 Or nProcedureType = 0 Then sAllValues(0) = "'" & F.CheckForQuote(sVal) & "'"
                             nIsString = True
                         Else
                             ' For a plain query, a numeric bare value goes in unquoted and
@@ -2014,7 +2015,7 @@ Public Class DataFunctionsDB
                             sAllValues(0) = sValues
                             sVal = ""
                             sVal = sAllValues(0)
-                            sAllValues(0) = "'" & F.CheckForQuote(sVal) & "'"
+                            If c_nDB = 0 Or nProcedureType = 0 Then sAllValues(0) = "'" & F.CheckForQuote(sVal) & "'"
                             nIsString = True
                         Else
                             If nProcedureType = 0 Then
@@ -2236,7 +2237,7 @@ Public Class DataFunctionsDB
             dDataView = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
 
             If dDataView.Count > 0 Then
-                nResult = F.GVal(dDataView(0)(sField).ToString)
+                nResult = F.GVal(dDataView(0)(0).ToString)
             End If
         Catch ex As Exception
             'doNothing
