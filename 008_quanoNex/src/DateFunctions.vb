@@ -7,12 +7,12 @@ Public Class DateFunctions
     Private Const LOCALE_USER_DEFAULT = &H400
 
     Private Declare Function GetSystemDefaultLCID Lib "kernel32" (
-        ) As Long
+        ) As Integer
     Private Declare Function GetLocaleInfo Lib "kernel32" Alias "GetLocaleInfoA" (
-        ByVal Locale As Long,
-        ByVal LCType As Long,
+        ByVal Locale As Integer,
+        ByVal LCType As Integer,
         ByVal lpLCData As String,
-        ByVal cchData As Long) As Long
+        ByVal cchData As Integer) As Integer
 
     ''' <summary>
     ''' Same week calculation as GetWorkWeek and GetWorkWeekAAA, which differ only in the form
@@ -290,6 +290,9 @@ Public Class DateFunctions
                 nWeekStartDay = nWeekStartDay - 7
             End If
 
+            ' 1 January 2001 was a Monday; this gives the same day as a system-relative Weekday
+            nWeekStartDay = Weekday(DateSerial(2001, 1, nWeekStartDay), FirstDayOfWeek.System)
+
             ' 0, 1 and 2 are the locale's rules for week 1: the week holding 1 January, the
             ' first full week, and the first week with four or more days.
             Select Case nWhatRule
@@ -300,7 +303,7 @@ Public Class DateFunctions
                     dDate = DateSerial(nWhat, 1, 1)
 
                 Case 1
-                    dDate = DateSerial(nWhat, 1, 8)
+                    dDate = DateSerial(nWhat, 1, 7)
 
                 Case 2
                     ' Exception for French Week-Calculation Settings
