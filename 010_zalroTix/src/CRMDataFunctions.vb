@@ -96,10 +96,9 @@ Public Class CRMDataFunctions
                 sDateYear = Mid(sDate, 7)
             End If
 
-            ' Always builds month/day/year before applying sDateformat: "05.03.2024" becomes
-            ' "03/05/2024" first. With neither separator all parts stay empty and the string
-            ' passed is "//".
-            sRetDate = Format(sDateMonth & "/" & sDateDay & "/" & sDateYear, sDateformat)
+            ' Always builds a date from year, month and day before applying sDateformat. With
+            ' neither separator all parts stay empty, the conversion raises and "" is returned.
+            sRetDate = Format(DateSerial(CInt(sDateYear), CInt(sDateMonth), CInt(sDateDay)), sDateformat)
 
         Catch ex As Exception
 
