@@ -137,6 +137,7 @@ Public Class APFunctionsDB
                 If F.Length(sWhat) > 0 Then
                     strSQL = "Select [MLG001].* From [MLG001] Where [MLG001].Chanum = '" & Replace(sWhat, "'", "''") & "'"
                     rsExpected = BLLDF.ExecuteDataTable(1, strSQL).DefaultView
+                    bSuccess = (rsExpected.Count > 0)
                     If bSuccess And (Err.Number = 0 Or Err.Number = 3021) Then
                         ReturnAccountType = F.GetFieldContents(CStr(rsExpected(0).Item("Chatype")))
                     End If
@@ -192,6 +193,7 @@ Public Class APFunctionsDB
             Err.Number = 0
             BLLDF.ExecuteSQL(1, sSQL)
         Catch ex As Exception
+            Return False
         End Try
 
         CreateTablesSQL = (Err.Number = 0)
