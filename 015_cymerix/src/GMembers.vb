@@ -72,21 +72,21 @@ End Class
 
 Public Class StatsM
 
-    Public Property avg_open_rate As Boolean
+    Public Property avg_open_rate As Double
 
-    Public Property avg_click_rate As Boolean
+    Public Property avg_click_rate As Double
 
 End Class
 
 Public Class Location
 
-    Public Property latitude As Boolean
+    Public Property latitude As Double
 
-    Public Property longitude As Boolean
+    Public Property longitude As Double
 
-    Public Property gmtoff As Boolean
+    Public Property gmtoff As Double
 
-    Public Property dstoff As Boolean
+    Public Property dstoff As Double
 
     Public Property country_code As String
 
