@@ -119,13 +119,13 @@ Module WebFunctions
                     drv = Nothing
                 Next
                 sValues = F.Left(sValues, F.Length(sValues) - 3)
-                webVar.g_sSite = webVar.g_sSite & "&vFN=" & sFields & "&vRow=" & sValues
+                webVar.g_sSite = webVar.g_sSite & "&vFN=" & Net.WebUtility.UrlEncode(sFields) & "&vRow=" & Net.WebUtility.UrlEncode(sValues)
                 If bChangeCase = True Then
                     modGLDeclares.webVar.g_sURL = Replace(modGLDeclares.webVar.g_sURL, "mivelor_opentables.php", "mivelor_updatetables1.php")
                     modGLDeclares.webVar.g_sURL = Replace(modGLDeclares.webVar.g_sURL, "mivelor_inserttables1.php", "mivelor_updatetables1.php")
                     sWhere = F.Left(sWhere, F.Length(sWhere) - 3)
                     If nWhereCnt = 1 Then sWherePart = sWherePart & ","
-                    webVar.g_sSite = webVar.g_sSite & "&varWhere=" & sWherePart & "&valWhere=" & sWhere
+                    webVar.g_sSite = webVar.g_sSite & "&varWhere=" & Net.WebUtility.UrlEncode(sWherePart) & "&valWhere=" & Net.WebUtility.UrlEncode(sWhere)
                 Else
                     modGLDeclares.webVar.g_sURL = Replace(modGLDeclares.webVar.g_sURL, "mivelor_opentables.php", "mivelor_inserttables1.php")
                     modGLDeclares.webVar.g_sURL = Replace(modGLDeclares.webVar.g_sURL, "mivelor_updatetables1.php", "mivelor_inserttables1.php")
@@ -141,7 +141,7 @@ Module WebFunctions
                     WebShowMessages(sUpdate)
                 End If
             End If
-            modGLDeclares.webVar.g_sError = "success"
+            If modGLDeclares.webVar.g_sError = "" Then modGLDeclares.webVar.g_sError = "success"
 
         Catch ex As Exception
             Dim msg As String = ex.ToString
@@ -464,7 +464,7 @@ Module WebFunctions
                 Catch e As XmlException
 
                     If e.LineNumber <> 1 Then
-                        lFileLength = e.LineNumber
+                        lFileLength = GetCharOffset(sTemp, e.LineNumber, e.LinePosition)
                     Else
                         lFileLength = e.LinePosition
                     End If
@@ -917,6 +917,17 @@ Module WebFunctions
 
     End Sub
 
+    Private Function GetCharOffset(ByVal sText As String, ByVal nLine As Integer, ByVal nLinePos As Integer) As Long
+        Dim nIndex As Integer = 0
+        For n As Integer = 2 To nLine
+            Dim nNext As Integer = sText.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf}, nIndex)
+            If nNext < 0 Then Exit For
+            If sText.Chars(nNext) = ControlChars.Cr AndAlso nNext + 1 < sText.Length AndAlso sText.Chars(nNext + 1) = ControlChars.Lf Then nNext = nNext + 1
+            nIndex = nNext + 1
+        Next
+        Return nIndex + nLinePos
+    End Function
+
     Function ReplaceSpecialChars(ByVal llinenumber As Long, ByVal sXMLString As String, ByVal sNumber As Short) As String
 
         ReplaceSpecialChars = String.Empty
@@ -997,7 +1008,7 @@ Module WebFunctions
             End If
 
         Catch ex As Exception
-
+            ReplaceSpecialChars = sXMLString
         End Try
     End Function
 
