@@ -39,7 +39,7 @@ Public Class clsToolTip
             ' The cell must be non-null and in a grid, or this throws.
             Dim rect As Rectangle = d_Cell.ContentBounds
             ' Rectangle is a structure, so only this copy moves; its size stays.
-            rect.Location = d_Cell.DataGridView.PointToScreen(rect.Location)
+            rect.Location = d_Cell.DataGridView.PointToScreen(rect.Location + New Size(d_Cell.DataGridView.GetCellDisplayRectangle(d_Cell.ColumnIndex, d_Cell.RowIndex, False).Location))
             Return rect
         End Get
     End Property
