@@ -38,6 +38,7 @@ Public Class clsToolTipGL
         Get
             ' The cell must be non-null and in a grid, or this throws.
             Dim rect As Rectangle = d_Cell.ContentBounds
+            rect.Offset(d_Cell.DataGridView.GetCellDisplayRectangle(d_Cell.ColumnIndex, d_Cell.RowIndex, False).Location)
             ' Rectangle is a structure, so only this copy moves; its size stays.
             rect.Location = d_Cell.DataGridView.PointToScreen(rect.Location)
             Return rect
