@@ -26,8 +26,8 @@ Public Class frmChartOfAcct
     Private bBusy As Boolean
     ''' <summary>
     ''' Reset to False before each account or category dialog and read after it returns, so only a
-    ''' change made during that dialog triggers the refresh. DeleteLine also sets it, and
-    ''' FormClosing checks it.
+    ''' change made during that dialog triggers the refresh; a change pending from before is set
+    ''' again afterwards. DeleteLine also sets it, and FormClosing checks it.
     ''' </summary>
     Public bChanged As Boolean
 
@@ -262,6 +262,11 @@ Public Class frmChartOfAcct
                             sClass = rs(nCounter).Item("Class").ToString
                             sGroup = rs(nCounter).Item("Group").ToString
                             sSubGroup = rs(nCounter).Item("SubGroup").ToString
+                            ' A parent that Find misses leaves its position at -1, so the row is
+                            ' left out instead of going under the previous row's parent.
+                            n = -1
+                            c = -1
+                            s = -1
 
                             Select Case nKind
                                 Case 1      'Group
@@ -534,6 +539,7 @@ Public Class frmChartOfAcct
                                 frmChartCatA.m_lNr = lNode
                                 frmChartCatA.SetFormInfo()
                                 Me.Cursor = Cursors.Default
+                                Dim bPending As Boolean = bChanged
                                 bChanged = False
                                 frmChartCatA.ShowDialog()
                                 frmChartCatA.Dispose()
@@ -543,6 +549,7 @@ Public Class frmChartOfAcct
                                     rtn = UpdateChartCat()
                                     Call CreateMLGTree()
                                 End If
+                                If bPending = True Then bChanged = True
                                 rtn = g_DataEx.ExitOpenForms("Chart of Accounts", Format(lNode, ""), "")
                             End If
                         End If
@@ -572,6 +579,7 @@ Public Class frmChartOfAcct
                                 frmChartAccount.g_dCopy = -1.0#
                                 frmChartAccount.SetFormInfo()
                                 Me.Cursor = Cursors.Default
+                                Dim bPending As Boolean = bChanged
                                 bChanged = False
                                 frmChartAccount.ShowDialog()
                                 frmChartAccount.Dispose()
@@ -582,6 +590,7 @@ Public Class frmChartOfAcct
                                     rtn = UpdateChartCat()
                                     Call CreateMLGTree()
                                 End If
+                                If bPending = True Then bChanged = True
                                 rtn = g_DataEx.ExitOpenForms("Chart of Accounts", Format(lNode, ""), "")
                             End If
                         End If
@@ -629,6 +638,7 @@ Public Class frmChartOfAcct
                                 frmChartCatA.m_lNr = lNode
                                 frmChartCatA.SetFormInfo()
                                 Me.Cursor = Cursors.Default
+                                Dim bPending As Boolean = bChanged
                                 bChanged = False
                                 frmChartCatA.ShowDialog()
                                 frmChartCatA.Dispose()
@@ -636,6 +646,7 @@ Public Class frmChartOfAcct
                                     rtn = UpdateChartCat()
                                     CreateMLGTree()
                                 End If
+                                If bPending = True Then bChanged = True
                                 rtn = g_DataEx.ExitOpenForms("Chart of Accounts", Format(lNode, ""), "")
                             End If
                         End If
@@ -667,6 +678,7 @@ Public Class frmChartOfAcct
                                 frmChartAccount.g_dCopy = 0.0#
                                 frmChartAccount.SetFormInfo()
                                 Me.Cursor = Cursors.Default
+                                Dim bPending As Boolean = bChanged
                                 bChanged = False
                                 frmChartAccount.ShowDialog()
                                 frmChartAccount.Dispose()
@@ -675,6 +687,7 @@ Public Class frmChartOfAcct
                                     rtn = UpdateChartCat()
                                     Call CreateMLGTree()
                                 End If
+                                If bPending = True Then bChanged = True
                                 rtn = g_DataEx.ExitOpenForms("Chart of Accounts", Format(lNode, ""), "")
                             End If
                         End If
@@ -730,6 +743,7 @@ Public Class frmChartOfAcct
                         frmChartAccount.SetFormInfo()
                         frmChartAccount.g_dCopy = 0.0#
                         Me.Cursor = Cursors.Default
+                        Dim bPending As Boolean = bChanged
                         bChanged = False
                         frmChartAccount.ShowDialog()
                         frmChartAccount.Dispose()
@@ -737,6 +751,7 @@ Public Class frmChartOfAcct
                         ' stays True, MLG001 and the category data are refreshed when the form
                         ' closes.
                         If bChanged = True Then Call CreateMLGTree()
+                        If bPending = True Then bChanged = True
                         rtn = g_DataEx.ExitOpenForms("Chart of Accounts", "-3", "")
                     End If
                 End If
@@ -949,6 +964,8 @@ Public Class frmChartOfAcct
             Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
 
     End Sub
