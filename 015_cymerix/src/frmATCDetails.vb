@@ -19,6 +19,7 @@ Public Class frmATCDetails
     Private bBusy As Boolean            ' True when the Form or a background thread is updating the Form controls...
     Private sRecord As String           ' Hook to a specific record using TAG
     Private bFlag As Boolean
+    Private bSaveFailed As Boolean      ' True when the last SaveData1 call did not store the record
     Public sNr As String
     Public nRow As Integer
     Private bBackKey As Boolean
@@ -217,9 +218,12 @@ Public Class frmATCDetails
     Private Sub SaveData()
         Try
             If ValidateText() = True Then
+                bSaveFailed = False
                 SaveData1()
-                Set2Grid()
-                ClearData()
+                If Not bSaveFailed Then
+                    Set2Grid()
+                    ClearData()
+                End If
             End If
         Catch ex As Exception
         End Try
@@ -347,6 +351,7 @@ Public Class frmATCDetails
                 End If
             End If
         Catch ex As Exception
+            bSaveFailed = True
             ErrRecord.nErrorCode = Err.Number
             ErrRecord.sErrorMess = Err.Description
             ' For any result other than 1, the general message is shown as well.
