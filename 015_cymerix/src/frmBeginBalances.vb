@@ -468,12 +468,12 @@ leave:
             nIndex = F.GVal(lblOldVal.Tag)
             dAmount = g_DataFunctions.GetRoundValA(CType(Me.Controls("msk" & nIndex), MaskedTextBox).Text)
             CType(Me.Controls("msk" & nIndex), MaskedTextBox).Text = dAmount
-            CalDebitCredit(nIndex)
             ' The grid stays disabled while editing, so it is enabled just long enough to take the
             ' value.
             grd0.Enabled = True
             grd0.Item(1 + nIndex, grd0.CurrentRow.Index).Value = Format(dAmount, "Standard")
             grd0.Enabled = False
+            CalDebitCredit(nIndex)
             Calculate()
             CancelEditBalance()
         Catch ex
