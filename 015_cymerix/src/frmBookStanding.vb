@@ -440,10 +440,9 @@ Public Class frmBookStanding
                             bAcctAllowFC2 = rsAcct(0)("ChaAllowFC")
                             ' When both accounts allow foreign currency and the debit account has
                             ' a code, the credit side adopts that code if it has none of its own.
+                            sAcctFCCode2 = Trim(Format(rsAcct(0)("ChaFCCode").ToString, "{0}"))
                             If bAcctAllowFC1 And bAcctAllowFC2 And Len(sAcctFCCode2) = 0 And Len(sAcctFCCode1) > 0 Then
                                 sAcctFCCode2 = sAcctFCCode1
-                            Else
-                                sAcctFCCode2 = Trim(Format(rsAcct(0)("ChaFCCode").ToString, "{0}"))
                             End If
                             ' The credit account's VAT category is used only when the debit
                             ' account has none, so at most one side carries a VAT code.
@@ -461,6 +460,7 @@ Public Class frmBookStanding
                     ' same code on both sides, fills cbo1 and locks it. Two different codes end
                     ' the whole run at message 367, leaving later rows unbooked and
                     ' RecurForBooking not cleared. No code on either side leaves cbo1 open.
+                    bFCFlag = False
                     If bAcctAllowFC1 = True And bAcctAllowFC2 = True Then
                         If Len(sAcctFCCode1) > 0 Or Len(sAcctFCCode2) > 0 Then
                             If (Len(sAcctFCCode1) > 0 And Len(sAcctFCCode2) = 0) Or sAcctFCCode1 = sAcctFCCode2 Then
@@ -480,6 +480,7 @@ Public Class frmBookStanding
                         End If
                         bFCFlag = True
                     End If
+                    globalVarsGL.bFCFlag = bFCFlag
 
                     ' VAT applies when either account has a VAT category. EnableVATFields then
                     ' shows txt6, and SaveMotherBookings uses txt6 being visible as its signal to
@@ -923,9 +924,9 @@ Public Class frmBookStanding
                     objField.SetSQLFields("BkgDebit", Format(dvBooking("BkgDebit").ToString, "{0}"), 1)
                     objField.SetSQLFields("BkgCredit", Format(dvBooking("BkgCredit").ToString, "{0}"), 1)
                     objField.SetSQLFields("BkgEntryDate", Format(dvBooking("BkgEntryDate"), globalvars.g_sDateFormat), 2)
-                    ' BkgAmount is converted straight to Double, so a blank amount throws and
-                    ' stops loading the remaining rows. A blank BkgFCAmount is stored as 0 below.
-                    SaveAmount = Format(dvBooking("BkgAmount").ToString, "{0}")
+                    ' BkgAmount is read through GetValue, as in CellClick. A blank BkgFCAmount is
+                    ' stored as 0 below.
+                    SaveAmount = g_DataFunctions.GetValue(dvBooking("BkgAmount").ToString, False)
                     objField.SetSQLFields("BkgText", Format(dvBooking("BkgText").ToString, "{0}"), 1)
                     objField.SetSQLFields("BkgAmount", CStr(SaveAmount), 0)
                     objField.SetSQLFields("BkgCCDebit", Format(dvBooking("BkgCCDebit").ToString, "{0}"), 1)
@@ -1428,7 +1429,7 @@ Public Class frmBookStanding
             Else
 
                 'Delete pervious entries
-                strEntryDetailsInstantSelect = "DELETE  From dbo.MLG005T WHERE ((BkgTranNr=" & lTNr & _
+                strEntryDetailsInstantSelect = "DELETE  From " & IIf(g_nDatabaseType = 1, "dbo.", "") & "MLG005T WHERE ((BkgTranNr=" & lTNr & _
                                                ") AND (Bkgvoucher=" & Val(cBookText) & ") AND (Bkgvouchseq=3));"
                 BLLDF.DeleteTable(1, strEntryDetailsInstantSelect)
 
@@ -1911,8 +1912,8 @@ Public Class frmBookStanding
 
     ''' <summary>
     ''' Keeps RecurForBooking in step with the Include tick. A click on column 10 first removes any
-    ''' staging row for this Nr (column 9). It adds the row back only when the cell reads False, so
-    ''' a True value leaves the row out of ShowBookOrders.
+    ''' staging row for this Nr (column 9). It adds the row back only when the cell reads False (the
+    ''' value before this click, which ticks it), so a True value leaves the row out of ShowBookOrders.
     ''' </summary>
     Private Sub grd_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd.CellClick
         Dim strNetAmount, strVATBase As Double
