@@ -250,6 +250,8 @@ Public Class frmBookingGroups
             ' field validation here
             If ValidateData() Then
                 SaveData1()
+                LoadTable()
+                lblCount.Text = lst.Items.Count
                 ' After an edit, the dialog goes back to list mode. After an add, it stays in add
                 ' mode with empty fields for the next entry.
                 If lblOption.Tag <> "1" Then
@@ -334,11 +336,11 @@ Public Class frmBookingGroups
             setError.sErrorMess = Err.Description
             ret = ShowErrors(setError)
             If ret = 1 Then
-                Exit Try
+                Throw
             Else
                 Beep()
                 MsgBox(g_Messages.ShowMessage(326), MsgBoxStyle.Exclamation, "")
-                Exit Sub
+                Throw
             End If
 
         End Try
