@@ -12,6 +12,7 @@ Partial Public Class frmBookingTemplates
                 lst.Focus()
                 If lst.SelectedIndex < 0 Then
                     lst.SelectedIndex = 0
+                    cmd1.Enabled = True
                     cmd3.Enabled = True
                     cmd4.Enabled = True
                 End If
@@ -259,6 +260,9 @@ Partial Public Class frmBookingTemplates
             Me.Cursor = System.Windows.Forms.Cursors.Default
             bBusy = False
         Catch ex As Exception
+            bBusy = False
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
         End Try
     End Sub
 
