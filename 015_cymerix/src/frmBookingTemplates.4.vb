@@ -237,7 +237,10 @@ Partial Public Class frmBookingTemplates
 
 
 				bFlag = FindADORecord(0, 1, rsBooking, "BookingTemplates", "Nr", sBookingTemplate)
-				If rsBooking.Count = 0 Then Exit Sub
+				If rsBooking.Count = 0 Then
+					bFlag = g_DataEx.ExitOpenForms("BookingTemplates", sRecord)
+					Exit Sub
+				End If
 
 
 				rsData = rsBooking(0)
@@ -511,10 +514,10 @@ Partial Public Class frmBookingTemplates
 		Try
 
 			Select Case Index
-				Case 1
+				Case 0
 					' The currency is checked only when it differs from the code kept in Tag and
 					' is not empty.
-					If cbo0.Text <> Format(cbo0.Tag.ToString, "{0}") Then
+					If cbo0.Text <> Format(cbo0.Tag, "{0}") Then
 						If Len(cbo0.Text) > 0 Then
 							CheckFCCode()
 						End If
@@ -649,7 +652,7 @@ Partial Public Class frmBookingTemplates
 
             code = True
 			bFlag = FindADORecord(0, 1, rsAccounts, "MLG001", "Chanum", "::" & Me.Controls("pnl").Controls("txt" & Index).Text)
-			If lblMode.Text = "Edit" Then
+			If lblMode.Text = "Edit" AndAlso rsAccounts.Count > 0 Then
 				If Index = 0 Then
 					sAcctVATCode1 = Format(rsAccounts(0).Item("ChaVATCat").ToString, "{0}")
 					If ((F.Length(sAcctVATCode1) = 0) = F.Length(Format(rsAccounts(0).Item("ChaVATCat").ToString, "{0}"))) Then
@@ -743,7 +746,7 @@ Partial Public Class frmBookingTemplates
                         ReadDIVAccount(Index, False)
                     End If
                     ' Message 359 is shown only when the box holds text that matched no account.
-                    If F.Length(Me.Controls("pnl").Controls("grp3").Controls("txt" & Index).Text) > 0 Then
+                    If F.Length(Me.Controls("pnl").Controls("txt" & Index).Text) > 0 Then
                         If code Then
                             Beep()
                             MsgBox(g_Messages.ShowMessage(359), MsgBoxStyle.Exclamation)
