@@ -34,10 +34,10 @@ Partial Public Class frmBookingTemplates
         Try
             If globalVarsGL.bFCFlag = False Then Exit Sub
             ' And binds tighter than Or here. A fresh rate is fetched when a currency is chosen
-            ' with no group stored, when the group differs from the combo, or when no currency
-            ' code is stored and the entry date has changed.
-            If F.Length(Trim(sFWGroup)) = 0 And F.Length(Trim(cbo0.Text)) > 0 Or _
-                sFWGroup <> cbo0.Text Or _
+            ' with no currency code stored, when the stored code differs from the combo, or when
+            ' no currency code is stored and the entry date has changed.
+            If F.Length(Trim(sFWCode)) = 0 And F.Length(Trim(cbo0.Text)) > 0 Or _
+                sFWCode <> cbo0.Text Or _
                 (F.Length(Trim(sFWCode)) = 0 And dFWDate <> Format(Date.Parse(msk0.Text), globalvars.g_sDateFormat)) Then
 
                 sCntGrp = ""
