@@ -95,6 +95,11 @@ Public Class frmBudget
             cmd1.Enabled = False
 
         Catch ex As Exception
+            Dim ReturnError As ErrorStruct
+            ReturnError.nErrorCode = Err.Number
+            ReturnError.sErrorMess = Err.Description
+            ShowErrors(ReturnError)
+            cmd1.Enabled = False
         End Try
     End Sub
 
@@ -176,7 +181,7 @@ Public Class frmBudget
                     dBudgetTotal = g_DataFunctionsDB.GetValue3(txt1.Text, globalvars.g_sCompanyCurrency)
                     For nField = 5 To 33 Step 2
                         If nField = 11 Or nField = 19 Or nField = 27 Then nField = nField + 2
-                        Me.Controls("txt" & nField).Text = g_DataFunctionsDB.ReturnFormattedNum4((dBudgetTotal / 100 * g_DataFunctions.GetValue(Me.Controls("txt" & nField).Text.ToString, False)), globalvars.g_sCompanyCurrency)
+                        Me.Controls("txt" & nField).Text = g_DataFunctionsDB.ReturnFormattedNum4((dBudgetTotal / 100 * g_DataFunctions.GetValue(Me.Controls("txt" & nField + 1).Text.ToString, False)), globalvars.g_sCompanyCurrency)
                     Next
                     ' This branch does not call GetTotals(3), so the month share fields keep the
                     ' percentages as typed.
@@ -932,6 +937,15 @@ Public Class frmBudget
 
             Cursor = Cursors.WaitCursor
             EditData()
+            If opt0.Checked Then
+                EnableFields(0)
+            ElseIf opt1.Checked Then
+                EnableFields(1)
+            ElseIf opt2.Checked Then
+                EnableFields(2)
+            ElseIf opt3.Checked Then
+                EnableFields(3)
+            End If
             Cursor = Cursors.Default
             bBusy = False
 
