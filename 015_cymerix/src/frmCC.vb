@@ -70,6 +70,7 @@ Public Class frmCC
                 Next tIndex
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     '070718 Listbox handlers
