@@ -319,7 +319,7 @@ ExitHere:
             lbl1.Text = m_CCClass.MainAccount & " - " & m_CCClass.MainAccountDescription
 
             If m_CCClass.CCNotAllowed = True Then
-                lkpInfo1.Enabled = False
+                lbl2.Enabled = False
                 txt0.Enabled = False
                 lkp0.Enabled = False
             End If
@@ -331,7 +331,7 @@ ExitHere:
                 bResult = ShowCCCOAccountAR(m_CCClass.CCAccount, -1, Me, 0, 0, 5)
                 If bResult = False Then
                     txt0.Text = ""
-                    lkpInfo1.Tag = ""
+                    lkpInfo0.Tag = ""
                 Else
                     txt0.ReadOnly = m_CCClass.CCFixed
                     lkp0.Enabled = (m_CCClass.CCFixed = False)
@@ -339,7 +339,7 @@ ExitHere:
             End If
 
             If m_CCClass.CONotAllowed = True Then
-                lbl1.Enabled = False
+                lbl3.Enabled = False
                 txt1.Enabled = False
                 lkp1.Enabled = False
             End If
@@ -348,7 +348,7 @@ ExitHere:
                 bResult = ShowCCCOAccountAR(m_CCClass.COAccount, -1, Me, 1, 1, 6)
                 If bResult = False Then
                     txt1.Text = ""
-                    lbl1.Tag = ""
+                    lkpInfo1.Tag = ""
                 Else
                     txt1.ReadOnly = m_CCClass.COFixed
                     lkp1.Enabled = (m_CCClass.COFixed = False)
@@ -401,6 +401,7 @@ ExitHere:
             lbl1.Text = g_CCCO.MainAccount & " - " & sAcctDesc
 
             cmd1.Enabled = False
+            Return True
 
 
 ExitHere:
@@ -445,10 +446,10 @@ ExitHere:
             End If
 
             If m_CCClass.CCNotAllowed = False Then
-                bResult = ShowCCCOAccountAR(g_CCCO.CCAccount, -1, Me, 0, 0, 5)
+                bResult = ShowCCCOAccountAR(m_CCClass.CCAccount, -1, Me, 0, 0, 5)
                 If bResult = False Then
                     txt0.Text = ""
-                    lkpInfo1.Tag = ""
+                    lkpInfo0.Tag = ""
                 Else
                     txt0.ReadOnly = m_CCClass.CCFixed
                     lkp0.Enabled = (m_CCClass.CCFixed = False)
