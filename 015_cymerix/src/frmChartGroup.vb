@@ -985,7 +985,7 @@ Public Class frmChartGroup
                         If shKind = 1 Then
                             ' Tree node keys are Nr values as strings: category root, then class
                             ' Nr, then group Nr.
-                            frmChartOfAcct.sstv.Nodes.Item(Format(lCurrGrNr, "")).Nodes.Item(Format(m_lNr, "")).Text = sClassGroup
+                            frmChartOfAcct.sstv.SelectedNode = frmChartOfAcct.sstv.Nodes.Item(Format(lData, "")).Nodes.Add(CStr(m_lNr), sClassGroup)
                         ElseIf shKind = 2 Then
                             frmChartOfAcct.sstv.SelectedNode = frmChartOfAcct.sstv.Nodes.Item(Format(lCurrClaNr, "")).Nodes.Item(Format(lData, "")).Nodes.Add(CStr(m_lNr), sClassGroup)
                         ElseIf shKind = 3 Then
@@ -1037,7 +1037,7 @@ Public Class frmChartGroup
                     frmChartOfAcct.sstv.Nodes.Item(Format(lData, "")).Nodes.Add(CStr(m_lNr), sClassGroup)
                     frmChartOfAcct.sstv.Focus()
 
-                    frmChartOfAcct.sstv.SelectedNode = frmChartOfAcct.sstv.Nodes.Item(sClassGroup)
+                    frmChartOfAcct.sstv.SelectedNode = frmChartOfAcct.sstv.Nodes.Item(Format(lData, "")).Nodes.Item(CStr(m_lNr))
 
                 ElseIf shKind = 2 Then
 
