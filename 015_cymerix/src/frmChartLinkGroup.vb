@@ -77,7 +77,7 @@ Public Class frmChartLinkGroup
                     cmd4.Enabled = lst1.SelectedIndex >= 0
                     cmd5.Enabled = False
 
-                    lst1.SelectedIndex = 0
+                    If lst1.Items.Count > 0 Then lst1.SelectedIndex = 0
 
                 Case 6
 
@@ -85,7 +85,8 @@ Public Class frmChartLinkGroup
             Cursor = Cursors.Default
 
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -280,8 +281,8 @@ Public Class frmChartLinkGroup
     ''' <summary>
     ''' Sets LinkKA to nChartNR for every code in the linked list. Codes no longer in that list are
     ''' not cleared here, because RemoveCode and RemoveALLGroup already wrote that change. If
-    ''' anything throws, the loop stops at that row and the empty Catch falls through to the default
-    ''' False.
+    ''' anything throws, the loop stops at that row, the error is shown and the function returns the
+    ''' default False.
     ''' </summary>
     Private Function SaveSelectedGroups() As Boolean
         Dim UtAdoGL As DataView
@@ -332,14 +333,15 @@ Public Class frmChartLinkGroup
             ' Also reached when the linked list is empty, so saving an empty list returns True and
             ' writes nothing.
             Return True
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Function
 
     ''' <summary>
-    ''' Rebuilds the linked list from every code whose chart row has an empty LinkKA, then empties
-    ''' the available list. Rows whose LinkKA holds any value, including nChartNR, are not listed.
+    ''' Rebuilds the linked list from every code whose chart row has LinkKA empty, "0" or nChartNR,
+    ''' then empties the available list. Rows linked to another chart entry are not listed.
     ''' It only reads the database; the links are written when Save runs.
     ''' </summary>
     Private Sub AddAllCodes()
@@ -462,7 +464,7 @@ Public Class frmChartLinkGroup
 
                             sKA = Trim(Format(UtAdoGL(0).Item("LinkKA").ToString, "{0}"))
 
-                            If sKA = "" Then
+                            If sKA = "" Or sKA = "0" Or sKA = nChartNR.ToString Then
                                 sDesc = Trim(Format(UtAdoGL(0).Item("Description").ToString, "{0}"))
                                 sCode = Trim(Format(UtAdoGL(0).Item("Code").ToString, "{0}"))
                                 sCode = sCode & vbTab & sDesc
@@ -509,8 +511,8 @@ Public Class frmChartLinkGroup
 
     ''' <summary>
     ''' Fills the available list with one entry per distinct code among Kind 4, Category 2 rows. A
-    ''' code is listed only when its own row has LinkKA empty or "0"; the All and None paths accept
-    ''' only an empty value.
+    ''' code is listed only when its own row has LinkKA empty or "0"; the None path accepts only an
+    ''' empty value.
     ''' </summary>
     Private Sub LoadAvailableGroup()
         Dim lIndex As Boolean
