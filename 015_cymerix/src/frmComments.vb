@@ -274,7 +274,7 @@ Public Class frmComments
         Dim ADORec As New DataView
         Dim iX As Short
         Dim sAccount As String
-        Dim idx As Short
+        Dim idx As Short = -1
 
 
         Try
