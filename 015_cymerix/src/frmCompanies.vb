@@ -90,6 +90,7 @@ Public Class frmCompanies
 
             objRet = Nothing
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -407,6 +408,7 @@ Public Class frmCompanies
             Me.Close()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
