@@ -39,6 +39,11 @@ Public Class frmCostObjects
             If globalvars.g_bLngFileOK = True Then
                 ShowLabelsGL(Me)
             End If
+            ' Under Mono the grid's current cell goes back to the first row when the window is
+            ' created, so the row of the preset code is made current again here.
+            For Each r As DataGridViewRow In grd0.Rows
+                If lblOption.Tag = r.Cells(0).Value Then grd0.CurrentCell = r.Cells(1)
+            Next
 
         Catch ex As Exception
 
@@ -196,15 +201,17 @@ Public Class frmCostObjects
                     bEqual = False
                 End If
             Next nCount
-            ' With no rows this throws, and the catch skips the next line, so Select stays
-            ' disabled after an empty load. With no match, nIndexFound is still 0 and the first
-            ' row is selected.
-            grd0.Rows(nIndexFound).Selected = True
-            grd0.Rows(nIndexFound).Cells(1).Selected = True
+            ' With no rows nothing is selected, so Select stays disabled after an empty load.
+            ' With no match, nIndexFound is still 0 and the first row is selected.
+            If Me.grd0.RowCount > 0 Then
+                grd0.CurrentCell = grd0.Rows(nIndexFound).Cells(1)
+                grd0.Rows(nIndexFound).Selected = True
+                grd0.Rows(nIndexFound).Cells(1).Selected = True
+            End If
             If Me.grd0.RowCount > 0 Then cmd1.Enabled = True
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
