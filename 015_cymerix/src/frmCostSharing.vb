@@ -334,9 +334,14 @@ Public Class frmCostSharing
                 If bFlag Then
                     sWhat = nodeWhat.Text
                     dTemp = GetPercent(sWhat)
-                    ' The " // 100%" part is fixed text, not summed from the rows. GetPercentMore
-                    ' later reads it back as 100 in the Close and drop checks.
-                    sCode = sCode & " - " & dTemp & "% // 100%"
+                    ' The " // m%" part is summed from the rows. GetPercentMore later reads it
+                    ' back in the Close and drop checks.
+                    sCode = sCode & " - " & dTemp & "% // "
+                    dTemp = 0
+                    For nCount = 0 To Temp.Count - 1
+                        dTemp = dTemp + Format(Temp.Item(nCount).Item("Percent").ToString(), "{0}")
+                    Next
+                    sCode = sCode & dTemp & "%"
                 Else
                     dTemp = 0
                     For nCount = 0 To Temp.Count - 1
@@ -1288,7 +1293,8 @@ Public Class frmCostSharing
             End If
 
         Catch exc As Exception
-
+            MsgBox(exc.Message, MsgBoxStyle.Critical, Me.Text)
+            Throw
         End Try
 
     End Sub
@@ -1686,9 +1692,8 @@ Public Class frmCostSharing
                             SaveData(nodTarget)
                             bSavePercent = True
                         Else
-                            ' A cancelled edit also clears bSavePercent, which is passed back to
+                            ' A cancelled edit leaves bSavePercent as it was. It is passed back to
                             ' the matrix form on Close.
-                            bSavePercent = False
                             Exit Sub
                         End If
 
