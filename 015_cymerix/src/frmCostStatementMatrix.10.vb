@@ -100,6 +100,8 @@ Partial Public Class frmCostStatementMatrix
             Else
 
                 'remove the total row - from grid1
+                grdKSTCC.Rows.RemoveAt(grdKSTCC.Rows.Count - 2)
+                grd1.Rows.RemoveAt(grd1.Rows.Count - 2)
                 grdKSTCC.Rows.RemoveAt(grdKSTCC.Rows.Count - 1)
                 grd1.Rows.RemoveAt(grd1.Rows.Count - 1)
 
@@ -396,7 +398,7 @@ Partial Public Class frmCostStatementMatrix
                             arrField = utFields.GetSQLFields
                             arrWhere = Nothing
                             y = 0
-                            ReDim Preserve arrWhere(i)
+                            ReDim Preserve arrWhere(y)
 
                             ' The amounts are written to the matrix rows whose CCCode is '30'.
                             arrWhere(y).Name = "CCCode"
