@@ -22,7 +22,7 @@ Partial Public Class frmCostStatementMatrix
     End Sub
     ''' <summary>
     ''' Builds the five work tables for the matrix and seeds them with the row keyed "30". Any
-    ''' exception ends the work silently, which can leave some tables created and others not.
+    ''' exception ends the work and is passed on to the caller, which can leave some tables created and others not.
     ''' </summary>
     Private Sub CreateReportTempTable()
         Dim sSql As String
@@ -175,6 +175,7 @@ Partial Public Class frmCostStatementMatrix
             arrField = clsField.GetSQLFields
             BLLDF.AddData(1, arrField, sDBMatrix)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
