@@ -157,9 +157,9 @@ Partial Public Class frmCostStatementMatrix
                                 ' Each pass prints one block of ten columns. ctrTo is the block's
                                 ' start and nRecordEndCount its end, and ctrFrom counts the page.
                                 ' For example, with 30 records the passes use 0-10, 10-20 and
-                                ' 20-30 as pages 1 to 3. The loop stops when the end reaches 40,
-                                ' because 30 is less than 39.
-                                Do While nRecordCount >= nRecordEndCount - 1
+                                ' 20-30 as pages 1 to 3. nRecordCount is the last record's index
+                                ' (29), so the loop stops when the start reaches 30.
+                                Do While ctrTo <= nRecordCount
 
                                     If opt0.Checked = True Then
                                         LoadGridTable_2(1, 4, ctrTo, nRecordEndCount, ctrFrom)
@@ -194,9 +194,9 @@ Partial Public Class frmCostStatementMatrix
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            ' Any exception above is swallowed, but the wait cursor is always restored here.
+            ' Any exception above is shown to the user, and the wait cursor is always restored here.
             Me.Cursor = Cursors.Default
         End Try
 
