@@ -130,7 +130,7 @@ Partial Public Class frmCostStatementMatrix
                                                         "Where (((Category) = " & nImbNr & ") AND ((Kind) = 1) And ((preCC) = 0)) " & _
                                                         "ORDER BY Code"
                                             Else
-                                                sSstr = "SELECT * FROM dbo.[Chart of Accounts] " & _
+                                                sSstr = "SELECT * FROM [Chart of Accounts] " & _
                                                         "Where (((Category) = " & nImbNr & ") AND ((Kind) = 1) And ((preCC) <> -1)) " & _
                                                         "ORDER BY Code"
                                             End If
@@ -141,7 +141,7 @@ Partial Public Class frmCostStatementMatrix
                                                 For nCount = 0 To datView1.Count - 1
                                                     'Sammeln von Summen pro Konto (summen auf der Innenseite der Tabelle)
 
-                                                    If nCount = 2 Then
+                                                    If nCount >= 0 Then
                                                         lSubNr = CInt(Trim(Format(datView1(nCount)("Nr").ToString, "{0}")))
 
                                                         FindADORecord(0, 1, datView, "Chart of Accounts", "LinkKA", lSubNr, "", False)
@@ -159,9 +159,9 @@ Partial Public Class frmCostStatementMatrix
                                             If Not (dSumCC1 = 0) And Not (dSumTotal1 = 0) Then
                                                 ' Reached only when both sums are non-zero, so this
                                                 ' division cannot divide by zero.
-                                                dDivision = dSumCC1 / dSumTotal1
+                                                dDivision = dSumCC1 / dSumTotal1 * 100
+                                                dPercent = dSumCC1 / dSumTotal1
                                                 dSubCCCalculate = dAccountTurnOver * dPercent
-                                                dSubCCCalculate = dSubCCGross * dPercent
                                             Else
                                                 dDivision = 0
                                             End If
@@ -463,7 +463,7 @@ Partial Public Class frmCostStatementMatrix
             If Not bNotOK Then
                 Beep()
                 MsgBox(CType(sMessage, String), MsgBoxStyle.ApplicationModal + MsgBoxStyle.Exclamation, "")
-                Me.Controls.Item("msk" & nFocus).Focus()
+                Me.grp0.Controls.Item("msk" & nFocus).Focus()
             End If
 
             ValidateDate = bNotOK
