@@ -82,7 +82,7 @@ Partial Public Class frmCostStatementMatrix
 		Dim nStart3 As Short
 		Dim dblWidthRest As Double
 
-		' Any uncaught error ends the load silently, and rows already written to the tables stay.
+		' Any uncaught error ends the load and is passed on to the caller, and rows already written to the tables stay.
 		Try
 
 			styGrid.Font = New Font(grd0.Font, FontStyle.Underline)
@@ -483,7 +483,7 @@ Partial Public Class frmCostStatementMatrix
 												nSubVar2 = ReturnSub(sCOCode3)
 
 												' ReturnSub chooses the CalcValue slot. A result
-												' outside 0 to 10 sets no field.
+												' outside 0 to 11 sets no field.
 												Select Case nSubVar2
 													Case Is = 0
 														ubnField.SetSQLFields("CalcValue1", sCOCode, 1)
@@ -507,6 +507,8 @@ Partial Public Class frmCostStatementMatrix
 														ubnField.SetSQLFields("CalcValue10", sCOCode, 1)
 													Case Is = 10
 														ubnField.SetSQLFields("CalcValue11", sCOCode, 1)
+													Case Is = 11
+														ubnField.SetSQLFields("CalcValue12", sCOCode, 1)
 												End Select
 
 												'-- Array for the actual codenumber
@@ -701,7 +703,7 @@ Partial Public Class frmCostStatementMatrix
 
 							nStart3 = 0
 
-							ReDim Preserve arrWhere(nRow)
+							ReDim Preserve arrWhere(nStart3)
 
 							arrWhere(nStart3).Name = "CCCode"
 							arrWhere(nStart3).Value = " = '" & sCOCode3 & "'"
@@ -736,7 +738,7 @@ Partial Public Class frmCostStatementMatrix
 			' grdKSTCC follows the height of grd1 whether or not the widths changed.
 			grdKSTCC.Height = grd1.Height
 		Catch Err4 As Exception
-			'--  do nothing
+			Throw
 		End Try
 
 	End Sub
