@@ -441,7 +441,7 @@ Partial Public Class frmCostStatementMatrix
                             arrField = uFieldSum.GetSQLFields
                             arrWhere = Nothing
                             nWhere = 0
-                            ReDim Preserve arrWhere(sSort)
+                            ReDim Preserve arrWhere(nWhere)
                             arrWhere(nWhere).Name = "CCCode"
                             arrWhere(nWhere).Value = " = '" & sCurrentColumn & "'"
                             BLLDF.UpdateData(1, arrField, sDBMatrix, arrWhere)
