@@ -89,9 +89,9 @@ Partial Public Class frmCostStatementMatrix
                         rsRows = rs.DefaultView
 
                         If rsRows.Count <> 0 Then
-                            ' The first group starts at row 0 without a spacer; every later group
-                            ' is preceded by a blank white row.
-                            If nI = 0 Then
+                            ' The first group shown starts at row 0 without a spacer; every later
+                            ' group is preceded by a blank white row.
+                            If nCount = 0 Then
                                 nRowIndex = nRowIndex
                             Else
                                 nRowIndex = nRowIndex + 1
@@ -149,6 +149,7 @@ Partial Public Class frmCostStatementMatrix
                             grd1.Rows(nRowIndex).Cells(0).Value = ""
                             grd1.Rows(nRowIndex).Height = 21
                             grd1.Rows(nRowIndex).DefaultCellStyle.BackColor = Color.LightGray
+                            nCount = nCount + 1
                         Else
 
                         End If
@@ -177,7 +178,8 @@ Partial Public Class frmCostStatementMatrix
             ' The count includes the final underlined row.
             nCountGrid = grdKSTCC.RowCount
         Catch ex As Exception
-
+            nCountGrid = grdKSTCC.RowCount
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Private Sub LoadAvailableGroup()
