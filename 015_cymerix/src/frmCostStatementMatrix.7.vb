@@ -497,6 +497,11 @@ Partial Public Class frmCostStatementMatrix
                             End If
                             grdKSTCC.Rows(snRecordNr).Cells(2).Value = VB.Format(dRunPercentVariableX, "Standard")
                         Catch ex As Exception
+                            ' Keep grd1 one row per cost centre so later rows stay aligned.
+                            If grd1.RowCount < grdKSTCC.RowCount Then
+                                grd1.Rows.Add("")
+                                grd1.Rows(grd1.RowCount - 1).Height = 21
+                            End If
 
                         End Try
                     Next snRecordNr
