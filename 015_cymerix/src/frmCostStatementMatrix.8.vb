@@ -85,7 +85,7 @@ Partial Public Class frmCostStatementMatrix
                 End If
                 If nWhatList = 1 Then
                     Dim tC As Short = nStartCount
-                    Dim mC As Short = nEndCount - 1
+                    Dim mC As Short = Math.Min(nEndCount, oRecord1.Count) - 1
 
                     For nCC = tC To mC
                         If CBool(oRecord1(nCC)("preCC")) Then
@@ -342,7 +342,7 @@ Partial Public Class frmCostStatementMatrix
                 End If
                 oRecord3 = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
                 If oRecord3.Count > 0 Then
-                    For i As Integer = t To (ds - 1)
+                    For i As Integer = t To (Math.Min(ds, oRecord3.Count) - 1)
                         dCOTotal = 0.0
                         sNr = Format(oRecord3(i)("Nr").ToString, "{0}")
                         dCOTotal = GetTurnOver(Format(oRecord3(i)("Code").ToString, "{0}"))
@@ -363,6 +363,7 @@ Partial Public Class frmCostStatementMatrix
                             dTotalValue = dTotalValue + dCOTotal
                             sDesc = Format(dTotalValue, "Standard")
                         Catch ex As Exception
+                            Continue For
                         End Try
 
                         Try
@@ -402,7 +403,7 @@ Partial Public Class frmCostStatementMatrix
 
                             arrWhere = Nothing
                             nWhere = 0
-                            ReDim Preserve arrWhere(j)
+                            ReDim Preserve arrWhere(nWhere)
                             arrWhere(nWhere).Name = "CCCode"
                             arrWhere(nWhere).Value = " = " & sCheck
                             arrWhere(nWhere).Value = " = '" & sCheck & "'"
@@ -417,6 +418,7 @@ Partial Public Class frmCostStatementMatrix
 
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -425,8 +427,7 @@ Partial Public Class frmCostStatementMatrix
     ''' <summary>
     ''' Returns the zero-based position of sCode among MatrixCode values in sorted order. For
     ''' example, with codes 100, 200 and 300, "200" gives 1. It returns 100 when the code is absent
-    ''' or the table is empty. On an error it falls through and returns 0, which matches the first
-    ''' position.
+    ''' or the table is empty. On an error it also returns 100.
     ''' </summary>
     Function ReturnSub(ByVal sCode As String) As Integer
         Dim oReccc13 As DataView
@@ -461,7 +462,7 @@ Partial Public Class frmCostStatementMatrix
 
 
         Catch ex As Exception
-
+            Return nRet
         End Try
 
     End Function
