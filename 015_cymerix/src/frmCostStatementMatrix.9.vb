@@ -326,7 +326,7 @@ Partial Public Class frmCostStatementMatrix
     ''' linked grids stay aligned.
     ''' </summary>
     Private Sub grd_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles grd1.Scroll
-        Me.grdKTCO.HorizontalScrollingOffset = e.NewValue
+        If e.ScrollOrientation = ScrollOrientation.HorizontalScroll Then Me.grdKTCO.HorizontalScrollingOffset = e.NewValue
         Me.grdKSTCC.FirstDisplayedScrollingRowIndex = Me.grd1.FirstDisplayedScrollingRowIndex
     End Sub
 
