@@ -58,7 +58,7 @@ Partial Class frmCounter
         '
         'cmd1
         '
-        Me.cmd1.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmd1.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.cmd1.Location = New System.Drawing.Point(156, 47)
         Me.cmd1.Name = "cmd1"
         Me.cmd1.Size = New System.Drawing.Size(124, 25)
