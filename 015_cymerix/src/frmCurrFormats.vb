@@ -528,7 +528,7 @@ Public Class frmCurrFormats
                     e.Handled = True
 
                 Case (Keys.Delete)
-                    Call DelCurr()
+                    If Not (Val(lblSource.Text) > 0) Then Call DelCurr()
 
             End Select
 
@@ -984,7 +984,7 @@ Public Class frmCurrFormats
                 grd.Rows.RemoveAt(nIdx)
             End If
 
-            ShowData1 = True
+            ShowData1 = bFound
 
         Catch exc As Exception
 
@@ -1008,6 +1008,7 @@ Public Class frmCurrFormats
 
             If bMode = 1 Then         'EDIT MODE
                 If Not ShowData1() Then
+                    Call CancelAddEdit()
                     bNoNeed = False
                     Exit Sub
                 End If
@@ -1163,6 +1164,7 @@ Public Class frmCurrFormats
             bBusy = False
 
         Catch exc As Exception
+            bBusy = False
 
         Finally
             Cursor = Cursors.Default
