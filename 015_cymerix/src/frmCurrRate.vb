@@ -232,6 +232,8 @@ Public Class frmCurrRate
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 #Region "FORMTABLEBUTTONS"
@@ -272,7 +274,7 @@ Public Class frmCurrRate
     End Sub
     Private Sub SaveData1()
         Dim cls As New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
-        Dim nrcd, i As Short
+        Dim nrcd As Short, i As Integer
         Dim sTable As String, sStr As String
         Dim sCurCode, sCurExchCode, sCurGroup, sCurExchDate As String
         Dim dCurExchDate As Date
@@ -307,7 +309,7 @@ Public Class frmCurrRate
                 sSQL = CreateMLF010(sCurExchCode, sCurGroup, CDate(sCurExchDate))
                 oADataView = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
                 If oADataView.Count <> 0 Then
-                    i = CShort(oADataView(0)("Nr"))
+                    i = CInt(oADataView(0)("Nr"))
                     cls.SetSQLFields("Date Updated", Now.ToShortDateString, FieldTypes.DateField)
                     cls.SetSQLFields("Updated By", globalVarsGL.APP_SIGN, FieldTypes.CharField)
                     arrField = cls.GetSQLFields()
@@ -328,9 +330,16 @@ Public Class frmCurrRate
             End If
             sStr = sCurExchCode & vbTab & Format(dCurExchDate, "yyyy\-MM\-dd") & vbTab & sCurGroup & vbTab & Trim(txt0.Text)
             If nOption = 1 Then
+                lst.Items.Add(sStr)
                 ClearForm2()
                 cmd6.Enabled = False
             Else
+                For nrcd = 0 To lst.Items.Count - 1
+                    If lst.Items(nrcd).ToString.StartsWith(sStr.Substring(0, sStr.LastIndexOf(vbTab) + 1)) Then
+                        lst.Items(nrcd) = sStr
+                        Exit For
+                    End If
+                Next
                 CancelEditAdd()
             End If
         Catch ex As Exception
@@ -341,6 +350,7 @@ Public Class frmCurrRate
                 Beep()
                 MsgBox(g_Messages.ShowMessage(1), MsgBoxStyle.Exclamation, "")
             End If
+            Throw
         End Try
     End Sub
     Private Function ValidateData() As Boolean
@@ -492,7 +502,7 @@ Public Class frmCurrRate
         Dim i As Short = Nothing, nrcd, nSelectedIndex As Integer, StrMsg As String, sStr, sCurExchCode, sCurExchDate, sCurExchGrp As String
         Dim curItmPos As Short
         Dim nPos1, nPos2, nPos3 As Short
-        Dim sSQL As String, bNext As Boolean
+        Dim sSQL As String, bNext As Boolean, bLocked As Boolean
         Dim ErrValue As ErrorStruct, nErrorResult As Short
         Try
             curItmPos = CShort(lst.SelectedIndex)
@@ -516,6 +526,7 @@ Public Class frmCurrRate
                     ' The record is locked before the delete and released at the end. Without the
                     ' lock, nothing is removed.
                     If g_DataEx.IsItOkayToEnter("MLF010", sRecord, bMango) Then
+                        bLocked = True
                         ReDim arrWhere(0)
                         arrWhere(0).Name = "Nr"
                         arrWhere(0).Value = "='" & Trim(CStr(nrcd)) & "'"
@@ -543,6 +554,7 @@ Public Class frmCurrRate
                 Beep()
                 MsgBox(g_Messages.ShowMessage(342), MsgBoxStyle.Exclamation, "")
             End If
+            If bLocked Then bFlag = g_DataEx.ExitOpenForms("MLF010", sRecord, "")
         End Try
     End Sub
     ''' <summary>
