@@ -359,6 +359,7 @@ Public Class frmCurrencies
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.g_sAppTitle)
         End Try
     End Sub
     ''' <summary>
@@ -517,7 +518,7 @@ Public Class frmCurrencies
             ClearForm() 'Clear the fields.
             If bMode = 1 Then
                 If Not ShowData1() Then
-                    bNoNeed = False
+                    CancelAddEdit()
                     Exit Sub
                 End If
             End If
@@ -566,6 +567,7 @@ Public Class frmCurrencies
                 MsgBox(sMessage, MsgBoxStyle.Information, globalvars.g_sAppTitle)
                 nInd = grd.CurrentRow.Index
                 grd.Rows.RemoveAt(nInd)
+                Exit Function
             End If
 
             ShowData1 = True
@@ -929,6 +931,7 @@ Public Class frmCurrencies
             End If
             SaveData = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.g_sAppTitle)
         End Try
     End Function
     Private Sub AfterSave() 
@@ -954,7 +957,7 @@ Public Class frmCurrencies
 
             'Check if such record, still exists.
             If bMode Then
-                sCode = Trim(lbl0.Tag) 'Get the code as a flag.
+                sCode = Trim(txt0.Text) 'Get the code as a flag.
             Else
                 sCode = Trim(txt0.Text) 'Get the code as a flag.
             End If
@@ -1211,6 +1214,7 @@ Public Class frmCurrencies
             bBusy = False
 
         Catch ex As Exception
+            bBusy = False
         Finally
             Cursor = Cursors.Default
         End Try
