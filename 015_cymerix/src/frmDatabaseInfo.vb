@@ -161,11 +161,12 @@ Public Class frmDatabaseInfo
         Dim sFieldName As String
         Dim nRow As Integer
 
-        ' Any exception ends the loop, and rows already added stay in the grid.
+        ' An exception for one table is reported, and the loop goes on to the next table.
         Try
 
             ' Load table names
             For nCount = 0 To nTables - 1
+                Try
 
                 If bMain Then
                     ' True reads table list 0 and queries connection 0 but fills grd1, the lower
@@ -221,6 +222,10 @@ Public Class frmDatabaseInfo
                     End If
 
                 End If
+
+                Catch exTable As Exception
+                    MsgBox(sTableName & ": " & exTable.Message, MsgBoxStyle.Exclamation)
+                End Try
 
             Next nCount
 
