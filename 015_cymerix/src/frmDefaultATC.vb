@@ -67,7 +67,8 @@ Public Class frmDefaultATC
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show("The list could not be saved: " & ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -235,9 +236,8 @@ Public Class frmDefaultATC
 
                     ' Start of the range is the first day of dDateFilter's month.
                     dBeginBalAsOf = DateSerial(dDateFilter.Year, dDateFilter.Month, CInt("01"))
-                    ' DateSerial carries an overflowing day into the next month, so day 31 with a
-                    ' June filter ends the range on July 1.
-                    dEndBalAsOf = DateSerial(dDateFilter.Year, dDateFilter.Month, CInt(SetDates_PH(Now)))
+                    ' End of the range is the last day of dDateFilter's month.
+                    dEndBalAsOf = DateSerial(dDateFilter.Year, dDateFilter.Month, DateTime.DaysInMonth(dDateFilter.Year, dDateFilter.Month))
 
                     If g_nDatabaseType = eDatabaseType.SQLServer Then
                         sBeginBalBalDate = Format$(DateTime.Parse(dBeginBalAsOf), globalvars.g_sDateFormat)
