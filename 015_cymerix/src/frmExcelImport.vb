@@ -214,16 +214,17 @@ Public Class frmExcelImport
                                         bValidDateFlag = True
                                     Else
                                         If bInvalidAcctFlag = False Then
-                                            ' VAT applies when either account has a VAT category.
-                                            ' When both have one, the debit account's category is
-                                            ' used.
+                                            ' VAT applies when either account has a VAT category
+                                            ' that is found in the VAT table. When both have one,
+                                            ' the debit account's category is used.
                                             If F.Length(Trim(sAcctVATCode1)) > 0 Or F.Length(Trim(sAcctVATCode2)) > 0 Then
                                                 bVATFlag = True
                                                 If sAcctVATCode1 <> "" Then
-                                                    CheckAccountVAT_import(sDebit, dEntryDate)
+                                                    bVATFlag = CheckAccountVAT_import(sDebit, dEntryDate)
                                                 ElseIf sAcctVATCode2 <> "" Then
-                                                    CheckAccountVAT_import(sCredit, dEntryDate)
+                                                    bVATFlag = CheckAccountVAT_import(sCredit, dEntryDate)
                                                 End If
+                                                If Not bVATFlag Then sAcctVATCode1 = "" : sAcctVATCode2 = ""
                                                 'Correct posting accordingly
                                                 lblVATText = g_DataFunctions.GetValue(CStr(dbAmount), False).ToString
                                                 lblVATTag = 0
@@ -249,7 +250,6 @@ Public Class frmExcelImport
                                             End If
                                             SaveData_Recording()
                                         End If
-                                        bValidDateFlag = False
                                     End If
                                 Else
                                     ' nEmptyRows is never reset, so it counts all empty rows seen,
@@ -284,7 +284,8 @@ Public Class frmExcelImport
             End Select
             System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("de-DE")
         Catch ex As Exception
-
+            System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("de-DE")
+            MsgBox(g_Messages.ShowMessage(442), MsgBoxStyle.Exclamation, "")
         End Try
     End Sub
     ''' <summary>
