@@ -565,11 +565,13 @@ Public Class frmFCTranslation
                 params(7) = dba.CreateParameter("@A_Inntact_VC", DbType.String, "")
                 ReDim Preserve params(8)
                 params(8) = dba.CreateParameter("@A_CurrUnit_FL", DbType.Double, dblSecondBaseCurr)
-                ' An error from the procedure is not reported here. An empty TempFCTrans
+                ' An error from the procedure is shown and ends the method. An empty TempFCTrans
                 ' afterwards shows message 378 and ends the method.
                 Try
                     BLLDF.ExecuteStoredProcedureData(1, cStoredProcedure, params)
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation, "")
+                    Exit Sub
                 End Try
 
                 cSQLString = "Select * From dbo.[TempFCTrans]"
@@ -655,13 +657,14 @@ Public Class frmFCTranslation
         Dim lTemp As Integer
 
         Try
-            '=== Make sure Start/End-Date field contain valid Dates (empty lines are OK) ===
+            '=== Make sure Start/End-Date field contain valid Dates (empty lines are not OK) ===
             For lCtr As Integer = 0 To 1
                 nCtr = lCtr
                 If CType(Me.Controls("grp0").Controls("msk" & lCtr), MaskedTextBox).Text <> lblBlankMask.Text Then
-                    ' Fields left at the blank mask are skipped, so an untouched date passes this
-                    ' check.
+                    ' Fields left at the blank mask count as invalid dates.
                     lTemp = Not IsDate(CType(Me.Controls("grp0").Controls("msk" & lCtr), MaskedTextBox).Text)
+                Else
+                    lTemp = -1
                 End If
                 If lTemp <> 0 Then
                     Exit For
