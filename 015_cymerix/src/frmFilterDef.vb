@@ -73,6 +73,8 @@ Public Class frmFilterDef
             bBusy = False
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            bBusy = False
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -120,7 +122,8 @@ Public Class frmFilterDef
         Try
             cbo0.SelectedIndex = 0
             cbo1.SelectedIndex = 0
-            msk1.Text = lblBlankMask.Text ' reset the mask
+            msk0.Text = lblBlankMask.Text ' reset the mask
+            msk1.Text = ""
             txt2.Text = "" ' clear the text box
             bUpdate = False
         Catch ex As Exception
@@ -233,6 +236,7 @@ Public Class frmFilterDef
             AddTofrmFilterList()
             Me.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -710,6 +714,7 @@ Public Class frmFilterDef
                     txt2.Visible = True
                     txt2.MaxLength = 30
                     txt2.Width = 250
+                    txt2.Tag = ""
 
                 Case 1, 15 ' Alphanumeric Filters CHAR(10)
                     msk0.Visible = False
