@@ -139,6 +139,7 @@ Public Class frmFilterGrp
             End If
             BLLDF.DeleteData(1, m_sTable, arrWhere)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "")
         End Try
     End Sub
     ''' <summary>
@@ -188,12 +189,16 @@ Public Class frmFilterGrp
     End Function
     Private Function ValidateText() As Boolean
         Dim sMsg As String
+        Dim nFrom As Long
+        Dim nTo As Long
+        Dim bNumeric As Boolean
 
         Try
-            ' Option Compare Text makes this a text comparison, not a numeric one. So "9" to "10"
-            ' counts as from > to and is rejected, and a filled from with an empty to is rejected
-            ' too.
-            If txt0.Text > txt1.Text Then
+            ' Two integer groups are compared as numbers, so "9" to "10" passes. Otherwise this is
+            ' a text comparison under Option Compare Text, and a filled from with an empty to is
+            ' rejected.
+            bNumeric = Long.TryParse(Trim(txt0.Text), System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture, nFrom) AndAlso Long.TryParse(Trim(txt1.Text), System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture, nTo)
+            If (bNumeric AndAlso nFrom > nTo) OrElse (Not bNumeric AndAlso txt0.Text > txt1.Text) Then
                 Beep()
                 sMsg = g_Messages.ShowMessage(346)
                 MsgBox(sMsg, MsgBoxStyle.Exclamation, "") 'no FROMGroup
