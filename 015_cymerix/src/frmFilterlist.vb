@@ -68,7 +68,8 @@ Public Class frmFilterlist
             Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
 
     End Sub
