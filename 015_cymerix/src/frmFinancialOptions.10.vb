@@ -247,10 +247,9 @@ Partial Public Class frmFinancialOptions
                     oCreateField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                     oCreateField.SetSQLFields("Code", sCode, 1)
                 Else
-
+                    oCreateField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                 End If
 
-                oCreateField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                 sField = F.GVal(tbp9.Controls("txt" & nIndex).Text)
                 oCreateField.SetSQLFields("Text", sField, 0)
 
@@ -588,6 +587,8 @@ Partial Public Class frmFinancialOptions
                     bBusy = False
             End Select
         Catch ex As Exception
+            Cursor = Cursors.Default
+            bBusy = False
 
         End Try
 
