@@ -584,6 +584,7 @@ Partial Public Class frmFinancialOptions
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
         End Try
     End Sub
     ''' <summary>
@@ -665,6 +666,7 @@ Partial Public Class frmFinancialOptions
             End If
 
         Catch ex As System.Exception
+            Throw
         End Try
     End Sub
 
