@@ -354,7 +354,7 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt129, info15, sTmp, True, "", Trim(lblCurrency.Text), 2)
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 ' The typed filter and ";" are put before whatever txt129 holds
                                 ' after the lookup; for example, "80" and "8000" give "80;8000".
                                 ' Setting Text fires txtMRR_TextChanged, which recomputes info15
@@ -367,7 +367,7 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt130, info16A, sTmp, True, "", Trim(lblCurrency.Text), 2)
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt130.Text = sFilter & ";" & txt130.Text
                             End If
                         Case 32 'Af: Af te dragen omzetbelasting BR 
@@ -377,7 +377,7 @@ Partial Public Class frmFinancialOptions
                                 bOK = ShowAccountNr(txt131, info16B, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt131.Text = sFilter & ";" & txt131.Text
                             End If
                         Case 33 'Af: Af
@@ -386,7 +386,7 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt132, info16C, sTmp, True, "", Trim(lblCurrency.Text), 2)
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt132.Text = sFilter & ";" & txt132.Text
                             End If
                         Case 34 'Outstanding VAT on sales during this period whose invoice was not issued/paid within 253 days after supply
@@ -395,7 +395,7 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt133, info18, sTmp, True, "", Trim(lblCurrency.Text), 2)
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt133.Text = sFilter & ";" & txt133.Text
                             End If
                         Case 35 'Outstanding VAT on purchases during previous periods whose payment was now made within 253 days after Receipt
@@ -405,7 +405,7 @@ Partial Public Class frmFinancialOptions
                                 bOK = ShowAccountNr(txt134, info19, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt134.Text = sFilter & ";" & txt134.Text
                             End If
                         Case 36 'Managerial remuneration
@@ -414,7 +414,7 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt135, info21A, sTmp, True, "", Trim(lblCurrency.Text), 2)
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt135.Text = sFilter & ";" & txt135.Text
                             End If
                         Case 37 'Managerial remuneration
@@ -424,7 +424,7 @@ Partial Public Class frmFinancialOptions
                                 bOK = ShowAccountNr(txt136, info21B, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt136.Text = sFilter & ";" & txt136.Text
                             End If
                         Case 38 'Payments to contractors/ PAWEs etc in which tax on payments must be retained.
@@ -434,7 +434,7 @@ Partial Public Class frmFinancialOptions
                                 bOK = ShowAccountNr(txt137, info24A, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt137.Text = sFilter & ";" & txt137.Text
                             End If
                         Case 39 'Payments to contractors/ PAWEs etc in which tax on payments must be retained.
@@ -444,7 +444,7 @@ Partial Public Class frmFinancialOptions
                                 bOK = ShowAccountNr(txt138, info24B, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt138.Text = sFilter & ";" & txt138.Text
                             End If
                         Case 40 'Payments to contractors/ PAWEs etc in which tax on payments must be retained.
@@ -454,7 +454,7 @@ Partial Public Class frmFinancialOptions
                                 bOK = ShowAccountNr(txt139, info24C, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
                             End If
-                            If sFilter <> "" Then
+                            If sFilter <> "" AndAlso sTmp <> "" Then
                                 txt139.Text = sFilter & ";" & txt139.Text
                             End If
                     End Select
