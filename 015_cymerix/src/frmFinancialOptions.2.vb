@@ -29,7 +29,7 @@ Partial Public Class frmFinancialOptions
             bReapplyBool = CBool(bReapplyFlag)
         End If
 
-        Dim lngHwnd As Integer
+        Dim lngHwnd As Integer = Me.Handle.ToInt32()
         Dim res As Short = LockWindowUpdate(lngHwnd)
 
         ' Options are redrawn between the two LockWindowUpdate calls so the controls are not
