@@ -636,6 +636,10 @@ Partial Public Class frmFinancialOptions
           Case 5 To 14
             sHelp = "Supcomm" & Format(i - 4, "")
             bLen = 30
+          Case 15, 16
+            ' Comments 1 and 2 sit in txt61 and txt62, above txt53 to txt60 (comments 3 to 10).
+            sHelp = "Supcomm" & Format(i - 14, "")
+            bLen = 30
         End Select
 
         dvCode = New DataView
