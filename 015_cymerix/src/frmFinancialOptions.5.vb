@@ -41,8 +41,8 @@ Partial Public Class frmFinancialOptions
                         Setinfo()
 
                         If (SaveData()) Then
-                            ' Runs only after SaveData succeeds. Its own failures are swallowed,
-                            ' so the form still closes.
+                            ' Runs only after SaveData succeeds. Its own failures reach the Catch
+                            ' below, so the form stays open.
                             SaveCompany_mango()
                             GLNavigationButtons("cmd70", False)
                             frmMain.Text = globalvars.g_sAppTitle & " - [" & Trim(txt88.Text) & "]"
@@ -88,7 +88,7 @@ Partial Public Class frmFinancialOptions
                         'Documents path
                         objData = Nothing
 
-                        Fbd1.InitialDirectory = "My Documents:\"
+                        Fbd1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
                         Fbd1.Filter = "Database files (*.mdb)|*.mdb"
                         Fbd1.FilterIndex = 2
                         Fbd1.RestoreDirectory = True
@@ -118,7 +118,7 @@ Partial Public Class frmFinancialOptions
             End Select
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
 
@@ -130,7 +130,7 @@ Partial Public Class frmFinancialOptions
         '--------------------------------------
         Dim objData As DataView = Nothing
         ' Writes the trimmed contact fields from txt88..txt100 onto the MLB001 row of the current
-        ' company. Any exception is swallowed, so a failed update is silent.
+        ' company. Any exception is passed on to the caller.
         Dim objAdminData As DataView = Nothing
         '--------------------------------------
         Dim nIndex As Short
@@ -201,6 +201,7 @@ Partial Public Class frmFinancialOptions
 
             Exit Sub
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -240,12 +241,12 @@ Partial Public Class frmFinancialOptions
                 End If
             Else
                 'New record
-                If F.Right(txt86.Text, 4) = ".MDB" Then
+                If UCase(F.Right(txt86.Text, 4)) = ".MDB" Then
                     tPath = F.Left(txt86.Text, Len(txt86.Text) - 4)
-                    If Len(tPath) > 10 Then tCpyShon = F.Left(tPath, 10)
+                    If Len(tPath) > 10 Then tCpyShon = F.Left(tPath, 10) Else tCpyShon = tPath
                 End If
                 ' tCpyShon is assigned only by the test above, so Cpyshon is saved empty whenever
-                ' either condition fails.
+                ' the extension test fails.
                 data.SetSQLFields("Cpyshon", tCpyShon, 1)
 
                 '-- Cpyname
@@ -398,6 +399,7 @@ Partial Public Class frmFinancialOptions
                 Case 1
                     pnl1.Enabled = False
                 Case 2
+                    pnl2.Enabled = False
             End Select
         End If
 
