@@ -184,7 +184,7 @@ Partial Public Class frmFinancialOptions
                             snOption = F.GVal(g_DataFunctionsDB.GetCTF("OPT0", ""))
                             Select Case snOption
                                 Case 1
-                                    opt8.Checked = True
+                                    opt5.Checked = True
                                     sText = g_DataFunctionsDB.GetCTF("DAY0", "")
                                     For i = 0 To cbo1.Items.Count - 1
                                         If i = F.GVal(sText) Then
