@@ -283,6 +283,7 @@ Partial Public Class frmFinancialOptions
                 r = Nothing
             Next i
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
 
@@ -340,20 +341,24 @@ Partial Public Class frmFinancialOptions
                     Else
                         bAnswer = FindADORecord(0, 1, TmpView2, "Salary Info", "Bank Payment", True, "", False)
                     End If
-                    ' Only a successful Bank Payment lookup ticks chk9 and fills txt28; otherwise
-                    ' txt26 gets the PC Nr instead. In both branches the numbers come from the
-                    ' year's row in TmpView.
+                    bAnswer = bAnswer AndAlso Not IsDBNull(TmpView(0)("Bank Payment")) AndAlso CBool(TmpView(0)("Bank Payment"))
+                    ' Only when the year's own row has Bank Payment set is chk9 ticked and txt28
+                    ' filled; otherwise chk9 and txt28 are cleared and txt26 gets the PC Nr
+                    ' instead. In both branches the numbers come from the year's row in TmpView.
                     If bAnswer Then
                         chk9.Checked = True
                         nCC = F.GVal(TmpView(0)("BC Nr").ToString)              'this is the "principle key"
                         nBC = F.GVal(TmpView(0)("BranchID").ToString)              'this is the "principle key"
                         txt28.Text = F.GVal(TmpView(0)("BA Nr").ToString)
                     Else
+                        chk9.Checked = False
+                        txt28.Text = ""
                         txt26.Text = F.GVal(TmpView(0)("PC Nr").ToString)
                     End If
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         ' Outside the Try, so cmd0 is disabled on every path, including year 0, no matching row
         ' and errors.
