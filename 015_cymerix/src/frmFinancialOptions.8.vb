@@ -50,10 +50,10 @@ Partial Public Class frmFinancialOptions
             If iTemp > 0 Then
                 Dim str() As String
                 str = Split(sTemp, "/")
-                iBCNr = CInt(str(0).ToString)
-                iBranchID = CInt(str(1).ToString)
+                iBCNr = F.GVal(str(0).ToString)
+                iBranchID = F.GVal(str(1).ToString)
             Else
-                iBCNr = CInt(sTemp)
+                iBCNr = F.GVal(sTemp)
             End If
             objCreateField.SetSQLFields("BC Nr", CStr(iBCNr), InputType.NumericType)
             objCreateField.SetSQLFields("BranchID", CStr(iBranchID), InputType.NumericType)
@@ -103,7 +103,7 @@ Partial Public Class frmFinancialOptions
 
             bTempFound = g_DataFunctionsDB.SaveCTF("SALCTR", Trim(txt30.Text))
 
-            bTempFound = SaveData2()
+            Dim bData2Saved As Boolean = SaveData2()
 
             'Save Documents path
             sExpCopy = Trim(txt31.Text)
@@ -147,7 +147,7 @@ Partial Public Class frmFinancialOptions
             If (globalvars.sAltRPTPath <> "") And (F.Right(globalvars.sAltRPTPath, 1) <> "\") Then globalvars.sAltRPTPath = globalvars.sAltRPTPath & "\"
             profile.SaveProfileString("Path Settings", "SALRPTFiles", globalvars.sAltRPTPath)
 
-            SaveData1 = bTempFound
+            SaveData1 = bTempFound And bData2Saved
 
         Catch Exp As Exception
 
@@ -190,6 +190,8 @@ Partial Public Class frmFinancialOptions
             ' A year of 0 stops validation here.
             If iYear = 0 Then
                 sTemp = g_Messages.ShowMessage(29)
+                Beep()
+                MsgBox(sTemp, MsgBoxStyle.Exclamation, Me.Text)
                 cbo0.Focus()
                 Exit Function
             End If
@@ -239,6 +241,8 @@ Partial Public Class frmFinancialOptions
                     If iPos > 0 Then
                         str = Split(sID, " ")
                         nID = CStr(str(0).ToString) 'nID
+                    Else
+                        nID = CStr(sID)
                     End If
                     If IsNumeric(nID) Then
                         If F.GVal(nID) <> 0 Then
