@@ -376,10 +376,10 @@ Partial Public Class frmFinancialOptions
             lResult = CInt(g_DataFunctionsDB.SaveCTF("ESR04", Format(lESR04, "")))
 
             fESR05 = g_DataFunctions.GetRoundVal(g_DataFunctions.GetValue(txt34.Text, False))
-            ' The fee is stored as a whole number of hundredths, so 2.35 becomes 235. Fix then
-            ' drops any remaining fraction toward zero.
+            ' The fee is stored as a whole number of hundredths, so 2.35 becomes 235. Math.Round
+            ' then takes the nearest whole number.
             fval05 = fESR05 * 100
-            ESR05 = Fix(fval05)
+            ESR05 = Math.Round(fval05)
 
             lResult = CInt(g_DataFunctionsDB.SaveCTF("ESR05", Format(ESR05, "")))
 
@@ -455,7 +455,7 @@ Partial Public Class frmFinancialOptions
                     strSesr44 = rsCust.Item(0).Item("CpyBankBC").ToString
 
                     If F.Length(strSesr44) <> 0 Then
-
+                        txt36.Text = strSesr44
                     End If
                 End If
 
