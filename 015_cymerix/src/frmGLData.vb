@@ -233,7 +233,7 @@ Partial Public Class frmGLData
 
             ' The working year is highlighted in red. The previous year is highlighted only while
             ' it is still open. Otherwise the current year is highlighted if it is open.
-            bCheck = dvMLG000(0)("AccWorkOnPrevious")
+            bCheck = dvMLG000.Count > 0 AndAlso dvMLG000(0)("AccWorkOnPrevious")
             If bCheck Then
                 If Not g_DataFunctions.GetValue(lblOpen.Tag, False) = 0 Then
                     grp1.ForeColor = Color.Red
@@ -371,6 +371,8 @@ Partial Public Class frmGLData
             bBusy = False
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
 
         End Try
 
