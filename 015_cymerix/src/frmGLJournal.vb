@@ -110,6 +110,8 @@ Public Class frmGLJournal
             Me.Cursor = System.Windows.Forms.Cursors.Default
             bBusy = False
         Catch ex As Exception ' Err_Renamed
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
@@ -538,7 +540,7 @@ Public Class frmGLJournal
 
             If nWhatOption = 0 Then
                 Dim dtData As DataTable
-                dtData = BLLDF.ExecuteDataTable(1, sFilter)
+                dtData = BLLDF.ExecuteDataTable(1, sView & sFilter)
                 dvData = dtData.DefaultView
             Else
                 'Create the template data via a View into the btrieve files 
