@@ -26,8 +26,7 @@ Public Class frmImportData
                     'Delete then Import Data
                     DeleteImportDB()
                     ' DeleteImportDB runs first so the import starts from an empty database. If
-                    ' either step throws, the empty Catch skips the rest, including the cursor
-                    ' reset below.
+                    ' either step throws, the Catch resets the cursor and reports the error.
                     ImportLinkDB()
 
                     '-----------------------------------------
@@ -36,7 +35,8 @@ Public Class frmImportData
             Exit Sub
 
         Catch Ex
-
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(Ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
