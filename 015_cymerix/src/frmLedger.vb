@@ -68,6 +68,7 @@ Public Class frmLedger
 			frmPrintBox4GL.ShowDialog()
 			frmPrintBox4GL.Dispose()
 		Catch ex As Exception
+			MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 		Finally
 			' In Finally, so the cursor resets even when the dialog throws.
 			Cursor = Cursors.Default
