@@ -65,6 +65,7 @@ Public Class frmLogin
             End If
 
         Catch ex As System.Exception
+            MsgBox(ex.Message, vbCritical, globalvars.g_sAppTitle)
         End Try
 
     End Sub
