@@ -148,7 +148,9 @@ Public Class frmLookUpATC
             End If
 
         Catch ex As Exception
-
+            grd0.DataSource = Nothing
+            cmd1.Enabled = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
