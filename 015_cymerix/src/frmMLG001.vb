@@ -179,7 +179,7 @@ Public Class frmMLG001
             cmd1.Enabled = (m_dvTemp.Count > 0)
             If m_dvTemp.Count > 0 Then grd.Focus()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
