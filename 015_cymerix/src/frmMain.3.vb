@@ -35,10 +35,9 @@ Partial Public Class frmMain
             sFrmLngFile = globalvars.g_sFrmLngFile
             sMessLngFile = globalvars.g_sMessLngFile
             sRepLngFile = globalvars.g_sRepLngFile
-            ' Every language item is cleared first, so only the clicked item is checked when this
-            ' handler finishes.
+            ' Notes which language item is checked before the click is handled.
             For i = 0 To 5
-                CType(mnu2_13.DropDownItems.Item("mnu2_13_" & i), ToolStripMenuItem).Checked = False
+                If CType(mnu2_13.DropDownItems.Item("mnu2_13_" & i), ToolStripMenuItem).Checked Then iLangIndx = i
             Next i
             If Not CType(mnu2_13.DropDownItems.Item("mnu2_13_" & sLangNumber), ToolStripMenuItem).Checked Then
                 For i = 0 To 5
@@ -114,6 +113,10 @@ Partial Public Class frmMain
             ' is appended in brackets.
             Me.Text = globalvars.g_sAppTitle & " - " & "[" & globalvars.g_sCompanyName & "]"
         Catch ex As Exception
+            globalvars.g_sFrmLngFile = sFrmLngFile
+            globalvars.g_sMessLngFile = sMessLngFile
+            globalvars.g_sRepLngFile = sRepLngFile
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
         End Try
     End Sub
 
