@@ -306,9 +306,18 @@ Partial Public Class frmMain
             ' Drop the node at the position of the mouse pointer.
             oTargetNode = treeView.GetNodeAt(p)
             ' A drop onto a node whose Tag equals the dragged node's Tag does nothing.
-            If oTargetNode.Tag.ToString = oNode.Tag.ToString Then
+            If oTargetNode IsNot Nothing AndAlso oTargetNode.Tag.ToString = oNode.Tag.ToString Then
                 Return
             End If
+
+            ' A drop onto the dragged node's own subtree does nothing.
+            Dim oWalk As TreeNode = oTargetNode
+            Do While oWalk IsNot Nothing
+                If oWalk Is oNode Then
+                    Return
+                End If
+                oWalk = oWalk.Parent
+            Loop
 
 
             If Not IsNothing(oTargetNode) Then
@@ -339,11 +348,11 @@ Partial Public Class frmMain
                     ' This SELECT names the same MLXTree row by Nr as the WHERE array does.
                     sStr = sStr & "WHERE (([MLXTree].[Nr]=" & sKey & ")) "
 
-                    ' The node is moved in the tree whatever this call returns.
+                    ' The node is moved in the tree only when this call succeeds.
                     If BLLDF.UpdateDataWithValidation(1, arrField, "MLXTree", arrWhere, sStr) Then
 
                     Else
-
+                        Return
                     End If
 
                     ' Remove the drop node from its current location.
