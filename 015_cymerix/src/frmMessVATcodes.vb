@@ -77,7 +77,8 @@ Public Class frmMessVATcodes
                 ' INCL vat or EXCL vat field relates to the Vatpercent2 field (dRate)
                 ' ----------------------------------------------------------------------
                 dRate = g_DataFunctions.GetValue(dv(0)("Vatpercent2").ToString, False)
-                ' If Vatinclu does not convert, suf keeps the prefix from the debit lookup.
+                ' If Vatinclu does not convert, suf stays empty.
+                suf = String.Empty
                 Try
                     bDivision = CBool(dv(0)("Vatinclu"))
                     If bDivision Then suf = "Incl. " Else suf = "Excl. "
