@@ -120,7 +120,8 @@ Public Class frmMoveLock
             Cursor = Cursors.Default
             bBusy = False
         Catch exc As Exception
-
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
     Private Sub SaveData()
@@ -147,12 +148,8 @@ Public Class frmMoveLock
 
             With CrutField
                 If globalVarsGL.g_nActYearCurrent Then
-                    ' The global is kept in step with the saved column so later displays show the
-                    ' new lock.
-                    globalVarsGL.g_nActLocked = F.GVal(txt0.Text)
                     .SetSQLFields("AccClosedUntil", F.GVal(txt0.Text), 0)
                 Else
-                    globalVarsGL.g_nPrevLocked = F.GVal(txt0.Text)
                     ' The previous year is stored in its own column.
                     .SetSQLFields("AccCLosedUntilP", F.GVal(txt0.Text), 0)
                 End If
@@ -165,10 +162,18 @@ Public Class frmMoveLock
                 arrWhere(lCount).Name = "Entered By"
                 arrWhere(lCount).Value = "='" & globalVarsGL.APP_SIGN & "'"
                 BLLDF.UpdateData(1, arrField, "MLG000", arrWhere)
+                If globalVarsGL.g_nActYearCurrent Then
+                    ' The global is kept in step with the saved column so later displays show the
+                    ' new lock.
+                    globalVarsGL.g_nActLocked = F.GVal(txt0.Text)
+                Else
+                    globalVarsGL.g_nPrevLocked = F.GVal(txt0.Text)
+                End If
             End With
 
         Catch exc As Exception
-
+            MsgBox(exc.Message, MsgBoxStyle.Exclamation, "")
+            Throw
         End Try
     End Sub
 
