@@ -12,7 +12,7 @@ Public Class frmNewCompany
                     SaveCompany()
                     Me.Close()
                 Case 1
-                    Fbd0.InitialDirectory = "My Documents:\"
+                    Fbd0.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
                     Fbd0.Filter = "Database files (*.mdb)|*.mdb;*.MDB"
                     Fbd0.FilterIndex = 2
                     Fbd0.RestoreDirectory = True
@@ -82,7 +82,8 @@ Public Class frmNewCompany
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 End Class
