@@ -405,7 +405,7 @@ Public Class frmNewYear
                 Case Else
                     sMess = g_Messages.ShowMessage(346)
                     MsgBox(sMess, MsgBoxStyle.Information, "")
-                    Exit Sub
+                    Throw
             End Select
         End Try
     End Sub
@@ -621,7 +621,7 @@ Public Class frmNewYear
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub txt_LostFocus(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txt0.LostFocus
+    Private Sub txt_LostFocus(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txt1.LostFocus, txt0.LostFocus
         Dim Index As Short = F.GVal(eventSender.name)
         Try
             If Index = 1 Then CalculatePeriods(2)
