@@ -117,7 +117,7 @@ Partial Class frmOptionsGL
         '
         'cmd2
         '
-        Me.cmd2.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmd2.DialogResult = System.Windows.Forms.DialogResult.None
         Me.cmd2.Location = New System.Drawing.Point(400, 19)
         Me.cmd2.Name = "cmd2"
         Me.cmd2.Size = New System.Drawing.Size(126, 25)
@@ -127,7 +127,7 @@ Partial Class frmOptionsGL
         '
         'cmd3
         '
-        Me.cmd3.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.cmd3.DialogResult = System.Windows.Forms.DialogResult.None
         Me.cmd3.Location = New System.Drawing.Point(400, 50)
         Me.cmd3.Name = "cmd3"
         Me.cmd3.Size = New System.Drawing.Size(126, 25)
@@ -208,7 +208,7 @@ Partial Class frmOptionsGL
         '
         'cmd1
         '
-        Me.cmd1.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.cmd1.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmd1.Location = New System.Drawing.Point(451, 250)
         Me.cmd1.Name = "cmd1"
         Me.cmd1.Size = New System.Drawing.Size(126, 25)
