@@ -60,6 +60,7 @@ Public Class frmPassword
       End If
 
     Catch ex As Exception
+      MsgBox(ex.Message)
 
     End Try
   End Function
