@@ -21,7 +21,7 @@ Public Class frmPrintBox10GL
             Me.Cursor = Cursors.WaitCursor
 
             Select Case F.GVal(sender.name)
-                Case 0, 1, 4, 5, 6 'Preview, Print, Excel, Pdf
+                Case 0, 1, 3, 4, 5, 6 'Preview, Print, Setup, Excel, Pdf
                     If chk3.Enabled Then
                         If Not chk3.Checked Then globalVarsGL.g_bFilterFlag = False
                     End If
@@ -61,6 +61,8 @@ Public Class frmPrintBox10GL
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "")
         End Try
 
     End Sub
@@ -898,7 +900,7 @@ Public Class frmPrintBox10GL
 
                             dCurrent = dCO - dCCCO
                             'Only one entry has to be real Turnover
-                            nIndex = ReturnIndex(sCCCO)
+                            nIndex = ReturnIndex(sCCCO) - nLastMonth
                             dCurrent = Format(dCurrent, "Standard")
 
                             'only 18 digits are allowed; CC shows 22222222220.00
@@ -1550,10 +1552,10 @@ Public Class frmPrintBox10GL
                         BLLDF.AddData(1, arrField, sDBMatrixCalc1)
 
                     Case 1
-                        'update CalcValue + nCodeCount; nCodeCount= 1 to 12
+                        'update CalcValue(nCodeCount + 1); nCodeCount = 0 to 11, as ReturnIndex gives it
                         utField = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                         sAccounts = Format(dPercentAmount * -1, "Standard")
-                        utField.SetSQLFields("CalcValue" + 1 & CStr(nCodeCount), sAccounts, 1)
+                        utField.SetSQLFields("CalcValue" & CStr(nCodeCount + 1), sAccounts, 1)
                         arrField = utField.GetSQLFields()
                         arrWhere = Nothing
                         j = 0
@@ -1562,7 +1564,7 @@ Public Class frmPrintBox10GL
                         arrWhere(j).Value = " = '" & SqlText(sCode) & "'"
                         j = 1
                         ReDim Preserve arrWhere(j)
-                        arrWhere(j).Name = "CalcValue12"
+                        arrWhere(j).Name = "CalcValue30"
                         arrWhere(j).Value = " = '" & SqlText(sCodePre) & "'"
                         BLLDF.UpdateData(1, arrField, sDBMatrixCalc1, arrWhere)
                 End Select
@@ -1686,7 +1688,7 @@ Public Class frmPrintBox10GL
                             sSQL = sSQL & "(BkgCO <>'" & SqlText(sCodeTmp) & "') And "
                         End If
                         sSQL = sSQL & "([Chart of Accounts].Kind = 4)  And "
-                        sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & sStartDate & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & sEndDate & "',101) "
+                        sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & Format(Date.Parse(sStartDate), "MM\/dd\/yyyy") & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & Format(Date.Parse(sEndDate), "MM\/dd\/yyyy") & "',101) "
                         sSQL = sSQL & "GROUP BY Bkgacctnum;"
                     Else
                         If chk0.Checked Then
@@ -1753,7 +1755,7 @@ Public Class frmPrintBox10GL
                                 sSQL = sSQL & "WHERE ((Bkgacctnum  ='" & SqlText(sCode) & "') AND "
                                 sSQL = sSQL & "(BkgCC ='" & SqlText(sCodeTmp) & "' Or BkgCO='" & SqlText(sCodeTmp) & "') And "
                                 sSQL = sSQL & "([Chart of Accounts].Kind = 4)  And "
-                                sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & sStartDate & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & sEndDate & "',101)) "
+                                sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & Format(Date.Parse(sStartDate), "MM\/dd\/yyyy") & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & Format(Date.Parse(sEndDate), "MM\/dd\/yyyy") & "',101)) "
                                 sSQL = sSQL & "GROUP BY Bkgacctnum;"
                             Else
                                 If chk0.Checked Then
@@ -1813,7 +1815,7 @@ Public Class frmPrintBox10GL
                             sSQL = sSQL & "(BkgCO <>'" & SqlText(sCodeTmp) & "') And "
                             sSQL = sSQL & "([Chart of Accounts].Kind = 4)  And ([Chart of Accounts].Category = 2)  And ([Chart of Accounts].Type = 4)  And "
                         End If
-                        sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & sStartDate & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & sEndDate & "',101) "
+                        sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & Format(Date.Parse(sStartDate), "MM\/dd\/yyyy") & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & Format(Date.Parse(sEndDate), "MM\/dd\/yyyy") & "',101) "
                         sSQL = sSQL & "GROUP BY Bkgacctnum;"
                     Else
                         If chk0.Checked Then
@@ -1857,7 +1859,7 @@ Public Class frmPrintBox10GL
                         'obtain only own entries from CC/CO
                         sSQL = sSQL & "(BkgCC ='" & SqlText(sCodeTmp) & "') And (BkgCO ='" & SqlText(sCodeTmp) & "') And "
                         sSQL = sSQL & "([Chart of Accounts].Kind = 4)  And ([Chart of Accounts].Category = 2)  And ([Chart of Accounts].Type = 4)  And "
-                        sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & sStartDate & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & sEndDate & "',101) "
+                        sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & Format(Date.Parse(sStartDate), "MM\/dd\/yyyy") & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & Format(Date.Parse(sEndDate), "MM\/dd\/yyyy") & "',101) "
                         sSQL = sSQL & "GROUP BY Bkgacctnum;"
                     Else
                         If chk0.Checked Then
@@ -1920,7 +1922,7 @@ Public Class frmPrintBox10GL
                                 sSQL = sSQL & "WHERE ((Bkgacctnum  ='" & SqlText(sCode) & "') AND "
                                 sSQL = sSQL & "(BkgCC ='" & SqlText(sCodeTmp) & "' Or BkgCO='" & SqlText(sCodeTmp) & "') And "
                                 sSQL = sSQL & "([Chart of Accounts].Kind = 4)  And "
-                                sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & sStartDate & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & sEndDate & "',101)) "
+                                sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & Format(Date.Parse(sStartDate), "MM\/dd\/yyyy") & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & Format(Date.Parse(sEndDate), "MM\/dd\/yyyy") & "',101)) "
                                 sSQL = sSQL & "GROUP BY Bkgacctnum;"
                             Else
                                 If chk0.Checked Then
@@ -2023,7 +2025,7 @@ Public Class frmPrintBox10GL
                     sSQL = sSQL & "WHERE ((Bkgacctnum  ='" & SqlText(sCode) & "') AND "
                     sSQL = sSQL & "(BkgCC IN (" & sPre & ") Or BkgCO IN (" & sPre & ")) And "
                     sSQL = sSQL & "([Chart of Accounts].Kind = 4)  And "
-                    sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & sStartDate & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & sEndDate & "',101)) "
+                    sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & Format(Date.Parse(sStartDate), "MM\/dd\/yyyy") & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & Format(Date.Parse(sEndDate), "MM\/dd\/yyyy") & "',101)) "
                     sSQL = sSQL & "GROUP BY Bkgacctnum;"
                 Else
                     If chk0.Checked Then
@@ -2085,7 +2087,7 @@ Public Class frmPrintBox10GL
                 sSQL = sSQL & "FROM " & sTableBookings & " "
                 sSQL = sSQL & "WHERE ((Bkgacctnum ='" & SqlText(sCode) & "') AND "
                 sSQL = sSQL & "(BkgCC <>'" & sPre & "' Or BkgCO <>'" & sPre & "') And "
-                sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & sStartDate & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & sEndDate & "',101)) "
+                sSQL = sSQL & "Bkgentrydate >=CONVERT(DATETIME,'" & Format(Date.Parse(sStartDate), "MM\/dd\/yyyy") & "',101) AND Bkgentrydate <=CONVERT(DATETIME,'" & Format(Date.Parse(sEndDate), "MM\/dd\/yyyy") & "',101)) "
                 sSQL = sSQL & "GROUP BY Bkgacctnum;"
             Else
                 If chk0.Checked Then
