@@ -76,6 +76,8 @@ Public Class frmPrintBox1PH
             bBusy = False
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
 
 
@@ -230,7 +232,8 @@ Public Class frmPrintBox1PH
 
                 Select Case sButton
                     Case "0"
-                        DateLookup(msk0)
+                        DateLookup(msk1)
+                        msk0.Text = Format(CDate(msk1.Text), "MM.yyyy")
                         msk0.Focus()
                     Case "1"
                         DateLookup(msk1)
