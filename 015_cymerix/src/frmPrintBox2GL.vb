@@ -99,6 +99,12 @@ Public Class frmPrintBox2GL
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Select Case F.GVal(sender.name)
+                Case 0, 1, 4, 5, 6
+                    globalVarsGL.g_bFilterFlag = m_bFilter
+            End Select
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
@@ -111,18 +117,18 @@ Public Class frmPrintBox2GL
         Try
             ' mskBlank holds what an unfilled date mask reads as, so equal text means nothing was
             ' entered.
-            If msk0.Text = mskBlank.Text Then
+            If msk1.Text = mskBlank.Text Then
                 Beep()
                 MsgBox(g_Messages.ShowMessage(5)) '=> Das Feld darf nicht leer sein!
-                msk0.Focus()
+                msk1.Focus()
                 Exit Function
-            ElseIf Not IsDate(msk0.Text) Then
+            ElseIf Not IsDate(msk1.Text) Then
                 Beep()
                 MsgBox(g_Messages.ShowMessage(5)) '=> Das Feld darf nicht leer sein!
-                msk0.Focus()
+                msk1.Focus()
                 Exit Function
             End If
-            dCheck = CDate(msk0.Text).ToOADate
+            dCheck = CDate(msk1.Text).ToOADate
             ' The date must fall inside the active fiscal year, which is the previous year when
             ' g_nActYearCurrent is off.
             If globalVarsGL.g_nActYearCurrent Then
@@ -137,7 +143,7 @@ Public Class frmPrintBox2GL
             If Not blnDateOK Then
                 Beep()
                 MsgBox(sMessage, MsgBoxStyle.Exclamation, "")
-                msk0.Focus()
+                msk1.Focus()
             Else
                 ' Only a date inside the period goes on to the previous-year check. Its result
                 ' then becomes the overall result.
@@ -178,7 +184,7 @@ Public Class frmPrintBox2GL
             If blnDateOK = False Then 'bei nicht zulässigem Wert
                 Beep()
                 MsgBox(sMessage, MsgBoxStyle.Exclamation, Me.Text)
-                msk2.Focus()
+                msk3.Focus()
             End If
             ValidateDate2PY = blnDateOK
         Catch ex As Exception
@@ -907,7 +913,17 @@ Public Class frmPrintBox2GL
                 If chk6.Checked Then
                     'with cumulated columns
                     lblReportType.Text = 3
-                    lblReportNr.Text = 7
+                    If chk1.Checked Or chk2.Checked Then
+                        If chk1.Checked And chk2.Checked Then
+                            lblReportNr.Text = 20
+                        ElseIf chk1.Checked Then
+                            lblReportNr.Text = 18
+                        Else
+                            lblReportNr.Text = 19
+                        End If
+                    Else
+                        lblReportNr.Text = 7
+                    End If
                     'Disable budget
                     chk10.Checked = False
                 Else
