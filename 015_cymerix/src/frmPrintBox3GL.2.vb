@@ -88,6 +88,9 @@ Partial Public Class frmPrintBox3GL
             Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Cursor = Cursors.Default
+            bBusy = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
 #End Region
