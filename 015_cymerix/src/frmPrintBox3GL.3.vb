@@ -105,6 +105,7 @@ Partial Public Class frmPrintBox3GL
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.g_sAppTitle)
         Finally
             g_ListLabel.Dispose()
         End Try
@@ -318,6 +319,7 @@ Partial Public Class frmPrintBox3GL
 
             bReturnValue = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         Finally
 
             ' Runs even after a failure, so the temp tables are always dropped. The name is the
