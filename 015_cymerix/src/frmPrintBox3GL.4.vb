@@ -16,8 +16,8 @@ Partial Public Class frmPrintBox3GL
     ''' Builds the Swiss VAT statement in four passes. First it totals bookings per VAT category
     ''' into the VAT3 temporary table. Then it writes one amount per statement line that is not
     ''' flagged as calculated, then the calculated subtotals. Finally it loads the working table,
-    ''' sorted, into dvSet. Returns True when that table has rows. Any exception is swallowed and
-    ''' the function then returns False, the Boolean default.
+    ''' sorted, into dvSet. Returns True when that table has rows. Any exception is shown to the
+    ''' user and the function then returns False, the Boolean default.
     ''' </summary>
     Private Function GetDataSet() As Boolean
         Dim _bValue As Boolean
@@ -119,6 +119,7 @@ Partial Public Class frmPrintBox3GL
                             If bvSet1.Count > 0 Then
                                 Dim CreateField As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                                 For nSum = 0 To bvSet1.Count - 1
+                                    iAmountType = 0
                                     If IsDBNull(bvSet1.Item(nSum).Item("BkgAmountDebit")) = True Then
                                         dAmount = 0.0
                                     Else
@@ -192,6 +193,7 @@ Partial Public Class frmPrintBox3GL
                             If bvSet1.Count > 0 Then
                                 Dim CreateField As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                                 For nSum = 0 To bvSet1.Count - 1
+                                    iAmountType = 0
                                     If IsDBNull(bvSet1.Item(nSum).Item("BkgAmountDebit")) = True Then
                                         dAmount = 0.0
                                     Else
@@ -334,6 +336,7 @@ Partial Public Class frmPrintBox3GL
                             If bvSet1.Count > 0 Then
                                 Dim CreateField As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                                 For nSum = 0 To bvSet1.Count - 1
+                                    iAmountType = 0
                                     If IsDBNull(bvSet1.Item(nSum).Item("BkgAmountDebit")) = True Then
                                         dAmount = 0.0
                                     Else
@@ -391,6 +394,7 @@ Partial Public Class frmPrintBox3GL
                             If bvSet1.Count > 0 Then
                                 Dim CreateField As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                                 For nSum = 0 To bvSet1.Count - 1
+                                    iAmountType = 0
                                     If IsDBNull(bvSet1.Item(nSum).Item("BkgAmountDebit")) = True Then
                                         dAmount = 0.0
                                     Else
@@ -441,13 +445,14 @@ Partial Public Class frmPrintBox3GL
                         Else
                             Dim CreateField As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                             _sSQL = "SELECT * FROM [" & m_tblVAT3 & "] WHERE [" & m_tblVAT3 & "].BkgVATCode='" & rowbvSet.Item("VatCat").ToString & "' Order by [" & m_tblVAT3 & "].BkgVATCode, [" & m_tblVAT3 & "].Bkgvatpercent;"
-                            bvSet1 = BLLDF.ExecuteDataTable(0, _sSQL).DefaultView
+                            bvSet1 = BLLDF.ExecuteDataTable(1, _sSQL).DefaultView
                             dDebit = 0.0
                             dCredit = 0.0
                             dVATBase = 0.0
                             nSum = 0
                             If bvSet1.Count > 0 Then
                                 For nSum = 0 To bvSet1.Count - 1
+                                    iAmountType = 0
                                     If IsDBNull(bvSet1.Item(nSum).Item("BkgAmountDebit")) = True Then
                                         dAmount = 0.0
                                     Else
@@ -1132,6 +1137,7 @@ Partial Public Class frmPrintBox3GL
             _bValue = dvSet.Count > 0
             Return _bValue
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Function
 
