@@ -308,9 +308,9 @@ Partial Public Class ctsStocks
                         RunTableStructure = CheckeGroupcatIDMDB()
                     Case "Check130"
                         RunTableStructure = Check130()
-                        ' Both checks run, and the value returned is the one from
-                        ' CheckMLIeGroupLinkMDB.
-                        RunTableStructure = CheckMLIeGroupLinkMDB()
+                        ' Both checks run, and the value returned is True only if both
+                        ' succeed.
+                        RunTableStructure = CheckMLIeGroupLinkMDB() And RunTableStructure
                     Case "Check131"
                         RunTableStructure = Check131()
                     Case "Check132"
