@@ -120,7 +120,7 @@ Public Class spGL
             SQL = SQL & "EXECUTE (@Cursor_VC) " & vbNewLine & vbNewLine
             SQL = SQL & "-- Exit if cursor can't be created " & vbNewLine
             SQL = SQL & "If @@ERROR<>0 " & vbNewLine
-            SQL = SQL & "     RETURN @@ERROR " & vbNewLine & vbNewLine
+            SQL = SQL & "     RETURN -1 " & vbNewLine & vbNewLine
             SQL = SQL & "DECLARE @Curr_VC varchar(3) " & vbNewLine
             SQL = SQL & "DEClARE @CurrUnit_FL float " & vbNewLine & vbNewLine
             SQL = SQL & "OPEN cur_Currencies " & vbNewLine & vbNewLine
@@ -2316,6 +2316,10 @@ Public Class spGL
             SQL = SQL & "DECLARE @RecordNr_IN int " & vbNewLine
             SQL = SQL & "-- SET Default Return Value " & vbNewLine
             SQL = SQL & "SET @Return_IN = 0 " & vbNewLine & vbNewLine
+            SQL = SQL & "-- Hold [Open Forms] until the entry is written " & vbNewLine
+            SQL = SQL & "SET XACT_ABORT ON " & vbNewLine
+            SQL = SQL & "BEGIN TRAN " & vbNewLine
+            SQL = SQL & "SELECT @RecordNr_IN=COUNT(*) FROM [Open Forms] WITH (TABLOCKX, HOLDLOCK) " & vbNewLine & vbNewLine
             SQL = SQL & "-- Declare Cursor from [Open Forms] " & vbNewLine
             SQL = SQL & "DECLARE Records_CUR CURSOR LOCAL " & vbNewLine
             SQL = SQL & "SCROLL KEYSET OPTIMISTIC " & vbNewLine
@@ -2340,7 +2344,7 @@ Public Class spGL
             SQL = SQL & "                CASE @Record_VC " & vbNewLine
             SQL = SQL & "                    WHEN '-1' THEN 1    -- table locked " & vbNewLine
             SQL = SQL & "                    WHEN @A_RecordNr_VC THEN 2  -- same record already locked " & vbNewLine
-            SQL = SQL & "                    ELSE 0 " & vbNewLine
+            SQL = SQL & "                    ELSE @Return_IN " & vbNewLine
             SQL = SQL & "                END " & vbNewLine
             SQL = SQL & "            END " & vbNewLine
             SQL = SQL & "        IF @RecordNr_IN=-1  -- Lock table " & vbNewLine
@@ -2351,14 +2355,14 @@ Public Class spGL
             SQL = SQL & "                    WHEN '-1' THEN 1    -- table locked " & vbNewLine
             SQL = SQL & "                    WHEN '-2' THEN 2    -- another user is adding a record with lock " & vbNewLine
             SQL = SQL & "                    WHEN '-3' THEN 2    -- another user is adding a record " & vbNewLine
-            SQL = SQL & "                    ELSE 0 " & vbNewLine
+            SQL = SQL & "                    ELSE @Return_IN " & vbNewLine
             SQL = SQL & "                END " & vbNewLine
             SQL = SQL & "        IF @RecordNr_IN=-3  -- Add record " & vbNewLine
             SQL = SQL & "            SELECT @Return_IN = " & vbNewLine
             SQL = SQL & "                CASE @Record_VC " & vbNewLine
             SQL = SQL & "                    WHEN '-1' THEN 1    -- table locked " & vbNewLine
             SQL = SQL & "                    WHEN '-2' THEN 2    -- another user is adding a record with lock " & vbNewLine
-            SQL = SQL & "                    ELSE 0 " & vbNewLine
+            SQL = SQL & "                    ELSE @Return_IN " & vbNewLine
             SQL = SQL & "                END " & vbNewLine
             SQL = SQL & "        END " & vbNewLine
             SQL = SQL & "    IF @ID_VC>@A_IDNr_VC " & vbNewLine
@@ -2374,6 +2378,7 @@ Public Class spGL
             SQL = SQL & "    INSERT INTO [Open Forms] ([ID Nr], [Record Nr]) " & vbNewLine
             SQL = SQL & "    VALUES  (@A_IDNr_VC, @A_RecordNr_VC) " & vbNewLine
             SQL = SQL & "    END " & vbNewLine
+            SQL = SQL & "COMMIT TRAN " & vbNewLine
 
             BLLDF.ExecuteSQL(1, SQL)
 
