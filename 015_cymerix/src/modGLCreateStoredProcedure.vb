@@ -609,7 +609,7 @@ Module modGLCreateStoredProcedure
                 "DELETE FROM MLG003 " & vbNewLine & " " & vbNewLine & _
                 "If @@ERROR<>0 " & vbNewLine & _
                 "    BEGIN " & vbNewLine & _
-                "    SET @RETURN=@@ERROR " & vbNewLine & _
+                "    SET @RETURN=-1 " & vbNewLine & _
                 "    GoTo ErrorUpdateMLG003 " & vbNewLine & _
                 "    End " & vbNewLine & " " & vbNewLine
 
@@ -632,7 +632,7 @@ Module modGLCreateStoredProcedure
             sSQL = sSQL & _
               "If @@ERROR<>0 " & vbNewLine & _
               "    BEGIN " & vbNewLine & _
-              "    SET @RETURN=@@ERROR " & vbNewLine & _
+              "    SET @RETURN=-1 " & vbNewLine & _
               "    GoTo ErrorUpdateMLG003 " & vbNewLine & _
               "    End " & vbNewLine & " " & vbNewLine & _
               "COMMIT TRANSACTION " & vbNewLine & " " & vbNewLine & _
@@ -688,7 +688,7 @@ Module modGLCreateStoredProcedure
             sSQL = sSQL & _
                 "If @@ERROR<>0 " & vbNewLine & _
                 "    BEGIN " & vbNewLine & _
-                "    SET @RETURN=@@ERROR " & vbNewLine & _
+                "    SET @RETURN=-1 " & vbNewLine & _
                 "    GoTo ErrorUpdateMLG001 " & vbNewLine & _
                 "    End " & vbNewLine & " " & vbNewLine
 
@@ -712,7 +712,7 @@ Module modGLCreateStoredProcedure
             sSQL = sSQL & _
               "If @@ERROR<>0 " & vbNewLine & _
               "    BEGIN " & vbNewLine & _
-              "    SET @RETURN=@@ERROR " & vbNewLine & _
+              "    SET @RETURN=-1 " & vbNewLine & _
               "    GoTo ErrorUpdateMLG001 " & vbNewLine & _
               "    End " & vbNewLine & " " & vbNewLine & _
               "COMMIT TRANSACTION " & vbNewLine & " " & vbNewLine & _
@@ -768,7 +768,7 @@ Module modGLCreateStoredProcedure
             sSQL = sSQL & _
                 "If @@ERROR<>0 " & vbNewLine & _
                 "    BEGIN " & vbNewLine & _
-                "    SET @RETURN=@@ERROR " & vbNewLine & _
+                "    SET @RETURN=-1 " & vbNewLine & _
                 "    GoTo ErrorUpdateChartCategories " & vbNewLine & _
                 "    End " & vbNewLine & " " & vbNewLine
 
@@ -786,7 +786,7 @@ Module modGLCreateStoredProcedure
             sSQL = sSQL & _
               "If @@ERROR<>0 " & vbNewLine & _
               "    BEGIN " & vbNewLine & _
-              "    SET @RETURN=@@ERROR " & vbNewLine & _
+              "    SET @RETURN=-1 " & vbNewLine & _
               "    GoTo ErrorUpdateChartCategories " & vbNewLine & _
               "    End " & vbNewLine & " " & vbNewLine & _
               "COMMIT TRANSACTION " & vbNewLine & " " & vbNewLine & _
@@ -874,7 +874,7 @@ Module modGLCreateStoredProcedure
                 "DEALLOCATE Fields_cursor" & vbNewLine & vbNewLine
 
             sSQL = sSQL & "-- exit and return success!" & vbNewLine & _
-                        "IF @@ERROR=0" & vbNewLine & _
+                        "IF @@ERROR<>0" & vbNewLine & _
                         "    RETURN -1" & vbNewLine & _
                         "Else" & vbNewLine & _
                         "    RETURN 0" & vbNewLine
@@ -1161,7 +1161,7 @@ Module modGLCreateStoredProcedure
                         "    End " & vbNewLine & vbNewLine
 
             sSQL = sSQL & "If @@ERROR<>0 " & vbNewLine & _
-                        "    RETURN  @@ERROR -- ERROR " & vbNewLine & _
+                        "    RETURN  -1 -- ERROR " & vbNewLine & _
                         "Else " & vbNewLine & _
                         "    RETURN 0"
 
@@ -1529,7 +1529,7 @@ Module modGLCreateStoredProcedure
 
             sSQL = sSQL & "If @@ERROR<>0 " & vbNewLine & _
                 "    BEGIN " & vbNewLine & _
-                "    SET @RETURN=@@ERROR " & vbNewLine & _
+                "    SET @RETURN=-1 " & vbNewLine & _
                 "    GoTo ErrorFillInChartOfAccounts " & vbNewLine & _
                 "    End " & vbNewLine & vbNewLine & _
                 "-- #2 Add records from MLG003 " & vbNewLine & _
@@ -1552,7 +1552,7 @@ Module modGLCreateStoredProcedure
 
             sSQL = sSQL & "If @@ERROR<>0 " & vbNewLine & _
                 "    BEGIN " & vbNewLine & _
-                "    SET @RETURN=@@ERROR " & vbNewLine & _
+                "    SET @RETURN=-1 " & vbNewLine & _
                 "    GoTo ErrorFillInChartOfAccounts " & vbNewLine & _
                 "    End " & vbNewLine & vbNewLine
 
@@ -1584,7 +1584,7 @@ Module modGLCreateStoredProcedure
 
             sSQL = sSQL & "If @@ERROR<>0 " & vbNewLine & _
                 "    BEGIN " & vbNewLine & _
-                "    SET @RETURN=@@ERROR " & vbNewLine & _
+                "    SET @RETURN=-1 " & vbNewLine & _
                 "    GoTo ErrorFillInChartOfAccounts " & vbNewLine & _
                 "    End " & vbNewLine & vbNewLine & _
                 "COMMIT TRANSACTION " & vbNewLine & vbNewLine & _
@@ -1680,7 +1680,7 @@ Module modGLCreateStoredProcedure
                 ")" & vbNewLine & vbNewLine
 
             sSQL = sSQL & "--Declare Variables" & vbNewLine & _
-                "DECLARE @SQL_VC varchar(999)" & vbNewLine & _
+                "DECLARE @SQL_VC varchar(8000)" & vbNewLine & _
                 "DECLARE @Date1_VC varchar(20)" & vbNewLine & _
                 "DECLARE @Date2_VC varchar(20)" & vbNewLine & _
                 "DECLARE @PPStart_DT datetime" & vbNewLine & _
@@ -2185,7 +2185,7 @@ Module modGLCreateStoredProcedure
                 "DECLARE @BkgVouSeq_IN int " & vbNewLine & _
                 "DECLARE @Side_IN int " & vbNewLine & _
                 "DECLARE @BkgVouSeqVat_IN int " & vbNewLine & _
-                "DECLARE @BkgVATBase_FL int " & vbNewLine & _
+                "DECLARE @BkgVATBase_FL float " & vbNewLine & _
                 "DECLARE @DebitBiggestVATBase_FL float " & vbNewLine & _
                 "DECLARE @CreditBiggestVATBase_FL float " & vbNewLine
             sSQL = sSQL & _
@@ -2298,11 +2298,11 @@ Module modGLCreateStoredProcedure
                         "        DEALLOCATE Unbal2_CUR " & vbNewLine & vbNewLine & _
                         "        IF @DebitCount_IN=0 or @CreditCount_IN=0 " & vbNewLine
             sSQL = sSQL & _
-                "            BREAK " & vbNewLine & vbNewLine & _
+                "            GOTO NextUnbal1 " & vbNewLine & vbNewLine & _
                         "        IF @DebitCount_IN=@CreditCount_IN " & vbNewLine & _
-                        "            BREAK " & vbNewLine & vbNewLine & _
+                        "            GOTO NextUnbal1 " & vbNewLine & vbNewLine & _
                         "        IF @DebitCount_IN<>1 AND @CreditCount_IN<>1 " & vbNewLine & _
-                        "            BREAK " & vbNewLine & vbNewLine & _
+                        "            GOTO NextUnbal1 " & vbNewLine & vbNewLine & _
                         "        IF @DebitCount_IN>@CreditCount_IN " & vbNewLine & _
                         "            BEGIN " & vbNewLine & _
                         "            SET @Side_IN=2 " & vbNewLine & _
@@ -2365,7 +2365,8 @@ Module modGLCreateStoredProcedure
                         "            End " & vbNewLine & vbNewLine & _
                         "        End " & vbNewLine
             sSQL = sSQL & _
-                "    FETCH NEXT FROM Unbal1_CUR " & vbNewLine & _
+                "    NextUnbal1: " & vbNewLine & _
+                        "    FETCH NEXT FROM Unbal1_CUR " & vbNewLine & _
                         "        INTO @TranNr_IN, @Diff_FL " & vbNewLine & _
                         "    End " & vbNewLine & vbNewLine & _
                         "Close Unbal1_CUR " & vbNewLine & _
