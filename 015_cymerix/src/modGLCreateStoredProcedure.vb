@@ -109,7 +109,7 @@ Module modGLCreateStoredProcedure
                 "EXECUTE (@Cursor_VC) " & vbNewLine & vbNewLine & _
                 "-- Exit if cursor can't be created " & vbNewLine & _
                 "If @@ERROR<>0 " & vbNewLine & _
-                "     RETURN @@ERROR " & vbNewLine & vbNewLine & _
+                "     RETURN -1 " & vbNewLine & vbNewLine & _
                 "DECLARE @Curr_VC varchar(3) " & vbNewLine & _
                 "DEClARE @CurrUnit_FL float " & vbNewLine & vbNewLine & _
                 "OPEN cur_Currencies " & vbNewLine & vbNewLine & _
@@ -2424,6 +2424,10 @@ Module modGLCreateStoredProcedure
             sSQL = sSQL & _
                 "-- SET Default Return Value " & vbNewLine & _
                         "SET @Return_IN = 0 " & vbNewLine & vbNewLine & _
+                        "-- Hold [Open Forms] until the entry is written " & vbNewLine & _
+                        "SET XACT_ABORT ON " & vbNewLine & _
+                        "BEGIN TRAN " & vbNewLine & _
+                        "SELECT @RecordNr_IN=COUNT(*) FROM [Open Forms] WITH (TABLOCKX, HOLDLOCK) " & vbNewLine & vbNewLine & _
                         "-- Declare Cursor from [Open Forms] " & vbNewLine & _
                         "DECLARE Records_CUR CURSOR LOCAL " & vbNewLine & _
                         "SCROLL KEYSET OPTIMISTIC " & vbNewLine & _
@@ -2449,7 +2453,7 @@ Module modGLCreateStoredProcedure
                 "                CASE @Record_VC " & vbNewLine & _
                         "                    WHEN '-1' THEN 1    -- table locked " & vbNewLine & _
                         "                    WHEN @A_RecordNr_VC THEN 2  -- same record already locked " & vbNewLine & _
-                        "                    ELSE 0 " & vbNewLine & _
+                        "                    ELSE @Return_IN " & vbNewLine & _
                         "                END " & vbNewLine & _
                         "            END " & vbNewLine & _
                         "        IF @RecordNr_IN=-1  -- Lock table " & vbNewLine & _
@@ -2461,7 +2465,7 @@ Module modGLCreateStoredProcedure
                         "                    WHEN '-1' THEN 1    -- table locked " & vbNewLine & _
                         "                    WHEN '-2' THEN 2    -- another user is adding a record with lock " & vbNewLine & _
                         "                    WHEN '-3' THEN 2    -- another user is adding a record " & vbNewLine & _
-                        "                    ELSE 0 " & vbNewLine & _
+                        "                    ELSE @Return_IN " & vbNewLine & _
                         "                END " & vbNewLine
             sSQL = sSQL & _
                 "        IF @RecordNr_IN=-3  -- Add record " & vbNewLine & _
@@ -2469,7 +2473,7 @@ Module modGLCreateStoredProcedure
                         "                CASE @Record_VC " & vbNewLine & _
                         "                    WHEN '-1' THEN 1    -- table locked " & vbNewLine & _
                         "                    WHEN '-2' THEN 2    -- another user is adding a record with lock " & vbNewLine & _
-                        "                    ELSE 0 " & vbNewLine & _
+                        "                    ELSE @Return_IN " & vbNewLine & _
                         "                END " & vbNewLine & _
                         "        END " & vbNewLine
             sSQL = sSQL & _
@@ -2486,7 +2490,8 @@ Module modGLCreateStoredProcedure
                         "    BEGIN " & vbNewLine & _
                         "    INSERT INTO [Open Forms] ([ID Nr], [Record Nr]) " & vbNewLine & _
                         "    VALUES  (@A_IDNr_VC, @A_RecordNr_VC) " & vbNewLine & _
-                        "    END " & vbNewLine
+                        "    END " & vbNewLine & _
+                        "COMMIT TRAN " & vbNewLine
 
             BLLDF.ExecuteSQL(1, sSQL)
 
