@@ -118,7 +118,7 @@ Partial Public Class ctsStocks
                 If g_nDatabaseType = 0 Then
                     ' Unlike Check101, this index is not unique, so several documents may
                     ' share one ItemNr.
-                    sTexttoInsert2 = "CREATE INDEX ItemNrKey ON [Item Documents] (ItemNr) WITH PRIMARY"
+                    sTexttoInsert2 = "CREATE INDEX ItemNrKey ON [Item Documents] (ItemNr)"
                 Else
                     sTexttoInsert2 = "CREATE NONCLUSTERED INDEX ItemNrKey ON [Item Documents] (ItemNr) ON [PRIMARY]"
                 End If
@@ -303,7 +303,7 @@ Partial Public Class ctsStocks
                     ' Neither SerialNumber index is unique, so repeated (Custnr, ItemNr,
                     ' Serialnr) combinations are accepted. CustnumKey leads with Custnr for
                     ' lookups by customer.
-                    sTexttoInsert2 = "CREATE INDEX CustnumKey ON [SerialNumber] (Custnr,ItemNr,Serialnr) WITH PRIMARY"
+                    sTexttoInsert2 = "CREATE INDEX CustnumKey ON [SerialNumber] (Custnr,ItemNr,Serialnr)"
                 Else
                     sTexttoInsert2 = "CREATE NONCLUSTERED INDEX CustnumKey ON [SerialNumber] (Custnr,ItemNr,Serialnr) ON [PRIMARY]"
                 End If
@@ -312,7 +312,7 @@ Partial Public Class ctsStocks
                 If g_nDatabaseType = 0 Then
                     ' ItemnumKey has the same three columns with ItemNr leading, so a search
                     ' by item alone can use it.
-                    sTexttoInsert2 = "CREATE INDEX ItemnumKey ON [SerialNumber] (ItemNr,Custnr,Serialnr) WITH PRIMARY"
+                    sTexttoInsert2 = "CREATE INDEX ItemnumKey ON [SerialNumber] (ItemNr,Custnr,Serialnr)"
                 Else
                     sTexttoInsert2 = "CREATE NONCLUSTERED INDEX ItemnumKey ON [SerialNumber] (ItemNr,Custnr,Serialnr) ON [PRIMARY]"
                 End If
