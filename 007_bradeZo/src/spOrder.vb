@@ -13,9 +13,8 @@ Public Class spOrder
 
     ''' <summary>
     ''' Returns True only when an object with this name exists in the dbo schema and is a stored
-    ''' procedure. If the query throws, the Catch swallows it and the function runs off its end,
-    ''' which in Visual Basic returns the Boolean default False. The caller then attempts a CREATE,
-    ''' and if that fails too, the caller's own handler swallows it.
+    ''' procedure. If the query throws, the Catch passes the exception on to the caller, which
+    ''' then attempts no CREATE.
     ''' </summary>
     Public Function ProcExists(ByVal sWhatProc As String) As Boolean
         Dim Dv As DataView = Nothing
@@ -37,6 +36,7 @@ Public Class spOrder
             ' enough.
             Return Dv.Count > 0
         Catch ex As Exception
+            Throw
         End Try
 
     End Function
