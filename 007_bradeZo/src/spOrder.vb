@@ -43,7 +43,7 @@ Public Class spOrder
     ''' <summary>
     ''' Creates the lookup procedures that the existing comments assign to the main database,
     ''' through operation 0. Every step sits inside one Try, so the first exception skips all later
-    ''' steps and is swallowed without any signal to the caller. Such an exception can come from a
+    ''' steps and is passed on to the caller. Such an exception can come from a
     ''' CREATE whose name is already used by a table or view, or from a procedure created by someone
     ''' else between the check and the CREATE. A block added near the end therefore does not run on
     ''' a database where an earlier block fails.
@@ -140,6 +140,7 @@ Public Class spOrder
 
 
         Catch Ex As Exception
+            Throw
         Finally
             iProcExistsOp = 1
         End Try
@@ -1417,6 +1418,7 @@ Public Class spOrder
             End If
 
         Catch ex As Exception
+            Throw
         Finally
         End Try
     End Sub
