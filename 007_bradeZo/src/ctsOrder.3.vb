@@ -828,6 +828,8 @@ Partial Public Class ctsOrder
                 DR = dtColumn.Select("TABLE_NAME = 'MLO002' AND COLUMN_NAME = 'Orhfoot'")
                 If DR.Length > 0 Then
                     nDataType = DR(0).Item("DATA_TYPE")
+                    ' Short text and memo both report 130; only a long column (flag &H80) counts.
+                    If nDataType = 130 AndAlso (CLng(DR(0).Item("COLUMN_FLAGS")) And &H80L) = 0 Then nDataType = 0
                 End If
                 ' nDataType stays 0 when Orhfoot has no row. A missing column therefore also
                 ' triggers ALTER COLUMN, which fails, and the step returns False.
