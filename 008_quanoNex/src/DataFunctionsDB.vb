@@ -1584,7 +1584,7 @@ Public Class DataFunctionsDB
             sTable = "Open Forms"
             BLLDF.AddData(1, arrField, sTable)
         Catch ex As Exception
-            'doNothing
+            bReturn = False
         End Try
         Return bReturn
 
@@ -1635,7 +1635,7 @@ Public Class DataFunctionsDB
                 bReturn = dDataView(0)("ID Nr").ToString = sWhatID
             End If
         Catch ex As Exception
-            'doNothing
+            Throw
         End Try
 
         SearchForEntry = bReturn
