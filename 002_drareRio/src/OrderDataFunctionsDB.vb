@@ -243,7 +243,7 @@ Partial Public Class OrderDataFunctionsDB
                         If nProcedureType = 1 Then hashtypes.Add(nCount, "int")
                     Else
                         hashvalues.Add(nCount, sString1(nCount * 2 + 1))
-                        If g_nDatabaseType = 1 Or g_nDatabaseType = 0 Then
+                        If g_nDatabaseType = 0 Or (g_nDatabaseType = 1 And nProcedureType = 0) Then
                             sToCheck = ""
                             sToCheck = hashvalues(nCount)
                             hashvalues(nCount) = "'" & F.CheckForQuote(sToCheck) & "'"
@@ -267,7 +267,7 @@ Partial Public Class OrderDataFunctionsDB
                             hashvalues(0) = sValues
                             sToCheck = ""
                             sToCheck = hashvalues(0)
-                            hashvalues(0) = "'" & F.CheckForQuote(sToCheck) & "'"
+                            If g_nDatabaseType = 0 Or nProcedureType = 0 Then hashvalues(0) = "'" & F.CheckForQuote(sToCheck) & "'"
                             bStringIsValue = True
                         Else
                             If nProcedureType = 0 Then
@@ -284,7 +284,7 @@ Partial Public Class OrderDataFunctionsDB
                             hashvalues(0) = sValues
                             sToCheck = ""
                             sToCheck = hashvalues(0)
-                            hashvalues(0) = "'" & F.CheckForQuote(sToCheck) & "'"
+                            If g_nDatabaseType = 0 Or nProcedureType = 0 Then hashvalues(0) = "'" & F.CheckForQuote(sToCheck) & "'"
                             bStringIsValue = True
                         Else
                             If nProcedureType = 0 Then
