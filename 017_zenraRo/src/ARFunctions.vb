@@ -355,6 +355,7 @@ Public Class ARFunctions
 
                 Do While Not ValDir(sStr)
                     x = InStr(y, sStr, "\")
+                    If x = 0 Then Exit Do
                     If Not ValDir(Left(sStr, x)) Then
                         ' bOkey is still False on the first pass, so the root level is never
                         ' created.
@@ -374,6 +375,7 @@ Public Class ARFunctions
 
                 Do While Not ValDir(sStr)
                     x = InStr(y, sStr, "\")
+                    If x = 0 Then Exit Do
 
                     If Not ValDir(Left(sStr, x)) Then
                         If bOkey Then
