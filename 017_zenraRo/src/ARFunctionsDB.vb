@@ -233,10 +233,11 @@ Public Class ARFunctionsDB
 
             sSQL = "CREATE TABLE dbo." & sWhatName & " (DebTranNr1 int, Debcusnum int, Debvoucher varchar(10), Debvouchseq int, Debtype varchar(1), Debwizard int);"
             ' Clearing Err first stops an earlier error from making the result False. A caught
-            ' exception sets Err, which makes the result False.
+            ' exception returns False.
             Err.Number = 0
             BLLDF.ExecuteSQL(1, sSQL)
         Catch ex As Exception
+            Return False
         End Try
         CreateTablesSQL = (Err.Number = 0)
     End Function
