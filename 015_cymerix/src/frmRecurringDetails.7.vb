@@ -537,7 +537,7 @@ Partial Public Class frmRecurringDetails
                 Case 0 ' currency
                     ' The currency code is validated only when it differs from the combo's Tag
                     ' and is not empty.
-                    If Not (cbo0.Text = Format(cbo0.Tag.ToString, "{0}")) Then
+                    If Not (cbo0.Text = Format(cbo0.Tag, "{0}")) Then
                         If Len(cbo0.Text) > 0 Then CheckFCCode()
                     End If
                     ' A rate is fetched only in foreign-currency mode and while the combo is
