@@ -110,13 +110,11 @@ Partial Public Class frmRecording
                             sAcctNum2 = g_rsDataADO(0).Item("ChaNum")
                             bAcctValid2 = True
                             bAcctAllowFC2 = g_rsDataADO(0).Item("ChaAllowFC")
-                            ' sAcctFCCode2 is tested here before it is set for this row, so it
-                            ' holds the value left from the previous row (empty on the first).
-                            ' When it is empty, the credit side takes over the debit currency.
+                            ' When both accounts allow foreign currency and the credit account
+                            ' has no code of its own, it takes over the debit currency.
+                            sAcctFCCode2 = Trim(Format(CStr(g_rsDataADO(0).Item("ChaFCCode").ToString), "{0}"))
                             If bAcctAllowFC1 And bAcctAllowFC2 And Len(sAcctFCCode2) = 0 And Len(sAcctFCCode1) > 0 Then
                                 sAcctFCCode2 = sAcctFCCode1
-                            Else
-                                sAcctFCCode2 = Trim(Format(CStr(g_rsDataADO(0).Item("ChaFCCode").ToString), "{0}"))
                             End If
 
 
