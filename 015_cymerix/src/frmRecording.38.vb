@@ -89,18 +89,16 @@ Partial Public Class frmRecording
                     pSqlFld.SetSQLFields("BkgDebit", Format(.Item("BkgDebit").ToString, "{0}"), 1)
                     pSqlFld.SetSQLFields("BkgCredit", Format(.Item("BkgCredit").ToString, "{0}"), 1)
                     pSqlFld.SetSQLFields("BkgEntryDate", Format(.Item("BkgEntryDate"), globalvars.g_sDateFormat), 2)
-                    ' Assigning the formatted text to a Double converts it implicitly, so an empty
-                    ' or non-numeric BkgAmount throws here and the Catch ends the method with
-                    ' nothing written.
-                    dbAmount = Format(.Item("BkgAmount").ToString, "{0}")
+                    ' BkgAmount is read through GetValue, as for the grid above, so an empty one
+                    ' is written as 0.
+                    dbAmount = g_DataFunctions.GetValue(.Item("BkgAmount").ToString, False)
                     pSqlFld.SetSQLFields("BkgText", Format(.Item("BkgText").ToString, "{0}"), 1)
                     pSqlFld.SetSQLFields("BkgAmount", CType(dbAmount, String), 0)
                     pSqlFld.SetSQLFields("BkgCCDebit", Format(.Item("BkgCCDebit").ToString, "{0}"), 1)
                     pSqlFld.SetSQLFields("BkgCCCredit", Format(.Item("BkgCCCredit").ToString, "{0}"), 1)
                     pSqlFld.SetSQLFields("BkgCODebit", Format(.Item("BkgCODebit").ToString, "{0}"), 1)
                     pSqlFld.SetSQLFields("BkgCOCredit", Format(.Item("BkgCOCredit").ToString, "{0}"), 1)
-                    ' An empty BkgFCAmount cannot be converted to Double, so it is stored as 0
-                    ' instead of throwing like BkgAmount would.
+                    ' An empty BkgFCAmount cannot be converted to Double, so it is stored as 0.
                     If Format(.Item("BkgFCAmount").ToString, "{0}") = "" Then
                         dbFCAmount = 0.0
                     Else
