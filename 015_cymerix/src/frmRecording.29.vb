@@ -534,7 +534,7 @@ Partial Public Class frmRecording
                                     lo_CreateutField.SetSQLFields("BkgDebit", Format(.Item("BkgDebit").ToString, "{0}"), 1)
                                     lo_CreateutField.SetSQLFields("BkgCredit", Format(.Item("BkgCredit").ToString, "{0}"), 1)
                                     lo_CreateutField.SetSQLFields("BkgEntryDate", Format(.Item("BkgEntryDate"), globalvars.g_sDateFormat), 2)
-                                    lm_value = Format(.Item("BkgAmount").ToString, "{0}")
+                                    lm_value = g_DataFunctions.GetValue(.Item("BkgAmount").ToString, False)
                                     lo_CreateutField.SetSQLFields("BkgText", Format(.Item("BkgText").ToString, "{0}"), 1)
                                     lo_CreateutField.SetSQLFields("BkgAmount", lm_value, 0)
                                     lo_CreateutField.SetSQLFields("BkgCCDebit", Format(.Item("BkgCCDebit").ToString, "{0}"), 1)
