@@ -283,7 +283,7 @@ Partial Public Class frmRecording
             Else
                 ' Without VAT, any sequence-3 line for this transaction and voucher is removed.
                 ' Val turns an empty or non-numeric voucher into 0.
-                xValue = "DELETE  From dbo.MLG005T WHERE ((BkgTranNr=" & lTNr & ") AND (Bkgvoucher=" & Val(sValue) & ") AND (Bkgvouchseq=3));"
+                xValue = "DELETE  From " & IIf(g_nDatabaseType = 1, "dbo.", "") & "MLG005T WHERE ((BkgTranNr=" & lTNr & ") AND (Bkgvoucher=" & Val(sValue) & ") AND (Bkgvouchseq=3));"
                 BLLDF.DeleteTable(1, xValue)
 
             End If
