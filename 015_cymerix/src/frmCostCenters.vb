@@ -69,6 +69,11 @@ Public Class frmCostCenters
 
         Try
             If globalvars.g_bLngFileOK Then ShowLabelsGL(Me)
+            ' Under Mono the grid's current cell goes back to the first row when the window is
+            ' created, so the row of the preset code is made current again here.
+            For Each r As DataGridViewRow In grd0.Rows
+                If lblOption.Tag = r.Cells(0).Value Then grd0.CurrentCell = r.Cells(1)
+            Next
 
         Catch ex As Exception
         End Try
@@ -254,6 +259,7 @@ Public Class frmCostCenters
             Next i
 
             ' With zero rows this throws. The catch then skips enabling Select.
+            grd0.CurrentCell = grd0.Rows.Item(iPosition).Cells.Item(1)
             grd0.Rows.Item(iPosition).Selected = True
             grd0.Rows.Item(iPosition).Cells.Item(1).Selected = True
 
