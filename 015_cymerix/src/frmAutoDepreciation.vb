@@ -170,7 +170,7 @@ Public Class frmAutoDepreciation
             msk0.Mask = GetDateMask()
             msk1.Mask = msk0.Mask
             ' This runs before InitDates fills the fields, so lblBlankMask keeps the text of an
-            ' empty mask. ValidateDates compares against it to tell "no date" from "bad date".
+            ' empty mask. ValidateDates compares against it to find a date left empty.
             lblBlankMask.Text = msk0.Text
         Catch exc As Exception
 
@@ -572,7 +572,7 @@ Public Class frmAutoDepreciation
     End Function
 
     ''' <summary>
-    ''' Text equal to lblBlankMask.Text is an empty mask, so it is not treated as a bad date. nFocus
+    ''' Text equal to lblBlankMask.Text is an empty mask and counts as a bad date too. nFocus
     ''' remembers which field failed so focus can go back to it.
     ''' </summary>
     Private Function ValidateDates() As Boolean
@@ -587,6 +587,8 @@ Public Class frmAutoDepreciation
                                 MaskedTextBox).Text <> lblBlankMask.Text Then
                     bError = -Not IsDate(CType(Me.Controls("grp0").Controls("msk" & nIndex), _
                                 MaskedTextBox).Text)
+                Else
+                    bError = 1
                 End If
                 If bError Then Exit For
             Next nIndex
