@@ -367,6 +367,8 @@ Public Class frmSortDef
             bBusy = False
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            bBusy = False
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
