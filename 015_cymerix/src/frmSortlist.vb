@@ -153,6 +153,8 @@ Public Class frmSortlist
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
     Private Sub SelectData()
