@@ -81,6 +81,8 @@ Partial Public Class frmFinancialOptions
             End Select
 
         Catch ex As System.Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 #End Region
