@@ -174,6 +174,7 @@ Partial Public Class frmFinancialOptions
                     bBusy = False
             End Select
         Catch exc As Exception
+            bBusy = False
         End Try
     End Sub
 
