@@ -1376,9 +1376,9 @@ Public Class frmPrintBox9GL
                             ' total returned at the end is debit minus credit.
                             dAmount = dDebit - dCredit
 
-                            ' This is the position among all category 4 accounts without the run
-                            ' offset. The update branch below replaces it with the offset value.
-                            nReturnIndex = ReturnIndex(sCCCO)
+                            ' This is the position within the run's block of twelve (nStart 2 starts
+                            ' at the 13th account).
+                            nReturnIndex = ReturnIndex(sCCCO) - IIf(nStart > 1, (nStart - 1) * 12, 0)
                             dAmount = Format(dAmount, "Standard")
                             sAmount = dAmount * -1
 
@@ -2244,7 +2244,7 @@ Public Class frmPrintBox9GL
 					Case 1
 						OwriteCalc1 = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
 						sCalcvalue1 = Format(dPercentAmount * -1, "Standard")
-						OwriteCalc1.SetSQLFields("CalcValue" + 1 & nCodeCount, sCalcvalue1, 1)
+						OwriteCalc1.SetSQLFields("CalcValue" & nCodeCount + 1, sCalcvalue1, 1)
 						
 						arrField = OwriteCalc1.GetSQLFields
 						Erase arrWhere
@@ -2254,7 +2254,7 @@ Public Class frmPrintBox9GL
 						arrWhere(nCount).Value = " = '" & sCode & "'"
 						nCount = 1
 						ReDim Preserve arrWhere(nCount)
-						arrWhere(nCount).Name = "CalcValue12"
+						arrWhere(nCount).Name = "CalcValue30"
 						arrWhere(nCount).Value = " = '" & sCodePre & "'"
 						BLLDF.UpdateData(melraNo.innGlobal.ProviderTypes.inntact, arrField, sDBMatrixCalc1, arrWhere)
 
