@@ -105,10 +105,8 @@ Partial Module modGLReportFunctions
                     sSql &= "FROM " & sCompanyView & " INNER JOIN [Chart of Accounts] ON Bkgacctnum = [Chart of Accounts].Code "
                     sSql &= "WHERE ((BkgCC <>'" & sCompanyEuroID & "' Or BkgCO <>'" & sCompanyEuroID & "') And "
                     sSql &= "([Chart of Accounts].Kind = 4)  And "
-                    ' Style 101 reads the text as mm/dd/yyyy, so g_sDateFormat must produce month
-                    ' before day or the range is misread.
-                    sSql &= "Bkgentrydate >=CONVERT(DATETIME,'" & sActFromDate & "',101) AND " _
-                             & "Bkgentrydate <=CONVERT(DATETIME,'" & sActToDate & "',101)) "
+                    sSql &= "Bkgentrydate >=CONVERT(DATETIME,'" & Format(DateTime.Parse(sActFromDate), "MM\/dd\/yyyy") & "',101) AND " _
+                             & "Bkgentrydate <=CONVERT(DATETIME,'" & Format(DateTime.Parse(sActToDate), "MM\/dd\/yyyy") & "',101)) "
                     sSql &= "GROUP BY Bkgacctnum ORDER BY Bkgacctnum;"
 
                 Else
