@@ -546,7 +546,8 @@ Public Class frmPrintBox4GL
             bBusy = False
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
     Private Function ValidateDates() As Boolean
