@@ -101,6 +101,8 @@ Public Class frmPrintBox7GL
             Cursor = Cursors.Default
             bBusy = False
         Catch exc As Exception
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
