@@ -280,4 +280,54 @@ Public Class TableTests
         Assert.True(crm.RunTableStructure("CheckTblStruc68"))
         Assert.Contains("Text1", Columns(1, "MLCTF"))
     End Sub
+
+    ' The stock update on a risen version.
+    Private Function UpdateStocks() As ctsStocks
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        UpdateStocks = New ctsStocks(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL), BL)
+        UpdateStocks.OldVersion = "0006.0002.0014" : UpdateStocks.CurVersion = "0006.0002.0015"
+        UpdateStocks.dtIndex1 = con.GetSchema("Indexes") : UpdateStocks.dtColumn1 = con.GetSchema("Columns")
+    End Function
+
+    <Fact>
+    Public Sub StockPriceColumnsAddedAfterPartialRun()
+        ' An earlier run left MLI015 without one of its eighteen price columns, while the last of them exists.
+        Assert.True(New ctStocks(0, BL).CreateCompanyTable("MLI015"))
+        BL.ExecuteSQL(1, "ALTER TABLE MLI015 DROP COLUMN ArtFC1Price2")
+        Assert.True(UpdateStocks().RunTableStructure("Check98"))
+        Assert.Contains("ArtFC1Price2", Columns(1, "MLI015"))
+    End Sub
+
+    <Fact>
+    Public Sub CreditNoteCleanupDeletingLastRow()
+        ' Check75: order 500 (with a credit note) books 5 out, 5 back and 5 out again for item A; the
+        ' repeated last row, the last of the scan, is deleted and the check finishes.
+        Dim st As New ctStocks(0, BL), ord As New ctOrder(0, BL)
+        Assert.True(st.CreateCompanyTable("MLI001") And st.CreateCompanyTable("MLI004") And st.CreateCompanyTable("MLI012"))
+        Assert.True(ord.CreateCompanyTable("MLO002") And ord.CreateCompanyTable("MLO003"))
+        BL.ExecuteSQL(1, "INSERT INTO MLO002 (Orhnum, Orhnumcrn) VALUES (500, 1)")
+        BL.ExecuteSQL(1, "INSERT INTO MLO003 (Ordnum, Ordartnum, Ordartnumok) VALUES (500, 'A', -1)")
+        BL.ExecuteSQL(1, "INSERT INTO MLI001 (Artnum, Artqtyonhand) VALUES ('A', 10)")
+        For Each r As String In {"1, 5", "2, -5", "3, 5"}
+            BL.ExecuteSQL(1, "INSERT INTO MLI004 (TranNumber, TranOutwards, TranItemNumber, TranOrderNumber, TranInwards, TranLocation) VALUES (" & r & ", 'A', 500, 0, 1)")
+        Next
+        Assert.True(UpdateStocks().Check75())
+        Assert.Equal(New Object() {1, 2}, BL.ExecuteDataTable(1, "SELECT TranNumber FROM MLI004 ORDER BY TranNumber").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ChartGroupsKeptByMLG003Conversion()
+        ' SetNewMLG003: an old MLG003 keeps its codes in Chggroup and has ChgCode empty; the conversion
+        ' rebuilds MLG003 with the codes as ChgCode.
+        CheckCompanyTables(New ctGL(0, BL), 35)
+        BL.ExecuteSQL(1, "DROP TABLE MLG003")
+        BL.ExecuteSQL(1, "CREATE TABLE MLG003 (ChgCode TEXT(10), Chgtype TEXT(1), Chgclass TEXT(10), Chggroup TEXT(10), Chgsubgroup TEXT(10), Chgtext TEXT(30), Chgvat BIT, Chgdepr BIT, [Date Entered] DATETIME, [Entered By] TEXT(10), [Date Updated] DATETIME, [Updated By] TEXT(10))")
+        For Each r As String In {"'1', 'Assets'", "'10', 'Current assets'", "'100', 'Cash'"}
+            BL.ExecuteSQL(1, "INSERT INTO MLG003 (ChgCode, Chgtype, Chggroup, Chgtext, Chgvat, Chgdepr) VALUES ('', '1', " & r & ", 0, 0)")
+        Next
+        Dim upd As New ctsUpdateGL(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))
+        upd.OLEDBConn = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Assert.True(upd.SetNewMLG003())
+        Assert.Equal(New Object() {"1", "Assets", "10", "Current assets", "100", "Cash"}, BL.ExecuteDataTable(1, "SELECT ChgCode, Chgtext FROM MLG003 ORDER BY ChgCode").Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray))
+    End Sub
 End Class
