@@ -299,6 +299,18 @@ Public Class TableTests
     End Sub
 
     <Fact>
+    Public Sub ShortItemTextsBecomeMemo()
+        ' Check26: Artdesl1ex to Artdesl3ex of an old MLI001 are still TEXT(20) and become memo.
+        Assert.True(New ctStocks(0, BL).CreateCompanyTable("MLI001"))
+        For Each c As String In {"Artdesl1ex", "Artdesl2ex", "Artdesl3ex"}
+            BL.ExecuteSQL(1, "ALTER TABLE MLI001 ALTER COLUMN [" & c & "] TEXT(20)")
+        Next
+        Assert.True(UpdateStocks().RunTableStructure("Check26"))
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Assert.Equal({203, 203, 203}, {"Artdesl1ex", "Artdesl2ex", "Artdesl3ex"}.Select(Function(c) CInt(con.GetSchema("Columns", {Nothing, Nothing, "MLI001", c}).Rows(0)("DATA_TYPE"))))
+    End Sub
+
+    <Fact>
     Public Sub CreditNoteCleanupDeletingLastRow()
         ' Check75: order 500 (with a credit note) books 5 out, 5 back and 5 out again for item A; the
         ' repeated last row, the last of the scan, is deleted and the check finishes.
