@@ -52,4 +52,12 @@ Public Class PriveNorTests
         Assert.False(db.ValidateChart("2000"))
         Assert.False(db.ValidateChart("9999"))
     End Sub
+
+    <Fact>
+    Public Sub AccountTypeOfChart()
+        Dim db = NewDB("CREATE TABLE MLG001 (Chanum TEXT(10), Chatype TEXT(2))", "INSERT INTO MLG001 VALUES ('1000', '1')")
+        db.g_bGL1ModOK = True
+        Assert.Equal("1", db.ReturnAccountType("1000"))
+        Assert.Equal("", db.ReturnAccountType("9999"))
+    End Sub
 End Class

@@ -116,4 +116,14 @@ Public Class DatabaseTests
         Assert.True(b)
     End Sub
 
+    ' Without an Open Forms table the lock can be neither checked nor recorded: entry is refused.
+    <Fact>
+    Public Sub OpenFormsLockingWithoutTable()
+        EnUs()
+        Dim de As New DataExclussion(False, "", BL) With {.SetAppTitle = "T"}
+        Dim b As Boolean = True
+        Assert.Empty(Boxes(Sub() b = de.IsItOkayToEnter("frmX", "5")))
+        Assert.False(b)
+    End Sub
+
 End Class
