@@ -238,6 +238,28 @@ Public Class TablesTests
            End Sub)
     End Sub
 
+    ' A change in the Chart of Accounts (the empty class Q20 deleted) is still written out when
+    ' the window closes after an account dialog was opened and cancelled: MLG003 is rebuilt.
+    <Fact>
+    Public Sub ChartOfAccountsChangeKeptOverCancel()
+        Ui(Sub()
+               For Each s As String In {"'Q10', 'Reserves', 1, 1, 'Q10', 1", "'Q20', 'Provisions', 1, 1, 'Q20', 1", "'Q1000', 'Reserve', 4, 1, 'Q10', 1"}
+                   Execute("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES (" & s & ")")
+               Next
+               Nav("cmd713")
+               Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
+               Dim node = Function(s As String) c.sstv.Nodes.Find(Col("SELECT Nr FROM [Chart of Accounts] WHERE Code = '" & s & "'"), True)(0)
+               c.sstv.SelectedNode = node("Q20")
+               c.btn3.PerformClick()
+               c.sstv.SelectedNode = node("Q1000")
+               Answer(Of frmChartAccount)(Sub(a) a.cmd0.PerformClick())
+               c.btn2.PerformClick()
+               c.btn0.PerformClick()
+               Assert.Equal("Q10", Col("SELECT ChgCode FROM MLG003 WHERE ChgCode IN ('Q10', 'Q20')"))
+               Execute("DELETE FROM [Chart of Accounts] WHERE Class = 'Q10'") : Execute("DELETE FROM MLG003 WHERE ChgCode = 'Q10'")
+           End Sub)
+    End Sub
+
     ' The currency, settlement and depreciation of an account in frmChartAccount: an unknown
     ' currency (360), an unknown settlement account (296) and one of another currency (367) are
     ' refused; saved to both tables, the rate as a fraction, and shown again as a percent. The
