@@ -412,6 +412,35 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
+    ' A standing order between two accounts in EUR, booked in frmBookStanding: both lines carry
+    ' its currency, rate and foreign amount.
+    <Fact>
+    Public Sub StandingOrderInForeignCurrency()
+        Journal(
+            Sub(r)
+                Accounts("", "6013", "2013")
+                r.tabc1.SelectedIndex = 2
+                r.txtR0.Text = "6013" : Click(r, "txtR_LostFocus", r.txtR0)
+                r.txtR1.Text = "2013" : Click(r, "txtR_LostFocus", r.txtR1)
+                r.txtR3.Text = "J13 fc" : r.txtR5.Text = "1000" : r.msk2.Text = "01/31/2026"
+                r.cbo3.SelectedIndex = 0 : r.opt0.Checked = True : r.txtR6.Text = "1"
+                Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
+                Execute("UPDATE MLG001 SET ChaAllowFC = True, ChaFCCode = 'EUR' WHERE Chanum IN ('6013', '2013')",
+                  "UPDATE RecurBookStanding SET BkgFCCode = 'EUR', BkgExchRate = 1.25, BkgFCAmount = 800 WHERE BkgText = 'J13 fc'")
+                r.tabc1.SelectedIndex = 0
+                Click(r, "btn_Click", r.btn13)
+                Assert.Equal({"1|EUR|1.25|800", "2|EUR|1.25|-800"}, Rows("SELECT Bkgvouchseq, BkgFCCode, BkgExchRate, BkgFCAmount FROM MLG005T WHERE Bkgtext = 'J13 fc' ORDER BY Bkgvouchseq"))
+                Execute("DELETE FROM RecurBookStanding WHERE BkgText = 'J13 fc'", "DELETE FROM RecurBooking WHERE RecText = 'J13 fc'")
+            End Sub,
+            "frmBookStanding", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmBookStanding).msk0.Text = "02/01/2026"
+                    For Each b In {"cmd2", "cmd1", "cmd0"}
+                        Click(f, "cmd_Click", f.Controls.Find(b, True)(0))
+                    Next
+                End Sub))
+    End Sub
+
     ' Standing orders booked on the recurring page: two orders saved show in its list (Nr hidden),
     ' ticked; the month picked lists the due ones ticked, as Book would book them (Mono draws a
     ' check box ticked only for a Boolean); a click on one's box unticks it and takes it out of

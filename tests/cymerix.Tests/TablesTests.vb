@@ -192,6 +192,29 @@ Public Class TablesTests
            End Sub)
     End Sub
 
+    ' A class moved in frmChartGroup to another category (its combo changed) is shown in the tree
+    ' under that category, renamed and selected.
+    <Fact>
+    Public Sub ChartClassMovedToAnotherCategory()
+        Ui(Sub()
+               Execute("INSERT INTO [Chart of Accounts] (Code, Description, Kind, Category, Class, Type) VALUES ('E10', 'Assets', 1, 1, 'E10', 1)")
+               Nav("cmd713")
+               Dim c As frmChartOfAcct = Global.cymerix.My.MyProject.Forms.frmChartOfAcct
+               Dim sCat As String = Rows("SELECT Code FROM [Chart of Accounts] WHERE Kind = 0 AND Category = 2").Rows(0)(0).ToString()
+               Dim nr As String = Col("SELECT Nr FROM [Chart of Accounts] WHERE Code = 'E10'")
+               c.sstv.SelectedNode = c.sstv.Nodes.Find(nr, True)(0)
+               Answer(Of frmChartGroup)(Sub(g)
+                   g.txt1.Text = "Liabilities E" : Pick(g.cbo0, sCat) : g.cmd1.PerformClick()
+                   If g.Visible Then g.Close()
+               End Sub)
+               c.btn2.PerformClick()
+               Dim sCatNr As String = Col("SELECT Nr FROM [Chart of Accounts] WHERE Kind = 0 AND Category = 2")
+               Assert.Equal("E10 - Liabilities E|" & sCatNr & "|" & nr, String.Join("|", c.sstv.Nodes.Find(nr, True).Select(Function(n) n.Text & "|" & n.Parent.Name)) & "|" & c.sstv.SelectedNode?.Name)
+               Execute("DELETE FROM [Chart of Accounts] WHERE Code = 'E10'")
+               c.btn0.PerformClick()
+           End Sub)
+    End Sub
+
     ' Cost accounting (g_bCCCOFlag, off since the CCCO module was unbundled) with a category 5
     ' (its Kind 0 row as the chart fill writes it): a class added under it in frmChartGroup links
     ' class L20 of category 2 in frmChartLinkGroup (btn7); opened again it shows the link, removed
