@@ -169,6 +169,25 @@ Public Class GLProcessingTests
         End Sub)
     End Sub
 
+    ' A voucher range of 9 to 10 is compared as numbers: the trial bookings of the date in it go.
+    <Fact>
+    Public Sub DeleteTrialBookingTakesANumericVoucherRange()
+        Modal(New A From {{"frmFilterGrp", Sub(f)
+            With CType(f, frmFilterGrp)
+                .msk0.Text = "05/05/2026" : .txt0.Text = "9" : .txt1.Text = "10"
+                .cmd0.PerformClick()
+                .cmd1.PerformClick()
+            End With
+        End Sub}}, Sub()
+            For Each n In {8, 9, 10}
+                Book("A14", n, #5/5/2026#, "1014", "2014", n)
+            Next
+            Main.cmd732.PerformClick()
+            Assert.Equal({Msg(295), Msg(294)}, Texts)
+            Assert.Equal("8", Cells("SELECT BkgamountDebit FROM MLG005T WHERE Bkgacctnum = '1014'"))
+        End Sub)
+    End Sub
+
     ' GL Data (cmd721, frmGLData) shows the year; its Move Lock (frmMoveLock) locks the first periods,
     ' its Open New Year (frmNewYear) makes the next year current and the old one previous.
     <Fact>
@@ -307,6 +326,22 @@ Public Class GLProcessingTests
                 db.ExecuteSQL(0, "DELETE FROM Currencies WHERE [Text] = 'T14'")
             End Try
             Assert.Equal("1114 6914 10 0|6914 1114 0 10", Cells("SELECT Bkgacctnum, BkgacctnumOpp, BkgamountDebit, BkgamountCredit FROM MLG005T WHERE Bkgtext = 'T14 FC' ORDER BY Bkgvouchseq"))
+        End Sub)
+    End Sub
+
+    ' A voucher date left empty is refused with message 5 (a valid date), not dropped silently.
+    <Fact>
+    Public Sub FCTranslationRefusesAnEmptyVoucherDate()
+        Modal(New A From {{"frmFCTranslation", Sub(f)
+            With CType(f, frmFCTranslation)
+                .msk0.Text = "06/30/2026" : .msk1.Text = .lblBlankMask.Text
+                .txt2.Text = "1.2000" : .txt1.Text = "T14 FC"
+                .cmd1.PerformClick()
+                .cmd0.PerformClick()
+            End With
+        End Sub}}, Sub()
+            Main.cmd733.PerformClick()
+            Assert.Equal({Msg(5)}, Texts)
         End Sub)
     End Sub
 

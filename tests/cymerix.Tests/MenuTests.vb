@@ -60,13 +60,16 @@ Public Class MenuTests
     Public Sub DatabaseInformationShowsPathsAndTables()
         Start()
         Dim s As String = "", sMain As String = ""
-        Dim count = Function(g As DataGridView, t As String) g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = t).Cells(1).Value.ToString()
+        Dim count = Function(g As DataGridView, t As String) g.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(0).Value) = t).Select(Function(r) r.Cells(1).Value.ToString()).FirstOrDefault()
         Modal(New A From {{"frmDatabaseInfo", Sub(f)
             Dim d = CType(f, frmDatabaseInfo)
-            s = d.info0.Text & "|" & d.info2.Text & "|" & count(d.grd0, "MLG000") & "|" & count(d.grd1, "MLB001")
+            ' A table that the main catalog lacks is reported in a message box while the form
+            ' loads; the form is read once that is closed.
+            If Not d.Enabled Then CType(GetType(StartFixture).GetField("handled", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), HashSet(Of Form)).Remove(f) : Return
+            s = d.info0.Text & "|" & d.info2.Text & "|" & count(d.grd0, "MLG000") & "|" & count(d.grd1, "MLB001") & "|" & count(d.grd1, "Currencies")
             d.cmd0.PerformClick()
         End Sub}}, Sub()
-            sMain = Cell(0, "SELECT COUNT(*) FROM MLB001")
+            sMain = Cell(0, "SELECT COUNT(*) FROM MLB001") & "|" & Cell(0, "SELECT COUNT(*) FROM Currencies")
             MainForm.mnu0_1.PerformClick()
         End Sub)
         Assert.Equal("Test_AG.MDB|INNTACT.MDB|1|" & sMain, s)

@@ -671,6 +671,34 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
+    ' A workbook whose first row lies outside the year and a later one inside: the later row is
+    ' booked and the skipped one is still reported (message 323).
+    <Fact>
+    Public Sub ExcelImportReportsARowOutsideTheYear()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "import13b.xls")
+        IO.File.WriteAllLines(sFile, {"Date,Debit,Credit,Text,Amount", "03/10/2025,1013,3013,J13 import C,10", "03/11/2026,1013,3013,J13 import D,20"})
+        Dim m As New List(Of String)
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Click(r, "btn_Click", r.btn14)
+                Assert.Empty(Lines("J13 import C"))
+                Assert.Equal(2, Lines("J13 import D").Length)
+                Assert.Contains(modDeclares.g_Messages.ShowMessage(323), m)
+            End Sub,
+            "frmExcelImport", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmExcelImport)
+                    Boxes(Sub() d.lkp0.PerformClick(), "", sFile)
+                    For Each pair In {"BkgEntryDate=Date", "BkgAcctNum=Debit", "BkgAcctNumOpp=Credit", "BkgText=Text", "BkgAmount=Amount"}
+                        d.grd0.CurrentCell = Row(d.grd0, 0, pair.Split("="c)(0)).Cells(0)
+                        d.grd1.CurrentCell = Row(d.grd1, 0, pair.Split("="c)(1)).Cells(0)
+                        d.lkpOut1.PerformClick()
+                    Next
+                    m = Boxes(Sub() d.cmd1.PerformClick(), "Yes")
+                End Sub))
+    End Sub
+
     ' Import from the linked company (toolbar 17, frmImportData): the link is typed in Tools >
     ' Options (CTF dblNr), then the linked company's bookings of the period are copied here
     ' (slot 3) and shown in the journal.

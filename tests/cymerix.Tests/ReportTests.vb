@@ -306,4 +306,29 @@ Public Class ReportTests
             OnUi(Sub() modDeclares.globalvars.g_bPH = False)
         End Try
     End Sub
+
+    ' The tax base of a 30-day month (April) ends on its last day, whatever today's month: a
+    ' booking on 1 May is not in it.
+    <Fact>
+    Public Sub MonthlyRemittanceReturnTaxBaseEndsWithTheMonth()
+        Prepare()
+        OnUi(Sub()
+                 modDeclares.globalvars.g_bPH = True
+                 Execute("DELETE FROM MLGATCe")
+                 Line("MLG005T", 9105, 1, "05/01/2026", "4491", "1091", 70, 0)
+             End Sub)
+        Answer("frmLookUpATC", "grd0=0", "cmd1!")
+        Answer("frmDefaultATC", "lkp0!", "cmd1!")
+        Try
+            Dim s As String = Run("cmd739", "frmPrintBox1PH", "cmd1", "opt1=True", "msk0=04.2026", "lkp1!")
+            Assert.Equal({"WC100 Professional fees 0 10"}, Rows(s, "MLGATCe", False, "ATC", "ATCnature", "ATCTaxBase", "ATCTaxRate"))
+        Finally
+            Answers.Remove("frmLookUpATC") : Answers.Remove("frmDefaultATC")
+            OnUi(Sub()
+                     Execute("DELETE FROM MLG005T WHERE BkgTranNr = 9105")
+                     Execute("DELETE FROM MLGATCe")
+                     modDeclares.globalvars.g_bPH = False
+                 End Sub)
+        End Try
+    End Sub
 End Class
