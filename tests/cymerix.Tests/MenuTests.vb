@@ -291,6 +291,31 @@ Public Class MenuTests
         Assert.Equal("G/L Options|Company|Records per page:|Voucher date as booking date for newly saved vouchers|Linked company:|Company name:|OK", s)
     End Sub
 
+    ' Tools > Options shows the A/P default comments 1 and 2 in the two top comment boxes (txt61,
+    ' txt62) and comment 3 in the box below them (txt53).
+    <Fact>
+    Public Sub OptionsShowTheSupplierDefaultComments()
+        Start()
+        Dim s As String = ""
+        Dim sql As String = "DELETE FROM Defaults WHERE [Module] = 6 AND [Table] = 'MLS001' AND [Field] LIKE 'Supcomm%'"
+        Modal(New A From {{"frmFinancialOptions", Sub(f)
+            Dim o = CType(f, frmFinancialOptions)
+            s = o.txt61.Text & "|" & o.txt62.Text & "|" & o.txt53.Text
+            o.cmd1.PerformClick()
+        End Sub}}, Sub()
+            BLLDF.ExecuteSQL(1, sql)
+            For Each c In {"1", "2", "3", "10"}
+                BLLDF.ExecuteSQL(1, "INSERT INTO Defaults ([Module], [Table], [Field], [Text Value]) VALUES (6, 'MLS001', 'Supcomm" & c & "', 'Comment " & c & "')")
+            Next
+            Try
+                MainForm.mnu2_5.PerformClick()
+            Finally
+                BLLDF.ExecuteSQL(1, sql)
+            End Try
+        End Sub)
+        Assert.Equal("Comment 1|Comment 2|Comment 3", s)
+    End Sub
+
     ' Tools > Remove OF Table empties [Open Forms] when the question is answered Yes, not on No.
     <Fact>
     Public Sub RemoveOFTableEmptiesOpenForms()
@@ -319,6 +344,9 @@ Public Class MenuTests
             g.sLNGPath = Folder & Path.DirectorySeparatorChar
             File.WriteAllLines(g.sLNGPath & "cymerix.1FL", {"[frmMain]", "mnu0=&Datei", "mnu0_0=Firmen&info..."})
             Try
+                ' German is the language checked at the start; English is chosen first so that
+                ' German is a new choice.
+                MainForm.mnu2_13_3.PerformClick()
                 MainForm.mnu2_13_0.PerformClick()
                 Assert.Equal(g.sLNGPath & "cymerix.1FL|" & g.sLNGPath & "cymerix.1ML|1|1", g.g_sFrmLngFile & "|" & g.g_sMessLngFile & "|" & g.g_nLangNr & "|" & profile.ReadProfileString("Language", "UserLang", ""))
                 Assert.Equal("&Datei|Firmen&info...|True|False", MainForm.mnu0.Text & "|" & MainForm.mnu0_0.Text & "|" & MainForm.mnu2_13_0.Checked & "|" & MainForm.mnu2_13_3.Checked)
