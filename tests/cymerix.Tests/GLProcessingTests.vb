@@ -246,6 +246,24 @@ Public Class GLProcessingTests
         End Sub)
     End Sub
 
+    ' A period count typed into Open New Year sets the end month from the start month when the box
+    ' is left.
+    <Fact>
+    Public Sub NewYearPeriodCountSetsTheEndMonth()
+        Dim s As String = ""
+        Modal(New A From {{"frmNewYear", Sub(f)
+            With CType(f, frmNewYear)
+                .msk0.Text = "04.2027" : .txt1.Text = "6"
+                GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(.txt1, {EventArgs.Empty})
+                s = .msk1.Text
+                .cmd0.PerformClick()
+            End With
+        End Sub}}, Sub()
+            Global.cymerix.My.MyProject.Forms.frmNewYear.ShowDialog() : Global.cymerix.My.MyProject.Forms.frmNewYear.Dispose()
+            Assert.Equal("09.2027", s)
+        End Sub)
+    End Sub
+
     ' Beginning Balances (frmGLData > frmBeginBalances), offered while nothing is booked: amounts typed
     ' into the grid are booked, once debit equals credit, as voucher 0 at the year start.
     <Fact>

@@ -166,6 +166,49 @@ Public Class ReportTests
         Assert.Equal({"Please enter a valid date."}, Msgs)
     End Sub
 
+    ' The dialog's Activated, as a desktop raises it when the dialog opens (Xvfb has no window
+    ' manager).
+    Private Shared Sub Activated(ByVal f As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+    End Sub
+
+    ' A balance sheet to a date outside the year is refused with message 323.
+    <Fact>
+    Public Sub BalanceSheetToDateOutsideTheYear()
+        Prepare()
+        Answers("frmPrintBox2GL") = Sub(f)
+                                        Activated(f)
+                                        Fill(f, {"msk1=12/31/2030", "cmd1!"})
+                                        f.BeginInvoke(New Action(AddressOf f.Close))
+                                    End Sub
+        Try
+            Assert.Null(Run("cmd74", "", ""))
+        Finally
+            Answers.Remove("frmPrintBox2GL")
+        End Try
+        Assert.Equal({modDeclares.g_Messages.ShowMessage(323)}, Msgs)
+    End Sub
+
+    ' Income statement with the previous year (chk1), then as balance list (chk6): the balance list
+    ' with the previous year (report 18).
+    <Fact>
+    Public Sub IncomeBalanceListKeepsThePreviousYear()
+        Prepare()
+        Answers("frmPrintBox2GL") = Sub(f)
+                                        Activated(f)
+                                        For Each c In {"chk1", "chk6"}
+                                            GetType(CheckBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Controls.Find(c, True)(0), {EventArgs.Empty})
+                                        Next
+                                        Fill(f, {"msk0=01/01/2026", "msk1=12/31/2026", "cmd1!"})
+                                        f.BeginInvoke(New Action(AddressOf f.Close))
+                                    End Sub
+        Try
+            Assert.StartsWith("Report: " & sApp & "TBINCPY.RPT", Run("cmd75", "", ""))
+        Finally
+            Answers.Remove("frmPrintBox2GL")
+        End Try
+    End Sub
+
     ' A report folder chosen in Others > Options (cmd744 → frmOptionsGL) or Tools > Options
     ' (mnu2_5 → frmFinancialOptions) without a trailing separator: without the layout there,
     ' message 330; with it, the balance sheet takes it.
