@@ -54,12 +54,14 @@ Public Class frmNewCompany
                 End If
             Else
                 ' For example, GeneralLedger.mdb gives the name GeneralLedger and the short name
-                ' GeneralLed; names of ten characters or fewer leave the short name empty.
+                ' GeneralLed; names of ten characters or fewer are their own short name.
                 If UCase(F.Right(txt1.Text, 4)) = ".MDB" Then
                     strCpyname = F.Left(txt1.Text, Len(txt1.Text) - 4)
 
                     If Len(strCpyname) > 10 Then
                         strCpyShon = F.Left(strCpyname, 10)
+                    Else
+                        strCpyShon = strCpyname
                     End If
                 End If
                 mSelect.SetSQLFields("Cpyshon", strCpyShon, 1)
