@@ -827,7 +827,7 @@ Public Class frmExcelImport
     ''' runs when the dialog is cancelled but txt0 still holds a path.
     ''' </summary>
     Private Sub lkp0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lkp0.Click
-        OpenFileDialog1.InitialDirectory = "My Documents:\"
+        OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         OpenFileDialog1.Filter = "Excel files (*.xls)|*.xls;*.xlsx"
         OpenFileDialog1.FilterIndex = 2
         OpenFileDialog1.RestoreDirectory = True
