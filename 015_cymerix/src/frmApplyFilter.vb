@@ -392,6 +392,8 @@ Public Class frmApplyFilter
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
     ''' <summary>
