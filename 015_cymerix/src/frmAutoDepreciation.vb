@@ -197,7 +197,8 @@ Public Class frmAutoDepreciation
             Me.Cursor = Cursors.Default
 
         Catch exc As Exception
-
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
@@ -407,7 +408,8 @@ Public Class frmAutoDepreciation
             bBusy = False
 
         Catch exc As Exception
-
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
     Private Sub CreateAppendSQL(ByVal nOption As Short)
