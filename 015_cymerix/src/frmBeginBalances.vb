@@ -327,6 +327,8 @@ Public Class frmBeginBalances
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
