@@ -221,11 +221,11 @@ Public Class frmBookStanding
             End Select
 
             Cursor = Cursors.Default
-            ' bBusy and the cursor are reset only on this path; the Catch leaves them as they are.
             bBusy = False
 
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
