@@ -220,7 +220,8 @@ Public Class frmBookingGroups
             Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
     Private Sub Set2Grid()
