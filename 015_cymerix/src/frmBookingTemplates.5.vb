@@ -317,6 +317,8 @@ Partial Public Class frmBookingTemplates
                 Me.Cursor = System.Windows.Forms.Cursors.Default
             End If
         Catch ex As Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
@@ -464,6 +466,7 @@ Partial Public Class frmBookingTemplates
             End Select
             bBusy = False
         Catch ex As Exception
+            bBusy = False
         End Try
     End Sub
 
