@@ -559,7 +559,8 @@ Public Class frmBudget
             bBusy = False
 
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
 
     End Sub
@@ -950,6 +951,8 @@ Public Class frmBudget
             bBusy = False
 
         Catch ex As Exception
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
 
     End Sub
