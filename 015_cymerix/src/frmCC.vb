@@ -117,6 +117,8 @@ Public Class frmCC
             bBusy = False
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
