@@ -188,6 +188,8 @@ Public Class frmChartAccount
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
