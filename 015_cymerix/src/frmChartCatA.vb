@@ -56,6 +56,7 @@ Public Class frmChartCatA
             End Select
             bBusy = False
         Catch ex As Exception
+            bBusy = False
         End Try
     End Sub
 
