@@ -111,7 +111,7 @@ Public Class frmCostCenters
             bBusy = False
 
         Catch Err
-
+            bBusy = False
         Finally
             'UPGRADE_WARNING: Screen property Cursor has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
             Me.Cursor = Cursors.Default
