@@ -490,7 +490,7 @@ Public Class frmFCTranslation
             bBusy = False
 
         Catch ex As Exception
-
+            bBusy = False
         End Try
     End Sub
 
@@ -772,7 +772,7 @@ Public Class frmFCTranslation
             bBusy = False
 
         Catch ex As Exception
-
+            bBusy = False
         End Try
     End Sub
 
