@@ -802,6 +802,8 @@ Public Class frmFilterDef
             End Select
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
@@ -898,6 +900,8 @@ Public Class frmFilterDef
                     End If
             End Select
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
