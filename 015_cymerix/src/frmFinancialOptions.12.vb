@@ -106,6 +106,7 @@ Partial Public Class frmFinancialOptions
             End Select
             bBusy = False
         Catch exc As Exception
+            bBusy = False
         Finally
             Cursor = Cursors.Default
         End Try
