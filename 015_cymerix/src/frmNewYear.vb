@@ -323,6 +323,8 @@ Public Class frmNewYear
                 bBusy = False
             End With
         Catch ex As Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            bBusy = False
         End Try
     End Sub
     Private Sub SaveData()
