@@ -391,6 +391,8 @@ Partial Public Class frmRecording
                 Cursor = Cursors.Default
             End If
         Catch ex As Exception
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
 
     End Sub
@@ -554,10 +556,10 @@ Partial Public Class frmRecording
                             End If
                     End Select
             End Select
-            ' bBusy is released only here, after all the checks and calculations.
+            ' bBusy is released here, after all the checks and calculations, or in the Catch.
             bBusy = False
         Catch ex As Exception
-
+            bBusy = False
         End Try
 
     End Sub
