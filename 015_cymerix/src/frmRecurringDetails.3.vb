@@ -407,7 +407,8 @@ Partial Public Class frmRecurringDetails
 			Me.Cursor = Cursors.Default
 			bBusy = False
 		Catch ex As Exception
-			
+			Me.Cursor = Cursors.Default
+			bBusy = False
 		End Try
 		
 	End Sub
