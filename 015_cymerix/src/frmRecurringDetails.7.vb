@@ -255,7 +255,8 @@ Partial Public Class frmRecurringDetails
                 Cursor = System.Windows.Forms.Cursors.Default
             End If
         Catch ex As Exception
-
+            Cursor = System.Windows.Forms.Cursors.Default
+            bBusy = False
         End Try
     End Sub
     Private Sub txt0_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt6.KeyPress, txt7.KeyPress, txt4.KeyPress, txt5.KeyPress, txt3.KeyPress, txt12.KeyPress, txt10.KeyPress, txt11.KeyPress, txt9.KeyPress, txt1.KeyPress, txt0.KeyPress, txt2.KeyPress, txt13.KeyPress, txt8.KeyPress
@@ -396,7 +397,7 @@ Partial Public Class frmRecurringDetails
             End Select
             bBusy = False
         Catch ex As Exception
-
+            bBusy = False
         End Try
     End Sub
     ''' <summary>
