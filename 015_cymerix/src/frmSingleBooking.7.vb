@@ -387,7 +387,8 @@ Partial Public Class frmSingleBooking
             Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
