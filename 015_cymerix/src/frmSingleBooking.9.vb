@@ -279,6 +279,8 @@ Partial Public Class frmSingleBooking
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
     ' ************************************************************************************
