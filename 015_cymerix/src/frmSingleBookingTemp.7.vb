@@ -329,6 +329,8 @@ Partial Public Class frmSingleBookingTemp
             Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
