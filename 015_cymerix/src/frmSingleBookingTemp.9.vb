@@ -141,7 +141,8 @@ Partial Public Class frmSingleBookingTemp
             bBusy = False
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
 
     End Sub
@@ -446,7 +447,8 @@ Partial Public Class frmSingleBookingTemp
             bBusy = False
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
 
     End Sub
