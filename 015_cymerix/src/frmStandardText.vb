@@ -241,6 +241,8 @@ Public Class frmStandardText
             Cursor = System.Windows.Forms.Cursors.Default
             bBusy = False
         Catch excep As System.Exception
+            Cursor = System.Windows.Forms.Cursors.Default
+            bBusy = False
         End Try
 	End Sub
 	
