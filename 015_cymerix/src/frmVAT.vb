@@ -298,7 +298,8 @@ Public Class frmVAT
             Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
@@ -1046,6 +1047,8 @@ Public Class frmVAT
             End Select
             Call SetEnables()
         Catch ex As Exception
+            Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
