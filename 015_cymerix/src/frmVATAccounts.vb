@@ -385,7 +385,8 @@ Public Class frmVATAccounts
             bBusy = False
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            bBusy = False
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -552,8 +553,8 @@ Public Class frmVATAccounts
             bBusy = False
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
-
+            bBusy = False
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
