@@ -485,6 +485,8 @@ Public Class frmVATIDDetails
 			bBusy = False
 			Me.Cursor = System.Windows.Forms.Cursors.Default
 		Catch ex As Exception
+			bBusy = False
+			Me.Cursor = System.Windows.Forms.Cursors.Default
 		End Try
 	End Sub
 
@@ -607,6 +609,8 @@ Public Class frmVATIDDetails
 			bBusy = False
 			Me.Cursor = System.Windows.Forms.Cursors.Default
 		Catch ex As Exception
+			bBusy = False
+			Me.Cursor = System.Windows.Forms.Cursors.Default
 		End Try
 	End Sub
 
