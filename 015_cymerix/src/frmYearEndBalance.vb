@@ -67,7 +67,8 @@ Public Class frmYearEndBalance
         Try
 
         Catch ex As Exception
-
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            bBusy = False
         End Try
         If bBusy Then Exit Sub
         bBusy = True
