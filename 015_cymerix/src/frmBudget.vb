@@ -370,18 +370,27 @@ Public Class frmBudget
             EnableFields(0)
             If globalvars.g_bLngFileOK Then ShowLabelsGL(Me)
             EditData()
-            If opt0.Checked Then
-                EnableFields(0)
-            ElseIf opt1.Checked Then
-                EnableFields(1)
-            ElseIf opt2.Checked Then
-                EnableFields(2)
-            ElseIf opt3.Checked Then
-                EnableFields(3)
-            End If
+            EnableCheckedFields()
 
         Catch ex As Exception
         End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Enables the fields of the method whose option is checked, after EditData has read it.
+    ''' </summary>
+    Private Sub EnableCheckedFields()
+
+        If opt0.Checked Then
+            EnableFields(0)
+        ElseIf opt1.Checked Then
+            EnableFields(1)
+        ElseIf opt2.Checked Then
+            EnableFields(2)
+        ElseIf opt3.Checked Then
+            EnableFields(3)
+        End If
 
     End Sub
 
@@ -938,15 +947,7 @@ Public Class frmBudget
 
             Cursor = Cursors.WaitCursor
             EditData()
-            If opt0.Checked Then
-                EnableFields(0)
-            ElseIf opt1.Checked Then
-                EnableFields(1)
-            ElseIf opt2.Checked Then
-                EnableFields(2)
-            ElseIf opt3.Checked Then
-                EnableFields(3)
-            End If
+            EnableCheckedFields()
             Cursor = Cursors.Default
             bBusy = False
 
