@@ -13,6 +13,7 @@ Partial Public Class frmPrintBox3GL
         Dim sSQLMain As String = String.Empty
         Dim sMLTable As String
         Dim sTblVAT3 As String
+        Dim bBuilt As Boolean = False
         Const sDateQualfr As String = "'"
 
         Try
@@ -78,18 +79,19 @@ Partial Public Class frmPrintBox3GL
             ' Only lines with a VAT sequence above zero carry VAT.
             sSQLMain &= "((Bkgvouseqvat)>0));"
             BLLDF.ExecuteSQL(1, sSQLMain)
+            bBuilt = True
 
         Catch exc As Exception
+            Throw
 
         Finally
-            ' Assigned in Finally, so the caller gets the last statement built even when a step
-            ' threw. The UPDATE statements below never become the return value.
+            ' Assigned in Finally; a failed step is passed on to the caller as an exception.
+            ' The UPDATE statements below never become the return value.
             GetMWStSQLswiss = sSQLMain
 
-            ' This runs in Finally, so entries are marked whenever chk2 is ticked, even if the
-            ' summary was not built. The period test here always uses Bkgentrydate, whatever
-            ' g_bVATonPaymentFlag says.
-            If chk2.Checked Then    ' Check whether VAT transactions should be marked as fixed
+            ' Entries are marked only when chk2 is ticked and the summary was built. The period
+            ' test uses the same date as the summary, following g_bVATonPaymentFlag.
+            If chk2.Checked AndAlso bBuilt Then    ' Check whether VAT transactions should be marked as fixed
                 ' Pass 0 always marks MLG005. Pass 1 marks MLG005T only for trial runs, otherwise
                 ' the loop ends.
                 For i = 0 To 1
@@ -100,7 +102,7 @@ Partial Public Class frmPrintBox3GL
                     Else
                         Exit For
                     End If
-                    sSQLMain = "UPDATE " & sMLTable & " SET BkgVATFixed = 1, BkgVATFixedDateF = CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101), BkgVATFixedDateT = CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101) WHERE ((Bkgentrydate Between CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101) AND CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101))) AND ((Bkgvouseqvat>0))"
+                    sSQLMain = "UPDATE " & sMLTable & " SET BkgVATFixed = 1, BkgVATFixedDateF = CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101), BkgVATFixedDateT = CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101) WHERE ((" & If(globalVarsGL.g_bVATonPaymentFlag, "BkgVATPaidDate", "Bkgentrydate") & " Between CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101) AND CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101))) AND ((Bkgvouseqvat>0))"
                     BLLDF.ExecuteSQL(1, sSQLMain)
                 Next i
             End If
@@ -391,7 +393,7 @@ Partial Public Class frmPrintBox3GL
                 dv_LastYear = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
                 ' If box 479 does not exist, indexing row 0 throws and the catch ends the check
                 ' with nothing updated.
-                sImportData = CStr(dv_LastYear(0)("VAT_IDLinks"))
+                sImportData = dv_LastYear(0)("VAT_IDLinks").ToString()
                 If (sImportData = "" Or sImportData = "400 + 405 + 410 + 415 + 420") Then
                     vatCheck = New String() {
                         "200", "205", "220", "221", "225", "230", "235", "280",
