@@ -299,8 +299,8 @@ Partial Public Class frmPrintBox3GL
                         End If
                     End If
                     ' This UPDATE is sent here, before the caller runs the returned SELECT, and it
-                    ' always filters on Bkgentrydate.
-                    sSQLUpdate = "UPDATE " & sMLG005 & " SET BkgVATFixed = 1, BkgVATFixedDateF = CONVERT(DATETIME,'" & sDateF & "',101), BkgVATFixedDateT = CONVERT(DATETIME,'" & sDateT & "',101) WHERE ((Bkgentrydate Between CONVERT(DATETIME,'" & _
+                    ' filters on the same date column as the selection.
+                    sSQLUpdate = "UPDATE " & sMLG005 & " SET BkgVATFixed = 1, BkgVATFixedDateF = CONVERT(DATETIME,'" & sDateF & "',101), BkgVATFixedDateT = CONVERT(DATETIME,'" & sDateT & "',101) WHERE ((" & If(globalVarsGL.g_bVATonPaymentFlag = True, "BkgVATPaidDate", "Bkgentrydate") & " Between CONVERT(DATETIME,'" & _
                         sDateF & "',101) AND CONVERT(DATETIME,'" & sDateT & "',101))) AND ((Bkgvouseqvat>0))"
                     BLLDF.ExecuteSQL(1, sSQLUpdate)
                 Next
@@ -400,7 +400,7 @@ Partial Public Class frmPrintBox3GL
                     End If
                     sSQL = "UPDATE DISTINCTROW " & sMLG005 & " SET " & sMLG005 & ".BkgVATFixed = True, "
                     sSQL = sSQL & sMLG005 & ".BkgVATFixedDateF = " & sDateF & ", " & sMLG005 & ".BkgVATFixedDateT = " & sDateT & " "
-                    sSQL = sSQL & "WHERE ((" & sMLG005 & ".Bkgentrydate Between " & sDateF
+                    sSQL = sSQL & "WHERE ((" & sMLG005 & If(globalVarsGL.g_bVATonPaymentFlag = True, ".BkgVATPaidDate", ".Bkgentrydate") & " Between " & sDateF
                     sSQL = sSQL & " AND " & sDateT & ")) AND ((" & sMLG005 & ".Bkgvouseqvat>0)) "
                     BLLDF.ExecuteSQL(1, sSQL)
                 Next
@@ -493,7 +493,7 @@ Partial Public Class frmPrintBox3GL
                         dBaseAmount = dBaseAmount
                     End If
                     If IsDBNull(dvTemp(nRow)("BkgamountDebit")) Then
-                        If dvTemp(nRow)("BkgamountCredit") = 0 Then
+                        If IsDBNull(dvTemp(nRow)("BkgamountCredit")) OrElse dvTemp(nRow)("BkgamountCredit") = 0 Then
                             dBaseAmount = F.GVal(dvTemp(nRow)("BkgVATBase"))
                         End If
                     End If
