@@ -43,8 +43,9 @@ Partial Public Class frmPrintBox3GL
             If rsSrc.Count > 0 Then
                 For i = 0 To rsSrc.Count - 1
                     Esito = 0
+                    AmountDebit = 0
                     Dim sVatType As String
-                    If Not rsSrc.Item(0).Item("Vattype").ToString.Length = 0 Then
+                    If Not rsSrc.Item(i).Item("Vattype").ToString.Length = 0 Then
                         sVatType = rsSrc.Item(i).Item("Vattype")
                     Else
                         sVatType = ""
@@ -59,7 +60,7 @@ Partial Public Class frmPrintBox3GL
                             AmountDebit = 2
                         End If
                     End If
-                    ' AmountDebit stays 0 only while no row so far has had a nonzero amount, and
+                    ' AmountDebit stays 0 only when this row has no nonzero amount, and
                     ' then it defaults to debit.
                     If AmountDebit = 0 Then
                         AmountDebit = 1
@@ -70,10 +71,10 @@ Partial Public Class frmPrintBox3GL
                         Esito = F.GVal(rsSrc.Item(i).Item("BkgVATBase"))
                         Esito = Esito * -1
                     End If
-                    ' A null debit with a zero credit overrides the sign, so the base is added as
+                    ' A null debit with a zero or null credit overrides the sign, so the base is added as
                     ' positive.
                     If IsDBNull(rsSrc.Item(i).Item("BkgamountDebit")) Then
-                        If rsSrc.Item(i).Item("BkgamountCredit") = 0 Then
+                        If IsDBNull(rsSrc.Item(i).Item("BkgamountCredit")) OrElse rsSrc.Item(i).Item("BkgamountCredit") = 0 Then
                             Esito = F.GVal(rsSrc.Item(i).Item("BkgVATBase"))
                         End If
                     End If
