@@ -718,14 +718,14 @@ Public Class frmPrintBox4GL
                         sSQL = sSQL & "((BkgEntryDate <=CONVERT(DATETIME,'" & Format(CDate(msk1.Text), "MM\/dd\/yyyy") & "',101))) "
                     End If
                     If chk11.Checked Then
-                        If (Len(txt0.Text) > 0 Or Len(txt1.Text) > 0) And (IsDate(msk0.Text) Or IsDate(msk1.Text)) Then sSQL &= "AND "
+                        sSQL &= " AND "
 
                         sSQL &= "((BkgCC)='' OR (BkgCC) IS NULL)"
 
                     End If
                 Else
                     If chk11.Checked Then
-                        sSQL &= "((BkgCC)='' OR (BkgCC) IS NULL)"
+                        sSQL &= " WHERE ((BkgCC)='' OR (BkgCC) IS NULL)"
                     End If
                 End If
             End If
@@ -907,14 +907,14 @@ Public Class frmPrintBox4GL
                         End If
                         If chk11.Checked Then
 
-                            If (Len(txt0.Text) > 0 Or Len(txt1.Text) > 0) And (IsDate(msk0.Text) Or IsDate(msk1.Text)) Then sSQL &= "AND "
+                            sSQL &= " AND "
 
                             sSQL &= "((BkgCC)='' OR (BkgCC) IS NULL)  AND ((BkgCO)='' OR (BkgCO) IS NULL)"
 
                         End If
                     Else
                         If chk11.Checked Then
-                            sSQL &= "((BkgCC)='' OR (BkgCC) IS NULL)  AND ((BkgCO)='' OR (BkgCO) IS NULL)"
+                            sSQL &= " WHERE ((BkgCC)='' OR (BkgCC) IS NULL)  AND ((BkgCO)='' OR (BkgCO) IS NULL)"
                         End If
                     End If
                 End If
@@ -1032,8 +1032,8 @@ Public Class frmPrintBox4GL
 
                             ' These are string comparisons under Option Compare Text, so they
                             ' ignore case and compare character by character, not numerically.
-                            If txt0.Text >= dvMLG005(i).Item("Bkgacctnum").ToString() _
-                            And txt1.Text <= dvMLG005(i).Item("Bkgacctnum").ToString() Then
+                            If txt0.Text <= dvMLG005(i).Item("Bkgacctnum").ToString() _
+                            And txt1.Text >= dvMLG005(i).Item("Bkgacctnum").ToString() Then
 
                                 nBkgOrigin = (Format((dvMLG005(i).Item("BkgOrigin").ToString), "{0}"))
                                 If nBkgOrigin = 0 Then
@@ -1067,8 +1067,8 @@ Public Class frmPrintBox4GL
                         bFindRecord = modSFunctions.FindADORecord(0, 1, dvMLG005T, "MLG005T", "BkgTranNr", sBkgTranNumber, "", False)
                         If dvMLG005T.Count <> 0 Then
                             For i = 0 To dvMLG005T.Count - 1
-                                If txt0.Text >= dvMLG005T(i).Item("Bkgacctnum").ToString() _
-                                And txt1.Text <= dvMLG005T(i).Item("Bkgacctnum").ToString() Then
+                                If txt0.Text <= dvMLG005T(i).Item("Bkgacctnum").ToString() _
+                                And txt1.Text >= dvMLG005T(i).Item("Bkgacctnum").ToString() Then
 
                                     nBkgOrigin = (Format((dvMLG005T(i).Item("BkgOrigin").ToString), "{0}"))
                                     If nBkgOrigin = 0 Then
@@ -1169,10 +1169,10 @@ Public Class frmPrintBox4GL
                             sCode = CType(Format((dv2(0).Item("ChaType").ToString), "{0}"), String)
                             If CInt(sCode) = 2 Then
                                 ' And binds tighter than Or. A report for one account means equal
-                                ' bounds or only one bound given, and then only the matching
+                                ' non-empty bounds or only one bound given, and then only the matching
                                 ' account is updated. Otherwise every ChaType 2 account in the
                                 ' table is recalculated.
-                                If (txt0.Text = txt1.Text Or (txt0.Text <> "" And txt1.Text = "" Or txt0.Text = "" And txt1.Text <> "")) Then
+                                If ((txt0.Text = txt1.Text And txt0.Text <> "") Or (txt0.Text <> "" And txt1.Text = "" Or txt0.Text = "" And txt1.Text <> "")) Then
                                     If sBkgacctnum = txt0.Text Or sBkgacctnum = txt1.Text Then
                                         FCcalculation()
                                         objField.SetSQLFields("SumOfSumOfBkgFCAmount", CType(dTotalFCAmount, String), 0)
