@@ -193,7 +193,8 @@ Public Class frmPrintBox5GL
             ' Lines without an account number are added whatever their voucher's balance.
             sSQLString = "INSERT INTO [" & sWhat & "] " & _
                           "SELECT MLG005.* " & _
-                          "FROM MLG005 WHERE (len(MLG005.Bkgacctnum)=0 OR MLG005.Bkgacctnum is null );"
+                          "FROM MLG005 WHERE (len(MLG005.Bkgacctnum)=0 OR MLG005.Bkgacctnum is null ) " & _
+                          "AND NOT EXISTS (SELECT 1 FROM [Unbal2] WHERE [Unbal2].BkgTranNr = MLG005.BkgTranNr AND [Unbal2].Bkgvoucher = MLG005.Bkgvoucher);"
 
             Call BLLDF.ExecuteSQL(1, sSQLString)
 
@@ -205,7 +206,8 @@ Public Class frmPrintBox5GL
 
             sSQLString = "INSERT INTO [" & sWhat & "] " & _
                           "SELECT MLG005T.* " & _
-                          "FROM MLG005T WHERE (len(MLG005T.Bkgacctnum)=0 OR MLG005T.Bkgacctnum is null);"
+                          "FROM MLG005T WHERE (len(MLG005T.Bkgacctnum)=0 OR MLG005T.Bkgacctnum is null) " & _
+                          "AND NOT EXISTS (SELECT 1 FROM [Unbal2] WHERE [Unbal2].BkgTranNr = MLG005T.BkgTranNr AND [Unbal2].Bkgvoucher = MLG005T.Bkgvoucher);"
 
             Call BLLDF.ExecuteSQL(1, sSQLString)
 
