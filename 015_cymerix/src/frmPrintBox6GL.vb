@@ -174,7 +174,7 @@ Public Class frmPrintBox6GL
         Catch exc As Exception
         End Try
     End Sub
-    Private Sub chk_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk0.GotFocus, chk1.GotFocus, chk3.GotFocus, chk4.GotFocus, chk3.GotFocus
+    Private Sub chk_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk0.GotFocus, chk1.GotFocus, chk3.GotFocus, chk4.GotFocus, chk2.GotFocus
         Try
             sLastObject = ""
         Catch exc As Exception
@@ -340,7 +340,7 @@ Public Class frmPrintBox6GL
             If Not bOK Then
                 Beep()
                 MsgBox(g_Messages.ShowMessage(sErrorMsg(nErrorMsg)), MsgBoxStyle.Exclamation, "")
-                Me.Controls("msk" & CStr(nField)).Focus()
+                Me.Controls("msk" & CStr(nFocusField)).Focus()
             End If
             Erase sErrorMsg
             ValidateDate = bOK
