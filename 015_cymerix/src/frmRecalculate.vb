@@ -116,7 +116,6 @@ Public Class frmRecalculate
                         Try
 
                             dDateStart = CDate(msk0.Text)
-                            dDateEnd = CDate(msk1.Text)
 
                             ' A start in January ends at the previous year. Any other start month
                             ' ends at the start's own year. For example, a start of 15 March 2023
@@ -126,6 +125,7 @@ Public Class frmRecalculate
                             ElseIf dDateStart.Month <> 1 Then
                                 nYear = dDateStart.Year
                             End If
+                            dDateEnd = CDate(msk1.Text)
                         Catch exd As Exception
 
                         End Try
@@ -174,7 +174,7 @@ Public Class frmRecalculate
                         End If
                     Else
                         ' If either box does not parse as a date, CDate throws. The outer handler
-                        ' catches this and no message is shown.
+                        ' catches this and shows the error.
                         bOK = RecalcMLG010(CDate(msk0.Text), CDate(msk1.Text), True)
                         If bOK Then
                             MsgBox(g_Messages.ShowMessage(globalvars.nBase2 + 415), MsgBoxStyle.OkOnly, globalvars.g_sAppTitle)
@@ -186,7 +186,7 @@ Public Class frmRecalculate
             End Select
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, globalvars.g_sAppTitle)
         Finally
             Cursor = Cursors.Default
             g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
