@@ -85,8 +85,8 @@ Partial Public Class frmRecording
                             Else
                                 sOutput = "Debitoren / " & sOriginName1
                             End If
-                        ' Unlike case 0, this branch does not accept "AP PRO".
-                        Case "APPRO"
+                        ' Like case 0, this branch also accepts "AP PRO".
+                        Case "APPRO", "AP PRO"
                             If sOriginName1 = "" Then
                                 sOutput = "Kreditoren"
                             Else
