@@ -18,9 +18,9 @@ Partial Public Class frmRecording
 				For iCol = 0 To (vArray.Length - 1)
 					If "M" = "M" Or globalvars.g_bCCCOFlag = False Then
 						If txtS10.Text <> "" Then
-							' iCol is the position in the list, not the column index, so this
-							' hides whichever column is listed second.
-							If iCol = 1 Then
+							' The column index, not the position in the list, decides which
+							' column is hidden.
+							If CInt(vArray(iCol).ToString) = 1 Then
 								grd0.Columns(CInt(vArray(iCol).ToString)).Visible = False
 							Else
 								grd0.Columns(CInt(vArray(iCol).ToString)).Visible = True
@@ -369,10 +369,10 @@ Partial Public Class frmRecording
 			lkp1.Enabled = True
 			
 			If cbo0.Items.Count > 0 Then
-				cbo0.SelectedItem = 0
+				cbo0.SelectedIndex = 0
 			End If
 			If cbo1.Items.Count > 0 Then
-				cbo1.SelectedItem = 0
+				cbo1.SelectedIndex = 0
 			End If
 			
 			cbo0.Tag = ""
