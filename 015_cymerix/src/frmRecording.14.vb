@@ -330,7 +330,7 @@ Partial Public Class frmRecording
 
         Try
 
-            sDate = Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+            sDate = Date.Today
 
             If globalVarsGL.g_nActYearCurrent Then
                 ' The reference date is clamped into the active fiscal year. For a year running
