@@ -26,7 +26,7 @@ Partial Public Class frmRecording
                                     End If
                                 Case System.Windows.Forms.Keys.Up
                                     ' Selection stops at the first item and does not wrap.
-                                    If lst0.SelectedIndex <> 0 Then
+                                    If lst0.SelectedIndex > 0 Then
                                         lst0.SelectedIndex = lst0.SelectedIndex - 1
                                     End If
                             End Select
@@ -58,7 +58,7 @@ Partial Public Class frmRecording
                                         lst4.SelectedIndex = lst4.SelectedIndex + 1
                                     End If
                                 Case System.Windows.Forms.Keys.Up
-                                    If lst4.SelectedIndex <> 0 Then
+                                    If lst4.SelectedIndex > 0 Then
                                         lst4.SelectedIndex = lst4.SelectedIndex - 1
                                     End If
                             End Select
@@ -85,7 +85,7 @@ Partial Public Class frmRecording
                                         lst5.SelectedIndex = lst5.SelectedIndex + 1
                                     End If
                                 Case System.Windows.Forms.Keys.Up
-                                    If lst5.SelectedIndex <> 0 Then
+                                    If lst5.SelectedIndex > 0 Then
                                         lst5.SelectedIndex = lst5.SelectedIndex - 1
                                     End If
                             End Select
@@ -112,7 +112,7 @@ Partial Public Class frmRecording
                                         lst1.SelectedIndex = lst1.SelectedIndex + 1
                                     End If
                                 Case System.Windows.Forms.Keys.Up
-                                    If lst1.SelectedIndex <> 0 Then
+                                    If lst1.SelectedIndex > 0 Then
                                         lst1.SelectedIndex = lst1.SelectedIndex - 1
                                     End If
                             End Select
@@ -128,7 +128,7 @@ Partial Public Class frmRecording
                                         lst3.SelectedIndex = lst3.SelectedIndex + 1
                                     End If
                                 Case System.Windows.Forms.Keys.Up
-                                    If lst3.SelectedIndex <> 0 Then
+                                    If lst3.SelectedIndex > 0 Then
                                         lst3.SelectedIndex = lst3.SelectedIndex - 1
                                     End If
                             End Select
@@ -376,6 +376,7 @@ Partial Public Class frmRecording
             End Select
             bBusy = False
         Catch exc As Exception
+            bBusy = False
         End Try
     End Sub
 
@@ -392,7 +393,7 @@ Partial Public Class frmRecording
                 Case 0, 1
                     btn16.Enabled = False
                     If grp3.Controls("lblVal" & shIndex).Tag Is Nothing Then grp3.Controls("lblVal" & shIndex).Tag = 0
-                    If btn15_0.Checked And F.GVal(grp3.Controls("lblVal" & shIndex).Tag) = shIndex + 1 Then
+                    If btn15_0.Checked And F.GVal(grp3.Controls("lblVal" & shIndex).Tag) <> shIndex + 1 Then
                         grp3.Controls("lblVal" & shIndex).Text = Format(GetBalanceA(grp3.Controls("pnl1").Controls("txt" & shIndex).Text), "Standard")
                         grp3.Controls("lblVal" & shIndex).Tag = shIndex + 1
                     End If
