@@ -76,6 +76,8 @@ Partial Public Class frmRecording
                         End If
                         If bWhatNew = True Then
                             sCCCode = Format(tmpAdoData.Item(0).Item("Cost Object").ToString, "{0}")
+                        Else
+                            sCCCode = grp3.Controls.Item("pnl1").Controls.Item("txt" & eCO.ToString).Text
                         End If
                         If F.Length(sCCCode) > 0 Then
                             If bWhatNew = True Then
@@ -147,7 +149,7 @@ Partial Public Class frmRecording
         Dim bOK As Boolean = True
         Try
             bSet = FindADORecord(0, 1, tmpAdoData, "MLG001", "Chanum", "::" & grp3.Controls.Item("pnl1").Controls.Item("txt" & Index).Text, "", False)
-            If lblMode.Text = "Edit" Then
+            If lblMode.Text = "Edit" And tmpAdoData.Count > 0 Then
                 If Index = 0 Then
                     sAcctVATCode1 = Format(tmpAdoData.Item(0).Item("ChaVATCat").ToString, "{0}")
                     bOK = F.Length(sAcctVATCode1) = 0 = F.Length(Format(tmpAdoData.Item(0).Item("ChaVATCat").ToString, "{0}")) = 0
