@@ -223,8 +223,8 @@ Partial Class frmRecording
                 StrTextHelp = "BkgTranNr;Bkgvoucher;Bkgvouchseq"
                 bFlagV1 = FindADORecord(False, 1, ViewBookTempHelp, m_sTable, StrTextHelp, strhelp)
 
-                With ViewBookTempHelp.Item(0)
-                    If ViewBookTempHelp.Count > 0 Then
+                If ViewBookTempHelp.Count > 0 Then
+                    With ViewBookTempHelp.Item(0)
                         dblDebitAmount = g_DataFunctions.GetValue(.Item("BkgAmountDebit").ToString, False)
                         dblCreditAmount = g_DataFunctions.GetValue(.Item("BkgAmountCredit").ToString, False)
 
@@ -315,8 +315,8 @@ Partial Class frmRecording
                                 End If
                             Next
                         End If
-                    End If
-                End With
+                    End With
+                End If
 
                 ADF.SetSQLFields("BkgDebit", strSideDebit, 1)
                 ADF.SetSQLFields("BkgCredit", strSideCredit, 1)
@@ -459,6 +459,8 @@ Partial Class frmRecording
                 Me.Cursor = System.Windows.Forms.Cursors.Default
             End If
         Catch ex As Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
