@@ -72,8 +72,8 @@ Partial Public Class frmRecording
                     bFlagT = FindADORecord(0, 1, dvShowUpdate, m_sTable3, sFields2, sSelect2, "", False)
                 End If
 
-                dvRecordselect = dvShowUpdate.Item(0)
                 If dvShowUpdate.Count > 0 Then
+                    dvRecordselect = dvShowUpdate.Item(0)
 
                     dDebit = g_DataFunctions.GetValue(dvRecordselect.Item("BkgAmountDebit").ToString, False)
                     dCredit = g_DataFunctions.GetValue(dvRecordselect.Item("BkgAmountCredit").ToString, False)
