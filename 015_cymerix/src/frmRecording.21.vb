@@ -18,7 +18,7 @@ Partial Public Class frmRecording
         Dim sCC, sCo As String
         Dim dvShow As New DataView
         Dim nTranNr As Integer
-        Dim nColumn As Int16
+        Dim nColumn As Int16 = grd0.ColumnCount
         Try
             ' The row index is kept so the selection can later move to a neighbouring row, below
             ' if one exists and above otherwise.
@@ -64,9 +64,10 @@ Partial Public Class frmRecording
                 Dim fields2 As String = "BkgTranNr;Bkgvoucher;Bkgvouchseq"
                 Dim bFound As Boolean = FindADORecord(0, 1, dvShowUpdate, m_sTable, fields2, sFind2, "", False)
 
-                Dim rvShowUpdate As DataRowView = dvShowUpdate(0)
+                Dim rvShowUpdate As DataRowView = Nothing
 
                 If dvShowUpdate.Count > 0 Then
+                    rvShowUpdate = dvShowUpdate(0)
                     Dim dAmount1 As Double = g_DataFunctions.GetValue(rvShowUpdate.Item("BkgAmountDebit").ToString, False)
                     Dim dAmount2 As Double = g_DataFunctions.GetValue(rvShowUpdate.Item("BkgAmountCredit").ToString, False)
                     Dim dAmount3 As Double
@@ -81,10 +82,18 @@ Partial Public Class frmRecording
                         ' and has a VAT sequence, and subtracted when it is neither. For example,
                         ' debit 100.00 with base 19.00 on an inclusive VAT line shows 119.00.
                         If rvShowUpdate.Item("BkgVATIncl") And F.GVal(Format(rvShowUpdate.Item("BkgVouSeqVAT").ToString, "{0}")) > 0 Then
-                            dAmount1 = dAmount1 + g_DataFunctions.GetValue(Format(rvShowUpdate.Item("BkgVATBase").ToString, "{0}"), False)
+                            If dAmount1 <> 0 Then
+                                dAmount1 = dAmount1 + g_DataFunctions.GetValue(Format(rvShowUpdate.Item("BkgVATBase").ToString, "{0}"), False)
+                            Else
+                                dAmount2 = dAmount2 + g_DataFunctions.GetValue(Format(rvShowUpdate.Item("BkgVATBase").ToString, "{0}"), False)
+                            End If
                         End If
                         If Not rvShowUpdate.Item("BkgVATIncl") And Not F.GVal(Format(rvShowUpdate.Item("BkgVouSeqVAT").ToString, "{0}")) > 0 Then
-                            dAmount1 = dAmount1 - g_DataFunctions.GetValue(rvShowUpdate.Item("BkgVATBase"), False)
+                            If dAmount1 <> 0 Then
+                                dAmount1 = dAmount1 - g_DataFunctions.GetValue(rvShowUpdate.Item("BkgVATBase"), False)
+                            Else
+                                dAmount2 = dAmount2 - g_DataFunctions.GetValue(rvShowUpdate.Item("BkgVATBase"), False)
+                            End If
                         End If
                     End If
                     If dAmount1 <> 0 Or dAmount2 <> 0 Or F.Length(Format(rvShowUpdate.Item("BkgVATCode").ToString, "{0}")) > 0 Then
@@ -221,7 +230,7 @@ Partial Public Class frmRecording
                     If grd0.RowCount - 1 >= nWhatRow + 1 Then
                         grd0.Rows(grd0.CurrentRow.Index + 1).Selected = True
                         grd0.SelectedCells.Item(1).Selected = True
-                    ElseIf grd0.RowCount - 1 <= nWhatRow + 1 Then
+                    ElseIf grd0.CurrentRow.Index > 0 Then
                         grd0.Rows(grd0.CurrentRow.Index - 1).Selected = True
                         grd0.SelectedCells.Item(1).Selected = True
                     End If
