@@ -76,8 +76,8 @@ Partial Public Class frmRecording
                 If dsVatCode.Count > 0 Then
                     ' The original entry stamps are read before DeleteTrans removes the old lines,
                     ' so the rewritten lines can carry them again.
-                    dDateEntered = CDate(dvShowUpdate(0)("Date Entered"))
-                    tmpEntered = CStr(dvShowUpdate(0)("Entered By"))
+                    dDateEntered = CDate(dsVatCode(0)("Date Entered"))
+                    tmpEntered = CStr(dsVatCode(0)("Entered By"))
                 End If
                 ' In edit mode every old line of this transaction and voucher is deleted before
                 ' any new line is added. If the delete fails, nothing is written and the function
