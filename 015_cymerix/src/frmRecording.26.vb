@@ -45,8 +45,8 @@ Partial Public Class frmRecording
                 ' shown.
                 For iCount = 0 To dtUDF.Count - 1
                     If g_DataFunctions.GetBoolean(dtUDF(iCount)("BkgVATFixed").ToString) Then
-                        dateVATFlagF = Format(DateTime.Parse(dtUDF(iCount)("BkgVATFixedDateF").ToString), globalvars.g_sDateFormat)
-                        dateVATFlagT = Format(DateTime.Parse(dtUDF(iCount)("BkgVATFixedDateT").ToString), globalvars.g_sDateFormat)
+                        dateVATFlagF = DateTime.Parse(dtUDF(iCount)("BkgVATFixedDateF").ToString).Date
+                        dateVATFlagT = DateTime.Parse(dtUDF(iCount)("BkgVATFixedDateT").ToString).Date
                         bVATExist = True
                     End If
                 Next
