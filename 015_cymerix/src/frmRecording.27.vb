@@ -53,8 +53,9 @@ Partial Public Class frmRecording
                 ' "true" and "TRUE" also count as VAT included.
                 If Not (F.GVal(lblVAT1.Tag) Or lblVAT1.Tag = Format(True)) Then
                     ' VAT excluded: the total becomes the sum of both amounts, and lblVAT3.Tag
-                    ' gets their ratio. With 100 and 21 the total is 121 and the ratio 100 / 21 is
-                    ' about 4.76. This ratio is stored as BkgVATPercent.
+                    ' gets their ratio, the txt6 VAT amount over the txt4 amount. With 100 and 21
+                    ' the total is 121 and the ratio 21 / 100 is 0.21. This ratio is stored as
+                    ' BkgVATPercent.
                     lblAmounts.Text = dblVAT + dblNetto
                     If dblVAT <> 0 Then
                         lblVAT3.Tag = dblNetto / dblVAT
@@ -134,7 +135,7 @@ Partial Public Class frmRecording
                                     Case 2 '++ System is updated automatically, "Paid date" is filled in with "Voucher date"
                                         ufSaveBooking2.SetSQLFields("BkgVATPaidDate", CDate(Format(Me.msk0.Text.ToString, "{0}")), 2)
                                     Case Else
-                                        If IsNothing(Format(CStr(dr("BkgVATPaidDate").ToString), "{0}")) Then
+                                        If F.Length(dr("BkgVATPaidDate").ToString) = 0 Then
                                             ufSaveBooking2.SetSQLFields("BkgVATPaidDate", CDate(Format(Me.msk0.Text.ToString, "{0}")), 2)
                                         End If
                                 End Select
@@ -231,7 +232,7 @@ Partial Public Class frmRecording
                             '++ VAT VALUES
                             If bVATFlag Then
                                 dblAmount = dblNetto
-                                If F.Length(sAcctVATCode1) > 0 And Not F.GVal(lblVAT1.Tag Or lblVAT1.Tag = Format(True)) Then
+                                If F.Length(sAcctVATCode1) > 0 And Not (F.GVal(lblVAT1.Tag) Or lblVAT1.Tag = Format(True)) Then
                                     If F.Length(sAcctVATCode2) > 0 Then
                                         ' The credit side is mostly the total less the VAT base: a
                                         ' total of 121 with base 21 credits 100.
@@ -456,7 +457,7 @@ Partial Public Class frmRecording
                                 arrWhere(0).Name = "BkgTranNr" : arrWhere(0).Value = " = " & lTNr
 
                                 ReDim Preserve arrWhere(1)
-                                arrWhere(1).Name = "Bkgvoucher" : arrWhere(1).Value = " = " & sVoucher
+                                arrWhere(1).Name = "Bkgvoucher" : arrWhere(1).Value = " = " & IIf(Not sVoucher = Trim(Me.txt2.Text) And i > 1, Trim(Me.txt2.Text), sVoucher)
 
                                 ReDim Preserve arrWhere(2)
                                 arrWhere(2).Name = "Bkgvouchseq" : arrWhere(2).Value = " = " & lTransNum
@@ -464,7 +465,7 @@ Partial Public Class frmRecording
                                 arrField = Nothing
                                 arrField = ufSaveBooking.GetSQLFields()
 
-                                sSql = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & sVoucher & " AND Bkgvouchseq = " & lTransNum & " "
+                                sSql = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & IIf(Not sVoucher = Trim(Me.txt2.Text) And i > 1, Trim(Me.txt2.Text), sVoucher) & " AND Bkgvouchseq = " & lTransNum & " "
                                 If BLLDF.UpdateDataWithValidation(1, arrField, "MLG005T", arrWhere, sSql) Then
                                 End If
                             End If
