@@ -498,8 +498,8 @@ Partial Public Class frmRecording
 
 
         Try
-            ' Box 11 reads the Tag of lst0 and any other box reads lst1.
-            If nWhatText = 11 Then
+            ' Box 10 reads the Tag of lst0 and any other box reads lst1.
+            If nWhatText = 10 Then
                 nIndex = 0
             Else
                 nIndex = 1
