@@ -326,7 +326,11 @@ Partial Public Class frmRecording
                                         lm_index = 2
                                     End If
                                 End If
-                                grp3.Controls.Item("pnl1").Controls("txt" & lm_index).Focus()
+                                If lm_index = 2 Then
+                                    grp3.Controls.Item("txt" & lm_index).Focus()
+                                Else
+                                    grp3.Controls.Item("pnl1").Controls("txt" & lm_index).Focus()
+                                End If
                             End If
                         End If
                     Case 5
