@@ -74,7 +74,7 @@ Partial Public Class frmRecording
                 If F.Length(grd0.SelectedCells(grd0.ColumnCount - 9).Value.ToString) > 0 Then
                     _lTNr = F.GVal(grd0.SelectedCells(grd0.ColumnCount - 9).Value.ToString)
                 Else
-                    grd0.ColumnCount = nIndex
+                    _lTNr = nIndex
                 End If
 
                 If F.Length(grd0.SelectedCells(1).Value.ToString) > 0 Then
@@ -108,7 +108,7 @@ Partial Public Class frmRecording
                     ' nVouchSeq2 is only used in the reload at the end.
                     _lTNr = 1
                 Else
-                    grd0.ColumnCount = nIndex
+                    _lTNr = nIndex
                 End If
 
             End If
