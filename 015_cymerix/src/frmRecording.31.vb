@@ -18,7 +18,7 @@ Partial Public Class frmRecording
 
     Sub SaveLine()
 
-            ' Any exception ends the method without a message.
+            ' Any exception ends the method with its message.
             Try
 
                 sLastText = txt3.Text
@@ -45,7 +45,7 @@ Partial Public Class frmRecording
                 End If
 
                 grd0.Refresh()
-                If grd0.RowCount <= 1 Then
+                If grd0.RowCount = 1 Then
                     grd0.ClearSelection()
                     ' Boolean.TrueString is the string "True", which converts to True here.
                     grd0.Rows(0).Selected = Boolean.TrueString
@@ -53,7 +53,7 @@ Partial Public Class frmRecording
                 End If
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
 
 
@@ -205,7 +205,13 @@ Partial Public Class frmRecording
             btn19.Enabled = True
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            Cursor = Cursors.Default
+            btn5.Enabled = False
+            btn8.Enabled = True
+            btn12.Enabled = True
+            btn19.Enabled = True
         End Try
 
     End Sub
@@ -503,11 +509,11 @@ Partial Public Class frmRecording
 
             Style.Font = New Font(grd1.Font, FontStyle.Underline)
             Style.ForeColor = Color.Blue
-            grd1.Rows.RemoveAt(grd1.Rows.Count - 1)
 
 
             strRowValue = R_CreateSQL()
             dv1 = BLLDF.ExecuteDataTable(1, strRowValue).DefaultView
+            grd1.Rows.RemoveAt(grd1.Rows.Count - 1)
 
             If dv1.Count <> 0 Then
 
@@ -546,7 +552,7 @@ Partial Public Class frmRecording
                 nCountGrid = grd1.RowCount
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
