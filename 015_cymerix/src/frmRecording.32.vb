@@ -422,9 +422,9 @@ Partial Public Class frmRecording
     Private Function ValidateVD() As Boolean
         Dim dFrom As Date, dTo As Date, bSwap As Boolean
         Try
-            ' A from-date that CDate cannot parse ends in the Catch, and the function then returns
-            ' False without a message.
-            If mskS2.Text <> lblBlankMask.Text Or IsDate(mskS2.Text) Then
+            ' The order of the dates is checked only when both the from-date and the to-date are
+            ' valid dates.
+            If mskS2.Text <> lblBlankMask.Text And IsDate(mskS2.Text) And IsDate(mskS3.Text) Then
                 dFrom = CDate(mskS2.Text)
                 dTo = CDate(mskS3.Text)
                 bSwap = (dTo < dFrom)
