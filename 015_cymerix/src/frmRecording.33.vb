@@ -529,6 +529,7 @@ Partial Public Class frmRecording
             Select Case index
                 Case 1
                     cbo0.Tag = cbo0.Text
+                    cbo1.Tag = cbo1.Text
                 Case 5
                     cbo5.Tag = cbo5.Text
             End Select
