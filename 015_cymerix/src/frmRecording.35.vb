@@ -41,7 +41,7 @@ Partial Public Class frmRecording
 
             End If
 
-            cbo3.SelectedText = g_Messages.ShowMessage(504)
+            cbo3.SelectedIndex = 0
 
         Catch ex As Exception
         End Try
@@ -78,7 +78,7 @@ Partial Public Class frmRecording
                                     txtR4.Text = sAcctVATCode1
                                     R_GetVATAmount(1)
                                 Else
-                                    txt4.Text = sAcctVATCode2
+                                    txtR4.Text = sAcctVATCode2
                                     R_GetVATAmount(1)
                                 End If
 
@@ -758,10 +758,12 @@ Partial Public Class frmRecording
 
             End Select
 
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
+        Finally
             Cursor = Cursors.Default
 
             bBusy = False
-        Catch ex As Exception
         End Try
 
     End Sub
