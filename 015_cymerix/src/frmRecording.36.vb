@@ -8,8 +8,8 @@ Partial Public Class frmRecording
     ''' <summary>
     ''' Posts each ticked standing order in turn: it writes the order's ledger lines, advances the
     ''' voucher counter and reactivates the order. When done it clears the posting queue and reloads
-    ''' the list. Any exception ends the whole run silently, skipping the queue clearing and the
-    ''' refresh.
+    ''' the list. Any exception ends the whole run with message 442 and a reload of the list,
+    ''' skipping the queue clearing.
     ''' </summary>
     Private Sub R_ShowBookOrdersDIV()
         Dim bError As Boolean
@@ -31,9 +31,9 @@ Partial Public Class frmRecording
             grd0.Rows(0).Selected = True
 
             For i = 0 To grd0.RowCount - 1
-                ' Posting stops at the first unticked row, so ticked rows below it are not posted.
+                ' Unticked rows are skipped.
                 If grd0("Include", i).Value <> True Then
-                    Exit For
+                    Continue For
                 End If
 
                 ' Each order gets the current CNTR10 value as its voucher number. Every ledger
@@ -96,7 +96,8 @@ Partial Public Class frmRecording
             ShowData()
 
         Catch ex As Exception
-
+            MsgBox(g_Messages.ShowMessage(442), MsgBoxStyle.Exclamation, "")
+            ShowData()
         End Try
     End Sub
 
@@ -377,8 +378,8 @@ Partial Public Class frmRecording
 
 
                     If lblMode.Text = "Edit" Then
-                        oFunction.SetSQLFields("Date Entered", nDate, 2)
-                        oFunction.SetSQLFields("Entered By", sEnteredBy, 1)
+                        oFunction.SetSQLFields("Date Entered", Now.ToShortDateString, 2)
+                        oFunction.SetSQLFields("Entered By", globalVarsGL.APP_SIGN & If(globalvars.g_sTempDBUser <> "", " / " & globalvars.g_sTempDBUser, ""), 1)
                         oFunction.SetSQLFields("Date Updated", Now.ToShortDateString, 2)
                         If globalvars.g_sTempDBUser <> "" Then
                             oFunction.SetSQLFields("Updated By", globalVarsGL.APP_SIGN & " / " & globalvars.g_sTempDBUser, 1)
