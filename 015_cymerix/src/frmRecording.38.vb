@@ -132,7 +132,7 @@ Partial Public Class frmRecording
 
                 BLLDF.ExecuteSQL(1, sSelect)
 
-                If strBooking = False Then
+                If strBooking = CType(True, String) Then
                     arrField = Nothing
                     arrField = pSqlFld.GetSQLFields
 
@@ -147,7 +147,7 @@ Partial Public Class frmRecording
             Show_cmd8()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
 
     End Sub
@@ -242,6 +242,7 @@ Partial Public Class frmRecording
                 R_Set2Grid()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
 
