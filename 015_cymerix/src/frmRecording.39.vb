@@ -308,7 +308,7 @@ Partial Public Class frmRecording
          slField.SetSQLFields("RecExchRate", Trim(txtR8.Text), 0)
          slField.SetSQLFields("RecFCAmount", CStr(g_DataFunctions.GetValue(txtR13.Text)), 0)
          slField.SetSQLFields("RecFCCode", Trim(Format(cbo2.Text.ToString, "{0}")), 1)
-         If IsDate(msk0.Text) Then
+         If IsDate(msk2.Text) Then
             slField.SetSQLFields("RecValidFrom", CDate(msk2.Text), 2)
          Else
             slField.SetSQLFields("RecValidFrom", Now.ToShortDateString, 2)
@@ -317,7 +317,7 @@ Partial Public Class frmRecording
          ' opt1 saves an end date and a count of 0, while opt0 saves the count from txtR6. With
          ' neither checked, both fields are left out.
          If opt1.Checked Then
-            If IsDate(msk1.Text) Then
+            If IsDate(msk3.Text) Then
                slField.SetSQLFields("RecValidUntil", CDate(msk3.Text), 2)
             Else
                slField.SetSQLFields("RecValidUntil", Now.ToShortDateString, 2)
@@ -492,6 +492,7 @@ Partial Public Class frmRecording
                   arrField = Nothing
 
                Catch ex As Exception
+                  Throw
                End Try
 
             Next n
