@@ -22,6 +22,7 @@ Partial Public Class frmRecording
         Dim oDate As Date
         Dim oDateN As Date
         Dim oDateEnd As Date
+        Dim oDateStart As Date
         Dim sDate As String
         Dim sDateN As String
 
@@ -33,7 +34,7 @@ Partial Public Class frmRecording
             If Not chk8.Checked Then
 
                 ' Kennzeichen für Anzahl Buchungen
-                iDefinition = 0
+                iDefinition = 1
 
                 ' Anzahl Standing-Buchungen
                 If opt0.Checked Then
@@ -47,6 +48,7 @@ Partial Public Class frmRecording
                 ' oDate only drives the period label, while oDateN drives the entry date; both
                 ' advance by the same step but start from different values.
                 oDate = dDateTemp
+                If IsDate(Trim(msk2.Text)) Then oDateStart = CDate(Trim(msk2.Text))
 
                 If cbo3.SelectedIndex = 0 Then ' wochenweise
                     If opt0.Checked Then
@@ -58,8 +60,8 @@ Partial Public Class frmRecording
                             oDateN = CDate(sDate)
                         End If
 
-                        ' The counter starts at 0 and the test is <=, so the loop runs iErg + 1
-                        ' times: txtR6 = 3 saves four entries.
+                        ' The counter starts at 1 and the test is <=, so the loop runs iErg
+                        ' times: txtR6 = 3 saves three entries.
                         Do While iDefinition <= iErg
                             ' The next date is read back from msk0.Text, so g_sDateFormat must
                             ' produce text that DateAdd can parse back to the same date.
@@ -164,7 +166,7 @@ Partial Public Class frmRecording
                             Call R_SaveDataBook()
 
                             ' Datumseingabe monatlich, um 1 verändern
-                            oDateN = DateAdd("m", 1, msk0.Text)
+                            oDateN = DateAdd("m", iDefinition, oDateStart)
 
                             ' Datumseingabe für Buchungstext, monatlich, um 1 verändern
                             oDate = DateAdd("m", 1, oDate)
@@ -221,10 +223,11 @@ Partial Public Class frmRecording
                             Call R_SaveDataBook()
 
                             ' Datumseingabe monatlich, um 1 verändern
-                            oDateN = DateAdd("m", 1, msk0.Text)
+                            oDateN = DateAdd("m", iDefinition, oDateStart)
 
                             ' Datumseingabe für Buchungstext, monatlich, um 1 verändern
                             oDate = DateAdd("m", 1, oDate)
+                            iDefinition = iDefinition + 1
                         Loop
                     End If
                 ElseIf cbo3.SelectedIndex = 2 Then ' vierteljährig
@@ -255,7 +258,7 @@ Partial Public Class frmRecording
                             Call R_SaveDataBook()
 
                             ' Datumseingabe vierteljährlich, um 1 verändern
-                            oDateN = DateAdd("m", 3, msk0.Text)
+                            oDateN = DateAdd("m", 3 * iDefinition, oDateStart)
 
                             ' Datumseingabe für Buchungstext, vierteljährlich, um 1 verändern
                             oDate = DateAdd("m", 3, oDate)
@@ -292,10 +295,11 @@ Partial Public Class frmRecording
                             Call R_SaveDataBook()
 
                             ' Datumseingabe vierteljährlich, um 1 verändern
-                            oDateN = DateAdd("m", 3, msk0.Text)
+                            oDateN = DateAdd("m", 3 * iDefinition, oDateStart)
 
                             ' Datumseingabe für Buchungstext, vierteljährlich, um 1 verändern
                             oDate = DateAdd("m", 3, oDate)
+                            iDefinition = iDefinition + 1
                         Loop
                     End If
                 ElseIf cbo3.SelectedIndex = 3 Then ' halbjährlich
@@ -322,7 +326,7 @@ Partial Public Class frmRecording
                             Call R_SaveDataBook()
 
                             ' Datumseingabe halbjährlich, um 1 verändern
-                            oDateN = DateAdd("m", 6, msk0.Text)
+                            oDateN = DateAdd("m", 6 * iDefinition, oDateStart)
 
                             ' Datumseingabe für Buchungstext, halbjährlich, um 1 verändern
                             oDate = DateAdd("m", 6, oDate)
@@ -357,10 +361,11 @@ Partial Public Class frmRecording
                             Call R_SaveDataBook()
 
                             ' Datumseingabe halbjährlich, um 1 verändern
-                            oDateN = DateAdd("m", 6, msk0.Text)
+                            oDateN = DateAdd("m", 6 * iDefinition, oDateStart)
 
                             ' Datumseingabe für Buchungstext, halbjährlich, um 1 verändern
                             oDate = DateAdd("m", 6, oDate)
+                            iDefinition = iDefinition + 1
                         Loop
                     End If
                 End If
