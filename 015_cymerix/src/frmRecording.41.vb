@@ -392,7 +392,7 @@ Partial Public Class frmRecording
                             ' The account is placed in txtSB0 so that SB_CheckAcct1 and
                             ' SB_CheckCCCO can validate it with bBlankRowPresent set. txtSB0 is
                             ' cleared again afterwards.
-                            txtSB0.Text = grd2.Item("Account", 0).Value.ToString
+                            txtSB0.Text = grd2.Item("Account", nCount).Value.ToString
                             bBlankRowPresent = True
                             bCont = False
                             Call SB_CheckAcct1(0)
@@ -658,9 +658,9 @@ Partial Public Class frmRecording
                     grd2.Columns.Item(CInt(sArrValue(nCount).ToString)).Visible = True
 
                     If "M" = "M" Or Not globalvars.g_bCCCOFlag Then
-                        ' Cases 9 and 10 test the position in the saved list, not the column index
-                        ' stored there.
-                        Select Case nCount
+                        ' Cases 9 and 10 test the column index stored in the saved list, not its
+                        ' position there.
+                        Select Case CInt(sArrValue(nCount).ToString)
                             Case 9, 10
                                 grd2.Columns.Item(CInt(sArrValue(nCount).ToString)).Visible = False
                         End Select
