@@ -330,6 +330,7 @@ Partial Public Class frmRecording
         'Variables
         Dim iCount As Int16, sNr As String
         Dim bFound As Boolean
+        Dim bLocked As Boolean = False
         Dim uNr As Object
         Dim dblAmount As Double
 
@@ -341,6 +342,7 @@ Partial Public Class frmRecording
                 sRecord = sNr
                 'Record Busy Function
                 If g_DataEx.IsItOkayToEnter("RECBOOKING", sRecord, modGLDeclares.bMango) = True Then
+                    bLocked = True
                     grd1.Enabled = False
 
                     bFound = FindADORecord(0, 1, dvShowUpdate, "RecurBooking", "Nr", sNr, "", False)
@@ -533,8 +535,8 @@ Partial Public Class frmRecording
                         grd1.Enabled = True
                         txtR0.Focus()
                         ' Split bookings open the multi-record grid straight away. m_index is set
-                        ' to 2 only further down, so SB_LoadMultiRec picks its date and amount
-                        ' fields by the mode in effect here.
+                        ' to 2 first, so SB_LoadMultiRec picks the recurring date and amount
+                        ' fields.
                         If txtR0.Text = "DIV" Or txtR1.Text = "DIV" Then
                             bStatus = True
                             bStats = False
@@ -542,6 +544,7 @@ Partial Public Class frmRecording
                             chkEditSplit.Checked = True
                             chk9.Visible = False
                             chk9.Checked = True
+                            m_index = 2
                             SB_LoadMultiRec()
                         Else
                             chk9.Visible = True
@@ -577,7 +580,10 @@ Partial Public Class frmRecording
 
 
         Catch ex As Exception
-
+            If bLocked Then
+                grd1.Enabled = True
+                g_DataEx.ExitOpenForms("RECBOOKING", sRecord, "")
+            End If
         End Try
 
     End Sub
@@ -645,7 +651,7 @@ Partial Public Class frmRecording
                             Else
                                 sSQL = "DELETE FROM RecurBookStanding "
                                 sSQL = sSQL & "WHERE ((RecurBookStanding.RecurNr) = " & sNr & ")"
-                                sSQL = sSQL & " AND ((RecurBookStanding.BkgInactive <> -1)) "
+                                sSQL = sSQL & " AND ((RecurBookStanding.BkgInactive <> 0)) "
                             End If
 
 
