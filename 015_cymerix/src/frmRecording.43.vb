@@ -41,7 +41,6 @@ Partial Public Class frmRecording
                     lstSB3.Visible = False
                     lstSB4.Visible = True
                     lstSB5.Visible = False
-                    lstSB4.Tag = nIndex
                     tabc2.SelectedIndex = 0
                     tbp5.Text = g_Messages.ShowMessage(598)
                 Case 9
@@ -50,7 +49,6 @@ Partial Public Class frmRecording
                     lstSB3.Visible = False
                     lstSB4.Visible = False
                     lstSB5.Visible = True
-                    lstSB4.Tag = nIndex
                     tabc2.SelectedIndex = 0
                     tbp5.Text = g_Messages.ShowMessage(599)
                 Case 4, 5, 7
