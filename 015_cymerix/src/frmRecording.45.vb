@@ -470,6 +470,8 @@ Partial Public Class frmRecording
             Me.Cursor = Cursors.Default
             bBusy = False
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            bBusy = False
         End Try
     End Sub
 
