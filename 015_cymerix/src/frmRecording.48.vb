@@ -8,8 +8,8 @@ Partial Public Class frmRecording
 
     ''' <summary>
     ''' Adds one row of dvTempShow, at index nCount, to grd2. Mode 3 is the VAT view and the only
-    ''' mode that reads the matching posting. Any exception ends the method quietly, so no row is
-    ''' added.
+    ''' mode that reads the matching posting. Any exception restores the date fields and running
+    ''' VAT totals, shows the error message and adds no row.
     ''' </summary>
     Private Sub SB_ShowRecord(ByVal dvTempShow As DataView, ByVal nCount As Short, ByVal nWhatMode As Short, ByVal bUpdate As Boolean)
 
@@ -28,6 +28,12 @@ Partial Public Class frmRecording
         Dim bReturn, bReturn1 As Boolean
         Dim sFindCriteria As String
         Dim sRowValues() As String
+        Dim sOldEntryDate As String = msk4.Text
+        Dim sOldVouDate As String = msk5.Text
+        Dim dOldDebitVAT As Double = m_uvSBook.DebitVAT
+        Dim dOldCreditVAT As Double = m_uvSBook.CreditVAT
+        Dim sOldLabel18 As String = SB_Label18.Text
+        Dim sOldLabel19 As String = SB_Label19.Text
 
         Try
 
@@ -208,7 +214,13 @@ Partial Public Class frmRecording
             End With
 
         Catch ex As Exception
-
+            msk4.Text = sOldEntryDate
+            msk5.Text = sOldVouDate
+            m_uvSBook.DebitVAT = dOldDebitVAT
+            m_uvSBook.CreditVAT = dOldCreditVAT
+            SB_Label18.Text = sOldLabel18
+            SB_Label19.Text = sOldLabel19
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
