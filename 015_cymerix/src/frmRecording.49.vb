@@ -101,8 +101,8 @@ Partial Public Class frmRecording
                 ' fields take the current user and date.
                 bFlag = FindADORecord(0, 1, dvGL004, m_sTable, sAcctField, sCurrency, "BkgVouchseq", False)
                 If dvGL004.Count > 0 Then
-                    dDateEntered = dvShowUpdate.Item(0).Item("Date Entered")
-                    sEnteredBy = dvShowUpdate.Item(0).Item("Entered By")
+                    dDateEntered = dvGL004.Item(0).Item("Date Entered")
+                    sEnteredBy = dvGL004.Item(0).Item("Entered By")
                 End If
 
                 If Not DeleteTrans(lTNr, F.GVal(Controls("lblVoucher").Text)) Then Exit Try
@@ -146,6 +146,8 @@ Partial Public Class frmRecording
 
                 If Not lWithVAT And F.Length(grd2.Item("BkgVATCode", row2).Value) > 0 Then
                     bVatFlag = True
+                    bVatInclu = False
+                    dVatAmount = 0
                     bCheck = FindADORecord(0, 1, dvGL001, "MLG004", "Vatcat", "::" & Format(grd2.Item("BkgVATCode", row2).Value.ToString, "{0}"), "", False)
                     If dvGL001.Count > 0 Then
                         bVatInclu = dvGL001(0).Item("Vatinclu")
@@ -242,10 +244,10 @@ Partial Public Class frmRecording
                 srVoucher = Trim(Format(txt2.Text.ToString, "{0}"))
                 srEntryDate = CDate(Format(msk4.Text.ToString, "{0}"))
 
-                ' When msk1 is visible but does not hold a valid date, Bkgvoudate is left unset.
+                ' When msk1 is visible but msk5 does not hold a valid date, Bkgvoudate is left unset.
                 ' Without msk1, the entry date is also used as the voucher date.
                 If msk1.Visible = True Then
-                    If IsDate(msk1.Text) = True Then
+                    If IsDate(msk5.Text) = True Then
                         ofield.SetSQLFields("Bkgvoudate", CDate(Format(msk5.Text.ToString, "{0}")), 2)
                         srVoudate = CDate(Format(msk5.Text.ToString, "{0}"))
                     End If
