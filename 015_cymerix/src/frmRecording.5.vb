@@ -253,6 +253,7 @@ Partial Public Class frmRecording
             ' g_bGridSettings they come from the database under GLCN and GLCW (suffix 1 for the
             ' ledger, 2 for the journal); otherwise they come from the "GL Columns" profile
             ' section.
+            sProfile = String.Empty
             If m_index = 0 Then
 
                 If txtS10.Text <> "" Then
@@ -353,6 +354,8 @@ Partial Public Class frmRecording
                                     Else
                                         m_dBalance = GetStartBalance(txtS10.Text, True, True)
                                     End If
+                                Else
+                                    m_dBalance = 0
                                 End If
                             Else
                                 m_dBalance = 0
