@@ -287,7 +287,7 @@ Partial Public Class frmRecording
                         ' When dvShowUpdate has no row or no BkgVATPaidDate column, the exception
                         ' path sets the paid date from msk0.
                         Try
-                            If IsNothing(Format(dvShowUpdate(0)("BkgVATPaidDate").ToString, "{0}")) Then oFields.SetSQLFields("BkgVATPaidDate", CDate(Format(msk0.Text.ToString, "{0}")), 2)
+                            If String.IsNullOrEmpty(Format(dvShowUpdate(0)("BkgVATPaidDate").ToString, "{0}")) Then oFields.SetSQLFields("BkgVATPaidDate", CDate(Format(msk0.Text.ToString, "{0}")), 2)
                         Catch ex As Exception
                             oFields.SetSQLFields("BkgVATPaidDate", CDate(Format(msk0.Text.ToString, "{0}")), 2)
                         End Try
@@ -462,7 +462,7 @@ Partial Public Class frmRecording
                 oFields = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                 If dvCode.Count > 0 Then
                     'Hvis hovednummeret ikke er aktivt skal det ikke oppdateres.
-                    If F.GVal(lblVoucher.Text) = F.GVal(Format(dvCode(0)("Text").ToString, "{0}")) Then
+                    If F.GVal(Trim(Format(txt2.Text.ToString, "{0}"))) = F.GVal(Format(dvCode(0)("Text").ToString, "{0}")) Then
                         ' The counter is raised by one only when the shown voucher matches its
                         ' stored value.
                         g_DataFunctionsDB.SaveCTF("CNTR10", F.GVal(Format(dvCode(0)("Text").ToString, "{0}")) + 1)
