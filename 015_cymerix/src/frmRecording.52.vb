@@ -531,7 +531,7 @@ Partial Public Class frmRecording
             dvMLG001_11 = BLLDF.ExecuteDataTable(1, sSql)
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
 
     End Sub
