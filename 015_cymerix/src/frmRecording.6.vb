@@ -121,7 +121,7 @@ Partial Public Class frmRecording
             If Len(sCode) > 0 Then
                 arrList.Add(10, Format(mRow("BkgFCCode").ToString, "{0}"))
                 arrList.Add(11, FormatNumber(mRow("BkgExchRate"), 4, , , TriState.False))
-                arrList.Add(12, g_DataFunctionsDB.ReturnFormattedNum4(F.GVal(CStr(mRow("BkgFCAmount"))), sCode))
+                arrList.Add(12, g_DataFunctionsDB.ReturnFormattedNum4(F.GVal(mRow("BkgFCAmount").ToString), sCode))
             Else
                 arrList.Add(10, "")
                 arrList.Add(11, "")
