@@ -113,9 +113,10 @@ Partial Public Class frmRecording
                     sSQL = sSQL & "BkgEntryDate " & sOrderBy & ", BkgVoucher, BkgTranNr;"
             End Select
         Catch ex As Exception
+            Throw
         Finally
-            ' Assigned in Finally, so an exception anywhere above returns the text built up to
-            ' that point. That text is empty if the exception comes before the SELECT is set.
+            ' Assigned in Finally. An exception anywhere above is passed on to the caller
+            ' instead of returning the text built up to that point.
             CreateSQLLedgerA3 = sSQL
         End Try
     End Function
@@ -188,6 +189,7 @@ Partial Public Class frmRecording
                     sSQL = sSQL & "BkgEntryDate " & sOrderBy & ", BkgVoucher, BkgTranNr;"
             End Select
         Catch ex As Exception
+            Throw
         Finally
             CreateSQLLedger3 = sSQL
         End Try
@@ -279,6 +281,7 @@ Partial Public Class frmRecording
                     sSQL = sSQL & "BkgEntryDate " & sOrderBy & ", BkgVoucher, BkgTranNr;"
             End Select
         Catch ex As Exception
+            Throw
         Finally
             CreateSQLLedgerA1 = sSQL
         End Try
@@ -400,6 +403,7 @@ Partial Public Class frmRecording
                     sSQL = sSQL & "BkgEntryDate " & sOrderBy & ", BkgVoucher, BkgTranNr;"
             End Select
         Catch ex As Exception
+            Throw
         Finally
             CreateSQLLedger1 = sSQL
         End Try
