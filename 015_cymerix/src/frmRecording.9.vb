@@ -59,7 +59,7 @@ Partial Public Class frmRecording
                     ' Any nonzero bUpdateRecord takes the update path. For split entries that path
                     ' reads the accounts, the voucher and the amount from the text boxes instead
                     ' of the row.
-                    If Not bUpdateRecord Then
+                    If bUpdateRecord = 0 Then
                         'REgular recording
                         bIsDiv = False
                         idxArray.Add(0, Format(oRow("Bkgentrydate"), globalvars.g_sDateFormat))
