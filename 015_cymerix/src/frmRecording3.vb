@@ -228,7 +228,7 @@ Partial Public Class frmRecording
 
             ' In Edit mode the account's VAT category is stored into the slot for this side before
             ' the lookup result is checked.
-            If lblMode.Text = "Edit" Then
+            If lblMode.Text = "Edit" AndAlso rsAcct.Count <> 0 Then
                 If Index = 0 Then
                     sAcctVATCode1 = Format(rsAcct.Item(0)("ChaVATCat").ToString, "{0}")
                     bOk = (F.Length(sAcctVATCode1) = 0 = F.Length(Format(rsAcct.Item(0)("ChaVATCat").ToString, "{0}"))) = 0
@@ -450,12 +450,12 @@ Partial Public Class frmRecording
 
             ' The date comes from msk0. An unparsable date throws, the exception is swallowed, and
             ' the rate box keeps its old value.
-            If Len(cbo2.Text) > 0 Or (sFWCode <> cbo2.Text) Then
+            dDate = CDate(Format(DateTime.Parse(msk0.Text), globalvars.g_sDateFormat))
+
+            If Len(cbo2.Text) > 0 And (sFWCode <> cbo2.Text Or dFWDate <> dDate) Then
                 sRef = ""
 
                 sCurr = Trim(cbo2.Text)
-
-                dDate = CDate(Format(DateTime.Parse(msk0.Text), globalvars.g_sDateFormat))
 
                 txtR8.Text = g_DataFunctionsDB.ReturnExchRate(sRef, sCurr, dDate, globalvars.g_sCompanyCurrency)
 
@@ -642,7 +642,7 @@ Partial Public Class frmRecording
                     End If
                 Case 1
                     bBigFormat = True
-                    cbo0.BringToFront()
+                    cbo2.BringToFront()
 
                     If bOptimizedFS Then
 
