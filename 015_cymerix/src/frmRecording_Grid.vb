@@ -28,7 +28,7 @@ Partial Public Class frmRecording
             lstSB0.Items.Clear()
             lstSB1.Items.Clear()
 
-            sSQL = "SELECT [Chanum],[Chatext] "
+            sSQL = "SELECT [Chanum],[Chatext],[ChaAllowFC],[Deactivate] "
             sSQL = sSQL & "FROM [MLG001] "
             sSQL = sSQL & "ORDER BY [Chanum], [Chatext] "
             dvCTF = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
