@@ -124,7 +124,7 @@ Partial Public Class frmRecurringDetails
                 cbo1.Items.Add("Semester")
             End If
 
-            cbo1.SelectedText = g_Messages.ShowMessage(504)
+            cbo1.SelectedIndex = 0
 
         Catch ex As Exception
             ' error
