@@ -274,8 +274,9 @@ Partial Public Class frmRecurringDetails
             DeleteTrans = True
 
         Catch ex As Exception
-            ' Any failure returns False without a message. The caller then stops before writing
+            ' Any failure shows the error and returns False. The caller then stops before writing
             ' new lines.
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "")
             Exit Function
 
         End Try
@@ -288,6 +289,7 @@ Partial Public Class frmRecurringDetails
     ''' </summary>
     Private Sub BookStandingSave()
         Dim dFrom As Date
+        Dim dStart As Date
         Dim dUntil As Date
         Dim lCounter As Short
         Dim iCount As Short
@@ -304,9 +306,9 @@ Partial Public Class frmRecurringDetails
             ' template is edited.
             If Not chk0.Checked Then
                 lCounter = 0
-                ' The count is parsed even when a validity end date is used. A non-numeric value,
-                ' or one above 32767, throws, and the Catch leaves without a message.
-                iCount = CInt(txt6.Text)
+                ' The count is parsed only when a number of records is used. A non-numeric value,
+                ' or one above 32767, throws, and the Catch leaves.
+                If opt0.Checked Then iCount = CInt(txt6.Text)
                 Select Case cbo1.SelectedIndex
                     Case 0 ' Weekly
                         If opt0.Checked Then
@@ -316,7 +318,7 @@ Partial Public Class frmRecurringDetails
                             If IsDate(sValidFrom) Then
                                 dFrom = CDate(sValidFrom)
                             End If
-                            Do While lCounter <= iCount
+                            Do While lCounter < iCount
                                 msk2.Text = Format(dFrom, globalvars.g_sDateFormat)
                                 SaveDataBook()
                                 ' The next date is read back from msk2 rather than taken from
@@ -351,13 +353,14 @@ Partial Public Class frmRecurringDetails
                             If IsDate(sValidFrom) Then
                                 dFrom = CDate(sValidFrom)
                             End If
-                            Do While lCounter <= iCount
+                            dStart = dFrom
+                            Do While lCounter < iCount
                                 msk2.Text = Format(dFrom, globalvars.g_sDateFormat)
                                 SaveDataBook()
-                                ' Each step adds a month to the previous date, not to the start
-                                ' date, so a day-of-month that is cut short stays short. For
-                                ' example, 31 Jan gives 28 Feb, then 28 Mar, and so on.
-                                dFrom = DateAdd(DateInterval.Month, 1, CDate(msk2.Text))
+                                ' Each step adds the months to the start date, not to the previous
+                                ' date, so a day-of-month that is cut short returns later. For
+                                ' example, 31 Jan gives 28 Feb, then 31 Mar, and so on.
+                                dFrom = DateAdd(DateInterval.Month, lCounter + 1, dStart)
                                 lCounter = lCounter + 1
                             Loop
                         Else
@@ -369,10 +372,12 @@ Partial Public Class frmRecurringDetails
                             If IsDate(sValidUntil) Then
                                 dUntil = CDate(sValidUntil)
                             End If
+                            dStart = dFrom
                             Do While dFrom <= dUntil
                                 msk2.Text = Format(dFrom, globalvars.g_sDateFormat)
                                 SaveDataBook()
-                                dFrom = DateAdd(DateInterval.Month, 1, CDate(msk2.Text))
+                                lCounter = lCounter + 1
+                                dFrom = DateAdd(DateInterval.Month, lCounter, dStart)
                                 If dFrom > dUntil Then Exit Do
                             Loop
                         End If
@@ -382,10 +387,11 @@ Partial Public Class frmRecurringDetails
                             If IsDate(sValidFrom) Then
                                 dFrom = CDate(sValidFrom)
                             End If
-                            Do While lCounter <= iCount
+                            dStart = dFrom
+                            Do While lCounter < iCount
                                 msk2.Text = Format(dFrom, globalvars.g_sDateFormat)
                                 SaveDataBook()
-                                dFrom = DateAdd(DateInterval.Month, 3, CDate(msk2.Text))
+                                dFrom = DateAdd(DateInterval.Month, 3 * (lCounter + 1), dStart)
                                 lCounter = lCounter + 1
                             Loop
                         Else
@@ -397,10 +403,12 @@ Partial Public Class frmRecurringDetails
                             If IsDate(sValidUntil) Then
                                 dUntil = CDate(sValidUntil)
                             End If
+                            dStart = dFrom
                             Do While dFrom <= dUntil
                                 msk2.Text = Format(dFrom, globalvars.g_sDateFormat)
                                 SaveDataBook()
-                                dFrom = DateAdd(DateInterval.Month, 3, CDate(msk2.Text))
+                                lCounter = lCounter + 1
+                                dFrom = DateAdd(DateInterval.Month, 3 * lCounter, dStart)
                                 If dFrom > dUntil Then Exit Do
                             Loop
                         End If
@@ -412,12 +420,13 @@ Partial Public Class frmRecurringDetails
                             If IsDate(sValidFrom) Then
                                 dFrom = CDate(sValidFrom)
                             End If
-                            ' Count mode runs from 0 to iCount inclusive, so it books iCount + 1
-                            ' entries. For example, txt6 = 3 gives 4 entries, six months apart.
-                            Do While lCounter <= iCount
+                            ' Count mode runs from 0 while below iCount, so it books iCount
+                            ' entries. For example, txt6 = 3 gives 3 entries, six months apart.
+                            dStart = dFrom
+                            Do While lCounter < iCount
                                 msk2.Text = Format(dFrom, globalvars.g_sDateFormat)
                                 SaveDataBook()
-                                dFrom = DateAdd(DateInterval.Month, 6, CDate(msk2.Text))
+                                dFrom = DateAdd(DateInterval.Month, 6 * (lCounter + 1), dStart)
                                 lCounter = lCounter + 1
                             Loop
                         Else
@@ -429,10 +438,12 @@ Partial Public Class frmRecurringDetails
                             If IsDate(sValidUntil) Then
                                 dUntil = CDate(sValidUntil)
                             End If
+                            dStart = dFrom
                             Do While dFrom <= dUntil
                                 msk2.Text = Format(dFrom, globalvars.g_sDateFormat)
                                 SaveDataBook()
-                                dFrom = DateAdd(DateInterval.Month, 6, CDate(msk2.Text))
+                                lCounter = lCounter + 1
+                                dFrom = DateAdd(DateInterval.Month, 6 * lCounter, dStart)
                                 If dFrom > dUntil Then Exit Do
                             Loop
                         End If
@@ -446,6 +457,7 @@ Partial Public Class frmRecurringDetails
             End If
         Catch ex As Exception
             ' Entries saved before a failure stay saved, so the series can be left partly booked.
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "")
             Exit Sub
         End Try
     End Sub
