@@ -10,6 +10,7 @@ Partial Public Class frmRecurringDetails
         Dim sSQLString As String
         Dim sRecValue As String
         Dim sKey As String
+        Dim bFound As Boolean
 
         Try
             nArraySize = grd.CurrentRow.Index
@@ -35,6 +36,8 @@ Partial Public Class frmRecurringDetails
                         sSQLString = sSQLString + " AND ((RecurBookStanding.BkgInactive <> 0)) "
                     End If
                     BLLDF.ExecuteSQL(1, sSQLString)
+                    bFound = FindADORecord(0, 1, DeleteView, "RecurBookStanding", "Nr", CStr(CLng(Val(sKey))), "", False)
+                    If DeleteView.Count = 0 Then
 
                     ' The neighbouring row is selected before the removal. The removal then uses
                     ' the index saved at the start, not CurrentRow, which has moved by then.
@@ -53,6 +56,7 @@ Partial Public Class frmRecurringDetails
                         If grd.RowCount = 0 Then
                             cmd8.Enabled = False
                         End If
+                    End If
                     End If
                     SetEditDelButtons()
                     SetButtonDefaults()
@@ -128,9 +132,8 @@ Partial Public Class frmRecurringDetails
                         txt6.Text = Format(tables_rows.Item("RecNoOfRecord").ToString, "{0}")
                         ' A stored count of 0 selects the end-date mode (opt1, date field
                         ' enabled); any other count selects the count mode (opt0) and disables the
-                        ' end date. An empty count makes CDbl throw, and the empty Catch stops the
-                        ' load with the form half filled.
-                        If CDbl(txt6.Text) = 0 Then
+                        ' end date. An empty count is read as 0.
+                        If Val(txt6.Text) = 0 Then
                             If Not IsDBNull(tables_rows.Item("RecValidUntil")) Then
                                 msk1.Text = Format(tables_rows.Item("RecValidUntil"), globalvars.g_sDateFormat)
                             Else
@@ -247,6 +250,10 @@ Partial Public Class frmRecurringDetails
                 End If
             End If
         Catch ex As Exception
+            Dim g_err As ErrorStruct
+            g_err.nErrorCode = Err.Number
+            g_err.sErrorMess = Err.Description
+            ShowErrors(g_err)
         End Try
 
     End Sub
@@ -388,10 +395,8 @@ Partial Public Class frmRecurringDetails
 
             bFlag = FindADORecord(0, 1, FoundView, "MLG001", "Chanum", "::" & Controls("pnl").Controls.Item("txt" & Index).Text, "", False)
 
-            ' In Edit mode FoundView(0) is read before the record count is tested, so an account
-            ' number that is not found raises here and the empty Catch ends the check without any
-            ' message.
-            If lblMode.Text = "Edit" Then
+            ' In Edit mode FoundView(0) is read only when the account number was found.
+            If lblMode.Text = "Edit" AndAlso FoundView.Count > 0 Then
                 If Index = 0 Then
                     sAcctVATCode1 = Format(FoundView(0).Item("ChaVATCat").ToString, "{0}")
                     bSuccess = (F.Length(sAcctVATCode1) = 0) = (F.Length(Format(FoundView(0).Item("ChaVATCat").ToString, "{0}"))) = False
