@@ -845,7 +845,7 @@ Partial Public Class frmReportList
             ' DefaultButton2 makes No the default, so pressing Enter does not delete.
             If MsgBox(g_Messages.ShowMessage(6), MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, globalvars.g_sAppTitle) = MsgBoxResult.Yes Then
 
-                sNextNum = sNo
+                sNextNum = grd2.Rows(grd2.SelectedRows.Item(0).Index).Cells(6).Value
 
                 ' A lock is requested on both tables with the same key, and deletion proceeds if
                 ' either is granted.
@@ -1075,7 +1075,7 @@ Partial Public Class frmReportList
         Try
 
             ' Only Module 12 entries from [Report Names 1] are read. Example: chk4 and chk5
-            ' checked and the rest off gives " AND [Report Names 1].[Report] = 1" and an sModule
+            ' checked and the rest off gives " AND ([Report Names 1].[Report] = 1)" and an sModule
             ' of "1 " followed by separator spaces.
             strSQL = "SELECT * FROM "
             strSQL = strSQL + "[Report Names 1] WHERE (([Report Names 1].[Module] = 12))"
@@ -1083,11 +1083,11 @@ Partial Public Class frmReportList
             If chk4.Checked Then 'Other Reports
                 If chk5.Checked Then         'Employee List
                     sModule = sModule & "1"
-                    strSQL = strSQL + " AND [Report Names 1].[Report] = 1"
+                    strSQL = strSQL + " AND ([Report Names 1].[Report] = 1"
                 Else
                     ' A trailing " AND" marks that no Report condition has been added yet. The
-                    ' later checks append the next condition bare when the text ends in " AND",
-                    ' and with OR otherwise.
+                    ' later checks open a parenthesis before the next condition when the text ends
+                    ' in " AND", and join it with OR otherwise.
                     strSQL = strSQL + " AND"
                 End If
 
@@ -1095,9 +1095,11 @@ Partial Public Class frmReportList
 
                 If chk6.Checked Then         'Labels and Cards
                     sModule = sModule & "2"
-                    strSQL = strSQL + " OR [Report Names 1].[Report] = 2"
-                Else
-                    strSQL = strSQL + " AND"
+                    If F.Right(strSQL, 4) = " AND" Then
+                        strSQL = strSQL + " ([Report Names 1].[Report] = 2"
+                    Else
+                        strSQL = strSQL + " OR [Report Names 1].[Report] = 2"
+                    End If
                 End If
 
                 sModule = sModule & " "
@@ -1109,7 +1111,7 @@ Partial Public Class frmReportList
                 If chk8.Checked Then 'Group Codes
                     sModule = sModule & "3"
                     If F.Right(strSQL, 4) = " AND" Then
-                        strSQL = strSQL + " [Report Names 1].[Report] = 3"
+                        strSQL = strSQL + " ([Report Names 1].[Report] = 3"
                     Else
                         strSQL = strSQL + " OR [Report Names 1].[Report] = 3"
                     End If
@@ -1121,7 +1123,7 @@ Partial Public Class frmReportList
                 If chk9.Checked Then
                     sModule = sModule & "4"
                     If F.Right(strSQL, 4) = " AND" Then
-                        strSQL = strSQL + " [Report Names 1].[Report] = 4"
+                        strSQL = strSQL + " ([Report Names 1].[Report] = 4"
                     Else
                         strSQL = strSQL + " OR [Report Names 1].[Report] = 4"
                     End If
@@ -1133,7 +1135,7 @@ Partial Public Class frmReportList
             If chk10.Checked Then   'Earnings
                 sModule = sModule & "7"
                 If F.Right(strSQL, 4) = " AND" Then
-                    strSQL = strSQL + " [Report Names 1].[Report] = 7"
+                    strSQL = strSQL + " ([Report Names 1].[Report] = 7"
                 Else
                     strSQL = strSQL + " OR [Report Names 1].[Report] = 7"
                 End If
@@ -1143,7 +1145,7 @@ Partial Public Class frmReportList
             If chk11.Checked Then   'Salary
                 sModule = sModule & "8"
                 If F.Right(strSQL, 4) = " AND" Then
-                    strSQL = strSQL + " [Report Names 1].[Report] = 8"
+                    strSQL = strSQL + " ([Report Names 1].[Report] = 8"
                 Else
                     strSQL = strSQL + " OR [Report Names 1].[Report] = 8"
                 End If
@@ -1153,7 +1155,7 @@ Partial Public Class frmReportList
             If chk12.Checked Then ' Employee Advice
                 sModule = sModule & "9"
                 If F.Right(strSQL, 4) = " AND" Then
-                    strSQL = strSQL + " [Report Names 1].[Report] = 9"
+                    strSQL = strSQL + " ([Report Names 1].[Report] = 9"
                 Else
                     strSQL = strSQL + " OR [Report Names 1].[Report] = 9"
                 End If
@@ -1163,7 +1165,7 @@ Partial Public Class frmReportList
             If chk13.Checked Then 'Bank Instructions
                 sModule = sModule & "10"
                 If F.Right(strSQL, 4) = " AND" Then
-                    strSQL = strSQL + " [Report Names 1].[Report] = 10"
+                    strSQL = strSQL + " ([Report Names 1].[Report] = 10"
                 Else
                     strSQL = strSQL + " OR [Report Names 1].[Report] = 10"
                 End If
@@ -1173,12 +1175,17 @@ Partial Public Class frmReportList
             If chk15.Checked Then 'New Tax Statement
                 sModule = sModule & "12"
                 If F.Right(strSQL, 4) = " AND" Then
-                    strSQL = strSQL + " [Report Names 1].[Report] = 12"
+                    strSQL = strSQL + " ([Report Names 1].[Report] = 12"
                 Else
                     strSQL = strSQL + " OR [Report Names 1].[Report] = 12"
                 End If
             End If
 
+            If F.Right(strSQL, 4) = " AND" Then
+                strSQL = strSQL.Substring(0, strSQL.Length - 4)
+            Else
+                strSQL = strSQL + ")"
+            End If
             strSQL = strSQL + " ORDER BY [Report Names 1].[Key]"
 
             resultsDataView = BLLDF.ExecuteDataTable(1, strSQL).DefaultView
