@@ -64,7 +64,7 @@ Public Class frmSelect
             nPos = m_dvTemp.Find(sSelectedCode)
             If nPos >= 0 Then
                 grd.Rows(nPos).Selected = True
-                grd.Rows(nPos).Cells(0).Selected = True
+                grd.CurrentCell = grd.Rows(nPos).Cells(0)
             End If
 
             'Set the column names
@@ -95,6 +95,7 @@ Public Class frmSelect
 
             'at the end restore the current cursor
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             Cursor = Cursors.Default
         End Try
