@@ -452,6 +452,8 @@ Partial Public Class frmSingleBooking
                     ' =======================
                     If bWhatNew = True Then
                         sCostCenter = Format(DV.Item(0)("Cost Object").ToString, "{0}")
+                    Else
+                        sCostCenter = txt9.Text
                     End If
                     If F.Length(sCostCenter) > 0 Then
                         ' cost object
