@@ -20,7 +20,7 @@ Partial Public Class frmSingleBooking
                         If lst0.Visible = True And lst0.Items.Count > 0 Then
                             Select Case e.KeyCode
                                 Case Keys.Up
-                                    If lst0.SelectedIndex <> 0 Then lst0.SelectedIndex = lst0.SelectedIndex - 1
+                                    If lst0.SelectedIndex > 0 Then lst0.SelectedIndex = lst0.SelectedIndex - 1
                                 Case Keys.Down
                                     ' Down with nothing selected (index -1) moves to the first
                                     ' item. The index stops at the last item.
@@ -47,7 +47,7 @@ Partial Public Class frmSingleBooking
                         If lst4.Visible = True And lst4.Items.Count > 0 Then
                             Select Case e.KeyCode
                                 Case Keys.Up
-                                    If lst4.SelectedIndex <> 0 Then lst4.SelectedIndex = lst4.SelectedIndex - 1
+                                    If lst4.SelectedIndex > 0 Then lst4.SelectedIndex = lst4.SelectedIndex - 1
                                 Case Keys.Down
                                     If lst4.SelectedIndex <> lst4.Items.Count - 1 Then lst4.SelectedIndex = lst4.SelectedIndex +
                                          1
@@ -64,7 +64,7 @@ Partial Public Class frmSingleBooking
                         If lst5.Visible = True And lst5.Items.Count > 0 Then
                             Select Case e.KeyCode
                                 Case Keys.Up
-                                    If lst5.SelectedIndex <> 0 Then lst5.SelectedIndex = lst5.SelectedIndex - 1
+                                    If lst5.SelectedIndex > 0 Then lst5.SelectedIndex = lst5.SelectedIndex - 1
                                 Case Keys.Down
                                     If lst5.SelectedIndex <> lst5.Items.Count - 1 Then lst5.SelectedIndex = lst5.SelectedIndex +
                                          1
@@ -81,7 +81,7 @@ Partial Public Class frmSingleBooking
                         If lst1.Visible = True And lst1.Items.Count > 0 Then
                             Select Case e.KeyCode
                                 Case Keys.Up
-                                    If lst1.SelectedIndex <> 0 Then lst1.SelectedIndex = lst1.SelectedIndex - 1
+                                    If lst1.SelectedIndex > 0 Then lst1.SelectedIndex = lst1.SelectedIndex - 1
                                 Case Keys.Down
                                     If lst1.SelectedIndex <> lst1.Items.Count - 1 Then lst1.SelectedIndex = lst1.SelectedIndex +
                                          1
@@ -93,7 +93,7 @@ Partial Public Class frmSingleBooking
                         If lst3.Visible = True And lst3.Items.Count > 0 Then
                             Select Case e.KeyCode
                                 Case Keys.Up
-                                    If lst3.SelectedIndex <> 0 Then lst3.SelectedIndex = lst3.SelectedIndex - 1
+                                    If lst3.SelectedIndex > 0 Then lst3.SelectedIndex = lst3.SelectedIndex - 1
                                 Case Keys.Down
                                     If lst3.SelectedIndex <> lst3.Items.Count - 1 Then lst3.SelectedIndex = lst3.SelectedIndex +
                                          1
@@ -440,6 +440,8 @@ Partial Public Class frmSingleBooking
                 End If
             End If
         Catch ex As Exception
+            Beep()
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class
