@@ -350,8 +350,8 @@ Partial Public Class frmSingleBooking
                         If globalVarsGL.bFCFlag = True Then
                             ' An exchange rate is fetched only when the currency differs from
                             ' the one last used. bUpdate is True during GetExchRate unless
-                            ' sRate is "Edit". It is always left False afterwards, which also
-                            ' lifts the delete block set when editing.
+                            ' sRate is "Edit". It is left False afterwards, and a successful
+                            ' add also lifts the delete block set when editing.
                             If Not cbo1.Text = sAcctFCCode1 Then
                                 If sRate = "Edit" Then
                                     bUpdate = False
@@ -367,6 +367,7 @@ Partial Public Class frmSingleBooking
                         CalcForCurr(0)
                         If ValidateData() = True Then
                             GridAddData()
+                            bUpdate = False
                             sAcctNum1 = ""
                             sAcctNum2 = ""
                             txt0.Focus()
@@ -443,6 +444,8 @@ Partial Public Class frmSingleBooking
                 DelAllRecords()
             End If
             ' Close is allowed only when the local currency totals balance.
+            m_uvSBook.DebitDf = Format(m_uvSBook.DebitDf, "Standard")
+            m_uvSBook.CreditDf = Format(m_uvSBook.CreditDf, "Standard")
             cmd1.Enabled = ((m_uvSBook.DebitDf = 0) And (m_uvSBook.CreditDf = 0))
         Catch ex As Exception
             ErrStruc.nErrorCode = Err.Number
