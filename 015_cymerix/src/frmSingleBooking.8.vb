@@ -102,7 +102,7 @@ Partial Public Class frmSingleBooking
             ' After a row is added, no blank row is left in the grid.
             bBlankRowPresent = False
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Text)
         End Try
     End Sub
     Private Function ValidateData() As Boolean
@@ -338,12 +338,12 @@ Partial Public Class frmSingleBooking
         Try
             Dim sAcctNorm As String
 
-            If grd.RowCount() >= 0 Then
+            If grd.RowCount() > 0 Then
                 grd.Rows(0).Selected = True
                 grd.Rows(0).Cells(0).Selected = True
             End If
 
-            If F.Length(grd.SelectedCells(0).Value.ToString) > 0 Then
+            If grd.RowCount() > 0 AndAlso F.Length(grd.SelectedCells(0).Value.ToString) > 0 Then
                 frmRecording.ChkSingleBooking.Checked = True
 
                 ' If either side has more than one line, that side shows "DIV" instead of an
