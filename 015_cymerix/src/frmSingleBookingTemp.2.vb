@@ -295,7 +295,8 @@ Partial Public Class frmSingleBookingTemp
             txt8.Visible = globalvars.g_bCCCOFlag
             txt9.Visible = globalvars.g_bCCCOFlag
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Me.Close()
         End Try
     End Sub
 
