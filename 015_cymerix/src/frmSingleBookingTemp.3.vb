@@ -330,7 +330,7 @@ Cleanup:
                             If Err.Number <> 0 Then
                                 Exit For
                             End If
-                            If lKey = 1 Then
+                            If Me.lKey = 1 Then
                                 txt0.Text = grd.Item("Account", 0).Value.ToString
                                 bBlankRowPresent = True
                                 Me.CheckAcct1(0)
