@@ -63,7 +63,7 @@ Partial Public Class frmSingleBookingTemp
                 grd.Height = 168
                 cbo1.Visible = True
                 cbo1.Focus()
-                For i = 0 To 5
+                For i = 0 To 6
                     If i = 6 Then
                         CType(Controls("tabc0").Controls("tbp1").Controls("lst" & i), ListBox).Height = 123
                         CType(Controls("tabc0").Controls("tbp1").Controls("lst" & i), ListBox).Top = 4
@@ -79,7 +79,7 @@ Partial Public Class frmSingleBookingTemp
                 tabc0.Height = 120
                 grd.Top = 215
                 grd.Height = 209
-                For i = 0 To 5
+                For i = 0 To 6
                     If i = 6 Then
                         CType(Controls("tabc0").Controls("tbp1").Controls("lst" & i), ListBox).Height = 82
                         CType(Controls("tabc0").Controls("tbp1").Controls("lst" & i), ListBox).Top = 4
@@ -288,14 +288,14 @@ Partial Public Class frmSingleBookingTemp
                 arrRows.Add(15, Format(.Item("Key").ToString, "{0}")) ' Key
                 ' The sixteen values are passed by position, so keys 0 to 15 must follow the
                 ' column order built in LoadGridNames. Each key may be added only once: a second
-                ' Add with the same key throws, the exception is swallowed and no row is added.
+                ' Add with the same key throws, the exception is reported and no row is added.
                 sIX = grd.Rows.Add(New String() {arrRows(0).ToString, arrRows(1).ToString, arrRows(2).ToString, arrRows(3).ToString, arrRows(4).ToString, arrRows(5).ToString, arrRows(6).ToString, arrRows(7).ToString, arrRows(8).ToString, arrRows(9).ToString, arrRows(10).ToString, arrRows(11).ToString, arrRows(12).ToString, arrRows(13).ToString, arrRows(14).ToString, arrRows(15).ToString})
                 arrRows.Clear()
                 ' A real row now exists, which undoes the flag set by ClearGrid.
                 bBlankRowPresent = False
             End With
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "")
         End Try
     End Sub
 
