@@ -292,6 +292,7 @@ Partial Public Class frmSingleBookingTemp
 
             End If
 
+            Return True
         Catch ex As Exception
             Return False
         End Try
