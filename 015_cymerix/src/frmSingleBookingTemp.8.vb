@@ -138,6 +138,7 @@ Partial Public Class frmSingleBookingTemp
 
         Try
             Dim i As Integer = 0
+            nDays = Date.Today.ToOADate
             Do
                 ' The boxes are found by the names "txt0" and "txt1", so renaming those controls
                 ' breaks this lookup.
@@ -393,13 +394,13 @@ Partial Public Class frmSingleBookingTemp
 
             ' Row 0 is selected so that SelectedCells refers to the first line's cells, which are
             ' read below by column index.
-            If grd.RowCount >= 0 Then
+            If grd.RowCount > 0 Then
                 grd.Rows(0).Selected = True
                 grd.Rows(0).Cells(0).Selected = True
 
             End If
             ' Get 1st record
-            If F.Length(grd.SelectedCells.Item(0).Value.ToString) > 0 Then
+            If grd.SelectedCells.Count > 0 AndAlso F.Length(grd.SelectedCells.Item(0).Value.ToString) > 0 Then
                 ' An nFormNo of 0 sends the result to frmBookingTemplates. Any other value sends
                 ' it to frmRecurringDetails.
                 If nFormNo = 0 Then
@@ -408,7 +409,7 @@ Partial Public Class frmSingleBookingTemp
                     ' gets "DIV" instead of a single account number.
                     If m_uvSBook.DebitN > 1 Or m_uvSBook.CreditN > 1 Then
 
-                        If m_uvSBook.DebitN > 1 Then My.Forms.frmBookingTemplates.txt0.Text = "DIV" Else My.Forms.frmBookingTemplates.txt0.Text = grd.SelectedCells.Item(0).Value.ToString
+                        If m_uvSBook.DebitN > 1 Then My.Forms.frmBookingTemplates.txt0.Text = "DIV" Else My.Forms.frmBookingTemplates.txt0.Text = GetDebitAccount()
                         If m_uvSBook.CreditN > 1 Then My.Forms.frmBookingTemplates.txt1.Text = "DIV" Else My.Forms.frmBookingTemplates.txt1.Text = grd.SelectedCells.Item(0).Value.ToString
                     Else
                         My.Forms.frmBookingTemplates.txt0.Text = grd.SelectedCells.Item(0).Value.ToString
@@ -434,7 +435,7 @@ Partial Public Class frmSingleBookingTemp
                     My.Forms.frmRecurringDetails.ChkSingleBooking.Checked = True
                     If m_uvSBook.DebitN > 1 Or m_uvSBook.CreditN > 1 Then
 
-                        If m_uvSBook.DebitN > 1 Then My.Forms.frmRecurringDetails.txt0.Text = "DIV" Else My.Forms.frmRecurringDetails.txt0.Text = grd.SelectedCells.Item(0).Value.ToString
+                        If m_uvSBook.DebitN > 1 Then My.Forms.frmRecurringDetails.txt0.Text = "DIV" Else My.Forms.frmRecurringDetails.txt0.Text = GetDebitAccount()
                         If m_uvSBook.CreditN > 1 Then My.Forms.frmRecurringDetails.txt1.Text = "DIV" Else My.Forms.frmRecurringDetails.txt1.Text = grd.SelectedCells.Item(0).Value.ToString
                     Else
                         My.Forms.frmRecurringDetails.txt0.Text = grd.SelectedCells.Item(0).Value.ToString
@@ -462,6 +463,13 @@ Partial Public Class frmSingleBookingTemp
 
         End Try
     End Sub
+
+    Private Function GetDebitAccount() As String
+        For Each r As DataGridViewRow In grd.Rows
+            If r.Cells(2).Value IsNot Nothing AndAlso F.Length(r.Cells(2).Value.ToString) > 0 AndAlso g_DataFunctionsDB.GetValue3(r.Cells(2).Value.ToString, globalvars.g_sCompanyCurrency) <> 0 Then Return r.Cells(0).Value.ToString
+        Next
+        Return grd.SelectedCells.Item(0).Value.ToString
+    End Function
 
     Private Function ValidateBalance() As Boolean
         Try
