@@ -260,8 +260,8 @@ Public Class frmStandardText
                     bFlag = g_DataEx.ExitOpenForms("StandardText", sRecord, "")
                     Close()
                 End If
+                Set2Grid()
             End If
-            Set2Grid()
 
         Catch excep As System.Exception
 
@@ -303,7 +303,7 @@ Public Class frmStandardText
         Try
 		    sTemp = Trim(txt0.Text)
 		    action2 = F.GVal(lblOption.Tag)
-		    lCode = CInt(sDescription)
+		    If action2 <> 1 Then lCode = CInt(sDescription)
 		    SQLQ.SetSQLFields("Description", sTemp, 1)
 		
 		    ' lblOption.Tag is "1" only after AddData. EditData sets it to "0".
@@ -505,6 +505,7 @@ Public Class frmStandardText
                         ' it is enabled only once the user changes the text.
                         txt0.Text = Format(MyData.Item(0)("Description").ToString(), "{0}")
                         lblOption.Tag = "0"
+                        lCode = CInt(MyData.Item(0)("Nr"))
                         lblOption.Text = CStr(lCode)
                         ' Controls.Item finds only direct children of the form by Name. cmd0 to
                         ' cmd4 must therefore stay outside pnl.
