@@ -96,7 +96,7 @@ Public Class frmTablesList
                 sSelect = sSelect & " Order BY Nr"
             ElseIf m_nWhat = 714 Then
                 sSelect = sSelect & " Order BY Vatcat"
-            ElseIf m_nWhat = 741 Or m_nWhat = 742 Then
+            ElseIf m_nWhat = 741 Then
                 sSelect = sSelect & " Order BY ATC"
             ElseIf m_nWhat = 742 Then
                 sSelect = sSelect & " Order BY TaxTypeCode"
@@ -1040,7 +1040,7 @@ Public Class frmTablesList
                                 Else
                                     sSQL = "DELETE FROM RecurBookStanding "
                                     sSQL = sSQL & "WHERE ((RecurBookStanding.RecurNr) = " & sNr & ")"
-                                    sSQL = sSQL & " AND ((RecurBookStanding.BkgInactive <> -1)) "
+                                    sSQL = sSQL & " AND ((RecurBookStanding.BkgInactive = 1)) "
                                 End If
                                 BLLDF.ExecuteSQL(1, sSQL)
 
@@ -1101,7 +1101,7 @@ Public Class frmTablesList
         If e.KeyCode = Keys.Delete Then
             Call DeleteMenu()
         ElseIf e.KeyCode = Keys.Enter Then
-            If grd.Item(0, grd.CurrentRow.Index).Value.ToString() <> String.Empty Then
+            If Convert.ToString(grd.Item(0, grd.CurrentRow.Index).Value) <> String.Empty Then
                 Call EditMenu()
             Else
                 Call cAdd_Click(Nothing, Nothing)
@@ -1160,6 +1160,10 @@ Public Class frmTablesList
                         strName = profile.ReadProfileString(Me.Name, "grd_col" & nColIndex + 13, globalVarsGL.g_sGLFrmLngFile)
                     ElseIf m_nWhat = 720 Then
                         strName = profile.ReadProfileString(Me.Name, "grd_col" & nColIndex + 17, globalVarsGL.g_sGLFrmLngFile)
+                    ElseIf m_nWhat = 741 Then
+                        strName = profile.ReadProfileString(Me.Name, "grd_col" & nColIndex + 22, globalVarsGL.g_sGLFrmLngFile)
+                    ElseIf m_nWhat = 742 Then
+                        strName = profile.ReadProfileString(Me.Name, "grd_col" & nColIndex + 27, globalVarsGL.g_sGLFrmLngFile)
                     End If
 
                     colGrd.HeaderText = strName
