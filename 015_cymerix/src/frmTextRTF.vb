@@ -129,7 +129,9 @@ Public Class frmTextRTF
     Private Sub Bold_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbr0.Click, m0nu0.Click
         Try
             'Toggle bold
-            If rtf0.SelectionFont.Bold Then
+            If rtf0.SelectionFont Is Nothing Then
+                ToggleStyle(FontStyle.Bold)
+            ElseIf rtf0.SelectionFont.Bold Then
                 ' This clears only the Bold bit. For example, Bold Or Italic (3) becomes Italic
                 ' (2).
                 rtf0.SelectionFont = New Font(rtf0.SelectionFont, CType(rtf0.SelectionFont.Style And Not (rtf0.SelectionFont.Style And FontStyle.Bold), FontStyle))
@@ -144,7 +146,9 @@ Public Class frmTextRTF
     Private Sub Italic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbr1.Click, m0nu1.Click
         Try
             'Toggle Italic
-            If rtf0.SelectionFont.Italic Then
+            If rtf0.SelectionFont Is Nothing Then
+                ToggleStyle(FontStyle.Italic)
+            ElseIf rtf0.SelectionFont.Italic Then
                 rtf0.SelectionFont = New Font(rtf0.SelectionFont, CType(rtf0.SelectionFont.Style And Not (rtf0.SelectionFont.Style And FontStyle.Italic), FontStyle))
             Else
                 rtf0.SelectionFont = New Font(rtf0.SelectionFont, rtf0.SelectionFont.Style Or FontStyle.Italic)
@@ -157,7 +161,9 @@ Public Class frmTextRTF
     Private Sub Underline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbr2.Click, m0nu2.Click
         Try
             'Toggle Underline
-            If rtf0.SelectionFont.Underline Then
+            If rtf0.SelectionFont Is Nothing Then
+                ToggleStyle(FontStyle.Underline)
+            ElseIf rtf0.SelectionFont.Underline Then
                 rtf0.SelectionFont = New Font(rtf0.SelectionFont, CType(rtf0.SelectionFont.Style And Not (rtf0.SelectionFont.Style And FontStyle.Underline), FontStyle))
             Else
                 rtf0.SelectionFont = New Font(rtf0.SelectionFont, rtf0.SelectionFont.Style Or FontStyle.Underline)
@@ -165,6 +171,26 @@ Public Class frmTextRTF
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub ToggleStyle(ByVal flag As FontStyle)
+        ' A selection in mixed fonts has no single SelectionFont, so each character is changed
+        ' on its own. The first character decides whether the style is added or removed.
+        Dim selStart As Integer = rtf0.SelectionStart
+        Dim selLength As Integer = rtf0.SelectionLength
+        Dim i As Integer
+        Dim bOn As Boolean
+        rtf0.Select(selStart, 1)
+        bOn = ((rtf0.SelectionFont.Style And flag) = 0)
+        For i = 0 To selLength - 1
+            rtf0.Select(selStart + i, 1)
+            If bOn Then
+                rtf0.SelectionFont = New Font(rtf0.SelectionFont, CType(rtf0.SelectionFont.Style Or flag, FontStyle))
+            Else
+                rtf0.SelectionFont = New Font(rtf0.SelectionFont, CType(rtf0.SelectionFont.Style And Not flag, FontStyle))
+            End If
+        Next
+        rtf0.Select(selStart, selLength)
     End Sub
 
     Private Sub Color_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbr3.Click, m0nu3.Click
