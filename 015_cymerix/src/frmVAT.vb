@@ -282,7 +282,7 @@ Public Class frmVAT
                         End If
                         Me.Close()
                     Else
-                        If lst.Items.Count > 1 Then
+                        If lst.Items.Count > 0 Then
                             Call modGLFunctions3.ClickFunction("CancelTable")
                         Else
                             Call modGLFunctions3.ClickFunction("NewTable")
@@ -859,7 +859,7 @@ Public Class frmVAT
     Private Sub ClearForm2()
         Dim x As Short
         Try
-            For x = 0 To 7
+            For x = 0 To 9
                 ' chk0 to chk2 and txt4 sit inside grp1, so they are reached through it. The other
                 ' fields sit directly in pnl.
                 If x < 3 Then CType(Me.Controls("pnl").Controls("grp1").Controls("chk" & CStr(x)), CheckBox).Checked = False
@@ -872,6 +872,7 @@ Public Class frmVAT
                         Me.Controls("pnl").Controls("txt" & CStr(x)).Text = ""
                 End Select
             Next x
+            chk3.Checked = False
             msk0.Text = lblBlankMask.Text
             Call SetEnables()
             opt0.Checked = True
