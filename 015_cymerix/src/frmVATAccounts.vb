@@ -542,7 +542,7 @@ Public Class frmVATAccounts
                     cmd3.Enabled = False
                     cmd4.Enabled = (lst1.SelectedIndex >= 0)
                     cmd5.Enabled = False
-                    lst1.SelectedIndex = 0
+                    If lst1.Items.Count > 0 Then lst1.SelectedIndex = 0
                 Case 6 ' Load Default accounts
                     ' Load the defaul VATType corresponding Accounts
                     Call LoadDefaultAccounts()
