@@ -16,6 +16,7 @@ Public Class frmVATID
                 lst.Focus()
                 ' The first item is preselected so that Enter has something to act on.
                 If lst.SelectedIndex < 0 Then lst.SelectedIndex = 0
+                SetEditDelButtons()
             End If
 
             SetButtonDefaults()
@@ -219,6 +220,7 @@ Public Class frmVATID
                 If nElm >= 0 Then
                     sText = lst.Text
                     nStrPointer = InStr(sText, vbTab)
+                    If nStrPointer = 0 Then nStrPointer = CShort(Len(sText) + 1)
                     ' The list text is split at the first tab: the part before it is the code, and
                     ' up to 30 characters after it are the name.
                     sCode = F.Left(sText, nStrPointer - 1)
