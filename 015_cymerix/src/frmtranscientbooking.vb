@@ -787,6 +787,8 @@ Public Class frmTranscientBooking
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Me.DialogResult = DialogResult.None
         End Try
 
 
@@ -854,6 +856,7 @@ Public Class frmTranscientBooking
             End If
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
