@@ -105,7 +105,7 @@ Public Class modAPI
         Dim postReturnString As String = "Error"
         Try
             httpWReq = DirectCast(WebRequest.Create(URI), HttpWebRequest)
-            DirectCast(httpWReq, HttpWebRequest).ReadWriteTimeout = ReadTimeOut
+            DirectCast(httpWReq, HttpWebRequest).ReadWriteTimeout = ReadTimeOut * 1000
             DirectCast(httpWReq, HttpWebRequest).KeepAlive = False
             httpWReq.Method = MethodRequest
             If BasaicAuthPassword <> "" Then
@@ -153,10 +153,9 @@ Public Class modAPI
             fieldlist = fieldListOnUpdate
         End If
         Dim strSplit As String
-        ' RemoveEmptyEntries drops empty pieces, so an empty value removes one slot and every
-        ' later name and value trade places. An odd count leaves the last name followed by a bare
-        ' colon.
-        Dim arrSplit As String() = fieldlist.Split(New String() {","}, StringSplitOptions.RemoveEmptyEntries)
+        ' Empty pieces are kept, so an empty value keeps its slot and names and values stay
+        ' paired. An odd count leaves the last name followed by a bare colon.
+        Dim arrSplit As String() = If(fieldlist = "", New String() {}, fieldlist.Split(New String() {","}, StringSplitOptions.None))
         Dim flagFirstRun As Boolean = True
         Dim flagFerstRunGroup As Boolean = True
         Dim flagFirstItem As Boolean = False
@@ -165,13 +164,13 @@ Public Class modAPI
             ' flagFirstItem only decides whether a comma goes before the name.
             If flagFirstRun Then
                 If Not flagFirstItem Then
-                    str = str & "'" & strSplit & "':"
+                    str = str & "'" & strSplit.Replace("'", "\u0027") & "':"
                     flagFirstItem = True
                 Else
-                    str = str & ",'" & strSplit & "':"
+                    str = str & ",'" & strSplit.Replace("'", "\u0027") & "':"
                 End If
             Else
-                str = str & "'" & strSplit & "'"
+                str = str & "'" & strSplit.Replace("'", "\u0027") & "'"
             End If
             flagFirstRun = Not (flagFirstRun)
         Next
@@ -191,7 +190,8 @@ Public Class modAPI
             str = str & "}"
         End If
         ' Single quotes are written throughout and all become double quotes here, including any
-        ' inside the email, names, values or group IDs. The added brace closes the outer object.
+        ' inside the email or group IDs; apostrophes in names and values were already written as
+        ' \u0027. The added brace closes the outer object.
         str = str.Replace("'", Chr(34)) & "}"
         Return str
     End Function
@@ -227,8 +227,8 @@ Public Class modAPI
     End Function
 
     Private Function doesMemberAlreayExist(ByVal ListID As String, ByVal email As String, ByVal response As String) As Boolean
-        ' The member address is the MD5 of the email exactly as given, case included, so the same
-        ' spelling must be used on every call.
+        ' The member address is the MD5 of the lowercased email, so any capitalisation finds the
+        ' same member.
         Dim id As String = GetMD5Hash(email)
         Dim url As String = "https://" & dataCenter & ".api.mailchimp.com/3.0/lists/" & ListID & "/members/" & id & "?apikey=" & API
         Dim res As String = urlGET(url, 20, password)
@@ -417,7 +417,7 @@ Public Class modAPI
         Dim postReturnString As String = "Error"
         Try
             httpWReq = DirectCast(WebRequest.Create(URI), HttpWebRequest)
-            DirectCast(httpWReq, HttpWebRequest).ReadWriteTimeout = ReadTimeOut
+            DirectCast(httpWReq, HttpWebRequest).ReadWriteTimeout = ReadTimeOut * 1000
             DirectCast(httpWReq, HttpWebRequest).KeepAlive = False
             httpWReq.Method = MethodRequest
             If BasaicAuthPassword <> "" Then
@@ -439,7 +439,7 @@ Public Class modAPI
             newStream.Write(poststream, 0, poststream.Length)
             newStream.Close()
             httpWResp = DirectCast(httpWReq.GetResponse(), HttpWebResponse)
-            d = New StreamReader(httpWResp.GetResponseStream(), System.Text.Encoding.ASCII)
+            d = New StreamReader(httpWResp.GetResponseStream(), System.Text.Encoding.UTF8)
             postReturnString = d.ReadToEnd()
             d.Close()
         Catch ex As Exception
@@ -462,7 +462,7 @@ Public Class modAPI
             If BasaicAuthPassword <> "" Then
                 SetBasicAuthHeader(request, "username", BasaicAuthPassword)
             End If
-            request.ReadWriteTimeout = ReadTimeOut
+            request.ReadWriteTimeout = ReadTimeOut * 1000
             request.AuthenticationLevel = System.Net.Security.AuthenticationLevel.MutualAuthRequired
             Dim response As HttpWebResponse = request.GetResponse()
 
@@ -470,6 +470,8 @@ Public Class modAPI
 
             Dim reader As New StreamReader(data)
             postReturnString = reader.ReadToEnd()
+            reader.Close()
+            response.Close()
 
 
         Catch ex As Exception
@@ -492,7 +494,7 @@ Public Class modAPI
         ' Each of the 16 hash bytes becomes two uppercase hex digits, giving 32 characters.
         Using hasher As MD5 = MD5.Create()
 
-            Dim dbytes As Byte() = hasher.ComputeHash(Encoding.UTF8.GetBytes(theInput))
+            Dim dbytes As Byte() = hasher.ComputeHash(Encoding.UTF8.GetBytes(theInput.ToLowerInvariant()))
 
             Dim sBuilder As New StringBuilder()
 
