@@ -87,6 +87,7 @@ Module modAdmRoutines
             RemoveOFTable1 = -1
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.g_sAppTitle)
 
         End Try
 
