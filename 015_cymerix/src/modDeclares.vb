@@ -53,5 +53,5 @@ Module modDeclares
     Public g_sHostURL As String
     Public Const inntactAccess As String = "M"
 
-    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hwndLock As Long) As Long
+    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hwndLock As IntPtr) As Integer
 End Module
