@@ -596,7 +596,7 @@ Module modGLFunctions
                             ' booking dated on or after Vatdate2 gets 0.081 and an earlier one
                             ' gets 0.077.
                             If nVat2 <> 0 Then
-                                If aRowVat.Item("Vatdate2") Is Nothing = False Then
+                                If aRowVat.Item("Vatdate2") Is Nothing = False AndAlso Not IsDBNull(aRowVat.Item("Vatdate2")) Then
 
                                     If nWhatForm = 0 Then
                                         CType(frmWhatForm.Controls("pnl").Controls("tabc1").Controls("tbp2").Controls("grp3").Controls("cboVAT"), System.Windows.Forms.ComboBox).Items.Add(Format$(nVat2 * 100, "0.0#"))
@@ -813,7 +813,7 @@ Module modGLFunctions
                     End If
 
                     If nVat2 <> 0 Then
-                        If aRow.Item("Vatdate2") Is Nothing = False Then
+                        If aRow.Item("Vatdate2") Is Nothing = False AndAlso Not IsDBNull(aRow.Item("Vatdate2")) Then
                             If nWhatForm = 0 Then
                                 CType(frmWhatForm.Controls("pnl").Controls("tabc1").Controls("tbp2").Controls("grp3").Controls("cboVAT"), System.Windows.Forms.ComboBox).Items.Add(Format$(nVat2 * 100, "0.0#"))
                             ElseIf nWhatForm = 1 Then
