@@ -207,6 +207,8 @@ Partial Module modGLFunctions1
 			DirectCast(frmYearEndBalance.Controls("grp1").Controls("Label1" & CStr(CShort(yepTask) - 5)), Label).Visible = False
 
 			yepTask = 8
+			oReport.Dispose()
+			oReport = Nothing
 
 			' chk1 to chk4 choose which reports to print. chk5 to chk11 only mark progress.
 			If frmYearEndBalance.chk1.Checked Then
@@ -410,6 +412,8 @@ Partial Module modGLFunctions1
 					Finally
 					End Try
 
+					oReport.Close()
+					oReport.Dispose()
 					oReport = Nothing
 
 					DirectCast(frmYearEndBalance.Controls("grp1").Controls("chk" & CStr(yepTask)), CheckBox).Checked = True
@@ -508,7 +512,7 @@ Partial Module modGLFunctions1
 						Try
 							thisTable = New DataTable
 
-							mySql = "Select * from TempGLJournal"
+							mySql = "Select * from " & ModsDLedger & ""
 
 							thisTable = BLLDF.ExecuteDataTable(1, mySql)
 
@@ -535,6 +539,8 @@ Partial Module modGLFunctions1
 						Finally
 						End Try
 
+						oReport.Close()
+						oReport.Dispose()
 						oReport = Nothing
 
 						DirectCast(frmYearEndBalance.Controls("grp1").Controls("chk" & CStr(yepTask)), CheckBox).Checked = True
@@ -704,6 +710,8 @@ Partial Module modGLFunctions1
 					Finally
 					End Try
 
+					oReport.Close()
+					oReport.Dispose()
 					oReport = Nothing
 
 					DirectCast(frmYearEndBalance.Controls("grp1").Controls("chk" & CStr(yepTask)), CheckBox).Checked = True
@@ -861,6 +869,8 @@ Partial Module modGLFunctions1
 					Finally
 					End Try
 
+					oReport.Close()
+					oReport.Dispose()
 					oReport = Nothing
 
 					DirectCast(frmYearEndBalance.Controls("grp1").Controls("chk" & CStr(yepTask)), CheckBox).Checked = True
@@ -920,6 +930,10 @@ Partial Module modGLFunctions1
 
 		Catch exYCL As Exception
 		Finally
+			If oReport IsNot Nothing Then
+				oReport.Close()
+				oReport.Dispose()
+			End If
 			' This cleanup runs on every exit, including an early Exit Function and a caught
 			' exception. A True cancel flag deletes the MLG005 rows that match sTblNameO on
 			' transaction number, voucher sequence and voucher, up to the year's end date.

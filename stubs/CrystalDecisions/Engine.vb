@@ -45,6 +45,15 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
         End Sub
 
+        ''' <summary>Unloads the report: it lets go of its data source.</summary>
+        Public Sub Close()
+            m_DataSource = Nothing
+        End Sub
+
+        Public Sub Dispose()
+            Close()
+        End Sub
+
         Public Sub ExportToDisk(ByVal formatType As ExportFormatType, ByVal fileName As String)
             File.WriteAllText(fileName, ToText())
         End Sub
