@@ -23,7 +23,7 @@ Partial Module modGLFunctions1
             ' each one. It returns True only when control reaches the final message; every GoTo
             ' and every swallowed exception leaves the default False. A bCancel set by a failed
             ' label fill or a failed print does not stop the run. The periods are still locked and
-            ' True is still returned, and only the branch taken by the cleanup in Finally changes.
+            ' True is still returned; bCancel is cleared before the lock so the cleanup keeps MLG005.
             Dim bCancel As Boolean
 
             Dim cmdOther As CrystalDecisions.CrystalReports.Engine.ReportDocument = New CrystalDecisions.CrystalReports.Engine.ReportDocument
@@ -444,6 +444,7 @@ Partial Module modGLFunctions1
                         End Try
 
                         ' release resources used by reportdocument
+                        cmdOther.Dispose()
                         cmdOther = Nothing
 
                         ' for each time we send a report to the printer, 
@@ -570,6 +571,7 @@ Partial Module modGLFunctions1
                             End Try
 
                             ' release resources used by reportdocument
+                            cmdOther.Dispose()
                             cmdOther = Nothing
 
                             ' for each time we send a report to the printer, 
@@ -862,6 +864,7 @@ Partial Module modGLFunctions1
                         End Try
 
                         ' release resources used by reportdocument
+                        cmdOther.Dispose()
                         cmdOther = Nothing
 
                         ' for each time we send a report to the printer, 
@@ -1135,6 +1138,7 @@ Partial Module modGLFunctions1
                         End Try
 
                         ' release resources used by reportdocument
+                        cmdOther.Dispose()
                         cmdOther = Nothing
 
                         ' for each time we send a report to the printer, 
@@ -1147,6 +1151,7 @@ Partial Module modGLFunctions1
                     End If
                 End If
 
+                bCancel = False
                 ' Clear lists of CodeFields
                 utFieldReturn = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
 
@@ -1189,12 +1194,15 @@ Partial Module modGLFunctions1
                 ' This is the only place the function returns True.
                 BookYearEnd_SQL = True
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
             Finally
-                ' The cleanup runs on every exit from the Try, including exceptions and GoTo
+                ' The cleanup runs on every exit from the Try once the end date bound is built,
+                ' including exceptions and GoTo
                 ' exits. A set bCancel deletes the matching MLG005 rows. Otherwise the MLG005T
                 ' rows are deleted. In both cases, rows must match sTblNameO on BkgTranNr,
                 ' Bkgvouchseq and Bkgvoucher and lie on or before the end date.
-                If bCancel Then
+                If sTbl5 = String.Empty Then
+                ElseIf bCancel Then
                     ' Database type 0 uses the Access/Jet DELETE DISTINCTROW form. Any other type
                     ' uses the T-SQL DELETE ... FROM ... JOIN form.
                     If g_nDatabaseType = 0 Then
