@@ -18,11 +18,14 @@ Partial Module modGLFunctions1
 			sDateUS = Format(dToDate, "MM\/dd\/yyyy")
 
 			Dim sSource As String
+			Dim sDateExpr As String
 			' Type 1 takes the SQL Server form, with the dbo schema and CONVERT with style 101.
 			If g_nDatabaseType = 1 Then
 				sSource = "dbo.MLG005"
+				sDateExpr = "CONVERT(DATETIME,'" & sDateUS & "',101)"
 			Else
 				sSource = "MLG005"
+				sDateExpr = "#" & sDateUS & "#"
 			End If
 
 			'Balance for 1 cus/sup
@@ -37,7 +40,7 @@ Partial Module modGLFunctions1
 				"FROM " & sSource & " INNER JOIN MLG001 " & _
 				"ON Bkgacctnum = MLG001.Chanum " & _
 				"WHERE ((MLG001.ChaType = '1' Or MLG001.ChaType = '2') " & _
-				"And (Bkgentrydate <CONVERT(DATETIME,'" & sDateUS & "',101))) " & _
+				"And (Bkgentrydate <" & sDateExpr & ")) " & _
 				"GROUP BY Bkgacctnum;"
 		Catch ex As Exception
 		Finally
@@ -86,6 +89,9 @@ Partial Module modGLFunctions1
 				sDate2 & "',101)) ORDER BY Bkgentrydate, Bkgvoucher"
 
 			Else
+				sSQL = sSQL & "WHERE (Bkgentrydate Between #" & _
+				sDate1 & "# AND #" & _
+				sDate2 & "#) ORDER BY Bkgentrydate, Bkgvoucher"
 			End If
 
 			' The terminator is added on every path, including when no WHERE clause was built.
@@ -317,6 +323,8 @@ Partial Module modGLFunctions1
 						g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
 					End Try
 
+					VBCrystal.Close()
+					VBCrystal.Dispose()
 					VBCrystal = Nothing
 
 				End If
@@ -325,6 +333,11 @@ Partial Module modGLFunctions1
 
 			CheckUnbalanced_Access = bBalanced
 		Catch ex As Exception
+		Finally
+			If VBCrystal IsNot Nothing Then
+				VBCrystal.Close()
+				VBCrystal.Dispose()
+			End If
 		End Try
 
 	End Function
@@ -506,6 +519,8 @@ Partial Module modGLFunctions1
 						g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
 					End Try
 
+					VBCrystal.Close()
+					VBCrystal.Dispose()
 					VBCrystal = Nothing
 
 				End If
@@ -517,6 +532,10 @@ Partial Module modGLFunctions1
 			' Because this is in Finally, an error after rows were found still returns False. An
 			' error before then returns True.
 			CheckUnbalanced_SQL = bBalanced
+			If VBCrystal IsNot Nothing Then
+				VBCrystal.Close()
+				VBCrystal.Dispose()
+			End If
 		End Try
 
 	End Function
