@@ -37,7 +37,7 @@ Partial Module modGLFunctions1
         Dim sMLG005 As String = String.Empty
         Dim sActYear As String
 
-        ' Any error ends the build without notice, and the table keeps the rows inserted so far.
+        ' Any error ends the build with a message, and the table keeps the rows inserted so far.
         Try
             '***************************************************************************
             ' Create temp table to store various MLG005 or MLG005T queries for Closing Year Report
@@ -329,7 +329,7 @@ Partial Module modGLFunctions1
                                         ' This adds a separate row that holds only the account
                                         ' number and the foreign total. It is written only for
                                         ' accounts with at least one entry in range.
-                                        sSQL = "INSERT INTO [" & sTempTable & "] (Chanum, SumOfFCAmount) VALUES ('" & sAcctnum & "', " & dSumOfFCAmount & ")"
+                                        sSQL = "INSERT INTO [" & sTempTable & "] (Chanum, SumOfFCAmount) VALUES ('" & sAcctnum & "', " & dSumOfFCAmount.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
                                         Call BLLDF.ExecuteSQL(1, sSQL)
                                     End If
                                 End With
@@ -338,7 +338,7 @@ Partial Module modGLFunctions1
                     End With
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
 
             ' The index is not unique, because one account can have rows from balances, from
@@ -347,6 +347,7 @@ Partial Module modGLFunctions1
             Call BLLDF.ExecuteSQL(1, sSQL)
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
