@@ -90,7 +90,7 @@ Partial Module modGLFunctions1
                     If g_nDatabaseType = 0 Then
                         ' Balances are rebuilt only on Access, from 1 January of the until-date
                         ' year to the until date.
-                        Call RecalcMLG010(CDate(sCompareDate), CDate(sCompareBkgDateUntil), False)
+                        Call RecalcMLG010(New Date(dBkgDateUntil.Year, 1, 1), dBkgDateUntil.Date, False)
                     End If
 
                 End If
@@ -98,7 +98,17 @@ Partial Module modGLFunctions1
 
 
         Catch ex As Exception
-
+            Dim ErrorStruct As modGLDeclares.ErrorStruct
+            With ErrorStruct
+                .nErrorCode = Err.Number
+                .sErrorMess = Err.Description
+                .nType = 5
+            End With
+            Select Case ShowErrors(ErrorStruct)
+                Case 1 'quit program
+                Case Else
+                    MsgBox(g_Messages.ShowMessage(350), vbOKOnly + vbInformation, "")
+            End Select
         End Try
     End Sub
 
