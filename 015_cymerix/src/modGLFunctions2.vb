@@ -234,9 +234,9 @@ Module modGLFunctions2
 
                 ' Zero differences produce no row and do not advance the voucher counter.
                 If g_DataFunctions.GetValue(dblDiffAmount, False) <> 0 Then
-                    ' Only the row with nCW = 0 creates TempFCTrans with SELECT ... INTO. Later
-                    ' rows use INSERT INTO the table it created.
-                    If nCW > 0 Then
+                    ' Only the first row with a difference creates TempFCTrans with SELECT ... INTO.
+                    ' Later rows use INSERT INTO the table it created.
+                    If blnDone Then
                         sSqlString = "INSERT INTO TempFCTrans SELECT DISTINCTROW '"
                     Else
                         sSqlString = "SELECT DISTINCTROW '"
@@ -251,27 +251,28 @@ Module modGLFunctions2
                         sSqlString = sSqlString & Replace(AcctNum, "'", "''") & _
                         "' as AcctNum, '" & Replace(AcctNumOpp, "'", "''") & _
                         "' as AcctNumOpp, '" & Replace(AcctText, "'", "''") & _
-                        "' as AcctText, " & dblAmount & " as Amount, '"
+                        "' as AcctText, " & Str(dblAmount) & " as Amount, '"
                     Else
                         sSqlString = sSqlString & Replace(AcctNumOpp, "'", "''") & _
                         "' as AcctNum, '" & Replace(AcctNum, "'", "''") & _
                         "' as AcctNumOpp, '" & Replace(AcctText, "'", "''") & _
-                        "' as AcctText, " & dblAmount & " as Amount, '"
+                        "' as AcctText, " & Str(dblAmount) & " as Amount, '"
                     End If
 
                     sSqlString = sSqlString & Replace(sFCCode, "'", "''") & _
-                        "' as FCCode, " & dblFCAmount & " as FCAmount, " & _
-                        dblExchRate & " as ExchRate, " & _
-                        dblTransAmount & " as CalcAmount, " & _
-                        dblEffAmount & " as EffAmount, " & _
-                        dblDiffAmount & " as DiffAmount, '" & _
+                        "' as FCCode, " & Str(dblFCAmount) & " as FCAmount, " & _
+                        Str(dblExchRate) & " as ExchRate, " & _
+                        Str(dblTransAmount) & " as CalcAmount, " & _
+                        Str(dblEffAmount) & " as EffAmount, " & _
+                        Str(dblDiffAmount) & " as DiffAmount, '" & _
                         nDeprPerCent & "' as Trans, '" & _
                         Replace(sVoucher, "'", "''") & "' as Voucher, '" & _
                         Replace(AcctNum, "'", "''") & "' as FCAcctNum, '" & _
                         Replace(AcctNumOpp, "'", "''") & "' as DiffAcctNum "
                     ' INTO goes after the column list. Any existing TempFCTrans is dropped first,
                     ' since SELECT ... INTO creates the table.
-                    If nCW = 0 Then
+                    If Not blnDone Then
+                        blnDone = True
                         sSqlString = sSqlString & "INTO TempFCTrans;"
                         If BLLDF.TableExists(1, "TempFCTrans") Then
                             BLLDF.DeleteTable(1, "TempFCTrans")
@@ -286,8 +287,9 @@ Module modGLFunctions2
         End If
 
         Exit Sub
-' Any error ends the loop silently. Rows already written to TempFCTrans stay.
+' Any error ends the loop and is passed on to the caller. Rows already written to TempFCTrans stay.
 ShowErr:
+        Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
 
 
@@ -355,11 +357,11 @@ ShowErr:
                 sSqlString = sSqlString & Replace(AcctNumOpp, "'", "''") & _
                         "' as AcctNum, '" & Replace(AcctNum, "'", "''") & _
                         "' as AcctNumOpp, '" & Replace(AcctText, "'", "''") & _
-                        "' as AcctText, " & dblAmount & " as Amount, '" & _
+                        "' as AcctText, " & Str(dblAmount) & " as Amount, '" & _
                         nDeprPerCent & "' as Trans, '" & _
                         Replace(sVoucher, "'", "''") & "' as Voucher, " & _
-                    dblEffAmount & " as AmtBase, " & _
-                        dblFactor & " as DeprPercent "
+                    Str(dblEffAmount) & " as AmtBase, " & _
+                        Str(dblFactor) & " as DeprPercent "
                 If nCW = 0 Then
                     sSqlString = sSqlString & "INTO TempDepr;"
                     If BLLDF.TableExists(1, "TempDepr") Then
@@ -376,7 +378,8 @@ ShowErr:
 
         Exit Sub
 ShowErr:
-        ' Errors end the loop silently. Rows already written to TempDepr stay.
+        ' Errors end the loop and are passed on to the caller. Rows already written to TempDepr stay.
+        Err.Raise(Err.Number, Err.Source, Err.Description)
         Exit Sub
     End Sub
 
@@ -450,8 +453,8 @@ UpdateErr:
                         sBkgTable & ".BkgAcctnum = MLG001.Chanum "
         ' Translation sums only cover accounts in the cbo1 currency that have a settlement
         ' account, with entries up to the msk0 date. The controls are looked up by the names grp0,
-        ' cbo1, msk0 and cbo0; a failed lookup or an unparsable msk0 date jumps to the silent
-        ' handler.
+        ' cbo1, msk0 and cbo0; a failed lookup or an unparsable msk0 date jumps to the
+        ' handler, which passes the error on.
         If nOption < 2 Then ' create WHERE clause for translation because difference is corrected via IC
             SQLString = SQLString & _
                         "WHERE ((MLG001.ChaFCCode='" & Replace(DirectCast(frmFCTranslate.Controls("grp0").Controls("cbo1"), ComboBox).Text, "'", "''") & _
@@ -485,6 +488,7 @@ UpdateErr:
         Exit Sub
 
 GetGLBookingsErr:
+        Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
     ''' <summary>
     ''' Rebuilds MLGTree with one row per MLG001 account. The account's group is looked up in
@@ -758,8 +762,8 @@ UpdateMLG001Err:
 
                 BLLDF.ExecuteSQL(1, sSQLCommand)
             End If
-            UpdateChartCat = (Err.Number = 0)
         End If
+        UpdateChartCat = (Err.Number = 0)
 
         Exit Function
 
