@@ -586,7 +586,7 @@ Friend Module modGLFunctions3
                     sCHANUM = String.Empty
 
                     If bTrial = True Then
-                        If BLLDF.TableExists(1, "QMLG005T") = False Then CreateTableMLG005wT()
+                        CreateTableMLG005wT()
                         sThisTable = "QMLG005wT"
                     Else
                         sThisTable = "MLG005"
@@ -1819,6 +1819,8 @@ Friend Module modGLFunctions3
                 Else
                     sMsg = g_Messages.ShowMessage(403, sName)
                 End If
+            Else
+                sMsg = g_Messages.ShowMessage(403, CStr(lWhatCompany))
             End If
             ' Any message built above is shown, and the function leaves before the final True, so
             ' the caller gets False.
@@ -1848,7 +1850,7 @@ Friend Module modGLFunctions3
             For nCnt = 1 To nTables
                 sUpdate = ct.GetTableNames(1, nCnt)
                 If sUpdate <> "" Then
-                    If Not BLLDF.TableExists(1, sUpdate) Then bResult = ct.CreateCompanyTable(sUpdate)
+                    If Not BLLDF1.TableExists(3, sUpdate) Then bResult = ct.CreateCompanyTable(sUpdate)
                 End If
                 If Not bResult Then Exit For
 
@@ -1878,10 +1880,10 @@ Friend Module modGLFunctions3
                     ' below; any other spanning layout keeps g_sActYear.
                     If Year(globalVarsGL.g_dActCalEnd) <> Year(globalVarsGL.g_dActCalStart) Then
                         Try
-                            ' This parse needs the input already ending with the separator, such
-                            ' as "15.03.". If it fails, dtNew keeps its default date, whose month
+                            ' A missing trailing separator is added for this parse, so "15.03"
+                            ' reads as "15.03.". If it fails, dtNew keeps its default date, whose month
                             ' is 1, and the end year is chosen.
-                            dtNew = CDate(sWhatString & sYear)
+                            dtNew = CDate(sWhatString & If(sWhatString Like "##" & iniVars.GetDateChar & "##", iniVars.GetDateChar, "") & sYear)
                         Catch ex As Exception
                         End Try
                         ' Fiscal year 01.07.2023–30.06.2024: "15.03." gets 2024 and "15.09." gets
