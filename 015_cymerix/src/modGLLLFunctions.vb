@@ -5,8 +5,8 @@ Imports combit.ListLabel17
 Module modGLLLFunctions
 
     Public Declare Function GetTempFileName Lib "kernel32" Alias "GetTempFileNameA" _
-  (ByVal lpszPath As String, ByVal lpPrefixString As String, ByVal wUnique As Long, _
-  ByVal lpTempFilename As String) As Long
+  (ByVal lpszPath As String, ByVal lpPrefixString As String, ByVal wUnique As Integer, _
+  ByVal lpTempFilename As String) As Integer
 
     ''' <summary>
     ''' Returns False when no row matches, when the column is empty, or on any error, since the
