@@ -65,6 +65,7 @@ Module modGLMango
             End Select
 
         Catch ex As Exception
+            AddInntactAppRole = False
 
         End Try
     End Function
@@ -99,6 +100,7 @@ Module modGLMango
 
 
         Catch ex As Exception
+            AddinntactUser = False
 
         End Try
     End Function
@@ -213,6 +215,7 @@ Module modGLMango
             Next
 
         Catch ex As Exception
+            CheckCompanyTablesMango = False
 
         End Try
     End Function
