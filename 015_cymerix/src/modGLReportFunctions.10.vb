@@ -104,6 +104,7 @@ Partial Module modGLReportFunctions
             GLXSD1.Merge(dt, True, MissingSchemaAction.Ignore)
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.APP_NET_TITLE)
         Finally
             dt = Nothing
         End Try
@@ -113,6 +114,7 @@ Partial Module modGLReportFunctions
 			cryRpt.SetDataSource(GLXSD1)
 
 		Catch exc As Exception
+			MsgBox(exc.Message, MsgBoxStyle.Exclamation, globalvars.APP_NET_TITLE)
 
 		End Try
 
@@ -137,6 +139,8 @@ Partial Module modGLReportFunctions
 			' Finally also runs after the Exit Sub in the Catch, so the temp tables are deleted
 			' whether the report shows or fails; company 12 gives the suffix "127".
 			g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+			cryRpt.Close()
+			cryRpt.Dispose()
 		End Try
 
 		cryRpt = Nothing
@@ -288,6 +292,7 @@ Partial Module modGLReportFunctions
 			GLXSD1.Merge(dt, True, MissingSchemaAction.Ignore)
 
 		Catch ex As Exception
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.APP_NET_TITLE)
 		Finally
 			dt = Nothing
 		End Try
@@ -315,7 +320,8 @@ Partial Module modGLReportFunctions
 			MsgBox(g_Messages.ShowMessage(339), vbInformation, globalvars.APP_NET_TITLE)
 			Exit Sub
 		Finally
-
+			cryRpt.Close()
+			cryRpt.Dispose()
 		End Try
 
 		cryRpt = Nothing
@@ -423,6 +429,7 @@ Partial Module modGLReportFunctions
 			GLXSD1.Merge(dt, True, MissingSchemaAction.Ignore)
 
 		Catch ex As Exception
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.APP_NET_TITLE)
 		Finally
 			dt = Nothing
 		End Try
@@ -453,6 +460,8 @@ Partial Module modGLReportFunctions
 			' Finally also runs after the Exit Sub in the Catch, so the temp tables are deleted on
 			' success and on failure.
 			g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+			cryRpt.Close()
+			cryRpt.Dispose()
 		End Try
 
 		cryRpt = Nothing
