@@ -400,7 +400,7 @@ Partial Module modGLReportFunctions
                     Else
                         Select Case sText
                             Case "C_Add_Title"
-                                sPrintText = F.CheckForQuote(frmPrintBox9GL.txt2.Text)
+                                sPrintText = frmPrintBox9GL.txt2.Text
                                 frm.Text = "'" & F.CheckForQuote(sPrintText) & "'"
                             Case "C_Add_Title_1"
                                 sPrintText = frmCostStatementMatrix.lbl1.Text & " " & sDocKey & " - " & sDocKeyDB
@@ -436,6 +436,10 @@ Partial Module modGLReportFunctions
                 Next
 
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.APP_NET_TITLE)
+                report.Close()
+                report.Dispose()
+                Exit Sub
             End Try
 
             ' Each table is read in its own Try, so a failing or missing table drops only its own
@@ -506,7 +510,10 @@ Partial Module modGLReportFunctions
                 report.Subreports.Item("COStatement").SetDataSource(DDS)
 
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.APP_NET_TITLE)
+                report.Close()
+                report.Dispose()
+                Exit Sub
             End Try
 
             Try
@@ -566,6 +573,8 @@ Partial Module modGLReportFunctions
                 MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
                 Exit Sub
             Finally
+                report.Close()
+                report.Dispose()
             End Try
 
         End If
