@@ -169,7 +169,7 @@ Partial Module modGLReportFunctions
                 Dim dCurrentDate As Date
                 Dim dPrevDate As Date
                 ' msk1 holds the period end and msk0 the period start. CDate throws on text that
-                ' is not a date, and the outer Catch then ends the method silently before any
+                ' is not a date, and the outer Catch then reports the error before any
                 ' table is built.
                 dCurrentDate = CDate(frmPrintBox9GL.msk1.Text)
                 dPrevDate = CDate(frmPrintBox9GL.msk0.Text)
@@ -584,7 +584,9 @@ Partial Module modGLReportFunctions
                                             sSQL = "SELECT * FROM CostSharing " & "WHERE ((CodeNrLink) = " & sNr & ") ORDER BY CodeNr;"
                                             rs_sKst = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
                                             If Not rs_sKst.Count = 0 Then
+                                                Dim dShareCO As Double = 0
                                                 For NextNr = 0 To rs_sKst.Count - 1
+                                                    dTotal = 0
                                                     lNextNr = CInt(Format(rs_sKst.Item(NextNr)("CodeNr").ToString, "{0}"))
                                                     lPrevNr = CInt(sNr)
                                                     sCC_ = ReturnCode(lNextNr, 0)
@@ -611,11 +613,12 @@ Partial Module modGLReportFunctions
                                                     ' sharing target sits at row i1 of the cost-object
                                                     ' list. ReturnIndex and i1 are both absolute
                                                     ' indices, not page-relative.
-                                                    If iIndex <> i1 Then
-                                                        dTotal = 0
+                                                    If iIndex = i1 Then
+                                                        dShareCO += dTotal
                                                     End If
 
                                                 Next
+                                                dTotal = dShareCO
 
                                             End If
                                         End If
@@ -926,7 +929,7 @@ Partial Module modGLReportFunctions
                         Else
                             If strOption = "C_Add_Title" Then
 
-                                sMessage = F.CheckForQuote(frmPrintBox9GL.txt2.Text)
+                                sMessage = frmPrintBox9GL.txt2.Text
                                 field.Text = "'" & F.CheckForQuote(sMessage) & "'"
                             ElseIf strOption = "C_Add_Title_1" Then
                                 sMessage = frmCostStatementMatrix.lbl1.Text & " " & sStart & " - " & sEnd
@@ -1129,6 +1132,14 @@ Partial Module modGLReportFunctions
 
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.APP_NET_TITLE)
+            Try
+                g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr & "7")
+            Catch ex2 As Exception
+            End Try
+        Finally
+            cryRpt.Close()
+            cryRpt.Dispose()
         End Try
     End Sub
 End Module
