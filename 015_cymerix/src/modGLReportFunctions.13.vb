@@ -806,7 +806,7 @@ Partial Module modGLReportFunctions
                                                             m_Str = "SELECT * from [" & m_FINYR & "];"
                                                             dvtmp = BLLDF.ExecuteDataTable(1, m_Str).DefaultView
                                                             If dvtmp.Count > 0 Then
-                                                                m_dblTOC = g_DataFunctions.GetValue(dvtmp.Item(0).Item("ULAmount" & lIndex).ToString, False)
+                                                                m_dblTOC = g_DataFunctions.GetValue(dvtmp.Item(0).Item("ULAmount" & (lIndex + 1)).ToString, False)
                                                                 ' The net effect is existing value minus share. With
                                                                 ' 100 stored and a share of 40, (40 - 100) × -1 =
                                                                 ' 60. On an empty column, a share of 312.50 is
@@ -814,7 +814,7 @@ Partial Module modGLReportFunctions
                                                                 m_dblCalculation = m_dblCalculation + (m_dblTOC * (-1))
                                                                 m_dblCalculation = m_dblCalculation * (-1)
                                                             End If
-                                                            CreateSQLFields1.SetSQLFields("ULAmount" & lIndex, m_dblCalculation, 0)
+                                                            CreateSQLFields1.SetSQLFields("ULAmount" & (lIndex + 1), m_dblCalculation, 0)
                                                             arrField = CreateSQLFields1.GetSQLFields
                                                             arrWhere = Nothing
                                                             iIndex = 0
@@ -1126,7 +1126,7 @@ Partial Module modGLReportFunctions
                     Else
                         Select Case strFormula
                             Case "C_Add_Title"
-                                m_Amount = F.CheckForQuote(frmPrintBox9GL.txt2.Text)
+                                m_Amount = frmPrintBox9GL.txt2.Text
                                 crFormulaField.Text = "'" & F.CheckForQuote(m_Amount) & "'"
                             Case "C_Add_Title_1"
                                 m_Amount = frmPrintBox9GL.lbl0.Text & " " & sDateFrom & " - " & sDateTo
@@ -1364,6 +1364,8 @@ Partial Module modGLReportFunctions
             Finally
                 ' Runs after preview, print or export, even when these fail.
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                rptDoc.Close()
+                rptDoc.Dispose()
 
             End Try
         End If
