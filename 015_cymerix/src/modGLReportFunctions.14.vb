@@ -426,6 +426,7 @@ Partial Module modGLReportFunctions
                                 MyCCascd = Trim(Format(MatrixiRsTable.Item(N).Item("Nr").ToString, "{0}"))
                                 ' A failing account row is skipped without any message, and the
                                 ' loop moves on to the next N.
+                                Dim nRowCategory As Integer = MyCategory
                                 Try
                                     If (frmPrintBox9GL.opt0.Checked = True) Then
                                         Select Case MyCategory
@@ -439,12 +440,9 @@ Partial Module modGLReportFunctions
                                                     ' Seeds the single TOC row keyed "30". PreCCData has
                                                     ' not been assigned yet at this point, so all thirty
                                                     ' TOCAmount columns start at 0. The row is inserted
-                                                    ' only when the row at index 2 has linked accounts.
-                                                    ' If it is never inserted, the TOC updates below
-                                                    ' match no row. In the paged build this also happens
-                                                    ' when nStart is above 2, because N = 2 is then
-                                                    ' never reached.
-                                                    If N = 2 Then
+                                                    ' once, at the first row that has linked accounts,
+                                                    ' before any TOC update below.
+                                                    If MyrecordCount = "" Then
                                                         MyrecordCount = "30"
                                                         Dim CreateUtilComDep As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                                                         CreateUtilComDep.SetSQLFields("TOCShares", MyrecordCount, 1)
@@ -473,8 +471,7 @@ Partial Module modGLReportFunctions
                                                             ' only to build the category 4 query, and it is set
                                                             ' back to 5 after the linked-account loop ends. If a
                                                             ' row throws before that reset, the per-row Catch
-                                                            ' leaves it at 4, and the remaining rows of this
-                                                            ' pass are then handled by the Case 4 branch.
+                                                            ' restores the value the row started with.
                                                             MyCategory = 4
 
                                                             If (g_nDatabaseType = 1) Then
@@ -649,9 +646,7 @@ Partial Module modGLReportFunctions
                                                             ' MyCategory is set to 3 here to build the query and
                                                             ' is set back to 5 only after the linked-account
                                                             ' loop. If a row throws in between, the per-row
-                                                            ' Catch leaves it at 3, which matches no Case, so
-                                                            ' the remaining category 5 rows of this pass are
-                                                            ' skipped.
+                                                            ' Catch restores the value the row started with.
                                                             MyCategory = 3
 
                                                             If (g_nDatabaseType = 1) Then
@@ -690,10 +685,6 @@ Partial Module modGLReportFunctions
                                                                             MyPreCCCount = MyPreCCCount + 1
                                                                         End If
                                                                     Else
-
-                                                                        If Not (nPageNumber = 1) Then
-                                                                            ToUptoDate = ToUptoDate + 1
-                                                                        End If
 
                                                                         If MyMatrixiRsTable >= FrmUpToDate And MyMatrixiRsTable < ToUptoDate Then
 
@@ -759,7 +750,7 @@ Partial Module modGLReportFunctions
                                         End Select
                                     End If
                                 Catch ex As Exception
-
+                                    MyCategory = nRowCategory
                                 End Try
                             Next N
                         End If
@@ -1000,6 +991,7 @@ Partial Module modGLReportFunctions
                                                                                     Next MyULRow
                                                                                     PreCCData = (MyULCalcpre + PreCCData) * -1
                                                                                 End If
+                                                                                CreateutULShares.SetSQLFields("ULAmount" & MyMatrixTotal + 1, PreCCData, 0)
                                                                                 arrField = CreateutULShares.GetSQLFields()
                                                                                 arrWhere = Nothing
                                                                                 rt = 0
@@ -1075,7 +1067,7 @@ Partial Module modGLReportFunctions
                                             Case 5
                                                 Dim MyCCcount As Boolean = FindADORecord(0, 1, MatrixiRsTable1, "Chart of Accounts", "LinkKA", MyCCascd, "", False)
                                                 If MatrixiRsTable1.Count > 0 Then
-                                                    If N = 2 Then
+                                                    If MyrecordCount = "" Then
                                                         MyrecordCount = "30"
                                                         Dim CreateutPercentReCalculated As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
 
@@ -1401,11 +1393,11 @@ Partial Module modGLReportFunctions
                                                             sSql = "SELECT * from [" & TmpTablCalCC & "];"
                                                             MatrixiTeRsTable = BLLDF.ExecuteDataTable(1, sSql).DefaultView
                                                             If MatrixiTeRsTable.Count > 0 Then
-                                                                MyULCalcpre = g_DataFunctions.GetValue(MatrixiTeRsTable(0).Item("ULAmount" & MyMatrixTotal).ToString, False)
+                                                                MyULCalcpre = g_DataFunctions.GetValue(MatrixiTeRsTable(0).Item("ULAmount" & MyMatrixTotal + 1).ToString, False)
                                                                 PreCCData += MyULCalcpre * -1
                                                                 PreCCData *= -1
                                                             End If
-                                                            CreateutULShares.SetSQLFields("ULAmount" & MyMatrixTotal, PreCCData, 0)
+                                                            CreateutULShares.SetSQLFields("ULAmount" & MyMatrixTotal + 1, PreCCData, 0)
                                                             arrField = CreateutULShares.GetSQLFields()
                                                             arrWhere = Nothing
                                                             rt = 0
@@ -1520,8 +1512,8 @@ Partial Module modGLReportFunctions
                                                                             MyULCalcpre = 0
                                                                             MyULRow = 0
                                                                             ULValue = 0
-                                                                            ' Index k writes ULAmount(k + 1), and only indexes 0
-                                                                            ' to 9 have a Case. A higher index sets no field.
+                                                                            ' Index k writes ULAmount(k + 1). Indexes 0 to 9 have
+                                                                            ' their own Case and higher indexes use Case Else.
                                                                             ' MyULCalcpre is overwritten on each pass of the row
                                                                             ' loop, so only the last share row's value is added.
                                                                             ' The total is stored as existing + amount, with no
@@ -1607,6 +1599,14 @@ Partial Module modGLReportFunctions
                                                                                         PreCCData = MyULCalcpre + PreCCData
                                                                                     End If
                                                                                     CreateutULShares.SetSQLFields("ULAmount10", PreCCData, 0)
+                                                                                Case Else
+                                                                                    If MatrixiTeRsTable.Count > 0 Then
+                                                                                        For MyULRow = 0 To MatrixiTeRsTable.Count - 1
+                                                                                            MyULCalcpre = g_DataFunctions.GetValue(MatrixiTeRsTable(MyULRow).Item("ULAmount" & MyMatrixTotal + 1).ToString, False)
+                                                                                        Next MyULRow
+                                                                                        PreCCData = MyULCalcpre + PreCCData
+                                                                                    End If
+                                                                                    CreateutULShares.SetSQLFields("ULAmount" & MyMatrixTotal + 1, PreCCData, 0)
                                                                             End Select
                                                                             arrField = CreateutULShares.GetSQLFields()
                                                                             arrWhere = Nothing
@@ -1674,7 +1674,7 @@ Partial Module modGLReportFunctions
                         ' which makes it a string literal in the formula.
                         If (MyColumnName.Length > 0) Then tmpFormula.Text = "'" & F.CheckForQuote(MyColumnName) & "'"
                     ElseIf sFieldName = "C_Add_Title" Then
-                        MyColumnName = F.CheckForQuote(frmPrintBox9GL.txt2.Text)
+                        MyColumnName = frmPrintBox9GL.txt2.Text
                         tmpFormula.Text = "'" & F.CheckForQuote(MyColumnName) & "'"
                     ElseIf sFieldName = "C_Add_Title_1" Then
                         ' Builds the subtitle as the lbl0 text, a space, then the start date, " -
@@ -1935,7 +1935,8 @@ EndOfSendValues:
                 ' Runs after every output path, including the error path, so the temporary tables
                 ' are cleaned up whether or not anything was printed or exported.
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
-
+                crpObj.Close()
+                crpObj.Dispose()
             End Try
 
         End If
