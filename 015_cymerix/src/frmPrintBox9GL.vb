@@ -33,7 +33,7 @@ Public Class frmPrintBox9GL
 	''' <summary>
 	''' This handler serves all six buttons, and the digit in the button name selects the branch.
 	''' Close only closes the form. The other five validate the dates first, then run the report
-	''' once or in batches depending on the checked option. Any exception is swallowed.
+	''' once or in batches depending on the checked option. Any exception restores the cursor and is shown.
 	''' </summary>
 	Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd2.Click, cmd0.Click, cmd3.Click, cmd5.Click, cmd1.Click, cmd4.Click
         Dim nWhat As Short
@@ -200,21 +200,15 @@ Public Class frmPrintBox9GL
                                             nLoopCount_2 = rsChart.Count
                                         End If
 
-                                        ' The batches are not fixed steps of ten. Each pass hands
-                                        ' the previous bound over as the start, and the next bound
-                                        ' is bound + bound - 1. With 25 cost centers the first
-                                        ' pass covers (0, 10) and the second covers (10, 19). The
-                                        ' bound then becomes 37, which exceeds 25 and ends the
-                                        ' loop. nCounter numbers the passes from 1.
-                                        Do While nLoopCount >= nLoopCount_2
+                                        ' The batches are steps of ten. From the second pass on
+                                        ' the bound is handed over one less, as the report adds
+                                        ' one to it there. With 25 cost centers the passes cover
+                                        ' (0, 10), (10, 19) and (20, 24), that is rows 0 to 9, 10
+                                        ' to 19 and 20 to 24. nCounter numbers the passes from 1.
+                                        Do While nCount < nLoopCount
                                             Call ShowCCCOStatementMatrix_2(nWhat, nStart, sExcelFile, nCount, nLoopCount_2, True, nCounter)
-                                            If nLoopCount > nLoopCount_2 - 1 Then
-                                                nCount = nLoopCount_2
-                                                nLoopCount_2 = nLoopCount_2 + nLoopCount_2 - 1
-                                            Else
-                                                nCount = nLoopCount_2
-                                                nLoopCount_2 = rsChart.Count
-                                            End If
+                                            nCount = nCount + 10
+                                            nLoopCount_2 = Math.Min(nCount + 10, nLoopCount) - 1
                                             nCounter = nCounter + 1
                                         Loop
                                     Else
@@ -234,7 +228,8 @@ Public Class frmPrintBox9GL
 
 			Cursor = Cursors.Default
 		Catch ex As Exception
-			
+			Cursor = Cursors.Default
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation, (""))
 		End Try
 	End Sub
 	''' <summary>
