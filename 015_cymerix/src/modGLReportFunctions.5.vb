@@ -256,7 +256,8 @@ Partial Module modGLReportFunctions
                     "MLG005T.BkgTranNr, " & _
                     "0 AS Source " & _
                     "FROM MLG005T " & _
-                    "WHERE (len(MLG005T.Bkgacctnum)=0 OR MLG005T.Bkgacctnum is null ) AND (len(MLG005T.BkgCC)=0 OR MLG005T.BkgCC is null ) AND (len(MLG005T.BkgCO)=0 OR MLG005T.BkgCO is null );"
+                    "WHERE (len(MLG005T.Bkgacctnum)=0 OR MLG005T.Bkgacctnum is null ) AND (len(MLG005T.BkgCC)=0 OR MLG005T.BkgCC is null ) AND (len(MLG005T.BkgCO)=0 OR MLG005T.BkgCO is null ) " & _
+                    "AND NOT EXISTS (SELECT 1 FROM [##Unbal2] WHERE [##Unbal2].BkgTranNr = MLG005T.BkgTranNr AND [##Unbal2].Bkgvoucher = MLG005T.Bkgvoucher);"
                 BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 ' This is the same rule for MLG005, tagged with Source 1.
@@ -274,7 +275,8 @@ Partial Module modGLReportFunctions
                     "MLG005.BkgTranNr, " & _
                     "1 AS Source " & _
                     "FROM MLG005 " & _
-                    "WHERE (len(MLG005.Bkgacctnum)=0 OR MLG005.Bkgacctnum is null ) AND (len(MLG005.BkgCC)=0 OR MLG005.BkgCC is null ) AND (len(MLG005.BkgCO)=0 OR MLG005.BkgCO is null );"
+                    "WHERE (len(MLG005.Bkgacctnum)=0 OR MLG005.Bkgacctnum is null ) AND (len(MLG005.BkgCC)=0 OR MLG005.BkgCC is null ) AND (len(MLG005.BkgCO)=0 OR MLG005.BkgCO is null ) " & _
+                    "AND NOT EXISTS (SELECT 1 FROM [##Unbal2] WHERE [##Unbal2].BkgTranNr = MLG005.BkgTranNr AND [##Unbal2].Bkgvoucher = MLG005.Bkgvoucher);"
                 BLLDF.ExecuteSQL(DatabaseFunctionBL.DB_COMPANY, sSQL)
 
                 sSQL = "SELECT * FROM [##Unbal3]"
