@@ -385,7 +385,7 @@ Partial Public Class frmRecording
 
         Try
             ' Today's date is the fallback; a valid date in msk0 replaces it.
-            ValidDate = Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+            ValidDate = Date.Today
 
             If IsDate(msk0.Text) Then
                 ValidDate = msk0.Text
