@@ -278,7 +278,7 @@ Partial Public Class frmRecording
 
                                     ' Today's date is the fallback when msk0 does not hold a valid
                                     ' date.
-                                    dtDateConv = CDate(Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat))
+                                    dtDateConv = Date.Today
                                     If IsDate(msk0.Text) Then
                                         dtDateConv = CDate(msk0.Text)
                                     End If
