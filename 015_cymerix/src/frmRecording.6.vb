@@ -401,6 +401,7 @@ Partial Public Class frmRecording
             End Select
 
         Catch ex As Exception
+            Throw
         Finally
             CreateSQLLedgerA4 = strSQL
         End Try
@@ -481,6 +482,7 @@ Partial Public Class frmRecording
                     strSQL = strSQL & "BkgEntryDate " & sSort & ", BkgVoucher, BkgTranNr;"
             End Select
         Catch ex As Exception
+            Throw
         Finally
             CreateSQLLedger4 = strSQL
         End Try
