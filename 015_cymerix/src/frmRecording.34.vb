@@ -404,7 +404,7 @@ Partial Public Class frmRecording
         Try
             nIndex = F.GVal(sender.name)
             If nIndex = 3 Then
-                If txt3.SelectionStart = 0 And AscW(e.KeyChar) = "{0}" Then e.KeyChar = ""
+                If txt3.SelectionStart = 0 And CStr(AscW(e.KeyChar)) = "{0}" Then e.KeyChar = ""
             End If
 
             ' Boxes with an empty Tag, and control characters such as Backspace and Enter, skip
