@@ -14,8 +14,7 @@ Partial Public Class frmRecording
     Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Fields ending in 1 describe the debit account and those ending in 2 the credit account. They
-    ''' are form-level and never reset between rows, so a failed account lookup keeps the previous
-    ''' row's values.
+    ''' are form-level; validity, currency and VAT fields are reset at the start of each row.
     ''' </summary>
     Private bFlag As Boolean : Dim bAcctValid1, bAcctValid2 As Boolean
     Dim bAcctAllowFC1, bAcctAllowFC2 As Boolean : Dim bVATFlag As Boolean
@@ -24,8 +23,8 @@ Partial Public Class frmRecording
 
     ''' <summary>
     ''' Posts every pending RecurForBooking row: fills the entry fields, resolves accounts, currency
-    ''' and VAT, saves the booking and reactivates its standing order. Any exception is swallowed
-    ''' without a message.
+    ''' and VAT, saves the booking and reactivates its standing order. Any exception is reported
+    ''' through ShowErrors.
     ''' </summary>
     Private Sub R_ShowBookOrders()
 
@@ -58,8 +57,8 @@ Partial Public Class frmRecording
                 For xCount = 0 To g_rsDataADOF.Count - 1
                     Dim RecurForBooking As DataRowView = g_rsDataADOF.Item(xCount)
 
-                    ' CShort throws for booking numbers above 32767. The empty Catch then stops
-                    ' the loop with no message.
+                    ' CShort throws for booking numbers above 32767. The Catch then stops the
+                    ' loop and reports the error.
                     xBkkNr = CShort(Format(CStr(RecurForBooking.Item("BookingNr").ToString), "{0}"))
                     lblAmounts.Text = CStr(0)
                     sAcctDebit = Format(CStr(RecurForBooking.Item("BkgDebit").ToString), "{0}")
@@ -92,6 +91,8 @@ Partial Public Class frmRecording
                     txt8.Text = Format(CStr(RecurForBooking.Item("BkgFCAmount").ToString), "{0}")
                     lblVAT1.Text = Format(CStr(RecurForBooking.Item("BkgVatPercent").ToString), "{0}")
 
+                    bAcctValid1 = False : bAcctAllowFC1 = False : sAcctFCCode1 = "" : sAcctVATCode1 = ""
+                    bAcctValid2 = False : bAcctAllowFC2 = False : sAcctFCCode2 = "" : sAcctVATCode2 = ""
                     If Not sAcctDebit = "" Then
                         lSegmentValidated = FindADORecord(0, 1, g_rsDataADO, "MLG001", "Chanum", "::" & sAcctDebit, "", False)
                         If g_rsDataADO.Count > 0 Then
@@ -159,6 +160,7 @@ Partial Public Class frmRecording
                         End If
                         bShowOK = True
                     End If
+                    bRecBookVAT = False
                     bAOK10 = FindADORecord(0, 1, g_rsData, "RecurBookStanding", "Nr", xBkkNr, "", False)
                     If g_rsData.Count > 0 Then
                         xRecurNr = g_rsData(0)("RecurNr")
@@ -168,8 +170,8 @@ Partial Public Class frmRecording
                         End If
                     End If
                     ' bRecBookVAT comes from the RecurBooking template of the standing order; True
-                    ' suppresses VAT entries. It is not reset per row, so a missing template keeps
-                    ' the previous row's setting.
+                    ' suppresses VAT entries. It is reset per row, so a missing template leaves
+                    ' VAT entries enabled.
                     If bRecBookVAT = True Then
                         bVATFlag = False
                     Else
@@ -225,6 +227,10 @@ Partial Public Class frmRecording
             R_DeleteForBooking()
             ShowData()
         Catch ex As Exception
+            Dim ErrorHandlerLocal As New ErrorStruct
+            ErrorHandlerLocal.nErrorCode = Err.Number
+            ErrorHandlerLocal.sErrorMess = Err.Description
+            ShowErrors(ErrorHandlerLocal)
         End Try
 
     End Sub
@@ -318,7 +324,8 @@ FunExit:
         Dim answer As String
         Dim strNr As String
 
-        Dim g_rsDataADO As DataView = Nothing
+        Dim g_rsDataADO As New DataView
+        Dim bRemoved As Boolean
 
         Try
             If grd0.SelectedRows.Count > 0 Then
@@ -358,6 +365,8 @@ FunExit:
                                 BLLDF.ExecuteSQL(1, sSQL)
 
                                 bFlag = g_DataEx.ExitOpenForms("RECBOOKING", answer, "")
+                                FindADORecord(0, 1, g_rsDataADO, "RecurBookStanding", "Nr", strNr, "", False)
+                                bRemoved = (g_rsDataADO.Count = 0)
                             End If
                         End If
                     Else
@@ -375,8 +384,8 @@ FunExit:
                 R_CheckBOOKbutton()
             ElseIf grd0.SelectedRows.Count = 1 Then
                 ' With one row selected, the selection moves to the next row, or to the previous
-                ' one at the end, before intX is removed locally. The database rows are already
-                ' gone, so no reload is needed.
+                ' one at the end, before intX is removed locally once its order is gone from the
+                ' database, so no reload is needed.
                 If grd0.RowCount - 1 >= intX + 1 Then
 
                     grd0.Rows(grd0.CurrentRow.Index + 1).Selected = True
@@ -390,7 +399,7 @@ FunExit:
                         End If
                     End If
                 End If
-                If grd0.RowCount > 0 Then
+                If grd0.RowCount > 0 AndAlso bRemoved Then
                     grd0.Rows.RemoveAt(intX)
                     If grd0.RowCount = 0 Then cmd8.Enabled = False
                 Else
@@ -507,6 +516,10 @@ FunExit:
             R_ShowData1()
 
         Catch ex As Exception
+            Dim ErrorHandlerLocal As New ErrorStruct
+            ErrorHandlerLocal.nErrorCode = Err.Number
+            ErrorHandlerLocal.sErrorMess = Err.Description
+            ShowErrors(ErrorHandlerLocal)
         Finally
             ' Reset in Finally, so the next load rebuilds the columns unless the caller sets
             ' m_nSort again.
@@ -577,7 +590,10 @@ FunExit:
                 nCountGrid = grd1.RowCount
             End If
         Catch ex As Exception
-
+            Dim ErrorHandlerLocal As New ErrorStruct
+            ErrorHandlerLocal.nErrorCode = Err.Number
+            ErrorHandlerLocal.sErrorMess = Err.Description
+            ShowErrors(ErrorHandlerLocal)
         End Try
 
     End Sub
