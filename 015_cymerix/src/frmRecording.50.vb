@@ -187,10 +187,10 @@ Partial Public Class frmRecording
                 srVoucher = Trim(Format(txt2.Text.ToString, "{0}"))
                 srEntryDate = Format(msk4.Text.ToString, "{0}")
 
-                ' The date itself comes from msk5. When msk1 is shown but holds no date,
+                ' The date itself comes from msk5. When msk1 is shown but msk5 holds no date,
                 ' Bkgvoudate is not written and srVoudate keeps its earlier value.
                 If msk1.Visible Then
-                    If IsDate(msk1.Text) Then
+                    If IsDate(msk5.Text) Then
                         oFields.SetSQLFields("Bkgvoudate", CDate(Format(msk5.Text.ToString, "{0}")), 2)
                         srVoudate = Format(msk5.Text.ToString, "{0}")
                     End If
