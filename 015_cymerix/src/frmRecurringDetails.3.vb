@@ -192,7 +192,8 @@ Partial Public Class frmRecurringDetails
 			End If
 			
 		Catch ex As Exception
-			
+			cmd8.Enabled = (grd.RowCount > 0)
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
 		End Try
 		
 	End Sub
@@ -388,7 +389,7 @@ Partial Public Class frmRecurringDetails
 					p_auth = (g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sCulture, 0, 0))
 					' Existing inactive-flagged standing entries of this recurring number are
 					' removed before they are built anew, then the grid is reloaded.
-					If p_auth Then
+					If p_auth AndAlso ValidateData() Then
 						If g_nDatabaseType = eDatabaseType.Access Then
 							sSQL = "DELETE RecurBookStanding.* FROM RecurBookStanding "
 							sSQL = sSQL & "WHERE (RecurBookStanding.RecurNr = " & CLng(Val(txt2.Text)) & ")"
