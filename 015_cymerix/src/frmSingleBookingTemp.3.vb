@@ -407,6 +407,8 @@ Cleanup:
 
                     If bWhatNew Then
                         sCC = Format(dvWhat.Item(0).Item("Cost Object").ToString, "{0}")
+                    Else
+                        sCC = txt9.Text
                     End If
                     If F.Length(sCC) > 0 Then
                         If bWhatNew Then txt9.Text = sCC
