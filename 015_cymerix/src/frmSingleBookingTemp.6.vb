@@ -49,7 +49,7 @@ Partial Public Class frmSingleBookingTemp
                                         ' first.
                                         If Not lst0.SelectedIndex = lst0.Items.Count - 1 Then lst0.SelectedIndex = lst0.SelectedIndex + 1
                                     Case Keys.Up
-                                        If Not lst0.SelectedIndex = 0 Then lst0.SelectedIndex = lst0.SelectedIndex - 1
+                                        If lst0.SelectedIndex > 0 Then lst0.SelectedIndex = lst0.SelectedIndex - 1
                                 End Select
                                 sFind = lst0.Text
                                 ' List lines hold the code before a tab. For "4000" & vbTab &
@@ -73,7 +73,7 @@ Partial Public Class frmSingleBookingTemp
                                     Case Keys.Down
                                         If Not lst4.SelectedIndex = lst4.Items.Count - 1 Then lst4.SelectedIndex = lst4.SelectedIndex + 1
                                     Case Keys.Up
-                                        If Not lst4.SelectedIndex = 0 Then lst4.SelectedIndex = lst4.SelectedIndex - 1
+                                        If lst4.SelectedIndex > 0 Then lst4.SelectedIndex = lst4.SelectedIndex - 1
                                 End Select
                                 sFind = lst4.Text
                                 lLoc = InStr(sFind, vbTab)
@@ -90,7 +90,7 @@ Partial Public Class frmSingleBookingTemp
                                     Case Keys.Down
                                         If Not lst5.SelectedIndex = lst5.Items.Count - 1 Then lst5.SelectedIndex = lst5.SelectedIndex + 1
                                     Case Keys.Up
-                                        If Not lst5.SelectedIndex = 0 Then lst5.SelectedIndex = lst5.SelectedIndex - 1
+                                        If lst5.SelectedIndex > 0 Then lst5.SelectedIndex = lst5.SelectedIndex - 1
                                 End Select
                                 sFind = lst5.Text
                                 lLoc = InStr(sFind, vbTab)
@@ -107,7 +107,7 @@ Partial Public Class frmSingleBookingTemp
                                     Case Keys.Down
                                         If Not lst1.SelectedIndex = lst1.Items.Count - 1 Then lst1.SelectedIndex = lst1.SelectedIndex + 1
                                     Case Keys.Up
-                                        If Not lst1.SelectedIndex = 0 Then lst1.SelectedIndex = lst1.SelectedIndex - 1
+                                        If lst1.SelectedIndex > 0 Then lst1.SelectedIndex = lst1.SelectedIndex - 1
                                 End Select
                                 ' Description lines are copied whole, tab included, because txt1
                                 ' holds the description and not a code.
@@ -120,7 +120,7 @@ Partial Public Class frmSingleBookingTemp
                                     Case Keys.Down
                                         If Not lst3.SelectedIndex = lst3.Items.Count - 1 Then lst3.SelectedIndex = lst3.SelectedIndex + 1
                                     Case Keys.Up
-                                        If Not lst3.SelectedIndex = 0 Then lst3.SelectedIndex = lst3.SelectedIndex - 1
+                                        If lst3.SelectedIndex > 0 Then lst3.SelectedIndex = lst3.SelectedIndex - 1
                                 End Select
                                 sFind = lst3.Text
                                 lLoc = InStr(sFind, vbTab)
