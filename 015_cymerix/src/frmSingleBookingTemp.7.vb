@@ -261,7 +261,7 @@ Partial Public Class frmSingleBookingTemp
 
                     Cursor = Cursors.Default
 
-                    If grd.RowCount <= 2 Then
+                    If nFormNo <> 0 And grd.RowCount <= 2 Then
                         For i = 6 To 9
                             ' Controls are found by name, so the parent must own cmd6 to cmd9.
                             frmRecurringDetails.Controls.Item("cmd" & i).Enabled = False
