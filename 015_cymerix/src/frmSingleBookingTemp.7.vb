@@ -314,6 +314,7 @@ Partial Public Class frmSingleBookingTemp
                         CalcForCurr(0)
                         If ValidateData() Then
                             GridAddData()
+                            bUpdate = False
                             sAcctNum1 = "" ' fails on same acct number after account change
                             sAcctNum2 = ""
                             txt0.Focus()
@@ -391,6 +392,8 @@ Partial Public Class frmSingleBookingTemp
                 DelAllRecords()
             End If
             ' Save is enabled here on the local-currency differences alone.
+            m_uvSBook.DebitDf = CStr(Format(m_uvSBook.DebitDf, "Standard"))
+            m_uvSBook.CreditDf = CStr(Format(m_uvSBook.CreditDf, "Standard"))
             cmd1.Enabled = CBool(m_uvSBook.DebitDf = 0 And m_uvSBook.CreditDf = 0)
         Catch ex
             utError.nErrorCode = Err.Number
