@@ -353,7 +353,7 @@ Partial Public Class frmSingleBooking
                     If m_uvSBook.DebitN > 1 Then
                         frmRecording.txt0.Text = "DIV"
                     Else
-                        frmRecording.txt0.Text = grd.SelectedCells(0).Value.ToString
+                        frmRecording.txt0.Text = GetDebitAccount()
                     End If
 
                     If m_uvSBook.CreditN > 1 Then
@@ -388,6 +388,13 @@ Partial Public Class frmSingleBooking
         Catch ex As Exception
         End Try
     End Sub
+    Private Function GetDebitAccount() As String
+        For Each r As DataGridViewRow In grd.Rows
+            If r.Cells(2).Value IsNot Nothing AndAlso F.Length(r.Cells(2).Value.ToString) > 0 AndAlso g_DataFunctionsDB.GetValue3(r.Cells(2).Value.ToString, globalvars.g_sCompanyCurrency) <> 0 Then Return r.Cells(0).Value.ToString
+        Next
+        Return grd.SelectedCells(0).Value.ToString
+    End Function
+
     Private Function ValidateBalance() As Boolean
         Try
             Dim dLiabAmnt As Double
