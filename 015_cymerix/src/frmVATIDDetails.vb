@@ -31,7 +31,6 @@ Public Class frmVATIDDetails
 			' Add and All need an available entry selected and the two lists to differ in size.
 			cmd2.Enabled = lst1.SelectedIndex >= 0 And lst0.Items.Count <> lst1.Items.Count
 			cmd4.Enabled = lst1.SelectedIndex >= 0 And lst0.Items.Count <> lst1.Items.Count
-			cmd1.Enabled = False
 			Me.Cursor = System.Windows.Forms.Cursors.Default
 		Catch ex As Exception
 		End Try
@@ -121,7 +120,7 @@ Public Class frmVATIDDetails
 					lst0.Items.Add(sTemp)
 				Next
 			End If
-			If lst0.SelectedIndex > 0 Then lst0.SelectedIndex = 0
+			If lst0.Items.Count > 0 Then lst0.SelectedIndex = 0
 		Catch ex As Exception
 		End Try
 	End Sub
@@ -147,6 +146,7 @@ Public Class frmVATIDDetails
 
 			If tmpData.Count > 0 And (Err.Number = 0 Or Err.Number = 3021) Then
 				For i = 0 To tmpData.Count - 1
+					bOK = False
 					If Not IsDBNull(tmpData(i)("Vatpercent2")) Then
 						bOK = CDbl(Trim(Format(tmpData(i)("Vatpercent2").ToString, "{0}"))) > 0
 					End If
@@ -234,6 +234,7 @@ Public Class frmVATIDDetails
 					sVatBase = Trim(Format(tmpData(i)("Vatcat").ToString, "{0}"))
 					sSql1 = "SELECT * FROM VAT_ID_swiss WHERE (VAT_ID='" & Replace(m_sVATID, "'", "''") & "' AND VAT_Code = '" & Replace(sVatBase, "'", "''") & "')"
 					tmpData1 = BLLDF.ExecuteDataTable(1, sSql1).DefaultView
+					bOK = False
 					If Not IsDBNull(tmpData(i)("Vatpercent2")) Then
 						bOK = CDbl(Trim(Format(tmpData(i)("Vatpercent2").ToString, "{0}"))) > 0
 					End If
@@ -320,6 +321,10 @@ Public Class frmVATIDDetails
 							' names suggest: bBFN is old base, bBFalse old amount, bATrue new
 							' base, bAFN new amount. Each rate then gets whichever of its base and
 							' amount is missing.
+							bBFN = False
+							bBFalse = False
+							bATrue = False
+							bAFN = False
 							For n = 0 To tmpData1.Count - 1
 								If tmpData1(n)("VAT_Base") And tmpData1(n)("VAT_BaseNew") = 0 Then
 									bBFN = True
@@ -375,6 +380,10 @@ Public Class frmVATIDDetails
 							' Same mapping here: cntBFalse is old base, cntBTrue old amount,
 							' cntAFalse new base, cntATrue new amount. The ElseIf chain adds only
 							' the first missing variant.
+							cntBFalse = False
+							cntBTrue = False
+							cntAFalse = False
+							cntATrue = False
 							For n = 0 To tmpData1.Count - 1
 								If tmpData1(n)("VAT_Base") And tmpData1(n)("VAT_BaseNew") = 0 Then
 									cntBFalse = True
@@ -634,6 +643,7 @@ Public Class frmVATIDDetails
 
 			If tmpData.Count > 0 And (Err.Number = 0 Or Err.Number = 3021) Then
 				For i = 0 To tmpData.Count - 1
+					bOK = False
 					If Not IsDBNull(tmpData(i)("Vatpercent2")) Then
 						bOK = CDbl(Trim(Format(tmpData(i)("Vatpercent2").ToString, "{0}"))) > 0
 					End If
@@ -680,12 +690,14 @@ Public Class frmVATIDDetails
 			If lst0.SelectedIndex > 0 Then lst0.SelectedIndex = 0
 		Catch ex As Exception
 		End Try
-		' These run after the Try, so the available list is emptied even when the query above
-		' fails.
-		lst1.Items.Clear()
-		lst0.SelectedIndex = 0
-		lst1.SelectedIndex = -1
-		lst0.Focus()
+		' These run after the Try and only when the used list was filled, so a failed or empty
+		' query leaves the available list as it was.
+		If lst0.Items.Count > 0 Then
+			lst1.Items.Clear()
+			lst0.SelectedIndex = 0
+			lst1.SelectedIndex = -1
+			lst0.Focus()
+		End If
 	End Sub
 
 	''' <summary>
@@ -815,6 +827,7 @@ Public Class frmVATIDDetails
 			' keeps Save enabled and the form stays open.
 			SaveSelectedVATCodes = True
 		Catch ex As Exception
+			MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.g_sAppTitle)
 		End Try
 	End Function
 
