@@ -1429,9 +1429,10 @@ Module modGLCreateStoredProcedure
                 "DECLARE @TranGL_IN int " & vbNewLine & _
                 "DECLARE @Counter_VC varchar(6) " & vbNewLine & vbNewLine & _
                 "SET @Counter_VC = 'CNTR09' " & vbNewLine & vbNewLine & _
+                "BEGIN TRANSACTION " & vbNewLine & _
                 "-- Get MLCTF Entry " & vbNewLine & _
                 "SELECT @Text_VC = [TEXT] " & vbNewLine & _
-                "    From MLCTF " & vbNewLine & _
+                "    From MLCTF WITH (UPDLOCK, HOLDLOCK) " & vbNewLine & _
                 "    WHERE [CODE]=@Counter_VC " & vbNewLine & vbNewLine
 
             sSQL = sSQL & "IF @Text_VC IS NULL " & vbNewLine & _
@@ -1462,7 +1463,8 @@ Module modGLCreateStoredProcedure
                 "    End " & vbNewLine & vbNewLine & _
                 "-- Update MLCTF.CNTR09 " & vbNewLine & _
                 "UPDATE MLCTF SET [Text] = CONVERT(varchar(10),@TranNr_IN+1) " & vbNewLine & _
-                "    WHERE [Code] = @Counter_VC " & vbNewLine & vbNewLine & _
+                "    WHERE [Code] = @Counter_VC " & vbNewLine & _
+                "COMMIT TRANSACTION " & vbNewLine & vbNewLine & _
                 "-- set the output parameter " & vbNewLine & _
                 "SET @A_Output_IN = @TranNr_IN " & vbNewLine & vbNewLine & _
                 "-- return successful " & vbNewLine & _
