@@ -752,6 +752,7 @@ Public Class frmVATAccounts
             ' returns the Boolean default False, which keeps Save enabled in cmd_Click.
             SaveSelectedCodes = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.g_sAppTitle)
         End Try
     End Function
     Private Function SaveSelectedAccounts() As Boolean
@@ -827,6 +828,7 @@ Public Class frmVATAccounts
             ' enabled for a retry.
             SaveSelectedAccounts = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.g_sAppTitle)
         End Try
     End Function
     Private Function GetCorrectFormatFromMLG004(ByVal sVat) As String
