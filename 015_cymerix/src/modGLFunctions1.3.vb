@@ -405,9 +405,8 @@ Partial Module modGLFunctions1
 						oReport.PrintToPrinter(1, False, 0, 0)
 					Catch ePR As Exception
 						MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
-						' Setting the flag does not stop the remaining steps, and the year is
-						' still locked. It only switches the Finally cleanup from MLG005T to
-						' MLG005.
+						' Setting the flag does not stop the remaining steps. It is cleared
+						' before the year is locked, so the cleanup keeps MLG005.
 						Doc_Flag_Cancel = True
 					Finally
 					End Try
@@ -887,6 +886,7 @@ Partial Module modGLFunctions1
 			End If
 
 
+			Doc_Flag_Cancel = False
 			Cls_MLG000_Util = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
 
 			Mlg000_Ret = FindADORecord(0, 1, MyDataView3, "MLG000", "", "", "", False)
@@ -929,16 +929,19 @@ Partial Module modGLFunctions1
 			Return True
 
 		Catch exYCL As Exception
+			MsgBox(exYCL.Message, MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
 		Finally
 			If oReport IsNot Nothing Then
 				oReport.Close()
 				oReport.Dispose()
 			End If
-			' This cleanup runs on every exit, including an early Exit Function and a caught
-			' exception. A True cancel flag deletes the MLG005 rows that match sTblNameO on
-			' transaction number, voucher sequence and voucher, up to the year's end date.
+			' This cleanup runs on every exit once the end date bound is built, including an
+			' early Exit Function and a caught exception. A True cancel flag deletes the MLG005
+			' rows that match sTblNameO on transaction number, voucher sequence and voucher, up
+			' to the year's end date.
 			' Otherwise the same delete runs against MLG005T.
-			If Doc_Flag_Cancel Then
+			If sData1 = String.Empty Then
+			ElseIf Doc_Flag_Cancel Then
 				' Database type 0 takes the Access form, DELETE DISTINCTROW table.* FROM. Other
 				' types take the DELETE table FROM join form. The match keys and the date bound
 				' must stay the same in all four statements.
