@@ -399,7 +399,7 @@ Partial Module modGLReportFunctions
                     If LblText.Length > 0 Then Fld.Text = "'" & F.CheckForQuote(LblText) & "'"
                 Else
                     If sFieldName = "C_Add_Title" Then 'COMPANY ADDRESS
-                        sFldvalue = F.CheckForQuote(frmPrintBox2GL.txt0.Text) 'ComName
+                        sFldvalue = frmPrintBox2GL.txt0.Text 'ComName
                         Fld.Text = "'" & F.CheckForQuote(sFldvalue) & "'"
                     Else
                         If sFieldName = "bShowAll" Then
