@@ -518,7 +518,7 @@ Partial Friend Module modGLReportFunctions
                         If sTxt.Length > 0 Then formula.Text = "'" & F.CheckForQuote(sTxt) & "'"
                     Else
                         If sFieldName = "C_Add_Title" Then
-                            sTxt = F.CheckForQuote(frmPrintBox4GL.txt2.Text)
+                            sTxt = frmPrintBox4GL.txt2.Text
                             formula.Text = "'" & F.CheckForQuote(sTxt) & "'"
                         Else
                             ' Other fields starting with "Co" are filled by SendValues; any
