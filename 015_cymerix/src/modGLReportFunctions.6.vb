@@ -187,7 +187,7 @@ Partial Module modGLReportFunctions
                         Select Case s
 
                             Case "C_Add_Title"
-                                sString = F.CheckForQuote(frmPrintBox3GL.txt1.Text)
+                                sString = frmPrintBox3GL.txt1.Text
                                 Fld.Text = "'" & F.CheckForQuote(sString) & "'"
 
                             Case "val_Show_Details"
