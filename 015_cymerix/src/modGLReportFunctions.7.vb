@@ -177,15 +177,15 @@ Partial Module modGLReportFunctions
                             Case "C_Add_Title"
                                 If frmPrintBox8GL.opt0.Checked Then
                                     If frmPrintBox8GL.txt1.Text <> "" Then
-                                        sFormulaName = F.CheckForQuote(frmPrintBox8GL.opt0.Text) & " - " & F.CheckForQuote(frmPrintBox8GL.txt1.Text)
+                                        sFormulaName = frmPrintBox8GL.opt0.Text & " - " & frmPrintBox8GL.txt1.Text
                                     Else
-                                        sFormulaName = F.CheckForQuote(frmPrintBox8GL.opt0.Text)
+                                        sFormulaName = frmPrintBox8GL.opt0.Text
                                     End If
                                 Else
                                     If frmPrintBox8GL.txt1.Text <> "" Then
-                                        sFormulaName = F.CheckForQuote(frmPrintBox8GL.opt1.Text) & " - " & F.CheckForQuote(frmPrintBox8GL.txt1.Text)
+                                        sFormulaName = frmPrintBox8GL.opt1.Text & " - " & frmPrintBox8GL.txt1.Text
                                     Else
-                                        sFormulaName = F.CheckForQuote(frmPrintBox8GL.opt1.Text)
+                                        sFormulaName = frmPrintBox8GL.opt1.Text
                                     End If
                                 End If
                                 oFormula.Text = "'" & F.CheckForQuote(sFormulaName) & "'"
