@@ -103,7 +103,7 @@ Partial Module modGLReportFunctions
                     If tmpValue.Length > 0 Then theObject.Text = "'" & F.CheckForQuote(tmpValue) & "'"
                 Else
                     If sYearSrc = "C_Add_Title" Then
-                        tmpValue = F.CheckForQuote(frmPrintBox4GL.txt2.Text)
+                        tmpValue = frmPrintBox4GL.txt2.Text
                         theObject.Text = "'" & F.CheckForQuote(tmpValue) & "'"
                     ElseIf Left(sYearSrc, 2) = "Co" Then
                         SendValues(theObject, 3)
@@ -342,7 +342,7 @@ Partial Module modGLReportFunctions
                             ' as a number.
                             theObject.Text = tmpValue
                         ElseIf sYearSrc = "C_Add_Title" Then
-                            tmpValue = F.CheckForQuote(frmPrintBox7GL.txt0.Text)
+                            tmpValue = frmPrintBox7GL.txt0.Text
                             theObject.Text = "'" & F.CheckForQuote(tmpValue) & "'"
                         ElseIf Left(sYearSrc, 2) = "Co" Then
                             SendValues(theObject, 3)
