@@ -421,7 +421,7 @@ Partial Module modGLReportFunctions
                     ElseIf sValue = "C_Add_Title" Then
                         ' Unlike the Doc fields, this title is always written. An empty text box
                         ' sets the formula to an empty literal.
-                        sCaption = F.CheckForQuote(frmPrintBox6GL.txt0.Text)
+                        sCaption = frmPrintBox6GL.txt0.Text
 
                         CRFormulaField.Text = "'" & F.CheckForQuote(sCaption) & "'"
 
