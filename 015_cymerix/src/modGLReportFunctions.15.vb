@@ -2117,7 +2117,7 @@ NextRec:
                             oField.Text = "'" & F.CheckForQuote(sText2) & "'"
                         End If
                     ElseIf sText = "C_Add_Title" Then
-                        sText2 = F.CheckForQuote(frmPrintBox9GL.txt2.Text)
+                        sText2 = frmPrintBox9GL.txt2.Text
                         oField.Text = "'" & F.CheckForQuote(sText2) & "'"
                     ElseIf sText = "C_Add_Title_1" Then
 
