@@ -151,12 +151,12 @@ Partial Module modGLReportFunctions
 
                                 Case "val_SheetNo"
 
-                                    sTxtVal = F.CheckForQuote(frmPrintBox1PH.txt1.Text)
+                                    sTxtVal = frmPrintBox1PH.txt1.Text
                                     crFormulaField.Text = "'" & F.CheckForQuote(sTxtVal) & "'"
 
                                 Case "val_ATC" 'Title of the Report
 
-                                    sTxtVal = F.CheckForQuote(frmPrintBox1PH.txt0.Text)
+                                    sTxtVal = frmPrintBox1PH.txt0.Text
                                     crFormulaField.Text = "'" & F.CheckForQuote(sTxtVal) & "'"
 
                                 Case "val_AOF14" '***To remember the code of DAR used not the total accumulated values
