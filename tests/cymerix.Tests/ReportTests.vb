@@ -306,6 +306,31 @@ Public Class ReportTests
         Assert.Contains("VAT_ID_299 = 500.00", s)
     End Sub
 
+    ' VAT statement of the second quarter with VAT on payment, set to fixed (chk2): a sale entered
+    ' in May but paid in July is neither reported nor fixed; the sale paid in June is fixed.
+    <Fact>
+    Public Sub VATStatementOnPaymentFixesThePaidBookings()
+        Prepare()
+        OnUi(Sub()
+                 modGLDeclares.globalVarsGL.g_bVATonPaymentFlag = True
+                 Line("MLG005T", 9106, 1, "05/05/2026", "3491", "1091", 0, 200, , "U8;200;2")
+                 Execute("UPDATE MLG005T SET BkgVATPaidDate = #07/10/2026# WHERE BkgTranNr = 9106")
+             End Sub)
+        Try
+            Dim s As String = Run("cmd78", "frmPrintBox3GL", "cmd0", "msk0=04/01/2026", "msk1=06/30/2026", "chk0=True", "chk2=True")
+            Assert.Equal({"9103 3491 0 500 U8 Sales 8%"}, Rows(s, "Temp_tblVAT3", False, "Bkgvoucher", "Bkgacctnum", "BkgamountDebit", "BkgamountCredit", "BkgVATCode", "Vattext"))
+            Dim dv As DataView = Nothing
+            OnUi(Sub() dv = modDeclares.BLLDF.ExecuteDataTable(1, "SELECT BkgTranNr, BkgVATFixed FROM MLG005T WHERE Bkgvouseqvat > 0 ORDER BY BkgTranNr").DefaultView)
+            Assert.Equal({"9103 True", "9106 False"}, dv.Cast(Of DataRowView).Select(Function(r) r(0).ToString() & " " & CBool(r(1)).ToString()))
+        Finally
+            OnUi(Sub()
+                     Execute("DELETE FROM MLG005T WHERE BkgTranNr = 9106")
+                     Execute("UPDATE MLG005T SET BkgVATFixed = False, BkgVATFixedDateF = NULL, BkgVATFixedDateT = NULL")
+                     modGLDeclares.globalVarsGL.g_bVATonPaymentFlag = False
+                 End Sub)
+        End Try
+    End Sub
+
     ' VAT statement comparison (cmd724 → frmPrintBox8GL) of the second quarter for the sales
     ' account picked in frmVATAccounts.
     <Fact>
