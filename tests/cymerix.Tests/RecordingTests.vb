@@ -393,7 +393,7 @@ Public Class RecordingTests
                 r.txtR0.Text = "6013" : Click(r, "txtR_LostFocus", r.txtR0)
                 r.txtR1.Text = "2013" : Click(r, "txtR_LostFocus", r.txtR1)
                 r.txtR3.Text = "J13 rent" : r.txtR5.Text = "1000" : r.msk2.Text = "01/31/2026"
-                r.cbo3.SelectedIndex = 0 : r.opt0.Checked = True : r.txtR6.Text = "1"
+                r.cbo3.SelectedIndex = 0 : r.opt0.Checked = True : r.txtR6.Text = "2"
                 Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
                 Dim sOrders As String = "SELECT BkgDebit, BkgCredit, BkgAmount, BkgEntryDate, BkgInactive FROM RecurBookStanding WHERE BkgText = 'J13 rent' ORDER BY BkgEntryDate"
                 Assert.Equal({"6013|2013|1000|01/31/2026 00:00:00|True", "6013|2013|1000|02/07/2026 00:00:00|True"}, Rows(sOrders))
@@ -410,6 +410,24 @@ Public Class RecordingTests
                         Click(f, "cmd_Click", f.Controls.Find(b, True)(0))
                     Next
                 End Sub))
+    End Sub
+
+    ' A monthly order of three records from the last day of January keeps the month's last day.
+    <Fact>
+    Public Sub MonthlyOrderFromTheMonthsEnd()
+        Journal(
+            Sub(r)
+                Accounts("", "6013", "2013")
+                r.tabc1.SelectedIndex = 2
+                r.txtR0.Text = "6013" : Click(r, "txtR_LostFocus", r.txtR0)
+                r.txtR1.Text = "2013" : Click(r, "txtR_LostFocus", r.txtR1)
+                r.txtR3.Text = "J13 month end" : r.txtR5.Text = "100" : r.msk2.Text = "01/31/2026"
+                r.cbo3.SelectedIndex = 1 : r.opt0.Checked = True : r.txtR6.Text = "3"
+                Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
+                Assert.Equal({"01/31/2026 00:00:00", "02/28/2026 00:00:00", "03/31/2026 00:00:00"}, Rows("SELECT BkgEntryDate FROM RecurBookStanding WHERE BkgText = 'J13 month end' ORDER BY BkgEntryDate"))
+                Execute("DELETE FROM RecurBookStanding WHERE BkgText = 'J13 month end'", "DELETE FROM RecurBooking WHERE RecText = 'J13 month end'")
+                r.tabc1.SelectedIndex = 0
+            End Sub)
     End Sub
 
     ' A standing order between two accounts in EUR, booked in frmBookStanding: both lines carry
@@ -455,7 +473,7 @@ Public Class RecordingTests
                     r.txtR0.Text = "4013" : Click(r, "txtR_LostFocus", r.txtR0)
                     r.txtR1.Text = o(0) : Click(r, "txtR_LostFocus", r.txtR1)
                     r.txtR3.Text = o(1) : r.txtR5.Text = o(2) : r.msk2.Text = "01/01/2026"
-                    r.cbo3.SelectedIndex = CInt(o(3)) : r.opt0.Checked = True : r.txtR6.Text = "1"
+                    r.cbo3.SelectedIndex = CInt(o(3)) : r.opt0.Checked = True : r.txtR6.Text = "2"
                     Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
                 Next
                 Assert.Equal({"4013|2013|J13 monthly|True", "4013|1013|J13 quarterly|True"}, Grid(r.grd1, 1, 2, 3, 4).Where(Function(s) s.Contains("J13")).Select(Function(s) s.Replace(" |", "|")))
