@@ -545,7 +545,7 @@ Public Class TablesTests
            End Sub)
     End Sub
 
-    ' Recurring booking records (cmd719): one monthly for three more months (a zero amount
+    ' Recurring booking records (cmd719): one monthly for three months (a zero amount
     ' refused, 501) with its standing bookings, a split one (DIV) with its lines from
     ' frmSingleBookingTemp, changed, deleted with its lines.
     <Fact>
@@ -569,7 +569,7 @@ Public Class TablesTests
                Assert.Equal({Msg(501)}, Msgs)
                Assert.Equal("1020|3200|Lease|500|1|3,1020|DIV|Split lease|300|1|1", Col("SELECT RecDebit, RecCredit, RecText, RecAmount, RecPeriodicity, RecNoOfRecord FROM RecurBooking WHERE RecText IN ('Lease', 'Split lease') ORDER BY Nr"))
                Dim nr As String = Col("SELECT Nr FROM RecurBooking WHERE RecText = 'Lease'")
-               Assert.Equal("01/31/2026,02/28/2026,03/28/2026,04/28/2026", String.Join(",", Rows("SELECT BkgEntryDate FROM RecurBookStanding WHERE RecurNr = " & nr & " ORDER BY BkgEntryDate").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).ToString("MM/dd/yyyy"))))
+               Assert.Equal("01/31/2026,02/28/2026,03/31/2026", String.Join(",", Rows("SELECT BkgEntryDate FROM RecurBookStanding WHERE RecurNr = " & nr & " ORDER BY BkgEntryDate").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).ToString("MM/dd/yyyy"))))
                Dim sLines As String = "SELECT BkgAccount, BkgAmountDebit, BkgAmountCredit FROM BookingTempSingle WHERE FormNo = 1 AND BookNr = " & Col("SELECT Nr FROM RecurBooking WHERE RecText = 'Split lease'")
                Assert.Equal("1020|300|0,3200|0|100,3210|0|200", Col(sLines))
                Sel(t, "RecText", "Lease")
