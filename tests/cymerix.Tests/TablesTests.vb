@@ -355,6 +355,27 @@ Public Class TablesTests
            End Sub)
     End Sub
 
+    ' VAT table (cmd714): a second code added in the same dialog after one with a second
+    ' description and Urproduktion takes neither of them.
+    <Fact>
+    Public Sub VatTableSecondAddStartsBlank()
+        Ui(Sub()
+               Accounts()
+               Dim t As frmTablesList = List("cmd714")
+               Answer(Of frmVAT)(Sub(d)
+                   For Each s As String In {"S8", "R2"}
+                       d.txt0.Text = s : d.txt1.Text = "8.1" : d.txt2.Text = "Text " & s : d.txt3.Text = "2201"
+                       If s = "S8" Then d.txt8.Text = "Second" : d.chk0.Checked = True : d.chk3.Checked = True
+                       d.cmd6.PerformClick()
+                   Next
+                   d.cmd5.PerformClick()
+               End Sub)
+               t.AddNewLine()
+               Assert.Equal("R2||False,S8|Second|True", Col("SELECT Vatcat, Vattext2, VatUrproduktion FROM MLG004 WHERE Vatcat IN ('S8', 'R2') ORDER BY Vatcat"))
+               Execute("DELETE FROM MLG004 WHERE Vatcat IN ('S8', 'R2')")
+           End Sub)
+    End Sub
+
     ' The VAT table (cmd714) and the standard texts (cmd716), a list unbound and one bound, by mouse:
     ' in the empty list a right-click on the new-row placeholder, then Add; a row changed by
     ' double-click; in the VAT table a code added by right-click on the current row. Each list
@@ -422,6 +443,30 @@ Public Class TablesTests
            End Sub)
     End Sub
 
+    ' VAT ID (cmd715): a code moved, then the dialog activated again (the user came back from
+    ' another window); leaving still asks (218) and Yes saves.
+    <Fact>
+    Public Sub VatIdChangeKeptOverActivation()
+        Ui(Sub()
+               Execute("DELETE FROM VAT_ID_swiss WHERE VAT_Code = 'R2'")
+               Execute("INSERT INTO MLG004 (Vatcat, Vattype, Vatpercent, Vattext) VALUES ('R2', '1', 0.026, 'Reduced')")
+               Dim t As frmTablesList = List("cmd715")
+               Dim sId As String = CStr(t.grd("VAT_ID", 0).Value)
+               Sel(t, "VAT_ID", sId)
+               Answer(Of frmVATIDDetails)(Sub(d)
+                   d.lst1.SelectedIndex = d.lst1.Items.IndexOf("R2" & vbTab & "R2_VATAmount")
+                   d.cmd2.PerformClick()
+                   GetType(Form).GetMethod("OnActivated", NP).Invoke(d, {EventArgs.Empty})
+                   d.cmd0.PerformClick()
+               End Sub)
+               t.EditMenu()
+               Assert.Equal({Msg(218)}, Msgs)
+               Assert.Equal("False", Col("SELECT VAT_Base FROM VAT_ID_swiss WHERE VAT_ID = '" & sId & "' AND VAT_Code = 'R2'"))
+               Execute("DELETE FROM VAT_ID_swiss WHERE VAT_Code = 'R2'")
+               Execute("DELETE FROM MLG004 WHERE Vatcat = 'R2'")
+           End Sub)
+    End Sub
+
     ' Exchange rates (cmd718) of a currency of the main catalog: added (without currency 372, a
     ' second rate of the same day 371), changed, deleted.
     <Fact>
@@ -476,6 +521,26 @@ Public Class TablesTests
                Assert.Equal("Office rent", Col(W))
                Assert.DoesNotContain("Salary", t.grd.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Description").Value & "")))
                Assert.Equal({Msg(308), Msg(6)}, Msgs)
+           End Sub)
+    End Sub
+
+    ' Standard texts (cmd716): an edit saved blank is refused (308) and the dialog stays open, so
+    ' the corrected text is saved.
+    <Fact>
+    Public Sub StandardTextBlankEditStaysOpen()
+        Ui(Sub()
+               Execute("INSERT INTO StandardText (Description) VALUES ('Lease')")
+               Dim t As frmTablesList = List("cmd716")
+               Sel(t, "Description", "Lease")
+               Answer(Of frmStandardText)(Sub(d)
+                   For Each s As String In {" ", "Office lease"}
+                       d.txt0.Text = s : d.cmd6.PerformClick()
+                   Next
+               End Sub)
+               t.EditMenu()
+               Assert.Equal("Office lease", Col("SELECT Description FROM StandardText WHERE Description IN ('Lease', 'Office lease')"))
+               Assert.Equal({Msg(308)}, Msgs)
+               Execute("DELETE FROM StandardText WHERE Description IN ('Lease', 'Office lease')")
            End Sub)
     End Sub
 
