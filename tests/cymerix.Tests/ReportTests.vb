@@ -279,6 +279,26 @@ Public Class ReportTests
         Next
     End Sub
 
+    ' The cost centre statement's additional title, typed with an apostrophe, reaches the layout's
+    ' C_Add_Title formula escaped once; the layout is taken from the GL report folder.
+    <Fact>
+    Public Sub CostCentreStatementTitleWithAnApostrophe()
+        Prepare()
+        Dim sDir As String = Directory.CreateDirectory(Path.Combine(sRpt, "glr")).FullName, sOld As String = Nothing
+        OnUi(Sub()
+                 sOld = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
+                 Dim sFile As String = modDeclares.BLLDF.ExecuteDataTable(1, "SELECT [Text] FROM MLCTF WHERE Code = 'GLR43'").Rows(0)(0).ToString()
+                 File.WriteAllText(Path.Combine(sDir, Path.GetFileName(sFile.Replace("\", "/"))), "C_Add_Title" & vbLf)
+                 modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sDir)
+             End Sub)
+        Try
+            Dim s As String = Run("cmd711", "frmPrintBox6GL", "cmd0", "msk0=01/01/2026", "msk1=12/31/2026", "txt0=O'Brien")
+            Assert.Contains("C_Add_Title = 'O''Brien'", s)
+        Finally
+            OnUi(Sub() modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sOld))
+        End Try
+    End Sub
+
     ' Unbalanced transactions (cmd710 → frmPrintBox5GL → ShowUnbalanced): a voucher with one
     ' line only is listed; the balanced ones are not.
     <Fact>
