@@ -470,7 +470,11 @@ Partial Public Class frmRecording
                             Me.lstSB4.Tag = ""
                         End If
                     End If
-                    If bWhatNew Then sCode2 = Format(Data(0)("Cost Object").ToString, "{0}")
+                    If bWhatNew Then
+                        sCode2 = Format(Data(0)("Cost Object").ToString, "{0}")
+                    Else
+                        sCode2 = Me.txtSB9.Text
+                    End If
                     If F.Length(sCode2) > 0 Then
                         If bWhatNew Then Me.txtSB9.Text = sCode2
                         If Data(0)("CO Fixed") Then
