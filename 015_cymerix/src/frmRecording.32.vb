@@ -176,7 +176,7 @@ Partial Public Class frmRecording
                                         lst0.SelectedIndex = lst0.SelectedIndex + 1
                                     End If
                                 Case Keys.Up
-                                    If lst0.SelectedIndex <> 0 Then
+                                    If lst0.SelectedIndex > 0 Then
                                         lst0.SelectedIndex = lst0.SelectedIndex - 1
                                     End If
                             End Select
