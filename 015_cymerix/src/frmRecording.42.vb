@@ -393,9 +393,9 @@ Partial Public Class frmRecording
                         txtR6.Text = Format(dvShowUpdate(0)("RecNoOfRecord").ToString, "{0}")
 
                         ' A count of 0 means the booking ends on a date (opt1, msk3). Any other
-                        ' count means a fixed number of postings (opt0, txtR6). A DBNull count
-                        ' becomes "" and makes CDbl throw, which ends the load in the outer Catch.
-                        If CDbl(txtR6.Text) = 0 Then
+                        ' count means a fixed number of postings (opt0, txtR6). An empty count is
+                        ' read as 0.
+                        If Val(txtR6.Text) = 0 Then
                             If Not IsDBNull(dvShowUpdate(0)("RecValidUntil")) Then
                                 msk3.Text = Format(dvShowUpdate(0)("RecValidUntil"), globalvars.g_sDateFormat)
                             Else
