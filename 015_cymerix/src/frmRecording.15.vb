@@ -167,7 +167,7 @@ Partial Public Class frmRecording
                         e.KeyChar = VB.UCase(e.KeyChar)
                     End If
                 Case 3
-                    If txt3.SelectionStart = 0 And AscW(e.KeyChar) = "{0}" Then
+                    If txt3.SelectionStart = 0 And CStr(AscW(e.KeyChar)) = "{0}" Then
                         e.KeyChar = VB.Chr(0)
                     End If
             End Select
