@@ -122,7 +122,7 @@ Partial Public Class frmSingleBooking
         Try
             nIndex = F.GVal(sender.name)
             If nIndex = 1 Then
-                If txt1.SelectionStart = 0 And AscW(e.KeyChar) = "{0}" Then e.KeyChar = ""
+                If txt1.SelectionStart = 0 And CStr(AscW(e.KeyChar)) = "{0}" Then e.KeyChar = ""
             End If
             ' Fields without a Tag, and control characters such as backspace (below 32), pass
             ' through unfiltered.
