@@ -264,7 +264,7 @@ Partial Public Class frmRecurringDetails
         Try
             nIndex = CShort(F.GVal(sender.name))
             If nIndex = 3 Then
-                If txt3.SelectionStart = 0 And AscW(e.KeyChar) = "{0}" Then
+                If txt3.SelectionStart = 0 And CStr(AscW(e.KeyChar)) = "{0}" Then
                     e.KeyChar = Chr(0)
                 End If
             End If
