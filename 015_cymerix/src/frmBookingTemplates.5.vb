@@ -326,7 +326,7 @@ Partial Public Class frmBookingTemplates
         Dim Index As Short = F.GVal(CStr(sender.name))
         Try
             If Index = 3 Then
-                If txt3.SelectionStart = 0 And AscW(e.KeyChar) = "{0}" Then e.KeyChar = ""
+                If txt3.SelectionStart = 0 And CStr(AscW(e.KeyChar)) = "{0}" Then e.KeyChar = ""
             End If
             ' Fields without a Tag are not filtered. Control characters below 32, such as
             ' Backspace, always pass through unchanged.
