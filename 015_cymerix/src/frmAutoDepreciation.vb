@@ -109,7 +109,7 @@ Public Class frmAutoDepreciation
 
             ' Today's date is capped at the end of the active calendar year. When the previous
             ' year is active, both dates default to its last day.
-            dtToday = Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+            dtToday = Date.Today
             If globalVarsGL.g_nActYearCurrent Then ' current year is active
                 dtMax = globalVarsGL.g_dActCalEnd
             Else
