@@ -80,7 +80,7 @@ Partial Public Class frmBookingTemplates
     Private Sub InitDates()
         Try
             Dim CurrentDate, EndDate, StartDate As Date
-            CurrentDate = CDate(Format(Date.Parse(Now.ToShortDateString()), globalvars.g_sDateFormat))
+            CurrentDate = Date.Today
             If globalVarsGL.g_nActYearCurrent Then
                 EndDate = globalVarsGL.g_dActCalEnd
                 StartDate = globalVarsGL.g_dActCalStart
