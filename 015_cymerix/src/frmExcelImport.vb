@@ -140,7 +140,7 @@ Public Class frmExcelImport
                                                 ' what ValidateBookDate checks.
                                                 dEntryDate = oSheet.Cells(y, x).value
                                             Catch ex As Exception
-                                                dEntryDate = Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+                                                dEntryDate = Date.Today
                                             End Try
                                         ElseIf sField = "BkgAcctNum" Then
                                             sDebit = oSheet.Cells(y, x).value
@@ -408,7 +408,7 @@ Public Class frmExcelImport
                             Try
                                 ' Today is the reference date unless dtWhat has a positive OA
                                 ' value. An unset Date gives 0 and keeps today.
-                                dDate = Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+                                dDate = Date.Today
                             Catch
                                 dDate = Now().ToShortDateString
                             End Try
