@@ -262,7 +262,7 @@ Public Class frmFCTranslation
 
             ' Defaults both dates to today, but never later than the end of the active or previous
             ' calendar. If today is past that end, both fields show the calendar end.
-            dStartDate = Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+            dStartDate = Date.Today
             If globalVarsGL.g_nActYearCurrent = True Then
                 dCalEnd = globalVarsGL.g_dActCalEnd
             Else
