@@ -292,7 +292,7 @@ Partial Public Class frmRecording
 	Private Sub InitDates()
 		Try
 			
-			Dim dtDefaultDate As Date = CDate(Format(DateTime.Parse(Now.ToShortDateString), globalvars.g_sDateFormat))
+			Dim dtDefaultDate As Date = Date.Today
 			
 			Dim dtStartDate As Date
 			Dim dtEndDate As Date
