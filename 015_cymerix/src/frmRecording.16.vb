@@ -441,7 +441,7 @@ Partial Public Class frmRecording
             If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sHelpIndex, -1, 0) = True Then
                 ' The entry date defaults to today and is replaced by msk0 only when that text is
                 ' a valid date.
-                dEntryDate = CDate(Format(System.DateTime.Parse(Now.ToShortDateString), globalvars.g_sDateFormat))
+                dEntryDate = Date.Today
                 If IsDate(msk0.Text) Then dEntryDate = CDate(msk0.Text)
                 ' With ChkSingleOpen checked, the dialog is shown without clearing its grid or
                 ' setting totals, and nothing runs after it closes.
