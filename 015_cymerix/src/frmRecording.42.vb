@@ -40,7 +40,7 @@ Partial Public Class frmRecording
 
                 ' Defaults to today. It is replaced below only when the date mask of the active
                 ' mode (msk0 for mode 0, msk2 for mode 2) holds a valid date.
-                dDate = Format(System.DateTime.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+                dDate = Date.Today
                 If m_index = 0 Then
                     If IsDate(msk0.Text) Then
                         dDate = msk0.Text
