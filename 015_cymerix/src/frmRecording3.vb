@@ -480,7 +480,7 @@ Partial Public Class frmRecording
         Try
             ' The VAT date defaults to today and is replaced by msk2 when that box holds a valid
             ' date.
-            dVATDate = CDate(Format(DateTime.Parse(Now.ToShortDateString), globalvars.g_sDateFormat))
+            dVATDate = Date.Today
 
             If IsDate(msk2.Text) Then
                 dVATDate = CDate(msk2.Text)
