@@ -21,7 +21,7 @@ Partial Public Class frmRecurringDetails
 		Dim sTmp As String
 		
 		Try
-			datDate = CDate(Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat))
+			datDate = Date.Today
 			msk0.Text = Format(datDate, globalvars.g_sDateFormat)
 			
 			sTmp = GetDateMask()
@@ -46,7 +46,7 @@ Partial Public Class frmRecurringDetails
 		Dim datMax As Date
 		
 		Try
-			datStart = CDate(Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat))
+			datStart = Date.Today
 			
 			If globalVarsGL.g_nActYearCurrent Then
 				datMax = globalVarsGL.g_dActCalEnd
