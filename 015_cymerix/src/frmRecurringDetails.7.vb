@@ -97,7 +97,7 @@ Partial Public Class frmRecurringDetails
         Dim nFlag As Short
         Dim dDate As Date
         Try
-            dDate = CDate(Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat))
+            dDate = Date.Today
             ' Today's date applies unless msk0 holds a valid date.
             If IsDate(msk0.Text) Then dDate = CDate(msk0.Text)
             Select Case nWhat
