@@ -420,7 +420,7 @@ Partial Public Class frmSingleBooking
 
             ' The effective date is today clamped into the current or previous fiscal year, chosen
             ' by g_nActYearCurrent. Example: a date after the year end becomes the year end.
-            xDate = Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+            xDate = Date.Today
             If globalVarsGL.g_nActYearCurrent Then
                 If globalVarsGL.g_dActCalEnd < xDate Then
                     xDate = globalVarsGL.g_dActCalEnd
