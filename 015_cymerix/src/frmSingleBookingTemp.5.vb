@@ -388,7 +388,7 @@ Partial Public Class frmSingleBookingTemp
         Dim dt As Date, dt2 As Date, sTmp As String, dv1 As DataView = Nothing, i As Integer, bRet As Boolean
 
         Try
-            dt = Format(DateTime.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+            dt = Date.Today
 
             ' The reference date is today, clamped into the active calendar year or the previous
             ' one. Example: with the year ending on the 31st of December and today in January of
