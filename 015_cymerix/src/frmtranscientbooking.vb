@@ -93,7 +93,7 @@ Public Class frmTranscientBooking
     Private Sub InitDates()
 
         Dim dFrom, dTo As Date
-        Dim dDateToday As Date = Format(Date.Parse(Now.ToShortDateString), globalvars.g_sDateFormat)
+        Dim dDateToday As Date = Date.Today
 
         Try
 
