@@ -131,13 +131,15 @@ Partial Public Class frmSingleBooking
                                     nLine = 3
                                 Else
                                     nLine = 1
+                                    lq = False
                                 End If
 
                                 SBookSortedList.Add(0, Format$(drvolde.Item("BkgAcctNum").ToString, "{0}"))
                                 SBookSortedList.Add(1, Format$(drvolde.Item("BkgText").ToString, "{0}"))
-                                ' lq and sBkgDC are not reset per row, so a row without a VAT code
-                                ' keeps the values set by the last VAT row. With lq True it is
-                                ' placed on the debit side even when its own debit is zero.
+                                ' sBkgDC is not reset per row, so a row without a VAT code keeps
+                                ' the value set by the last VAT row. lq is cleared on such a row,
+                                ' so only a VAT row with lq True is placed on the debit side even
+                                ' when its own debit is zero.
                                 If ((g_DataFunctions.GetValue(drvolde.Item("BkgAmountDebit").ToString) <> 0) Or lq) Then
                                     ' On a VAT line sBkgDC has just been set to S or H in this
                                     ' pass.
