@@ -234,10 +234,18 @@ Partial Class frmRecording
                         ' first case and 81.00 in the second.
                         If F.Length(Format(CStr(.Item("BkgVATCode").ToString), "{0}")) > 0 Then
                             If .Item("BkgVATIncl") And (F.GVal(Format(.Item("BkgVouSeqVAT").ToString, "{0}")) > 0) Then
-                                dblDebitAmount = dblDebitAmount + g_DataFunctions.GetValue(Format(.Item("BkgVATBase").ToString, "{0}"), False)
+                                If dblCreditAmount <> 0 Then
+                                    dblCreditAmount = dblCreditAmount + g_DataFunctions.GetValue(Format(.Item("BkgVATBase").ToString, "{0}"), False)
+                                Else
+                                    dblDebitAmount = dblDebitAmount + g_DataFunctions.GetValue(Format(.Item("BkgVATBase").ToString, "{0}"), False)
+                                End If
                             End If
                             If Not .Item("BkgVATIncl") And Not (F.GVal(Format(.Item("BkgVouSeqVAT").ToString, "{0}")) > 0) Then
-                                dblDebitAmount = dblDebitAmount - g_DataFunctions.GetValue(CStr(.Item("BkgVATBase")), False)
+                                If dblCreditAmount <> 0 Then
+                                    dblCreditAmount = dblCreditAmount - g_DataFunctions.GetValue(CStr(.Item("BkgVATBase")), False)
+                                Else
+                                    dblDebitAmount = dblDebitAmount - g_DataFunctions.GetValue(CStr(.Item("BkgVATBase")), False)
+                                End If
                             End If
                         End If
 
