@@ -94,10 +94,18 @@ Partial Public Class frmRecording
                         ' with a VAT sequence shows 119 in txt4, and an exclusive line without one
                         ' shows 81.
                         If dvRecordselect.Item("BkgVATIncl") And F.GVal(Format(dvRecordselect.Item("BkgVouSeqVAT").ToString, "{0}")) > 0 Then
-                            dDebit += g_DataFunctions.GetValue(Format(dvRecordselect.Item("BkgVATBase").ToString, "{0}"), False)
+                            If dCredit <> 0 Then
+                                dCredit += g_DataFunctions.GetValue(Format(dvRecordselect.Item("BkgVATBase").ToString, "{0}"), False)
+                            Else
+                                dDebit += g_DataFunctions.GetValue(Format(dvRecordselect.Item("BkgVATBase").ToString, "{0}"), False)
+                            End If
                         End If
                         If Not dvRecordselect.Item("BkgVATIncl") And Not F.GVal(Format(dvRecordselect.Item("BkgVouSeqVAT").ToString, "{0}")) > 0 Then
-                            dDebit -= g_DataFunctions.GetValue(dvRecordselect.Item("BkgVATBase"), False)
+                            If dCredit <> 0 Then
+                                dCredit -= g_DataFunctions.GetValue(dvRecordselect.Item("BkgVATBase"), False)
+                            Else
+                                dDebit -= g_DataFunctions.GetValue(dvRecordselect.Item("BkgVATBase"), False)
+                            End If
                         End If
 
                     End If
