@@ -169,14 +169,22 @@ Partial Public Class frmRecording
                             If dAmount2 = False And dAmount = False Then
 
                             Else
-                                ' Only the debit figure is adjusted. With debit 100 and VAT base
-                                ' 19, a VAT-inclusive row with a VAT sequence gives 119. A row
-                                ' with neither gives 81. Mixed cases are left unchanged.
+                                ' The figure of the row's own side is adjusted. With debit 100
+                                ' and VAT base 19, a VAT-inclusive row with a VAT sequence gives
+                                ' 119. A row with neither gives 81. Mixed cases are left unchanged.
                                 If .Item("BkgVATIncl") And F.GVal(Format(.Item("BkgVouSeqVAT").ToString(), "{0}")) > 0 Then
-                                    dAmount2 += g_DataFunctions.GetValue(Format(.Item("BkgVATBase").ToString(), "{0}"), False)
+                                    If dAmount <> 0 Then
+                                        dAmount += g_DataFunctions.GetValue(Format(.Item("BkgVATBase").ToString(), "{0}"), False)
+                                    Else
+                                        dAmount2 += g_DataFunctions.GetValue(Format(.Item("BkgVATBase").ToString(), "{0}"), False)
+                                    End If
                                 End If
                                 If Not .Item("BkgVATIncl") And Not F.GVal(Format(.Item("BkgVouSeqVAT").ToString(), "{0}")) > 0 Then
-                                    dAmount2 -= g_DataFunctions.GetValue(CStr(.Item("BkgVATBase")), False)
+                                    If dAmount <> 0 Then
+                                        dAmount -= g_DataFunctions.GetValue(CStr(.Item("BkgVATBase")), False)
+                                    Else
+                                        dAmount2 -= g_DataFunctions.GetValue(CStr(.Item("BkgVATBase")), False)
+                                    End If
                                 End If
 
                             End If
