@@ -38,9 +38,10 @@ Partial Module modGLReportFunctions
                     End If
                 Next
             End If
-            ' Assigned only after the loop; an exception earlier makes the function return 0.
+            ' Assigned only after the loop; an exception earlier is passed on to the caller.
             ReturnIndexPreCC = nCount
         Catch ex As Exception
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -122,7 +123,7 @@ Partial Module modGLReportFunctions
         End Try
     End Function
     ''' <summary>
-    ''' Totals sCode over the print dialog's date range. Any exception makes it return 0.
+    ''' Totals sCode over the print dialog's date range. Any exception is passed on to the caller.
     ''' </summary>
     Private Function GetTurnOver(ByVal sCode As String) As Double
         Dim nDataValue As Double
@@ -140,7 +141,7 @@ Partial Module modGLReportFunctions
                 If globalVarsGL.g_nActYearCurrent = True Then
                     ' The Format-then-CDate round trip parses with the current culture.
                     ' g_sDateFormat must produce text CDate can read back, otherwise the
-                    ' conversion throws and the function returns 0.
+                    ' conversion throws and the error is passed on to the caller.
                     dStartDate = CDate(Format(globalVarsGL.g_dActCalStart, globalvars.g_sDateFormat))
                 Else
                     dStartDate = CDate(Format(globalVarsGL.g_dPrevCalStart, globalvars.g_sDateFormat))
@@ -168,6 +169,7 @@ Partial Module modGLReportFunctions
             End If
             GetTurnOver = nDataValue
         Catch ex As Exception
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -269,7 +271,7 @@ Partial Module modGLReportFunctions
                     vMainTable = BLLDF.ExecuteDataTable(1, sSQLString).DefaultView
                     If vMainTable.Count > 0 Then
                         dAcc_Code = 0
-                        ' A DBNull in any column passed through CStr throws and ends the loop.
+                        ' An exception in any row ends the loop.
                         ' Rows already added stay, and since the table is then no longer empty, a
                         ' later call will not add the rest.
                         For dAcc_Code = 0 To vMainTable.Count - 1
@@ -299,27 +301,27 @@ Partial Module modGLReportFunctions
                             oCreateutField1.SetSQLFields("Chavatcat", vMainTable.Item(dAcc_Code).Item("VatCat").ToString, 1)
                             oCreateutField1.SetSQLFields("Chadeprp", vMainTable.Item(dAcc_Code).Item("Depr").ToString, 0)
                             oCreateutField1.SetSQLFields("Chanumdep", vMainTable.Item(dAcc_Code).Item("Depr Account").ToString, 1)
-                            oCreateutField1.SetSQLFields("Chalock", CStr(vMainTable.Item(dAcc_Code).Item("Locked")), 3)
+                            oCreateutField1.SetSQLFields("Chalock", vMainTable.Item(dAcc_Code).Item("Locked").ToString, 3)
                             oCreateutField1.SetSQLFields("Chacomm1", sComment1, 1)
                             oCreateutField1.SetSQLFields("Chacomm2", sComment2, 1)
-                            oCreateutField1.SetSQLFields("ChaAllowFC", CStr(vMainTable.Item(dAcc_Code).Item("Allow FC")), 3)
+                            oCreateutField1.SetSQLFields("ChaAllowFC", vMainTable.Item(dAcc_Code).Item("Allow FC").ToString, 3)
                             oCreateutField1.SetSQLFields("ChaFCCode", vMainTable.Item(dAcc_Code).Item("FC Code").ToString, 1)
                             oCreateutField1.SetSQLFields("ChaDefaultGrp", sTmpCode, 1)
                             oCreateutField1.SetSQLFields("ChaSettAcct", vMainTable.Item(dAcc_Code).Item("Sett Account").ToString, 1)
                             oCreateutField1.SetSQLFields("Cost Center", vMainTable.Item(dAcc_Code).Item("Cost Center").ToString, 1)
-                            oCreateutField1.SetSQLFields("CC Needed", CStr(vMainTable.Item(dAcc_Code).Item("CC Needed")), 3)
-                            oCreateutField1.SetSQLFields("CC Fixed", CStr(vMainTable.Item(dAcc_Code).Item("CC Fixed")), 3)
-                            oCreateutField1.SetSQLFields("CC Not Allowed", CStr(vMainTable.Item(dAcc_Code).Item("CC Not Allowed")), 3)
+                            oCreateutField1.SetSQLFields("CC Needed", vMainTable.Item(dAcc_Code).Item("CC Needed").ToString, 3)
+                            oCreateutField1.SetSQLFields("CC Fixed", vMainTable.Item(dAcc_Code).Item("CC Fixed").ToString, 3)
+                            oCreateutField1.SetSQLFields("CC Not Allowed", vMainTable.Item(dAcc_Code).Item("CC Not Allowed").ToString, 3)
                             oCreateutField1.SetSQLFields("Cost Object", vMainTable.Item(dAcc_Code).Item("Cost Object").ToString, 1)
-                            oCreateutField1.SetSQLFields("CO Needed", CStr(vMainTable.Item(dAcc_Code).Item("CO Needed")), 3)
-                            oCreateutField1.SetSQLFields("CO Fixed", CStr(vMainTable.Item(dAcc_Code).Item("CO Fixed")), 3)
-                            oCreateutField1.SetSQLFields("CO Not Allowed", CStr(vMainTable.Item(dAcc_Code).Item("CO Not Allowed")), 3)
-                            oCreateutField1.SetSQLFields("Skip Flag", CStr(vMainTable.Item(dAcc_Code).Item("Skip Flag")), 3)
+                            oCreateutField1.SetSQLFields("CO Needed", vMainTable.Item(dAcc_Code).Item("CO Needed").ToString, 3)
+                            oCreateutField1.SetSQLFields("CO Fixed", vMainTable.Item(dAcc_Code).Item("CO Fixed").ToString, 3)
+                            oCreateutField1.SetSQLFields("CO Not Allowed", vMainTable.Item(dAcc_Code).Item("CO Not Allowed").ToString, 3)
+                            oCreateutField1.SetSQLFields("Skip Flag", vMainTable.Item(dAcc_Code).Item("Skip Flag").ToString, 3)
                             oCreateutField1.SetSQLFields("Date Entered", vMainTable.Item(dAcc_Code).Item("Date Entered").ToString, 2)
                             oCreateutField1.SetSQLFields("Entered By", vMainTable.Item(dAcc_Code).Item("Entered By").ToString, 1)
                             oCreateutField1.SetSQLFields("Date Updated", vMainTable.Item(dAcc_Code).Item("Date Updated").ToString, 2)
                             oCreateutField1.SetSQLFields("Updated By", vMainTable.Item(dAcc_Code).Item("Updated By").ToString, 1)
-                            oCreateutField1.SetSQLFields("Transcient", CStr(vMainTable.Item(dAcc_Code).Item("Transcient")), 3)
+                            oCreateutField1.SetSQLFields("Transcient", vMainTable.Item(dAcc_Code).Item("Transcient").ToString, 3)
                             oCreateutField1.SetSQLFields("LockedUntil", vMainTable.Item(dAcc_Code).Item("LockedUntil").ToString, 2)
                             oCreateutField1.SetSQLFields("Bruttogewinn", vMainTable.Item(dAcc_Code).Item("Bruttogewinn").ToString, 3)
 
@@ -416,11 +418,13 @@ Partial Module modGLReportFunctions
                             BLLDF.AddData(1, arrField, "MLGTree")
                         Next dAcc_Code
                     Else
-                        ' This relies on the MLG001 load adding at least one row. The second call
-                        ' comes back into this branch while MLG001 is still empty, so a chart with
-                        ' no rows of Type below 5 and Kind 4 keeps it recursing.
+                        ' The tree is rebuilt only if the MLG001 load added at least one row; a
+                        ' chart with no rows of Type below 5 and Kind 4 leaves MLGTree empty.
                         Call CheckMLGTreeAndMLG001(0)
-                        Call CheckMLGTreeAndMLG001(1)
+                        bExistMLG001 = FindADORecord(0, 1, vTable, "MLG001", "", "", "Chanum", False)
+                        If vTable.Count > 0 Then
+                            Call CheckMLGTreeAndMLG001(1)
+                        End If
                     End If
                 End If
             ElseIf nTable = 2 Then
@@ -443,8 +447,8 @@ Partial Module modGLReportFunctions
                             oCreateutField4.SetSQLFields("Chgclass", vMainTable.Item(dAcc_Code).Item("Class").ToString, 1)
                             oCreateutField4.SetSQLFields("Chggroup", vMainTable.Item(dAcc_Code).Item("Group").ToString, 1)
                             oCreateutField4.SetSQLFields("Chgsubgroup", vMainTable.Item(dAcc_Code).Item("Subgroup").ToString, 1)
-                            oCreateutField4.SetSQLFields("Chgvat", CStr(vMainTable.Item(dAcc_Code).Item("Vat Group Flag")), 3)
-                            oCreateutField4.SetSQLFields("Chgdepr", CStr(vMainTable.Item(dAcc_Code).Item("Depr Group Flag")), 3)
+                            oCreateutField4.SetSQLFields("Chgvat", vMainTable.Item(dAcc_Code).Item("Vat Group Flag").ToString, 3)
+                            oCreateutField4.SetSQLFields("Chgdepr", vMainTable.Item(dAcc_Code).Item("Depr Group Flag").ToString, 3)
                             oCreateutField4.SetSQLFields("Date Entered", vMainTable.Item(dAcc_Code).Item("Date Entered").ToString, 2)
                             oCreateutField4.SetSQLFields("Entered By", vMainTable.Item(dAcc_Code).Item("Entered By").ToString, 1)
                             oCreateutField4.SetSQLFields("Date Updated", vMainTable.Item(dAcc_Code).Item("Date Updated").ToString, 2)
