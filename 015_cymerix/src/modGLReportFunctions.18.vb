@@ -18,6 +18,7 @@ Partial Module modGLReportFunctions
         Dim oDataSet As New DataSet("My Dataset")
         Dim oTable_Header As New DataTable 'table for the rpt Header Info
         Dim bNoRecord As Boolean = False
+        Dim bBuildFailed As Boolean = False
         Dim oParamValues As ParameterValues
         Dim sExportPath As String = String.Empty
         Dim nCompanyTyp As Double
@@ -71,7 +72,7 @@ Partial Module modGLReportFunctions
                         sCostAccountingTableName &= "A"
                     Loop
                     sSql = "DROP TABLE dbo.[" & sCostAccountingTableName & "]"
-                    BLLDF.ExecuteSQL(1, sSql)
+                    If BLLDF.TableExists(1, sCostAccountingTableName) Then BLLDF.ExecuteSQL(1, sSql)
                     ' These column names must match the fields passed to SetSQLFields below.
                     sSql = "CREATE TABLE dbo.[" & sCostAccountingTableName & "] " &
                             "(Code nvarchar(10), Description nvarchar(70), KM_kst FLOAT, " &
@@ -85,6 +86,7 @@ Partial Module modGLReportFunctions
                     sCostAccountingTableName = CreateTemporaryTable("MLGCostAcct", 7, "")
                 End If
             Catch ex As Exception
+                bBuildFailed = True
             End Try
 
 
@@ -198,6 +200,7 @@ Partial Module modGLReportFunctions
                     Next
                 End If
             Catch ex As Exception
+                bBuildFailed = True
             End Try
 
             ' Only languages 1 and 4 load report text arrays. Language 1 needs them because the
@@ -264,6 +267,7 @@ Partial Module modGLReportFunctions
             oTable_Header.TableName = "MLGCostAcct"
             oDS.Merge(oTable_Header, True, MissingSchemaAction.AddWithKey)
         Catch ex As Exception
+            bBuildFailed = True
         Finally
             oTable_Header = Nothing
         End Try
@@ -273,9 +277,11 @@ Partial Module modGLReportFunctions
             rptDoc.SetDataSource(oDS)
 
         Catch ex As Exception
+            bBuildFailed = True
         End Try
 
         Try
+            If bBuildFailed Then Throw New InvalidOperationException("The report data could not be built.")
             If bPreview = 1 Then
                 frmPreview.crview.ReportSource = rptDoc
                 frmPreview.ShowDialog()
@@ -328,7 +334,7 @@ Partial Module modGLReportFunctions
             End If
 
         Catch exp As Exception
-            ' Any output failure ends up here. Exit Sub still runs the Finally block, so the
+            ' Any data build or output failure ends up here. Exit Sub still runs the Finally block, so the
             ' temporary tables are dropped on error too.
             MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information, DirectCast(globalvars, ixleNia.innConstants).APP_NET_TITLE)
             Exit Sub
@@ -336,6 +342,8 @@ Partial Module modGLReportFunctions
             ' Detaches the report from the preview before the temporary tables that back it are
             ' deleted.
             frmPreview.crview.Refresh()
+            rptDoc.Close()
+            rptDoc.Dispose()
             rptDoc = Nothing
             frmPreview.crview.ReportSource = rptDoc
             g_DataFunctionsDB.DeleteTempTables(DirectCast(globalvars, ixleNia.innDatabase).g_lCompanyNr.ToString & "7")
