@@ -111,6 +111,7 @@ Partial Module modGLReportFunctions
             ' Columns not in the GLXSD schema are dropped rather than added to it.
             GLXSDTemp.Merge(myTable, True, MissingSchemaAction.Ignore)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information, globalvars.g_sAppTitle)
         Finally
             myTable = Nothing
         End Try
@@ -165,6 +166,7 @@ Partial Module modGLReportFunctions
             GLXSDTemp.Merge(myTable, True, MissingSchemaAction.Ignore)
 
         Catch exLine As Exception
+            MsgBox(exLine.Message, MsgBoxStyle.Information, globalvars.g_sAppTitle)
         Finally
             myTable = Nothing
         End Try
@@ -179,6 +181,7 @@ Partial Module modGLReportFunctions
         Try
             objReport.SetDataSource(GLXSDTemp)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information, globalvars.g_sAppTitle)
         End Try
         Try
             If bPreview = True Then
@@ -198,6 +201,8 @@ Partial Module modGLReportFunctions
             ' This runs even after the error message and Exit Sub. The company number is joined as
             ' text, so company 12 gives "127".
             g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr & "7")
+            objReport.Close()
+            objReport.Dispose()
         End Try
         objReport = Nothing
     End Sub
