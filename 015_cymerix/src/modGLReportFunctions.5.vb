@@ -174,8 +174,8 @@ Partial Module modGLReportFunctions
         sPDFFile = String.Empty
         ggrXSD = New GLXSD
 
-        ' Any failure while building the data is swallowed. UB1 and UB2 were set to new empty
-        ' views beforehand, so the count test still runs and leads to message 389.
+        ' Any failure while building the data shows message 339, removes the temp tables and
+        ' leaves without building the report.
         Try
             ' The SQL Server path works on ## global temp tables. Every other database type gets
             ' per-company temp tables whose names come back from CreateTemporaryTable.
@@ -303,7 +303,9 @@ Partial Module modGLReportFunctions
             End If
 
         Catch e As Exception
-
+            MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
+            g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+            Exit Sub
         End Try
 
         ' "Or" evaluates both counts. Either view having rows is enough to build the report.
@@ -495,6 +497,8 @@ Partial Module modGLReportFunctions
                 ' The temp-table key is the company number followed by "7", matching the 7 passed
                 ' to CreateTemporaryTable. Example: company 12 gives "127".
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                a.Close()
+                a.Dispose()
 
             End Try
 
@@ -865,7 +869,11 @@ Partial Module modGLReportFunctions
                 ggrXSD.Merge(tb3, True, MissingSchemaAction.Ignore)
 
             Catch ex As Exception
-
+                MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
+                g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                a.Close()
+                a.Dispose()
+                Exit Sub
             Finally
                 tb3 = Nothing
             End Try
@@ -967,6 +975,8 @@ Partial Module modGLReportFunctions
                 ' The temp tables keyed by company number and "7" are removed on every exit from
                 ' the output step, including the SQL Server path.
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                a.Close()
+                a.Dispose()
 
             End Try
 
