@@ -80,8 +80,8 @@ Partial Module modGLReportFunctions
             boolArr = CheckVATPaidDate()
 
             ' Database type 1 uses "##" names, which SQL Server treats as global temporary
-            ' tables. Errors in this branch are swallowed, and the reads below then fail
-            ' inside their own Try blocks and merge nothing.
+            ' tables. An error in this branch shows message 339, drops the tables made so far
+            ' and leaves, since the caller shows nothing.
             If (g_nDatabaseType = 1) Then
                 Try
                     sTempTableNameSQL = CreateTemporaryTable("##MLGTemp_tblVAT3", 7, "")
@@ -93,6 +93,9 @@ Partial Module modGLReportFunctions
                     boolArr = frmPrintBox8GL.GetMWStSQL_Fixed(bOnlyChanges, sTempTableNameFixedSQL)
 
                 Catch excGL As Exception
+                    MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, CType(globalvars, ixleNia.innConstants).APP_NET_TITLE)
+                    g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr & "7")
+                    Exit Sub
                 End Try
 
             Else
@@ -105,6 +108,22 @@ Partial Module modGLReportFunctions
 
             End If
 
+            Dim sActTemptable As String
+            Dim sSubTemptable As String
+            Dim sFixedTemptable As String
+
+            '' ----------------------------------------------------------
+            If (g_nDatabaseType = 0) Then
+                sActTemptable = sTempTableName
+                sSubTemptable = sTempTableNameSub
+                sFixedTemptable = sTempTableNameFixed
+            Else
+                sActTemptable = sTempTableNameSQL
+                sSubTemptable = sTempTableNameSubSQL
+                sFixedTemptable = sTempTableNameFixedSQL
+            End If
+
+            Try
             ' A period starting in 2000 or earlier uses the layout from GetReportFilename(41,
             ' "GLR") if one is found; otherwise the template name stays.
             If Year(dFrom) <= 2000 Then
@@ -128,11 +147,11 @@ Partial Module modGLReportFunctions
                 LoadReportArrays1()
 
                 For Each oFormula In rep.DataDefinition.FormulaFields
+                    Try
 
                     sFieldname = oFormula.Name
                     ' A formula name shorter than three characters makes the Mid length
-                    ' negative. Mid then throws, and the outer Catch skips every remaining
-                    ' formula.
+                    ' negative. Mid then throws, and only that formula is skipped.
                     nRptField = Mid(sFieldname, 3, Len(sFieldname) - 3)
                     sFormulaName1 = Microsoft.VisualBasic.Left(sFieldname, 14)
                     ' Names starting with "Doc" take text labels. An empty result leaves the
@@ -226,6 +245,8 @@ Partial Module modGLReportFunctions
                                 End If
                         End Select
                     End If
+                    Catch excField As Exception
+                    End Try
                 Next
 
             Catch excGL As Exception
@@ -283,20 +304,6 @@ Partial Module modGLReportFunctions
             Dim sVoucherNumber As String = String.Empty
             Dim dvAcctNum As New DataView
 
-            Dim sActTemptable As String
-            Dim sSubTemptable As String
-            Dim sFixedTemptable As String
-
-            '' ----------------------------------------------------------
-            If (g_nDatabaseType = 0) Then
-                sActTemptable = sTempTableName
-                sSubTemptable = sTempTableNameSub
-                sFixedTemptable = sTempTableNameFixed
-            Else
-                sActTemptable = sTempTableNameSQL
-                sSubTemptable = sTempTableNameSubSQL
-                sFixedTemptable = sTempTableNameFixedSQL
-            End If
             ' Rows with a NULL or empty VAT code get the placeholder code "xx". A matching
             ' "xx" row is added to the MLG004 copy below, so these bookings still find a VAT
             ' category in the report.
@@ -326,9 +333,9 @@ Partial Module modGLReportFunctions
                     sVoucherNumber = dvVoucher.Item(lcount)("Bkgvoucher").ToString
 
                     sSQLCommand = "UPDATE " & sActTemptable & " SET " & sActTemptable & ".BkgVatBase = 0 "
-                    ' The voucher number is concatenated unquoted, so it must be numeric. This
-                    ' block has no Try, so a failing update leaves the Sub before the Finally
-                    ' that drops the temporary tables.
+                    ' The voucher number is concatenated unquoted, so it must be numeric. A
+                    ' failing update goes to the Catch below, whose Finally drops the
+                    ' temporary tables.
                     sSQLCommand = sSQLCommand & "WHERE (" & sActTemptable & ".Bkgvoucher = " & sVoucherNumber & " AND " _
                                    & sActTemptable & ".Bkgacctnum NOT IN " _
                                    & "(Select Bkgacctnum from " & sSubTemptable & " where " & sSubTemptable & ".bkgvoucher = " & sVoucherNumber & ")) "
@@ -356,7 +363,7 @@ Partial Module modGLReportFunctions
                 xmlGL.Merge(dt, True, MissingSchemaAction.Ignore)
 
             Catch excbll As Exception
-
+                Throw
             Finally
                 dt = Nothing
             End Try
@@ -368,6 +375,7 @@ Partial Module modGLReportFunctions
                 dt.TableName = "MLGAccounts"
                 xmlGL.Merge(dt, True, MissingSchemaAction.Ignore)
             Catch excGL As Exception
+                Throw
             Finally
                 dt = Nothing
             End Try
@@ -454,7 +462,6 @@ Partial Module modGLReportFunctions
             Catch excbll As Exception
             End Try
 
-            Try
 
                 ' bPreview selects the output: 1 preview, 2 default printer, 3 export and
                 ' open, 4 printer dialog. Any other value outputs nothing but still drops the
@@ -538,8 +545,8 @@ Partial Module modGLReportFunctions
 
                 End If
             Catch excbll As Exception
-                ' Any output failure shows message 339. The Finally still runs, so the
-                ' temporary tables are dropped before the Sub exits.
+                ' Any failure from the layout load to the output shows message 339. The
+                ' Finally still runs, so the temporary tables are dropped before the Sub exits.
                 MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, CType(globalvars, ixleNia.innConstants).APP_NET_TITLE)
                 Exit Sub
             Finally
@@ -555,6 +562,8 @@ Partial Module modGLReportFunctions
                 If BLLDF.TableExists(1, sFixedTemptable) Then
                     BLLDF.DeleteTable(1, sFixedTemptable)
                 End If
+                rep.Close()
+                rep.Dispose()
 
             End Try
             rep = Nothing
