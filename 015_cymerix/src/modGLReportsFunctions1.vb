@@ -448,10 +448,9 @@ Module modGLReportsFunctions1
             End If
 
 
-        Catch ex As Exception
-        Finally
-            ' This runs in Finally, so the result is True even when a step above raised.
+            ' Reached only when every step above ran, so a failure leaves the result False.
             GetTempBalance1SQL_RPT = True
+        Catch ex As Exception
         End Try
     End Function
     '!!!!!! ====================================================================
@@ -506,8 +505,8 @@ Module modGLReportsFunctions1
 
             ' This SELECT INTO only gives sTblName1 its columns; the rows are deleted straight
             ' after and refilled per account below. The table must not exist yet, because SELECT
-            ' INTO then raises and the outer Catch skips every later step while the result is
-            ' still True.
+            ' INTO then raises and the outer Catch skips every later step and the result is
+            ' False.
             sSQL = "SELECT DISTINCTROW " & smlg & ".Bkgacctnum, Sum(" & smlg & ".BkgamountDebit)AS SumOfSumOfBkgamountDebit, " & _
                 "Sum(" & smlg & ".BkgamountCredit) AS SumOfSumOfBkgamountCredit,Sum(" & smlg & ".BkgFCAmount) AS SumOfSumOfBkgFCAmount " & _
                 "INTO " & sTblName1 & " FROM " & smlg & " INNER JOIN MLG001 ON " & smlg & ".Bkgacctnum = MLG001.Chanum WHERE" & _
@@ -652,9 +651,8 @@ Module modGLReportsFunctions1
 
                 End If
             End If
-        Catch ex As Exception
-        Finally
             GetTempBalance_RPT = True
+        Catch ex As Exception
         End Try
     End Function
     '!!!!!! ====================================================================
@@ -1023,9 +1021,29 @@ Module modGLReportsFunctions1
 
                 If rsLoc.Count <> 0 Then
                     nAccountType = F.GVal(Format$(rsLoc.Item(0).Item("Chatype").ToString, "{0}"))
-                    ' Unlike GetStartBalanceSQL, accounts above type 2 keep the form's from date
-                    ' as the lower bound rather than the year start. Only types 1 and 2 are
-                    ' widened back.
+                    ' Unlike GetStartBalanceSQL, for a period total accounts above type 2 keep the
+                    ' form's from date as the lower bound rather than the year start. Only types 1
+                    ' and 2 are widened back.
+                    If nAccountType > 2 And bStartBalance = True Then
+                        If globalVarsGL.g_nActYearCurrent = True Then
+                            dFromDate = globalVarsGL.g_dActCalStart
+                        Else
+                            dFromDate = globalVarsGL.g_dPrevCalStart
+                        End If
+                        If bLedger = True Then
+                            If IsDate(frmRecording.mskS0.Text) = True Then
+                                dToDate = frmRecording.mskS0.Text
+                            Else
+                                dToDate = dFromDate
+                            End If
+                        Else
+                            If IsDate(frmPrintBox4GL.msk0.Text) = True Then
+                                dToDate = frmPrintBox4GL.msk0.Text
+                            Else
+                                dToDate = dFromDate
+                            End If
+                        End If
+                    End If
                     If nAccountType <= 2 Then
                         dFromDate = DateSerial(1900, 1, 1)
                         If bStartBalance = True Then
@@ -1093,7 +1111,7 @@ Module modGLReportsFunctions1
                         rsMLG005 = BLLDF.ExecuteDataTable(1, sSQL).DefaultView
                         If rsMLG005.Count > 0 Then
                             If bLedger = False Then
-                                If frmPrintBox4GL.chk3.Checked = True And rsLoc.Item(0).Item("ChaFCCode") <> "" Then
+                                If frmPrintBox4GL.chk3.Checked = True And rsLoc.Item(0).Item("ChaFCCode").ToString <> "" Then
                                     dAmount1 = dAmount1 + g_DataFunctions.GetValue(rsMLG005.Item(0).Item("SumOfBkgFCAmount").ToString, False)
 
                                 Else
@@ -1258,7 +1276,7 @@ Module modGLReportsFunctions1
                     nReportPtrs(7) = 8
                     nReportPtrs(8) = 33
                     nK = 8
-                    Call GetReportVarsLangGL(nReportPtrs, 7, 1)
+                    Call GetReportVarsLangGL(nReportPtrs, 8, 1)
                 Case 34
                     ReDim nReportPtrs(10)
                     nReportPtrs(1) = 74
@@ -1593,7 +1611,7 @@ OK_SetBkgVATpUsed:
                         "(MLD005.Debopcode = MLD005_1.Debvoucher) AND " & _
                         "(MLD005.Debcusnum = MLD005_1.Debcusnum)) WHERE " & _
                         "(((MLD005.Debopcode) Is Not Null Or (MLD005.Debopcode)<>'') AND " & _
-                        "((MLD005_1.Debbookcode) = False) AND ((MLG005T.[Entered By])='ARPRO') AND " & _
+                        "((MLD005_1.Debbookcode) = 0) AND ((MLG005T.[Entered By])='ARPRO') AND " & _
                         "((MLG005T.BkgVATPaidDate) Is Not Null Or (MLG005T.BkgVATPaidDate)<>''));"
 
 
