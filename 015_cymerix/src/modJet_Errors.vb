@@ -72,13 +72,11 @@ Module modJet_Errors
             ' for Cancel or Abort.
             Select Case nType
                 Case 1 '  Information (okonly)
-                    ' Exclamation is 48, the same icon value the other levels reach by adding
-                    ' Critical and Question. Only OK is offered, so n_Ret stays 2.
+                    ' Exclamation is 48. Only OK is offered, so n_Ret stays 2.
                     Resp = MsgBox(Message, MsgBoxStyle.Exclamation, "")
                 Case 2 ' Question (OKCANCEL)
-                    ' The icon flags Critical (16) and Question (32) sum to 48, the same value as
-                    ' Exclamation. The box style here is 1 + 48 = 49.
-                    Resp = MsgBox(Message, MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, "")
+                    ' The icon flag is Question (32). The box style here is 1 + 32 = 33.
+                    Resp = MsgBox(Message, MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "")
                     Select Case Resp
                         Case MsgBoxResult.Ok
                             n_Ret = 1
@@ -86,8 +84,8 @@ Module modJet_Errors
                             n_Ret = 3
                     End Select
                 Case 3 ' Warning (ABORTRETRYIGNORE)
-                    ' AbortRetryIgnore (2) plus the icon flags (48) gives 50.
-                    Resp = MsgBox(Message, MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Critical + MsgBoxStyle.Question, "")
+                    ' AbortRetryIgnore (2) plus Exclamation (48) gives 50.
+                    Resp = MsgBox(Message, MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Exclamation, "")
                     Select Case Resp
                         Case MsgBoxResult.Abort
                             n_Ret = 3
@@ -97,8 +95,8 @@ Module modJet_Errors
                             n_Ret = 2
                     End Select
                 Case 4 ' Error (YESNOCANCEL)
-                    ' YesNoCancel (3) plus the icon flags (48) gives 51.
-                    Resp = MsgBox(Message, MsgBoxStyle.YesNoCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, "")
+                    ' YesNoCancel (3) plus Critical (16) gives 19.
+                    Resp = MsgBox(Message, MsgBoxStyle.YesNoCancel + MsgBoxStyle.Critical, "")
                     Select Case Resp
                         Case MsgBoxResult.Yes
                             n_Ret = 1
@@ -109,9 +107,9 @@ Module modJet_Errors
                     End Select
                 Case 5 ' Warning (RETRYCANCEL)
                     ' OkCancel (1) Or YesNo (4) gives 5, which is the RetryCancel button set, so
-                    ' this box offers Retry and Cancel. Critical (16) and Question (32) add 48,
+                    ' this box offers Retry and Cancel. Exclamation adds 48,
                     ' giving 53 in all.
-                    Resp = MsgBox(Message, MsgBoxStyle.OkCancel Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "")
+                    Resp = MsgBox(Message, MsgBoxStyle.OkCancel Or MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "")
                     Select Case Resp
                         Case MsgBoxResult.Retry
                             n_Ret = 1
