@@ -445,7 +445,7 @@ Module modSFunctions
                                     If bIsVat2 Then
                                         sField = sField & "B"
                                     End If
-                                    If .Item(sField) = "" Then
+                                    If .Item(sField).ToString = "" Then
 
                                         If bIsVat2 Then
                                             lbl.Text = .Item("VattextB").ToString
@@ -583,9 +583,9 @@ Module modSFunctions
                     ShowLabels(ctl)
                 End If
                 sTemp = ""
-                ' A control name shorter than three characters throws here, and the catch then
-                ' skips the remaining controls at this level.
-                Select Case ctl.Name.Substring(0, 3)
+                ' A control name shorter than three characters gives a shorter prefix and matches
+                ' no case.
+                Select Case Left(ctl.Name, 3)
                     Case "cmd", "chk", "opt", "lbl", "grp", "tbp"
                         sWhat = ctl.Name
                         sTemp = ""
@@ -820,9 +820,10 @@ Module modSFunctions
                     Else
 
                         scWhereValues.Add(i, sTempArray(i * 2 + 1))
-                        ' Text values in the pair form are quoted only for database types 0 and 1.
-                        ' For other types the raw value goes into the criteria.
-                        If g_nDatabaseType = 1 Or g_nDatabaseType = 0 Then
+                        ' Text values in the pair form are quoted only for database types 0 and 1,
+                        ' and only for the SELECT. For other types, and as a procedure parameter,
+                        ' the raw value is used.
+                        If (g_nDatabaseType = 1 Or g_nDatabaseType = 0) And nProcedureType = 0 Then
 
                             sParamName = ""
                             sParamName = scWhereValues.Item(i)
@@ -979,9 +980,9 @@ Module modSFunctions
                                 DBType = System.Data.DbType.String
                             End If
                         End If
-                        sParamName = sParamName & "@" & scWhereFields(0).ToString
+                        sParamName = "@" & scWhereFields(0).ToString
 
-                        sParams(0) = objData.CreateParameter(sParamName, DBType, scWhereValues(0).ToString)
+                        sParams(0) = objData.CreateParameter(sParamName, DBType, sValues)
 
                         If Not bSPValue Then
 
@@ -1018,7 +1019,7 @@ Module modSFunctions
                                         DBType = System.Data.DbType.String
                                     End If
                                 End If
-                                sParamName = sParamName & "@" & scWhereFields(i).ToString
+                                sParamName = "@" & scWhereFields(i).ToString
 
                                 sParams(i) = objData.CreateParameter(sParamName, DBType, scWhereValues(i).ToString)
                             Next i
@@ -1149,8 +1150,9 @@ Module modSFunctions
         Try
             ' Length is converted to Boolean, so any open MDI child counts.
             If frmMain.MdiChildren.Length Then
-                frmMain.ActiveMdiChild.Close()
-                frmMain.ActiveMdiChild.Dispose()
+                Dim frmChild As System.Windows.Forms.Form = frmMain.ActiveMdiChild
+                frmChild.Close()
+                frmChild.Dispose()
                 frmMain.Update()
                 frmMain.SetButtonState()
             End If
@@ -2154,6 +2156,7 @@ Module modSFunctions
             Return True
         Catch e As Exception
         Finally
+            If conSchema IsNot Nothing Then conSchema.Close()
         End Try
     End Function
     Private Sub LoadMainTables()
