@@ -139,6 +139,7 @@ Module modSalesMain
                 ' PictureBox1.Tag is the login result. Any value other than "OK" counts as a
                 ' failed attempt.
                 If (frmAboutM.PictureBox1.Tag = "OK") Then
+                    strErrMess = ""
 
                     ' The file engine keeps the path from sMainMDB3. SQL engines replace it with
                     ' Catalog and Server.
@@ -481,7 +482,7 @@ Module modSalesMain
 
             vwData = BLLDF.ExecuteDataTable(0, sSQl).DefaultView
 
-            If IsNothing(vwData) Then
+            If vwData.Count = 0 Then
 
                 'Get the data fields to be added/updated
                 CLS = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
@@ -1581,11 +1582,15 @@ Module modSalesMain
 
                 arrWhere = Nothing
                 nField = 0
-                ' The update filters on Module alone, so every row of module 77 gets an empty
-                ' Path, not just report 1.
+                ' The update filters on Module and Report, so only report 1 of module 77 gets an
+                ' empty Path.
                 ReDim Preserve arrWhere(nField)
                 arrWhere(nField).Name = "Module"
                 arrWhere(nField).Value = " = " & lModule
+                nField = 1
+                ReDim Preserve arrWhere(nField)
+                arrWhere(nField).Name = "Report"
+                arrWhere(nField).Value = " = " & lReportNr
 
                 arrField = Nothing
                 arrField = CLS.GetSQLFields
