@@ -171,6 +171,7 @@ Public Class WebBridge
             httpWReq = CType(System.Net.WebRequest.Create(URL), System.Net.HttpWebRequest)
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Information, "Debug")
+            Throw
         End Try
         Dim pxy As System.Net.WebProxy = Nothing
         Dim uri As Uri = Nothing
@@ -234,10 +235,13 @@ Public Class WebBridge
         Dim reader As IO.StreamReader
 
         resp = req.GetResponse()
-        receiveStream = resp.GetResponseStream()
-        reader = New IO.StreamReader(receiveStream)
-
-        Return reader.ReadToEnd()
+        Using resp
+            receiveStream = resp.GetResponseStream()
+            reader = New IO.StreamReader(receiveStream)
+            Using reader
+                Return reader.ReadToEnd()
+            End Using
+        End Using
 
     End Function
 End Class
@@ -354,10 +358,13 @@ Public Class WebBridge1
         Dim reader As IO.StreamReader
 
         resp = req.GetResponse()
-        receiveStream = resp.GetResponseStream()
-        reader = New IO.StreamReader(receiveStream)
-
-        Return reader.ReadToEnd()
+        Using resp
+            receiveStream = resp.GetResponseStream()
+            reader = New IO.StreamReader(receiveStream)
+            Using reader
+                Return reader.ReadToEnd()
+            End Using
+        End Using
 
     End Function
 
