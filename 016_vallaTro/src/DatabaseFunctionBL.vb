@@ -215,7 +215,7 @@ Public Class DatabaseFunctionBL
             dsData = DAD.ExecuteDataSet(nWhat, sWhatSQL)
 
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return dsData.Tables(0)
@@ -238,7 +238,7 @@ Public Class DatabaseFunctionBL
             dsData = DAD.ExecuteDataSetSP(nWhat, sWhatSQL, cmdParms)
 
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return dsData.Tables(0)
@@ -297,7 +297,7 @@ Public Class DatabaseFunctionBL
             dsData = DAD.SelectDataSet(nWhat, arrFields, sTable, arrWhere, arrOrder)
 
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return dsData.Tables(0)
@@ -326,7 +326,7 @@ Public Class DatabaseFunctionBL
             dsData = DAD.SelectDataSet(nWhat, arrFields, sFrom, arrWhere, arrOrder)
 
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return dsData.Tables(0)
@@ -394,7 +394,7 @@ Public Class DatabaseFunctionBL
                 Return True
             End If
         Catch ex As Exception
-            Return True
+            Return False
         End Try
 
     End Function
@@ -414,7 +414,7 @@ Public Class DatabaseFunctionBL
                 Return True
             End If
         Catch ex As Exception
-            Return True
+            Return False
         End Try
 
     End Function
@@ -443,8 +443,8 @@ Public Class DatabaseFunctionBL
                 ' quotes.
                 If arrFields(i).Validate = True Then
                     If arrFields(i).bNum = True Then
-                        ' A non-numeric value makes CDbl throw, and the catch then returns a
-                        ' result based only on the flags set so far.
+                        ' A non-numeric value makes CDbl throw, and the catch then marks the
+                        ' record as failing.
                         If CDbl(arrFields(i).Value) = 0.0 Then
                             ' Zero is allowed on auto-increment fields.
                             If Not arrFields(i).AutoInc Then
@@ -495,7 +495,7 @@ Public Class DatabaseFunctionBL
             End If
 
         Catch ex As Exception
-
+            ValidData = True
         End Try
 
         ' The flag stays unset when every check passes. For example, one empty required field sets
