@@ -680,9 +680,6 @@ Partial Module modGLReportFunctions
                                                                             nAcc = nAcc + 1
                                                                         End If
                                                                     Else
-                                                                        If nPageNumber <> 1 Then
-                                                                            nEndPage = nEndPage + 1
-                                                                        End If
                                                                         ' Only accounts whose position in this list lies
                                                                         ' inside the page window [nP, nEndPage) are written.
                                                                         If l >= nP And l < nEndPage Then
@@ -1741,77 +1738,77 @@ NextRec:
                                                                 Case 0
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount1").ToString, False)
-                                                                        ' Here the share is added to the stored value and
-                                                                        ' the sum negated. With ULAmount1 at 100 and a share
-                                                                        ' of 30, the stored value becomes (100 + 30) × −1 =
-                                                                        ' −130.
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        ' The share is taken off the stored value, as in the
+                                                                        ' paged branch. With ULAmount1 at 100 and a share of
+                                                                        ' 30, the stored value becomes (30 + 100 × −1) × −1 =
+                                                                        ' 70.
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount1", dValue, 0)
                                                                 Case 1
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount2").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount2", dValue, 0)
                                                                 Case 2
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount3").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount3", dValue, 0)
                                                                 Case 3
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount4").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount4", dValue, 0)
                                                                 Case 4
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount5").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount5", dValue, 0)
                                                                 Case 5
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount6").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount6", dValue, 0)
                                                                 Case 6
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount7").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount7", dValue, 0)
                                                                 Case 7
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount8").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount8", dValue, 0)
                                                                 Case 8
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount9").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount9", dValue, 0)
                                                                 Case 9
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount10").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount10", dValue, 0)
                                                                 Case 10
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount11").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount11", dValue, 0)
                                                                 Case 11
                                                                     If oDataView7.Count > 0 Then
                                                                         dValue1 = g_DataFunctions.GetValue(oDataView7.Item(0).Item("ULAmount12").ToString, False)
-                                                                        dValue = (dValue1 + dValue) * -1
+                                                                        dValue = (dValue1 * -1 + dValue) * -1
                                                                     End If
                                                                     ctlCreateUtilities.SetSQLFields("ULAmount12", dValue, 0)
                                                             End Select
@@ -1945,7 +1942,7 @@ NextRec:
                                                                             nAcc4 = ReturnIndexCC(sAccMaster2)
                                                                             frmPrintBox9GL.CreateCostSharingDetails(sCC, sCOCS, 1, sMgMatrixTableCalc, nAcc4, dValue)
                                                                             ctlCreateUtilities = New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
-                                                                            strSQL = "SELECT * from [" & sMgMatrixTableNameUL & "];"
+                                                                            strSQL = "SELECT * from [" & sMgMatrixTableNameUL & "] where [" & sMgMatrixTableNameUL & "].CCShares = '" & Replace(sCC, "'", "''") & "';"
                                                                             oDataView7 = BLLDF.ExecuteDataTable(1, strSQL).DefaultView
                                                                             dValue1 = 0
                                                                             nD = 0
@@ -1954,10 +1951,10 @@ NextRec:
                                                                                 Case 0
                                                                                     If oDataView7.Count > 0 Then
                                                                                         For nD = 0 To oDataView7.Count - 1
-                                                                                            ' dValue1 collects the negated sum of this column
-                                                                                            ' over all UL rows, so the stored value is that sum
-                                                                                            ' minus the share. Example: rows holding 100 and 50
-                                                                                            ' with a share of 30 give dValue1 = −150, and (−150
+                                                                                            ' dValue1 collects the negated value of this column
+                                                                                            ' in the UL row keyed sCC, so the stored value is that
+                                                                                            ' value minus the share. Example: a row holding 150
+                                                                                            ' with a share of 30 gives dValue1 = −150, and (−150
                                                                                             ' + 30) × −1 = 120.
                                                                                             dValue2 = g_DataFunctions.GetValue(oDataView7.Item(nD).Item("ULAmount1").ToString, False)
                                                                                             dValue1 += dValue2 * -1
@@ -2070,6 +2067,10 @@ NextRec:
                     End If
                 Next
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
+                g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                MyInstitutions_RPT.Dispose()
+                Exit Sub
             End Try
             ' Setting FileName loads the report file. The formula fields and subreports below are
             ' read from it, so this must come first.
@@ -2365,6 +2366,8 @@ NextFormulaField:
                 ' above. It deletes the temporary tables identified by the company number followed
                 ' by "7".
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                MyInstitutions_RPT.Close()
+                MyInstitutions_RPT.Dispose()
             End Try
         End If
     End Sub
