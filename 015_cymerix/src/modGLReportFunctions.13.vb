@@ -131,8 +131,7 @@ Partial Module modGLReportFunctions
             sDateFrom = Format(m_DateStart, globalvars.g_sDateFormat)
             sDateTo = Format(m_DateEnd, globalvars.g_sDateFormat)
 
-            ' Every failure while the work tables are filled is swallowed here. The report is
-            ' still loaded and output with whatever rows were written before the failure.
+            ' A failure while the work tables are filled is shown, and no report is output.
             Try
 
                 ' Type 1 builds its work tables itself as ## tables, which every connection
@@ -1079,6 +1078,10 @@ Partial Module modGLReportFunctions
                 Next j
 
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
+                g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                rptDoc.Dispose()
+                Exit Sub
             End Try
 
             ' The report is loaded only after all the work tables are filled.
