@@ -91,8 +91,8 @@ Partial Module modGLReportFunctions
             'For MRR / YEAR ESTIMATE
             repDoc.FileName = sReportName
 
-            ' Any exception in this loop ends it quietly, leaving the remaining formula fields at
-            ' their design-time text while the report is still shown.
+            ' Any exception in this loop ends it with a message. The report is then built only to
+            ' delete the temporary tables, and is not shown, printed or exported.
             Try
                 For Each crFormulaField In repDoc.DataDefinition.FormulaFields
                     sSearchVal = crFormulaField.Name
@@ -172,15 +172,15 @@ Partial Module modGLReportFunctions
 
                                 Case "val_AOF15A"
 
-                                    ' CDbl raises on an empty or non-numeric entry, which also
-                                    ' ends the loop, so later fields stay unfilled.
-                                    lTaxBase1 = CDbl(frmPrintBox1PH.txt2.Text)
+                                    ' An empty box means no credit (0). CDbl raises on a
+                                    ' non-numeric entry, which ends the loop with a message.
+                                    lTaxBase1 = CDbl(If(Trim(frmPrintBox1PH.txt2.Text) = "", "0", frmPrintBox1PH.txt2.Text))
                                     crFormulaField.Text = CDbl(lTaxBase1)
 
 
                                 Case "val_AOF15B"
 
-                                    lTaxBase1 = CDbl(frmPrintBox1PH.txt3.Text)
+                                    lTaxBase1 = CDbl(If(Trim(frmPrintBox1PH.txt3.Text) = "", "0", frmPrintBox1PH.txt3.Text))
                                     crFormulaField.Text = CDbl(lTaxBase1)
 
 
@@ -253,7 +253,8 @@ Partial Module modGLReportFunctions
                 Next
 
             Catch Ex As Exception
-
+                MsgBox(Ex.Message, MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
+                bPreview = 0
             End Try
 
             Try
@@ -346,6 +347,8 @@ Partial Module modGLReportFunctions
                 ' This runs after preview, print or export, even when they fail. For company 12
                 ' the suffix passed is "127".
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                repDoc.Close()
+                repDoc.Dispose()
 
             End Try
         End If
@@ -412,11 +415,11 @@ Partial Module modGLReportFunctions
             End If
 
             ' The result is assigned only here, so an exception in any query drops the partial sum
-            ' and the function returns 0.
+            ' and is passed on to the caller.
             AmountCompensation = result
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
