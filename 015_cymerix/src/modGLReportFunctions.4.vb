@@ -828,7 +828,15 @@ Partial Friend Module modGLReportFunctions
                     Catch exc As Exception
 
                     End Try
+                    Try
+                        sSqlString = "DROP TABLE [" & sTempCostSharing & "]"
+                        BLLDF.ExecuteSQL(1, sSqlString)
+                    Catch exc As Exception
+
+                    End Try
                 End If
+                crxReportDocument.Close()
+                crxReportDocument.Dispose()
                 crxReportDocument = Nothing
                 ' The common temp table cleanup and the DeleteTable call run for every database
                 ' type.
