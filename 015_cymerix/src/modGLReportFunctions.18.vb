@@ -346,6 +346,8 @@ Partial Module modGLReportFunctions
             rptDoc.Dispose()
             rptDoc = Nothing
             frmPreview.crview.ReportSource = rptDoc
+            ' The "##" table of database type 1 is not listed for DeleteTempTables.
+            If g_nDatabaseType = 1 Then BLLDF.ExecuteSQL(1, "DROP TABLE dbo.[" & sCostAccountingTableName & "]")
             g_DataFunctionsDB.DeleteTempTables(DirectCast(globalvars, ixleNia.innDatabase).g_lCompanyNr.ToString & "7")
         End Try
         rptDoc = Nothing
