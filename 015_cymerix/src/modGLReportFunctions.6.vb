@@ -387,6 +387,8 @@ Partial Module modGLReportFunctions
                 ' The company's temporary tables are removed after every output mode, including
                 ' after a failure.
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr & "7")
+                crReportDocument.Close()
+                crReportDocument.Dispose()
 
             End Try
 
@@ -396,6 +398,7 @@ Partial Module modGLReportFunctions
             MsgBox(g_Messages.ShowMessage(389), MsgBoxStyle.Information, frmPrintBox3GL.Text)
             ' The temporary tables are also cleared when no template is chosen.
             g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr & "7")
+            crReportDocument.Dispose()
 
         End If
 
