@@ -47,7 +47,6 @@ Partial Module modGLReportFunctions
         tmpData = New DataView
         tmpQuer = New DataView
         ds_GL = New GLXSD 'This is Empty dataset
-        bPreview = True
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         sReportname = GetReportFilename(23, "GLR")
@@ -151,6 +150,8 @@ Partial Module modGLReportFunctions
             ' Runs after preview, print or a failed print, including the Exit Sub in the Catch. It
             ' drops the temporary tables keyed by the company number followed by 7.
             g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+            reportobj.Close()
+            reportobj.Dispose()
         End Try
         reportobj = Nothing
     End Sub
@@ -376,6 +377,20 @@ Partial Module modGLReportFunctions
                 sTo = "12/01/" & sYear
 
             Else
+                ' SQL Server reads the range below with CONVERT style 101, so the January-start
+                ' period is written month first from the underlying dates.
+                If g_nDatabaseType = 1 Then
+                    If blnFilter = True Then
+                        sFrom = Format(DateSerial(CInt(Val(sYear)), globalVarsGL.g_dActCalStart.Month, globalVarsGL.g_dActCalStart.Day), "MM\/dd\/yyyy")
+                        sTo = Format(DateSerial(CInt(Val(sYear)), globalVarsGL.g_dActCalEnd.Month, globalVarsGL.g_dActCalEnd.Day), "MM\/dd\/yyyy")
+                    ElseIf globalVarsGL.g_nActYearCurrent = True Then
+                        sFrom = Format(globalVarsGL.g_dActCalStart, "MM\/dd\/yyyy")
+                        sTo = Format(globalVarsGL.g_dActCalEnd, "MM\/dd\/yyyy")
+                    Else
+                        sFrom = Format(globalVarsGL.g_dPrevCalStart, "MM\/dd\/yyyy")
+                        sTo = Format(globalVarsGL.g_dPrevCalEnd, "MM\/dd\/yyyy")
+                    End If
+                End If
             End If
 
             'load data
@@ -546,6 +561,8 @@ Partial Module modGLReportFunctions
                 ' Runs on every exit from the output step, including the Exit Sub in the Catch,
                 ' and drops the temporary tables keyed by the company number followed by 7.
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                reportobj.Close()
+                reportobj.Dispose()
             End Try
         End If
     End Sub
