@@ -184,8 +184,8 @@ Partial Module modGLReportFunctions
                         Dim sDeliminator As String = String.Empty
 
 
-                        ' The spread always joins on BkgCO, whatever bIfCC says.
-                        sCode4 = "BkgCO"
+                        ' The spread joins on BkgCC or BkgCO, as bIfCC says.
+                        sCode4 = If(bIfCC, "BkgCC", "BkgCO")
 
                         If g_nDatabaseType = 1 Then
                             ' DISTINCT returns each account once, however many temp rows point at
@@ -822,6 +822,8 @@ Partial Module modGLReportFunctions
                 ' created with suffix 7 for this company. For example, company 12 gives the key
                 ' "127".
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                rptStatement.Close()
+                rptStatement.Dispose()
             End Try
 
         End If
