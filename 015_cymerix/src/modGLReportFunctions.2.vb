@@ -715,6 +715,8 @@ Partial Module modGLReportFunctions
 
         Finally
             frmPreview.crview.Refresh()
+            myReport.Close()
+            myReport.Dispose()
             myReport = Nothing
             frmPreview.crview.ReportSource = myReport
             ' Undoes the year switch made after reading the dates, so the next report sees the
