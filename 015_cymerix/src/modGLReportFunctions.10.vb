@@ -31,7 +31,6 @@ Partial Module modGLReportFunctions
 
 		GLXSD1 = New GLXSD
 
-		bPreview = True
 		ds = New DataSet("My Dataset")
 		sCoName = String.Empty
 
