@@ -154,6 +154,25 @@ Public Class ReportTests
         Assert.Equal({"1091 1540 300", "2291 0 40", "3491 0 1500", "4491 300 0"}, Mine(Rows(s, "tblTemp2", True, "Chanum", "SumOfBkgamountDebit", "SumOfBkgamountCredit")))
     End Sub
 
+    ' The balance sheet of a chart without ledger accounts (MLG001 empty, no Kind 4 account below
+    ' Type 5) is shown; the account tree is not rebuilt without end.
+    <Fact>
+    Public Sub BalanceSheetWithoutLedgerAccounts()
+        Prepare()
+        OnUi(Sub()
+                 Execute("SELECT * INTO MLG001Keep FROM MLG001") : Execute("DELETE FROM MLG001")
+                 Execute("UPDATE [Chart of Accounts] SET Kind = 40 WHERE Kind = 4")
+             End Sub)
+        Try
+            Assert.StartsWith("Report: " & sApp & "BALANCE.RPT", Run("cmd74", "frmPrintBox2GL", "cmd1", "msk1=12/31/2026"))
+        Finally
+            OnUi(Sub()
+                     Execute("UPDATE [Chart of Accounts] SET Kind = 4 WHERE Kind = 40")
+                     Execute("INSERT INTO MLG001 SELECT * FROM MLG001Keep") : Execute("DROP TABLE MLG001Keep")
+                 End Sub)
+        End Try
+    End Sub
+
     ' The filter set in frmApplyFilter (voucher 9103), an empty date.
     <Fact>
     Public Sub BalanceSheetFilterAndMessages()
