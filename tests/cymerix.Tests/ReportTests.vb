@@ -414,6 +414,33 @@ Public Class ReportTests
         End Try
     End Sub
 
+    ' 1601-E tax credits 15A/15B (txt2/txt3) left empty count as 0 and the report is shown; an
+    ' amount that is not a number gives a message and no report.
+    <Fact>
+    Public Sub MonthlyRemittanceReturnTaxCredits()
+        Prepare()
+        Dim sDir As String = Directory.CreateDirectory(Path.Combine(sRpt, "glr")).FullName, sOld As String = Nothing
+        OnUi(Sub()
+                 modDeclares.globalvars.g_bPH = True
+                 sOld = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
+                 Dim sFile As String = modDeclares.BLLDF.ExecuteDataTable(1, "SELECT [Text] FROM MLCTF WHERE Code = 'GLR63'").Rows(0)(0).ToString()
+                 File.WriteAllText(Path.Combine(sDir, Path.GetFileName(sFile.Replace("\", "/"))), "val_AOF15A" & vbLf & "val_AOF15B" & vbLf)
+                 modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sDir)
+             End Sub)
+        Try
+            Dim s As String = Run("cmd739", "frmPrintBox1PH", "cmd1", "opt1=True", "msk0=05.2026")
+            Assert.Contains("val_AOF15A = 0", s)
+            Assert.Contains("val_AOF15B = 0", s)
+            Assert.Null(Run("cmd739", "frmPrintBox1PH", "cmd1", "opt1=True", "msk0=05.2026", "txt2=1x"))
+            Assert.Single(Msgs)
+        Finally
+            OnUi(Sub()
+                     modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sOld)
+                     modDeclares.globalvars.g_bPH = False
+                 End Sub)
+        End Try
+    End Sub
+
     ' The tax base of a 30-day month (April) ends on its last day, whatever today's month: a
     ' booking on 1 May is not in it.
     <Fact>
