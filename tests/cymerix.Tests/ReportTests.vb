@@ -382,6 +382,29 @@ Public Class ReportTests
         Assert.Equal({"9103 3491 0 500 U8"}, Rows(s, "MLGTemp_tblVAT3", False, "Bkgvoucher", "Bkgacctnum", "BkgamountDebit", "BkgamountCredit", "BkgVATCode"))
     End Sub
 
+    ' VAT statement comparison whose layout has a formula of a two-letter name before C_Add_Title:
+    ' the additional title, typed with an apostrophe, is still filled, escaped once. The saved
+    ' account and code selections are left as they are.
+    <Fact>
+    Public Sub VATStatementComparisonTitleWithAnApostrophe()
+        Prepare()
+        Dim sDir As String = Directory.CreateDirectory(Path.Combine(sRpt, "glr8")).FullName, sOld As String = Nothing
+        OnUi(Sub()
+                 sOld = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
+                 Dim sFile As String = Path.GetFileName(modDeclares.BLLDF.ExecuteDataTable(1, "SELECT [Text] FROM MLCTF WHERE Code = 'GLR38'").Rows(0)(0).ToString().Replace("\", "/"))
+                 For Each sName As String In {sFile, LCase(sFile)}
+                     File.WriteAllText(Path.Combine(sDir, sName), "ID" & vbLf & "C_Add_Title" & vbLf)
+                 Next
+                 modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sDir)
+             End Sub)
+        Try
+            Dim s As String = Run("cmd724", "frmPrintBox8GL", "cmd0", "chk1=False", "chk3=False", "msk0=04/01/2026", "msk1=06/30/2026", "txt1=O'Brien")
+            Assert.EndsWith(" - O''Brien'", s.Replace(vbCr, "").Split(CChar(vbLf)).First(Function(l) l.StartsWith("C_Add_Title = ")))
+        Finally
+            OnUi(Sub() modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sOld))
+        End Try
+    End Sub
+
     ' VAT codes (cmd79 → ShowVATReport) and chart of accounts (cmd72 → ShowChartAcct).
     <Fact>
     Public Sub VATCodesAndChartOfAccounts()
