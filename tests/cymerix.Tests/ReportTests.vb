@@ -264,6 +264,25 @@ Public Class ReportTests
         Assert.Empty(Msgs)
     End Sub
 
+    ' The ledger's opening balance (GetStartBalance) at 1 July with trial bookings and FC shown
+    ' (chk0, chk3): the bank, without currency, up to the date; purchases (type 3) from the year start.
+    <Fact>
+    Public Sub LedgerStartBalanceBeforeThePeriod()
+        Prepare()
+        Dim d As New List(Of Double)
+        OnUi(Sub()
+                 Dim f As frmPrintBox4GL = Global.cymerix.My.MyProject.Forms.frmPrintBox4GL
+                 f.msk0.Text = "07/01/2026" : f.msk1.Text = "12/31/2026" : f.chk0.Checked = True : f.chk3.Checked = True
+                 Try
+                     d.Add(modGLReportsFunctions1.GetStartBalance("1091", True, False))
+                     d.Add(modGLReportsFunctions1.GetStartBalance("4491", True, False))
+                 Finally
+                     f.Dispose()
+                 End Try
+             End Sub)
+        Assert.Equal(New Double() {1240, 300}, d)
+    End Sub
+
     ' G/L journal (cmd723 → frmGLJournal → ShowGLJournal) of vouchers 9101 to 9103, exported
     ' as PDF into the LLTempPath folder.
     <Fact>
