@@ -67,4 +67,46 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    ' At each company start CreateReportCard empties the Path of report 1 (VAT statement) of
+    ' module 77; other reports of module 77 keep theirs.
+    <Fact>
+    Public Sub ReportCardKeepsOtherReportPaths()
+        Start()
+        OnUi(Sub()
+                 Dim db = modDeclares.BLLDF
+                 Dim sPath As String = db.ExecuteDataTable(1, "SELECT Path FROM [Report Names] WHERE [Module] = 77 AND Report = 1").Rows(0)(0).ToString()
+                 Try
+                     db.ExecuteSQL(1, "INSERT INTO [Report Names] ([Module], Report, Name, Path) VALUES (77, 2, 'T5', 'kept')")
+                     CreateReportCard()
+                     Assert.Equal("kept", db.ExecuteDataTable(1, "SELECT Path FROM [Report Names] WHERE Name = 'T5'").Rows(0)(0).ToString())
+                 Finally
+                     db.ExecuteSQL(1, "DELETE FROM [Report Names] WHERE Name = 'T5'")
+                     db.ExecuteSQL(1, "UPDATE [Report Names] SET Path = '" & sPath & "' WHERE [Module] = 77 AND Report = 1")
+                 End Try
+             End Sub)
+    End Sub
+
+    ' ShowLabels translates the captions of a form from the language file; a control without a
+    ' name (made at run time) does not stop the ones after it.
+    <Fact>
+    Public Sub ShowLabelsPassesUnnamedControl()
+        Start()
+        OnUi(Sub()
+                 Dim g = modDeclares.globalvars, sLng As String = g.g_sFrmLngFile
+                 Dim sFile As String = Path.Combine(Folder, "T5.FL")
+                 File.WriteAllText(sFile, "[frmT5]" & vbCrLf & "lblT5=Translated" & vbCrLf)
+                 Dim f As New Windows.Forms.Form With {.Name = "frmT5"}, lbl As New Windows.Forms.Label With {.Name = "lblT5"}
+                 f.Controls.Add(New Windows.Forms.TextBox)
+                 f.Controls.Add(lbl)
+                 Try
+                     g.g_sFrmLngFile = sFile
+                     ShowLabels(f)
+                 Finally
+                     g.g_sFrmLngFile = sLng
+                     f.Dispose()
+                 End Try
+                 Assert.Equal("Translated", lbl.Text)
+             End Sub)
+    End Sub
+
 End Class
