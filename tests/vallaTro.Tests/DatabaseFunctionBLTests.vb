@@ -58,4 +58,14 @@ Public Class DatabaseFunctionBLTests
         Assert.True(BL.DeleteTable(1, "[Open Items]"))
         Assert.False(BL.TableExists(1, "Open Items"))
     End Sub
+
+    <Fact>
+    Public Sub FailedQueriesAreNotHidden()
+        ' A failed existence check fails the record, and a failed read throws its own error.
+        Dim f = Fields("Name", "'Smith'")
+        Assert.False(BL.ValidData(1, True, "SELECT * FROM [Missing]", f))
+        Assert.False(BL.AddDataWithValidation(1, f, "Missing", "SELECT * FROM [Missing]"))
+        Dim ex = Record.Exception(Sub() BL.ExecuteDataTable(1, "SELECT * FROM [Missing]"))
+        Assert.NotNull(ex) : Assert.IsNotType(Of IndexOutOfRangeException)(ex)
+    End Sub
 End Class
