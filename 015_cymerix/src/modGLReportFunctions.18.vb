@@ -72,7 +72,7 @@ Partial Module modGLReportFunctions
                         sCostAccountingTableName &= "A"
                     Loop
                     sSql = "DROP TABLE dbo.[" & sCostAccountingTableName & "]"
-                    If BLLDF.TableExists(1, sCostAccountingTableName) Then BLLDF.ExecuteSQL(1, sSql)
+                    BLLDF.ExecuteSQL(1, sSql)
                     ' These column names must match the fields passed to SetSQLFields below.
                     sSql = "CREATE TABLE dbo.[" & sCostAccountingTableName & "] " &
                             "(Code nvarchar(10), Description nvarchar(70), KM_kst FLOAT, " &
