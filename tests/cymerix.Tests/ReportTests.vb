@@ -141,6 +141,22 @@ Public Class ReportTests
         Return a.Where(Function(r) r.Contains("91 ")).ToArray()
     End Function
 
+    ' Points GLRPTFiles at the folder sFolder of the report folder, which gets a layout of the GL
+    ' report sCode (also under its name in lower case) holding the given formula names. Returns
+    ' the old setting.
+    Private Shared Function UseLayout(ByVal sCode As String, ByVal sFolder As String, ParamArray formulas() As String) As String
+        Dim sDir As String = Directory.CreateDirectory(Path.Combine(sRpt, sFolder)).FullName, sOld As String = Nothing
+        OnUi(Sub()
+                 sOld = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
+                 Dim sFile As String = Path.GetFileName(modDeclares.BLLDF.ExecuteDataTable(1, "SELECT [Text] FROM MLCTF WHERE Code = '" & sCode & "'").Rows(0)(0).ToString().Replace("\", "/"))
+                 For Each sName As String In {sFile, LCase(sFile)}
+                     File.WriteAllText(Path.Combine(sDir, sName), String.Join(vbLf, formulas) & vbLf)
+                 Next
+                 modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sDir)
+             End Sub)
+        Return sOld
+    End Function
+
     ' Balance sheet and income sheet (cmd74/cmd75 → frmPrintBox2GL → ShowBalance): the sums per
     ' account up to the date, without and with the trial bookings.
     <Fact>
@@ -322,13 +338,7 @@ Public Class ReportTests
     <Fact>
     Public Sub CostCentreStatementTitleWithAnApostrophe()
         Prepare()
-        Dim sDir As String = Directory.CreateDirectory(Path.Combine(sRpt, "glr")).FullName, sOld As String = Nothing
-        OnUi(Sub()
-                 sOld = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
-                 Dim sFile As String = modDeclares.BLLDF.ExecuteDataTable(1, "SELECT [Text] FROM MLCTF WHERE Code = 'GLR43'").Rows(0)(0).ToString()
-                 File.WriteAllText(Path.Combine(sDir, Path.GetFileName(sFile.Replace("\", "/"))), "C_Add_Title" & vbLf)
-                 modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sDir)
-             End Sub)
+        Dim sOld As String = UseLayout("GLR43", "glr", "C_Add_Title")
         Try
             Dim s As String = Run("cmd711", "frmPrintBox6GL", "cmd0", "msk0=01/01/2026", "msk1=12/31/2026", "txt0=O'Brien")
             Assert.Contains("C_Add_Title = 'O''Brien'", s)
@@ -407,15 +417,7 @@ Public Class ReportTests
     <Fact>
     Public Sub VATStatementComparisonTitleWithAnApostrophe()
         Prepare()
-        Dim sDir As String = Directory.CreateDirectory(Path.Combine(sRpt, "glr8")).FullName, sOld As String = Nothing
-        OnUi(Sub()
-                 sOld = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
-                 Dim sFile As String = Path.GetFileName(modDeclares.BLLDF.ExecuteDataTable(1, "SELECT [Text] FROM MLCTF WHERE Code = 'GLR38'").Rows(0)(0).ToString().Replace("\", "/"))
-                 For Each sName As String In {sFile, LCase(sFile)}
-                     File.WriteAllText(Path.Combine(sDir, sName), "ID" & vbLf & "C_Add_Title" & vbLf)
-                 Next
-                 modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sDir)
-             End Sub)
+        Dim sOld As String = UseLayout("GLR38", "glr8", "ID", "C_Add_Title")
         Try
             Dim s As String = Run("cmd724", "frmPrintBox8GL", "cmd0", "chk1=False", "chk3=False", "msk0=04/01/2026", "msk1=06/30/2026", "txt1=O'Brien")
             Assert.EndsWith(" - O''Brien'", s.Replace(vbCr, "").Split(CChar(vbLf)).First(Function(l) l.StartsWith("C_Add_Title = ")))
@@ -461,14 +463,8 @@ Public Class ReportTests
     <Fact>
     Public Sub MonthlyRemittanceReturnTaxCredits()
         Prepare()
-        Dim sDir As String = Directory.CreateDirectory(Path.Combine(sRpt, "glr")).FullName, sOld As String = Nothing
-        OnUi(Sub()
-                 modDeclares.globalvars.g_bPH = True
-                 sOld = modDeclares.profile.ReadProfileString("Path Settings", "GLRPTFiles", "")
-                 Dim sFile As String = modDeclares.BLLDF.ExecuteDataTable(1, "SELECT [Text] FROM MLCTF WHERE Code = 'GLR63'").Rows(0)(0).ToString()
-                 File.WriteAllText(Path.Combine(sDir, Path.GetFileName(sFile.Replace("\", "/"))), "val_AOF15A" & vbLf & "val_AOF15B" & vbLf)
-                 modDeclares.profile.SaveProfileString("Path Settings", "GLRPTFiles", sDir)
-             End Sub)
+        Dim sOld As String = UseLayout("GLR63", "glr", "val_AOF15A", "val_AOF15B")
+        OnUi(Sub() modDeclares.globalvars.g_bPH = True)
         Try
             Dim s As String = Run("cmd739", "frmPrintBox1PH", "cmd1", "opt1=True", "msk0=05.2026")
             Assert.Contains("val_AOF15A = 0", s)
