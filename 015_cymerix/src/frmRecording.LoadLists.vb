@@ -10,7 +10,7 @@ Partial Public Class frmRecording
 
     Private Sub LoadTable(ByVal bAllowFC As Boolean, ByVal sFCCode As String)
 
-        Dim sText As String, Dim_Renamed_Renamed As DataRowView, bDeactivate As Boolean, bAllow As Boolean, dv As New DataView
+        Dim sText As String, drvRow As DataRowView, bDeactivate As Boolean, bAllow As Boolean, dv As New DataView
         Dim I As Integer, sFC As String
 
         bDeactivate = False
@@ -33,10 +33,10 @@ Partial Public Class frmRecording
             bDeactivate = FindADORecord(0, 1, dv, "MLG001", "", "", "Chanum ASC", False) ' (0,1,..) means get info from attached database.
             If dv.Count > 0 Then
                 For I = 0 To dv.Count - 1
-                    Dim_Renamed_Renamed = dv.Item(I)
+                    drvRow = dv.Item(I)
                     Try
                         ' Find if account is deactivated
-                        bDeactivate = g_DataFunctions.GetBoolean(Dim_Renamed_Renamed.Item("Deactivate").ToString)
+                        bDeactivate = g_DataFunctions.GetBoolean(drvRow.Item("Deactivate").ToString)
                     Catch Ex As Exception
                         ' If the Deactivate column cannot be read, the account counts as active
                         ' and stays eligible.
@@ -44,13 +44,13 @@ Partial Public Class frmRecording
                     End Try
                     ' Deactivated accounts never reach either list.
                     If Not bDeactivate Then
-                        bAllow = Dim_Renamed_Renamed.Item("ChaAllowFC")
+                        bAllow = drvRow.Item("ChaAllowFC")
                         If bAllow Then
                             ' In bFinancialLite mode, accounts that allow foreign currency are
                             ' never listed.
                             If Not globalvars.bFinancialLite Then
                                 ' Find if account is assigned to FC Code
-                                sFC = Format(Dim_Renamed_Renamed.Item("ChaFCCode").ToString, "{0}")
+                                sFC = Format(drvRow.Item("ChaFCCode").ToString, "{0}")
                                 ' Option Compare Text makes sFCCode = sFC case-insensitive.
                                 ' Besides bShownAll, an FC-allowed account is listed when neither
                                 ' code is set, when only the requested code is set, when only the
@@ -58,28 +58,28 @@ Partial Public Class frmRecording
                                 ' match.
                                 If bShownAll Or (F.Length(sFCCode) = 0 And F.Length(sFC) = 0) Or (F.Length(sFCCode) > 0 And F.Length(sFC) = 0 And bAllow) Or (F.Length(sFC) > 0 And F.Length(sFCCode) = 0 And bAllowFC) Or (F.Length(sFCCode) > 0 And F.Length(sFC) > 0 And sFCCode = sFC) Then
                                     ' Show it !
-                                    sText = Format(Dim_Renamed_Renamed.Item("Chanum").ToString, "{0}")
-                                    sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("Chatext").ToString, "{0}")
+                                    sText = Format(drvRow.Item("Chanum").ToString, "{0}")
+                                    sText = sText & vbTab & Format(drvRow.Item("Chatext").ToString, "{0}")
                                     lst0.Items.Add(sText)
                                     lstSB0.Items.Add(sText) 'SB
                                 End If
                             End If
                         Else
                             ' Find if account is assigned to FC Code
-                            sFC = Format(Dim_Renamed_Renamed.Item("ChaFCCode").ToString, "{0}")
+                            sFC = Format(drvRow.Item("ChaFCCode").ToString, "{0}")
                             ' Here bAllow is False, so its term never holds. Without bShownAll, an
                             ' account with no FC code of its own is hidden whenever an FC code is
                             ' requested.
                             If bShownAll Or (F.Length(sFCCode) = 0 And F.Length(sFC) = 0) Or (F.Length(sFCCode) > 0 And F.Length(sFC) = 0 And bAllow) Or (F.Length(sFC) > 0 And F.Length(sFCCode) = 0 And bAllowFC) Or (F.Length(sFCCode) > 0 And F.Length(sFC) > 0 And sFCCode = sFC) Then
                                 ' Show it !
-                                sText = Format(Dim_Renamed_Renamed.Item("Chanum").ToString, "{0}")
-                                sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("Chatext").ToString, "{0}")
+                                sText = Format(drvRow.Item("Chanum").ToString, "{0}")
+                                sText = sText & vbTab & Format(drvRow.Item("Chatext").ToString, "{0}")
                                 lst0.Items.Add(sText)
                                 lstSB0.Items.Add(sText) 'SB
                             End If
                         End If
                     End If
-                    Dim_Renamed_Renamed = Nothing
+                    drvRow = Nothing
                 Next I
             End If
 
@@ -211,7 +211,7 @@ Partial Public Class frmRecording
     Private Sub LoadcboTable0()
 
         Dim dv As New DataView
-        Dim sText As String, Dim_Renamed_Renamed As DataRowView
+        Dim sText As String, drvRow As DataRowView
 
         Dim I As Integer, bDeactivate As Boolean
 
@@ -226,11 +226,11 @@ Partial Public Class frmRecording
             bDeactivate = FindADORecord(0, 1, dv, "BookingGroups", "", "", "", False) ' (0,1,..) means get info from attached database.
             If dv.Count > 0 Then
                 For I = 0 To dv.Count - 1
-                    Dim_Renamed_Renamed = dv.Item(I)
-                    sText = Format(Dim_Renamed_Renamed.Item("GroupCode").ToString, "{0}")
+                    drvRow = dv.Item(I)
+                    sText = Format(drvRow.Item("GroupCode").ToString, "{0}")
                     cbo0.Items.Add(sText)
                     cbo4.Items.Add(sText)
-                    Dim_Renamed_Renamed = Nothing
+                    drvRow = Nothing
                 Next
                 If cbo0.Items.Count > 0 Then
                     ' The preferred group is kept in Tag and restored after the reload.
@@ -280,7 +280,7 @@ Partial Public Class frmRecording
     Private Sub LoadBookingTemplates()
 
         Dim dv As New DataView
-        Dim sText As String, Dim_Renamed_Renamed As DataRowView
+        Dim sText As String, drvRow As DataRowView
 
         Dim I As Integer, bDeactivate As Boolean
 
@@ -291,25 +291,25 @@ Partial Public Class frmRecording
             bDeactivate = FindADORecord(0, 1, dv, "BookingTemplates", "", "", "", False) ' (0,1,..) means get info from attached database.
             If dv.Count > 0 Then
                 For I = 0 To dv.Count - 1
-                    Dim_Renamed_Renamed = dv.Item(I)
+                    drvRow = dv.Item(I)
                     ' Templates with DIV as debit or credit account go only to lstSB6. All others
                     ' go only to lst6. Under Option Compare Text, "div" matches as well.
-                    If Not Format(Dim_Renamed_Renamed.Item("BkgDebit").ToString, "{0}") = "DIV" And Not Format(Dim_Renamed_Renamed.Item("BkgCredit").ToString, "{0}") = "DIV" Then
-                        sText = Format(Dim_Renamed_Renamed.Item("Nr").ToString, "{0}")
-                        sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("BkgDebit").ToString, "{0}")
-                        sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("BkgCredit").ToString, "{0}")
-                        sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("BkgText").ToString, "{0}")
+                    If Not Format(drvRow.Item("BkgDebit").ToString, "{0}") = "DIV" And Not Format(drvRow.Item("BkgCredit").ToString, "{0}") = "DIV" Then
+                        sText = Format(drvRow.Item("Nr").ToString, "{0}")
+                        sText = sText & vbTab & Format(drvRow.Item("BkgDebit").ToString, "{0}")
+                        sText = sText & vbTab & Format(drvRow.Item("BkgCredit").ToString, "{0}")
+                        sText = sText & vbTab & Format(drvRow.Item("BkgText").ToString, "{0}")
 
                         lst6.Items.Add(sText) 'SB
                     Else
-                        sText = Format(Dim_Renamed_Renamed.Item("Nr").ToString, "{0}")
-                        sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("BkgDebit").ToString, "{0}")
-                        sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("BkgCredit").ToString, "{0}")
-                        sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("BkgText").ToString, "{0}")
+                        sText = Format(drvRow.Item("Nr").ToString, "{0}")
+                        sText = sText & vbTab & Format(drvRow.Item("BkgDebit").ToString, "{0}")
+                        sText = sText & vbTab & Format(drvRow.Item("BkgCredit").ToString, "{0}")
+                        sText = sText & vbTab & Format(drvRow.Item("BkgText").ToString, "{0}")
 
                         lstSB6.Items.Add(sText) 'SB
                     End If
-                    Dim_Renamed_Renamed = Nothing
+                    drvRow = Nothing
                 Next I
             End If
 
@@ -325,7 +325,7 @@ Partial Public Class frmRecording
         ' 
         ' Parameters:  None
         ' Returns:     Nothing
-        Dim dv As New DataView, sText As String, Dim_Renamed_Renamed As DataRowView, bOK As Boolean, dDate As Date, sDate As Date
+        Dim dv As New DataView, sText As String, drvRow As DataRowView, bOK As Boolean, dDate As Date, sDate As Date
         Dim bDeactivate As Boolean, sFC As String, sAuto As String, nCount As Integer
 
         Try
@@ -347,22 +347,22 @@ Partial Public Class frmRecording
 
             If dv.Count > 0 Then
                 For nCount = 0 To dv.Count - 1
-                    Dim_Renamed_Renamed = dv.Item(nCount)
-                    sAuto = Format(Dim_Renamed_Renamed.Item("Vattext").ToString, "{0}")
+                    drvRow = dv.Item(nCount)
+                    sAuto = Format(drvRow.Item("Vattext").ToString, "{0}")
                     ' Once Vatdate2 is on or before the reference date, the VAT category shows
                     ' VattextB instead of Vattext. A row with no valid Vatdate2 always keeps
                     ' Vattext.
-                    If IsDate(Dim_Renamed_Renamed.Item("Vatdate2")) Then
-                        dDate = CDate(Dim_Renamed_Renamed.Item("Vatdate2"))
+                    If IsDate(drvRow.Item("Vatdate2")) Then
+                        dDate = CDate(drvRow.Item("Vatdate2"))
                         If dDate <= sDate Then
-                            sAuto = Format(Dim_Renamed_Renamed.Item("VattextB").ToString, "{0}")
+                            sAuto = Format(drvRow.Item("VattextB").ToString, "{0}")
                         End If
                     End If
-                    sText = Format(Dim_Renamed_Renamed.Item("VATCat").ToString, "{0}")
+                    sText = Format(drvRow.Item("VATCat").ToString, "{0}")
                     sText = sText & vbTab & sAuto
                     lst3.Items.Add(sText)
                     lstSB3.Items.Add(sText) 'SB
-                    Dim_Renamed_Renamed = Nothing
+                    drvRow = Nothing
                 Next nCount
             End If
         Catch Ex As Exception
@@ -375,7 +375,7 @@ Partial Public Class frmRecording
 
     Private Sub LoadcboTable1()
 
-        Dim dv As New DataView, sText As String, Dim_Renamed_Renamed As DataRowView, I As Short, bDeactivate As Boolean
+        Dim dv As New DataView, sText As String, drvRow As DataRowView, I As Short, bDeactivate As Boolean
 
         Try
             cbo1.Items.Clear()
@@ -388,12 +388,12 @@ Partial Public Class frmRecording
             bDeactivate = FindADORecord(0, 0, dv, "Currencies", "", "", "", False)
             If dv.Count Then
                 For I = 0 To dv.Count - 1
-                    Dim_Renamed_Renamed = dv.Item(I)
-                    sText = Format(Dim_Renamed_Renamed.Item("Currency").ToString, "{0}")
+                    drvRow = dv.Item(I)
+                    sText = Format(drvRow.Item("Currency").ToString, "{0}")
                     cbo1.Items.Add(sText)
                     cbo2.Items.Add(sText)
                     cbo5.Items.Add(sText)
-                    Dim_Renamed_Renamed = Nothing
+                    drvRow = Nothing
                 Next I
             End If
         Catch Ex As Exception
@@ -403,7 +403,7 @@ Partial Public Class frmRecording
 
     Private Function LoadListTable(ByVal nWhatList As Short, ByVal nWhatType As Short) As Boolean
 
-        Dim dv As New DataView, sSQL As String, Dim_Renamed_Renamed As DataRowView, sText As String
+        Dim dv As New DataView, sSQL As String, drvRow As DataRowView, sText As String
         Dim I As Integer
 
         Try
@@ -421,9 +421,9 @@ Partial Public Class frmRecording
             End If
             If dv.Count > 0 Then
                 For I = 0 To dv.Count - 1
-                    Dim_Renamed_Renamed = dv.Item(I)
-                    sText = Format(Dim_Renamed_Renamed.Item("Code").ToString, "{0}")
-                    sText = sText & vbTab & Format(Dim_Renamed_Renamed.Item("Description").ToString, "{0}")
+                    drvRow = dv.Item(I)
+                    sText = Format(drvRow.Item("Code").ToString, "{0}")
+                    sText = sText & vbTab & Format(drvRow.Item("Description").ToString, "{0}")
                     If nWhatList = 4 Then
                         lst4.Items.Add(sText)
                         lstSB4.Items.Add(sText) 'SB
@@ -431,7 +431,7 @@ Partial Public Class frmRecording
                         lst5.Items.Add(sText)
                         lstSB5.Items.Add(sText) 'SB
                     End If
-                    Dim_Renamed_Renamed = Nothing
+                    drvRow = Nothing
                 Next I
             End If
 
