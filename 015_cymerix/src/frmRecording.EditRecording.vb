@@ -297,7 +297,7 @@ Partial Public Class frmRecording
                                     txt6.Text = Format(dVATBase, "Standard")
 
 
-                                    ' Holds the VAT base. cmd1_Click resets it to 0 after a rate
+                                    ' Holds the VAT base. cmd12_Click resets it to 0 after a rate
                                     ' recalculation.
                                     lblAmounts.Tag = dVATBase
 
@@ -578,7 +578,7 @@ Skip:
     ''' Recalculates the local amount as currency amount times rate: 100 at 1.2500 gives 125.00.
     ''' This only happens while the currency flag is set and cbo0 is enabled.
     ''' </summary>
-    Private Sub cmd1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd12.Click
+    Private Sub cmd12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd12.Click
         Try
             If globalVarsGL.bFCFlag And cbo0.Enabled Then
                 bExchRate = True
