@@ -31,7 +31,7 @@ Partial Module modGLReportFunctions
         Dim dtGLReport As System.Data.DataTable = New DataTable()
         Dim ds As DataSet = New DataSet("My Dataset")
         Dim dsGLReport As fennoNex.DbCompanyHelperDA
-        Dim Form01 As GLXSD
+        Dim dsReport As GLXSD
         Dim datStart As Date
         Dim datEnd As Date
         Dim nIsInIsOut As Boolean
@@ -70,7 +70,7 @@ Partial Module modGLReportFunctions
         Dim sFilename As String = String.Empty
         Dim sReportSelection As String = String.Empty
 
-        Form01 = New GLXSD()
+        dsReport = New GLXSD()
 
         ' The template path is taken from the form, and an empty path skips the whole report.
         Dim sVar1 As String = Format(frmPrintBox3GL.lblTemplate.Text, "{0}")
@@ -268,7 +268,7 @@ Partial Module modGLReportFunctions
                     ' GLXSD. Columns that are not in that schema are dropped by
                     ' MissingSchemaAction.Ignore.
                     dtGLReport.TableName = "Temp_tblVAT3"
-                    Form01.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
+                    dsReport.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
                 Catch ex As Exception
 
                 Finally
@@ -282,7 +282,7 @@ Partial Module modGLReportFunctions
                     dtGLReport = BLLDF.ExecuteDataTable(1, sTempSQL)
                     dtGLReport.TableName = "Temp_tblVAT3"
 
-                    Form01.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
+                    dsReport.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
                 Catch ex As Exception
 
                 Finally
@@ -297,7 +297,7 @@ Partial Module modGLReportFunctions
                 dtGLReport = BLLDF.ExecuteDataTable(1, sTempSQL)
                 dtGLReport.TableName = "MLG004"
 
-                Form01.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
+                dsReport.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
             Catch ex As Exception
 
             Finally
@@ -311,7 +311,7 @@ Partial Module modGLReportFunctions
                 dtGLReport = BLLDF.ExecuteDataTable(1, sTempSQL)
                 dtGLReport.TableName = "MLG001"
 
-                Form01.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
+                dsReport.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
             Catch ex As Exception
 
             Finally
@@ -322,8 +322,8 @@ Partial Module modGLReportFunctions
             Try
                 ' The main report and the PerAccount subreport are bound to the same dataset,
                 ' after all tables have been merged.
-                crReportDocument.SetDataSource(Form01)
-                crReportDocument.Subreports("PerAccount").SetDataSource(Form01)
+                crReportDocument.SetDataSource(dsReport)
+                crReportDocument.Subreports("PerAccount").SetDataSource(dsReport)
             Catch ex As Exception
 
             End Try
