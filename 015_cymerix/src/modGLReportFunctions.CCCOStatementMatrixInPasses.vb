@@ -24,7 +24,7 @@ Partial Module modGLReportFunctions
     ''' </summary>
     Sub ShowCCCOStatementMatrix_2(ByVal bPreview As Short, Optional ByVal nExport As Short = 0, Optional ByVal sExFile As String = "", Optional ByVal nStart As Integer = 0, Optional ByVal nEnd As Integer = 0, Optional ByVal bFlagTill As Boolean = False, Optional ByVal nPageNumber As Integer = 1)
         Dim bBreakLoop As Boolean
-        Dim MyInstitutions_RPT As New ReportDocument
+        Dim rptDoc As New ReportDocument
         Dim dAmount As Double
         Dim tDataSet As DataSet
         Dim dPercent, dPercent1 As Double
@@ -2069,12 +2069,12 @@ NextRec:
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
-                MyInstitutions_RPT.Dispose()
+                rptDoc.Dispose()
                 Exit Sub
             End Try
             ' Setting FileName loads the report file. The formula fields and subreports below are
             ' read from it, so this must come first.
-            MyInstitutions_RPT.FileName = sReportFilename
+            rptDoc.FileName = sReportFilename
 
             Try
                 Dim sText2, sTextTemp As String
@@ -2082,7 +2082,7 @@ NextRec:
                 ' any field is filled.
                 nReportPtrs = Nothing
                 LoadReportArrays1()
-                For Each oField In MyInstitutions_RPT.DataDefinition.FormulaFields
+                For Each oField In rptDoc.DataDefinition.FormulaFields
                     sText = oField.Name
                     sText3 = Mid(sText, 3, Len(sText) - 3)
                     sTextTemp = Left(sText, 14)
@@ -2268,7 +2268,7 @@ NextFormulaField:
                 Finally
                     tDataTable = Nothing
                 End Try
-                MyInstitutions_RPT.Subreports("preCC").SetDataSource(gxDataSet)
+                rptDoc.Subreports("preCC").SetDataSource(gxDataSet)
             End If
             Try
                 tDataTable = New DataTable
@@ -2297,15 +2297,15 @@ NextFormulaField:
             Try
                 ' The main report and its "COStatement" subreport are given the same dataset,
                 ' which holds every table merged above.
-                MyInstitutions_RPT.SetDataSource(gxDataSet)
-                MyInstitutions_RPT.Subreports("COStatement").SetDataSource(gxDataSet)
+                rptDoc.SetDataSource(gxDataSet)
+                rptDoc.Subreports("COStatement").SetDataSource(gxDataSet)
             Catch ex As Exception
             End Try
             Try
                 ' bPreview values other than 1 to 4 produce no output; the temporary tables are
                 ' still removed in the Finally.
                 If bPreview = 1 Then
-                    frmPreview.crview.ReportSource = MyInstitutions_RPT
+                    frmPreview.crview.ReportSource = rptDoc
                     ' ShowDialog is modal, so the temporary tables are dropped only after the user
                     ' closes the preview. Dispose releases the form; the next use of frmPreview
                     ' gets a new default instance.
@@ -2314,7 +2314,7 @@ NextFormulaField:
                 ElseIf bPreview = 2 Then
                     ' Prints one copy, not collated; a start page and end page of 0 print all
                     ' pages.
-                    MyInstitutions_RPT.PrintToPrinter(1, False, 0, 0)
+                    rptDoc.PrintToPrinter(1, False, 0, 0)
                 ElseIf bPreview = 3 Then
                     Dim oExportType As CrystalDecisions.Shared.ExportFormatType
                     ' nExport must be 0 to 5. Values 4 and 5 both write ".html", in HTML 3.2 and
@@ -2339,7 +2339,7 @@ NextFormulaField:
                             oExportType = CrystalDecisions.Shared.ExportFormatType.HTML40
                             sExportFileName = sExFile & ".html"
                     End Select
-                    MyInstitutions_RPT.ExportToDisk(oExportType, sExportFileName)
+                    rptDoc.ExportToDisk(oExportType, sExportFileName)
                     ' The exported file is opened with the program associated with its extension;
                     ' if that fails, the Catch shows message 339.
                     Process.Start(sExportFileName)
@@ -2351,8 +2351,8 @@ NextFormulaField:
                         ' The printer chosen in the dialog is applied before printing, and copies,
                         ' collation and page range come from the same dialog. Cancelling the
                         ' dialog prints nothing.
-                        MyInstitutions_RPT.PrintOptions.PrinterName = PrintDialog1.PrinterSettings.PrinterName
-                        MyInstitutions_RPT.PrintToPrinter(PrintDialog1.PrinterSettings.Copies, PrintDialog1.PrinterSettings.Collate, PrintDialog1.PrinterSettings.FromPage, PrintDialog1.PrinterSettings.ToPage)
+                        rptDoc.PrintOptions.PrinterName = PrintDialog1.PrinterSettings.PrinterName
+                        rptDoc.PrintToPrinter(PrintDialog1.PrinterSettings.Copies, PrintDialog1.PrinterSettings.Collate, PrintDialog1.PrinterSettings.FromPage, PrintDialog1.PrinterSettings.ToPage)
                     End If
                     PrintDialog1.Dispose()
                 End If
@@ -2366,8 +2366,8 @@ NextFormulaField:
                 ' above. It deletes the temporary tables identified by the company number followed
                 ' by "7".
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
-                MyInstitutions_RPT.Close()
-                MyInstitutions_RPT.Dispose()
+                rptDoc.Close()
+                rptDoc.Dispose()
             End Try
         End If
     End Sub

@@ -10,7 +10,7 @@ Partial Module modGLReportFunctions
     ''' neither view has rows, message 389 is shown and no report is produced.
     ''' </summary>
     Public Sub ShowUnbalanced(ByVal bPreview As Short, Optional ByVal nExport As Short = 0, Optional ByVal sExFile As String = "")
-        Dim a As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim rptDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument
         Dim ds As New DataSet("My Dataset")
         Dim dbComp As fennoNex.DbCompanyHelperDA
         Dim ggrXSD As GLXSD
@@ -313,7 +313,7 @@ Partial Module modGLReportFunctions
 
             ' Report template 42 from the GLR set.
             Filenames = GetReportFilename(42, "GLR")
-            a.FileName = Filenames
+            rptDoc.FileName = Filenames
 
             Try
                 ' VB cases do not fall through. DN, GR, FR and SP therefore load no label arrays,
@@ -334,7 +334,7 @@ Partial Module modGLReportFunctions
 
                 ' Formula fields whose names start with "Doc" get label text. Fields starting with
                 ' "Co" are filled by SendValues. All other fields keep what the template defines.
-                For Each fField In a.DataDefinition.FormulaFields
+                For Each fField In rptDoc.DataDefinition.FormulaFields
                     sReportFile = fField.Name
                     sFill = Mid$(sReportFile, 3, Len(sReportFile) - 3)
                     sFillName1 = Left$(sReportFile, 14)
@@ -414,7 +414,7 @@ Partial Module modGLReportFunctions
             Try
                 ' The data source is bound after every merge so that the report sees all the
                 ' merged tables.
-                a.SetDataSource(ggrXSD)
+                rptDoc.SetDataSource(ggrXSD)
             Catch ex As Exception
 
             End Try
@@ -423,14 +423,14 @@ Partial Module modGLReportFunctions
 
                 If bPreview = PREVIEW Then
 
-                    frmPreview.crview.ReportSource = a
+                    frmPreview.crview.ReportSource = rptDoc
                     frmPreview.ShowDialog()
                     frmPreview.Dispose()
 
                 ElseIf bPreview = PRINT_REP Then
 
                     ' In Crystal's PrintToPrinter, start and end page 0 mean all pages.
-                    a.PrintToPrinter(1, False, CInt(0), CInt(0))
+                    rptDoc.PrintToPrinter(1, False, CInt(0), CInt(0))
 
                 ElseIf bPreview = EXPORT_TO_DISK Then
 
@@ -467,7 +467,7 @@ Partial Module modGLReportFunctions
 
                     End Select
 
-                    a.ExportToDisk(export_dialog, sPDFFile)
+                    rptDoc.ExportToDisk(export_dialog, sPDFFile)
                     ' The exported file is opened with the program registered for its extension.
                     Process.Start(sPDFFile)
 
@@ -478,8 +478,8 @@ Partial Module modGLReportFunctions
                     If (print_dialog.ShowDialog() = DialogResult.OK) Then
                         ' The printer name must be set before PrintToPrinter, otherwise the report
                         ' goes to its default printer.
-                        a.PrintOptions.PrinterName = print_dialog.PrinterSettings.PrinterName
-                        a.PrintToPrinter(print_dialog.PrinterSettings.Copies, print_dialog.PrinterSettings.Collate, print_dialog.PrinterSettings.FromPage, print_dialog.PrinterSettings.ToPage)
+                        rptDoc.PrintOptions.PrinterName = print_dialog.PrinterSettings.PrinterName
+                        rptDoc.PrintToPrinter(print_dialog.PrinterSettings.Copies, print_dialog.PrinterSettings.Collate, print_dialog.PrinterSettings.FromPage, print_dialog.PrinterSettings.ToPage)
                     End If
                     print_dialog.Dispose()
 
@@ -497,12 +497,12 @@ Partial Module modGLReportFunctions
                 ' The temp-table key is the company number followed by "7", matching the 7 passed
                 ' to CreateTemporaryTable. Example: company 12 gives "127".
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
-                a.Close()
-                a.Dispose()
+                rptDoc.Close()
+                rptDoc.Dispose()
 
             End Try
 
-            a = Nothing
+            rptDoc = Nothing
 
         Else
             MsgBox(g_Messages.ShowMessage(389), MsgBoxStyle.Information, frmPrintBox5GL.Text)
@@ -519,7 +519,7 @@ Partial Module modGLReportFunctions
     ''' message is shown.
     ''' </summary>
     Public Sub ShowGLJournal(ByVal bPreview As Short, Optional ByVal nExport As Short = 0, Optional ByVal sExFile As String = "")
-        Dim a As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim rptDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument
         Dim ds As New DataSet("My Dataset")
         Dim dbComp As fennoNex.DbCompanyHelperDA
         Dim ggrXSD As GLXSD
@@ -738,7 +738,7 @@ Partial Module modGLReportFunctions
             Filenames = GetReportFilename(3, "GLR")
             frmGLJournal.lblTemplate.Text = Filenames
         End If
-        a.FileName = Filenames
+        rptDoc.FileName = Filenames
 
         If Filenames <> "" Then
 
@@ -780,7 +780,7 @@ Partial Module modGLReportFunctions
                     Case SP
                 End Select
 
-                For Each fField In a.DataDefinition.FormulaFields
+                For Each fField In rptDoc.DataDefinition.FormulaFields
                     sReportFile = fField.Name
                     sFill = Mid$(sReportFile, 3, Len(sReportFile) - 3)
                     sFillName1 = Left$(sReportFile, 14)
@@ -871,8 +871,8 @@ Partial Module modGLReportFunctions
             Catch ex As Exception
                 MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
-                a.Close()
-                a.Dispose()
+                rptDoc.Close()
+                rptDoc.Dispose()
                 Exit Sub
             Finally
                 tb3 = Nothing
@@ -898,7 +898,7 @@ Partial Module modGLReportFunctions
             ' Report and DataSource
             '---------------------------
             Try
-                a.SetDataSource(ggrXSD)
+                rptDoc.SetDataSource(ggrXSD)
             Catch ex As Exception
 
             End Try
@@ -907,13 +907,13 @@ Partial Module modGLReportFunctions
 
                 If bPreview = PREVIEW Then
 
-                    frmPreview.crview.ReportSource = a
+                    frmPreview.crview.ReportSource = rptDoc
                     frmPreview.ShowDialog()
                     frmPreview.Dispose()
 
                 ElseIf bPreview = PRINT_REP Then
 
-                    a.PrintToPrinter(1, False, CInt(0), CInt(0))
+                    rptDoc.PrintToPrinter(1, False, CInt(0), CInt(0))
 
                 ElseIf bPreview = EXPORT_TO_DISK Then
 
@@ -945,7 +945,7 @@ Partial Module modGLReportFunctions
 
                     End Select
 
-                    a.ExportToDisk(export_dialog, sPDFFile)
+                    rptDoc.ExportToDisk(export_dialog, sPDFFile)
                     Process.Start(sPDFFile)
 
                 ElseIf bPreview = SHOW_PRINT_DLG Then
@@ -953,8 +953,8 @@ Partial Module modGLReportFunctions
                     print_dialog = New PrintDialog
                     print_dialog.Document = New Printing.PrintDocument
                     If (print_dialog.ShowDialog() = DialogResult.OK) Then
-                        a.PrintOptions.PrinterName = print_dialog.PrinterSettings.PrinterName
-                        a.PrintToPrinter(print_dialog.PrinterSettings.Copies, print_dialog.PrinterSettings.Collate, print_dialog.PrinterSettings.FromPage, print_dialog.PrinterSettings.ToPage)
+                        rptDoc.PrintOptions.PrinterName = print_dialog.PrinterSettings.PrinterName
+                        rptDoc.PrintToPrinter(print_dialog.PrinterSettings.Copies, print_dialog.PrinterSettings.Collate, print_dialog.PrinterSettings.FromPage, print_dialog.PrinterSettings.ToPage)
                     End If
                     print_dialog.Dispose()
 
@@ -975,12 +975,12 @@ Partial Module modGLReportFunctions
                 ' The temp tables keyed by company number and "7" are removed on every exit from
                 ' the output step, including the SQL Server path.
                 g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
-                a.Close()
-                a.Dispose()
+                rptDoc.Close()
+                rptDoc.Dispose()
 
             End Try
 
-            a = Nothing
+            rptDoc = Nothing
 
         End If
 
