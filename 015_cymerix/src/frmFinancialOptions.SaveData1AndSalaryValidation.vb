@@ -242,7 +242,7 @@ Partial Public Class frmFinancialOptions
                         str = Split(sID, " ")
                         nID = CStr(str(0).ToString) 'nID
                     Else
-                        nID = CStr(sID)
+                        nID = sID
                     End If
                     If IsNumeric(nID) Then
                         If F.GVal(nID) <> 0 Then

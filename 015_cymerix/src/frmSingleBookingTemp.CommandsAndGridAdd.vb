@@ -392,8 +392,8 @@ Partial Public Class frmSingleBookingTemp
                 DelAllRecords()
             End If
             ' Save is enabled here on the local-currency differences alone.
-            m_uvSBook.DebitDf = CStr(Format(m_uvSBook.DebitDf, "Standard"))
-            m_uvSBook.CreditDf = CStr(Format(m_uvSBook.CreditDf, "Standard"))
+            m_uvSBook.DebitDf = Format(m_uvSBook.DebitDf, "Standard")
+            m_uvSBook.CreditDf = Format(m_uvSBook.CreditDf, "Standard")
             cmd1.Enabled = CBool(m_uvSBook.DebitDf = 0 And m_uvSBook.CreditDf = 0)
         Catch ex
             utError.nErrorCode = Err.Number

@@ -93,7 +93,7 @@ Partial Module modGLReportFunctions
                     boolArr = frmPrintBox8GL.GetMWStSQL_Fixed(bOnlyChanges, sTempTableNameFixedSQL)
 
                 Catch excGL As Exception
-                    MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, CType(globalvars, ixleNia.innConstants).APP_NET_TITLE)
+                    MsgBox(g_Messages.ShowMessage(339), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, globalvars.APP_NET_TITLE)
                     g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr & "7")
                     Exit Sub
                 End Try
