@@ -54,7 +54,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [float];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -103,7 +103,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [nvarchar](2);"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "Orddepo"
 
@@ -113,7 +113,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [float];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "OrddepoTotal"
 
@@ -123,7 +123,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [float];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -170,7 +170,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [datetime];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "Status"
 
@@ -181,7 +181,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [SMALLINT]"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -230,7 +230,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "bSelected"
 
@@ -240,7 +240,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -266,7 +266,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "bSelected"
 
@@ -276,7 +276,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -321,7 +321,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -368,7 +368,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [float];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "OrdOldqtydel"
 
@@ -378,7 +378,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [float];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -423,7 +423,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [bit] NOT NULL DEFAULT 0;"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -449,13 +449,13 @@ Partial Public Class ctsOrder
                 sSQL = sSQL & "(MLO003A.OrdKey=MLO003.OrdKey) AND "
                 sSQL = sSQL & "(MLO003A.Ordnum=MLO003.Ordnum) "
                 sSQL = sSQL & "SET MLO003A.Ordartmemo=[MLO003].[Ordartmemo];"
-                BLLDF.ExecuteSQL(1, CStr(sSQL))
+                BLLDF.ExecuteSQL(1, sSQL)
 
                 sSQL = "UPDATE MLO003A INNER JOIN MLO003 ON "
                 sSQL = sSQL & "(MLO003A.OrdKey=MLO003.OrdKey) AND "
                 sSQL = sSQL & "(MLO003A.Ordnum=MLO003.Ordnum) "
                 sSQL = sSQL & "SET MLO003A.Ordarttext2=[MLO003].[Ordarttext2];"
-                BLLDF.ExecuteSQL(1, CStr(sSQL))
+                BLLDF.ExecuteSQL(1, sSQL)
             End If
             Check24 = True
 
@@ -509,7 +509,7 @@ Partial Public Class ctsOrder
                 "MLO002A (Orhnuminv) ON [PRIMARY]"
 
                 End If
-                BLLDF.ExecuteSQL(1, CStr(sSQL))
+                BLLDF.ExecuteSQL(1, sSQL)
 
             End If
 
@@ -557,7 +557,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [float];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     ' Single Invoice Details gets its Deposit column only when Single Invoice
                     ' lacks one. The Details table itself is never looked up in dtColumn.
@@ -570,7 +570,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [float];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
 
@@ -590,7 +590,7 @@ Partial Public Class ctsOrder
                         Else
                             sSQL = "ALTER TABLE [" & sTableName & "] ADD [" & sFieldname & "] [datetime];"
                         End If
-                        BLLDF.ExecuteSQL(1, CStr(sSQL))
+                        BLLDF.ExecuteSQL(1, sSQL)
 
                     End If
                 Catch exc2
@@ -650,7 +650,7 @@ Partial Public Class ctsOrder
                 "OrderBacklog ([Priority Key]) ON [PRIMARY]"
 
                 End If
-                BLLDF.ExecuteSQL(1, CStr(sSQL))
+                BLLDF.ExecuteSQL(1, sSQL)
 
             End If
 
@@ -674,7 +674,7 @@ Partial Public Class ctsOrder
                 ' SQL Server databases are left as they are and the step still reports True.
                 sSQL = "UPDATE MLF010 SET MLF010.CurExchGrp='' "
                 sSQL = sSQL & "WHERE (((MLF010.CurExchGrp) Is Null));"
-                BLLDF.ExecuteSQL(1, CStr(sSQL))
+                BLLDF.ExecuteSQL(1, sSQL)
             End If
             Check29 = True
 
@@ -718,7 +718,7 @@ Partial Public Class ctsOrder
                         sSQL = "ALTER TABLE dbo.[" & sTableName & "] ADD [" & sFieldname & "] [INT];"
                     End If
 
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If
@@ -775,7 +775,7 @@ Partial Public Class ctsOrder
                     End If
 
                     'Execute SQL
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "Printed"
 
@@ -786,7 +786,7 @@ Partial Public Class ctsOrder
                     End If
 
                     'Execute SQL
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "16 digits"
 
@@ -797,7 +797,7 @@ Partial Public Class ctsOrder
                     End If
 
                     'Execute SQL
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                     sFieldname = "Print Amount"
 
@@ -808,7 +808,7 @@ Partial Public Class ctsOrder
                     End If
 
                     'Execute SQL
-                    BLLDF.ExecuteSQL(1, CStr(sSQL))
+                    BLLDF.ExecuteSQL(1, sSQL)
 
                 End If
             End If

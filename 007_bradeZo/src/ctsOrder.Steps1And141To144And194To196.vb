@@ -767,8 +767,8 @@ Partial Public Class ctsOrder
 						Case 9
 							sField.SetSQLFields("Report", CStr(35), 0)
 					End Select
-					sField.SetSQLFields("Name", CStr(sName), 1)
-					sField.SetSQLFields("Filename", CStr(Reports(nCount)), 1)
+					sField.SetSQLFields("Name", sName, 1)
+					sField.SetSQLFields("Filename", Reports(nCount), 1)
 					' Exactly one Default entry is written per report number, since each index
 					' maps to a different number.
 					sField.SetSQLFields("Default", "True", 3)

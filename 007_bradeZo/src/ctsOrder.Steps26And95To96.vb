@@ -141,7 +141,7 @@ Partial Public Class ctsOrder
 	                        Dim lUniqueNumber = GetTranCounter()
 	                        ' The customer number is compared through Val, so "0012" and "12"
 	                        ' count as the same customer. The voucher is compared as text.
-	                        Do While CDbl(Val(dvDownloadX.Item(nCount)("Debcusnum").ToString)) = l_lCustomerNumber And vntData = dvDownloadX.Item(nCount)("Debvoucher").ToString
+	                        Do While Val(dvDownloadX.Item(nCount)("Debcusnum").ToString) = l_lCustomerNumber And vntData = dvDownloadX.Item(nCount)("Debvoucher").ToString
 								Dim clsField As New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
 	                            clsField.SetSQLFields("DebtranNr1", lUniqueNumber.ToString, 0)
 	                            arrField = CType(Nothing, melraNo.innGlobal.utField())
@@ -239,7 +239,7 @@ Partial Public Class ctsOrder
 
 
             DVCounter = New DataView
-            l_sFieldValue = CStr(g_DatafunctionsDB.GetCTF("ARCTR1", "1"))
+            l_sFieldValue = g_DatafunctionsDB.GetCTF("ARCTR1", "1")
             lUnique = CLng(Val(l_sFieldValue))
             nUniqueField = CInt(Val(l_sFieldValue))
             lOrgUnique = lUnique
