@@ -237,8 +237,7 @@ Partial Public Class ctsOrder
     ''' This step makes no schema change and always reports success.
     ''' </summary>
     Private Function Check53() As Boolean
-        Dim bCheckOK As Boolean = True
-        Return bCheckOK
+        Return True
     End Function
 
     ''' <summary>
