@@ -12,7 +12,7 @@ Partial Public Class ctsStocks
         Dim dsData As DataView = Nothing
         Dim dtData As DataTable
         Dim drSchema() As DataRow
-        Dim bMoved As Boolean = True
+        Dim bLoopsOK As Boolean = True
 
 
         'MLI011 D0015
@@ -155,7 +155,7 @@ Partial Public Class ctsStocks
 
                     Next row
                 Catch ex As Exception
-                    bMoved = False
+                    bLoopsOK = False
                 End Try
 
                 'Deal with Values now
@@ -193,7 +193,7 @@ Partial Public Class ctsStocks
                     Next row
 
                 Catch ex As Exception
-                    bMoved = False
+                    bLoopsOK = False
                 End Try
 
                 Try
@@ -397,7 +397,7 @@ Partial Public Class ctsStocks
 
             ' The function returns True only when every step got this far and neither the column
             ' loop nor the value move failed. Otherwise it returns False with no error raised.
-            CheckMLI011SetDescription = bMoved
+            CheckMLI011SetDescription = bLoopsOK
 
         Catch ex As Exception
         End Try
