@@ -164,7 +164,7 @@ Friend Enum BKTRANModified
 End Enum
 
 Partial Public Class ctsGL
-    ' Slots, in ctsGL.8.
+    ' Slots, in ctsGL.MLG003AndSupport.
     Private Enum eDataBaseType
         isCompanyDB = 1
         isTempDB = 2
@@ -172,7 +172,7 @@ Partial Public Class ctsGL
 End Class
 
 Partial Public Class ctsSalary
-    ' In ctsSalary.2: DAO is the file database engine, ADO the company slot. Kept in the class,
+    ' In ctsSalary.TblStruc35To50: DAO is the file database engine, ADO the company slot. Kept in the class,
     ' where they come before the namespace DAO.
     Private Const DAO As Integer = 0
     Private Const ADO As Integer = 1
