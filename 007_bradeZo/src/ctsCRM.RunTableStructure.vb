@@ -354,8 +354,8 @@ Partial Public Class ctsCRM
         Dim tmpVer(), tmpOldVer() As String
         '14.12.10
         RunTableStructure = True
-        Dim val1 As Integer
-        Dim val2 As Integer
+        Dim nCurVer As Integer
+        Dim nOldVer As Integer
 
         Try
             Try
@@ -365,20 +365,20 @@ Partial Public Class ctsCRM
                 tmpVer = Split(CurVer1, ".")
                 tmpOldVer = Split(OldVer1, ".")
 
-                val2 = Val(tmpOldVer(2).ToString)
-                val1 = Val(tmpVer(2).ToString)
+                nOldVer = Val(tmpOldVer(2).ToString)
+                nCurVer = Val(tmpVer(2).ToString)
                 If Val(tmpOldVer(0).ToString) <> Val(tmpVer(0).ToString) Then
-                    val2 = Val(tmpOldVer(0).ToString)
-                    val1 = Val(tmpVer(0).ToString)
+                    nOldVer = Val(tmpOldVer(0).ToString)
+                    nCurVer = Val(tmpVer(0).ToString)
                 ElseIf Val(tmpOldVer(1).ToString) <> Val(tmpVer(1).ToString) Then
-                    val2 = Val(tmpOldVer(1).ToString)
-                    val1 = Val(tmpVer(1).ToString)
+                    nOldVer = Val(tmpOldVer(1).ToString)
+                    nCurVer = Val(tmpVer(1).ToString)
                 End If
             Catch ex As Exception
-                val2 = 0
+                nOldVer = 0
             End Try
 
-            If val2 < val1 Then
+            If nOldVer < nCurVer Then
 
                 Select Case sName
                     Case "CheckTblStruc1"
@@ -513,7 +513,7 @@ Partial Public Class ctsCRM
                         RunTableStructure = CheckTblStruc73
                 End Select
                 '21.02.2010
-                If val2 < val1 Then
+                If nOldVer < nCurVer Then
                     ' Val of the first four characters is the major part when it is zero-padded to
                     ' four digits. "0002.0005.0010" gives 2 and step 28 runs; "0003.0001.0072"
                     ' gives 3 and it does not. This runs after the main Select and only when that
