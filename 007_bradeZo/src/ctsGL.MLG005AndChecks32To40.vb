@@ -123,11 +123,11 @@ Partial Public Class ctsGL
     End Try
   End Sub
   ''' <summary>
-  ''' Copies MLG005 into "Old MLG005" when bWhat is set, and MLG005T into "Old MLG005T" when bWhat1
+  ''' Copies MLG005 into "Old MLG005" when bMLG005 is set, and MLG005T into "Old MLG005T" when bMLG005T
   ''' is set. Returns True only when every requested copy ran without an error. The first failed
   ''' copy stops the loop and leaves the result False.
   ''' </summary>
-  Private Function Step1_Voucher(ByVal bWhat As Boolean, ByVal bWhat1 As Boolean) As Boolean
+  Private Function Step1_Voucher(ByVal bMLG005 As Boolean, ByVal bMLG005T As Boolean) As Boolean
     Dim bError As Boolean
     Dim nValue As Long
     Dim sFrom As String
@@ -141,11 +141,11 @@ Partial Public Class ctsGL
         sTo = ""
         Select Case nValue
           Case 1
-            If bWhat = False Then Exit Select
+            If bMLG005 = False Then Exit Select
             sFrom = "Old MLG005"
             sTo = "MLG005"
           Case 2
-            If bWhat1 = True Then
+            If bMLG005T = True Then
               sFrom = "Old MLG005T"
               sTo = "MLG005T"
             End If

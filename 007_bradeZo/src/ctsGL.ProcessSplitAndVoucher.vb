@@ -554,7 +554,7 @@ Partial Public Class ctsGL
     ''' False when an exception occurs or the rebuild fails.
     ''' </summary>
     Public Function CheckBkgVoucher() As Boolean
-        Dim bDBisUnicode As Boolean
+        Dim bMLG005T As Boolean
         Dim bMLG005 As Boolean
         Dim bCreate As Boolean
 
@@ -578,7 +578,7 @@ Partial Public Class ctsGL
                     iFieldType = aSchema(0)("DATA_TYPE")
                 End If
                 ' This flag comes from MLG005T.
-                bDBisUnicode = (iFieldType = adWChar)
+                bMLG005T = (iFieldType = adWChar)
 
                 aSchema = SchemaTableT.Select("TABLE_NAME = 'MLG005' AND COLUMN_NAME = 'BkgVoucher'")
                 If aSchema.Length > 0 Then
@@ -589,12 +589,12 @@ Partial Public Class ctsGL
                 End If
                 bMLG005 = (iFieldType = adWChar)
 
-                If bDBisUnicode = True Or bMLG005 = True Then
+                If bMLG005T = True Or bMLG005 = True Then
 
-                    bCreate = Step1_Voucher(bMLG005, bDBisUnicode)
+                    bCreate = Step1_Voucher(bMLG005, bMLG005T)
 
                     If bCreate = True Then
-                        bCreate = Step2_Voucher(bMLG005, bDBisUnicode)
+                        bCreate = Step2_Voucher(bMLG005, bMLG005T)
                     End If
                     If bCreate = False Then Exit Function
 
@@ -613,7 +613,7 @@ Partial Public Class ctsGL
     ''' The first flag gates MLG005 and the second MLG005T. Table 1 is handled before table 2, and
     ''' an early exit leaves table 2 untouched.
     ''' </summary>
-    Private Function Step2_Voucher(ByVal bWhat As Boolean, ByVal bWhat1 As Boolean) As Boolean
+    Private Function Step2_Voucher(ByVal bMLG005 As Boolean, ByVal bMLG005T As Boolean) As Boolean
         Dim lTable As Long
         Dim sTable As String
         Dim sFrom As String
@@ -627,12 +627,12 @@ Partial Public Class ctsGL
                 sTable = ""
                 Select Case lTable
                     Case 1   'MLG005
-                        If bWhat = False Then Exit Select
+                        If bMLG005 = False Then Exit Select
                         sFrom = "Old MLG005"
                         sTable = "MLG005"
 
                     Case 2  'MLG005t
-                        If bWhat1 = False Then Exit Select
+                        If bMLG005T = False Then Exit Select
                         sFrom = "Old MLG005T"
                         sTable = "MLG005T"
                 End Select
