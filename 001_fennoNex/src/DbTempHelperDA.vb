@@ -84,9 +84,9 @@ Public Class DbTempHelperDA
         Dim cmdtemp As DbCommand
         ' A command is created here only so the parameter comes from the current provider and has
         ' that provider's parameter type.
-        cmdtemp = DirectCast(Con.CreateCommand, DbCommand)
+        cmdtemp = Con.CreateCommand
 
-        param = DirectCast(cmdtemp.CreateParameter, DbParameter)
+        param = cmdtemp.CreateParameter
         If Not param Is Nothing Then
             param.ParameterName = name
             param.DbType = type

@@ -97,7 +97,7 @@ Partial Public Class OrderDataFunctionsDB
             dvDummy = New DataView
             dvDummy = BLLDF.ExecuteDataTable(1, sTemp).DefaultView
             If dvDummy.Count > 0 Then
-                sCus = Format(dvDummy(0).Item("Orhcusnum").ToString.ToString, "{0}")
+                sCus = Format(dvDummy(0).Item("Orhcusnum").ToString, "{0}")
                 sTemp = "SELECT [MLC001].Cusadnum FROM [MLC001] WHERE ([MLC001].Cusnum=" & sCus & ")"
                 dvDummy = New DataView
                 dvDummy = BLLDF.ExecuteDataTable(1, sTemp).DefaultView
@@ -425,8 +425,8 @@ Partial Public Class OrderDataFunctionsDB
             data = BLLDF.ExecuteDataTable(1, sTemp).DefaultView
             If data.Count > 0 Then
                 Select Case nWhat
-                    Case 0 : GetDelCorrAdr = F.GVal(Format(data.Item(0).Item("Orhdeladnr").ToString.ToString, "{0}"))
-                    Case 1 : GetDelCorrAdr = F.GVal(Format(data.Item(0).Item("Orhcorradnr").ToString.ToString, "{0}"))
+                    Case 0 : GetDelCorrAdr = F.GVal(Format(data.Item(0).Item("Orhdeladnr").ToString, "{0}"))
+                    Case 1 : GetDelCorrAdr = F.GVal(Format(data.Item(0).Item("Orhcorradnr").ToString, "{0}"))
                 End Select
             End If
         Catch exc As Exception

@@ -43,7 +43,7 @@ Partial Public Class OrderDataFunctionsDB
             ' Each field sets either lIndex for a text label or lcIndex for a check box, never
             ' both. An unknown name leaves both at -1, skips the saved-label lookup, and leaves
             ' sType as passed in.
-            Select Case CStr(sOrigName)
+            Select Case sOrigName
                 Case "Artnum"
                     lIndex = 0
                     sBackLabel = "Item Nr."

@@ -469,7 +469,7 @@ Public Class DataFunctionsDB
             If dDataView.Count > 0 Then
                 Select Case nOption
                     Case 0
-                        sReturn = dDataView(0)("Rounding").ToString.ToString
+                        sReturn = dDataView(0)("Rounding").ToString
                     Case 1
                         sReturn = dDataView(0)("Decimal Separator").ToString
                     Case 2

@@ -55,7 +55,7 @@ Public Class CRMDataFunctions
             c_Mess = New calsaVel.Messages(bLangFileOK, sMessLngFile)
             ' All INI reads in this class, Get_DocLabel and GetFrmDetailsLabels, go through this
             ' file name.
-            c_INI.INIFilename = CStr(c_INI.GetWindowsMivelorIni)
+            c_INI.INIFilename = c_INI.GetWindowsMivelorIni
         Catch ex As Exception
         End Try
     End Sub
