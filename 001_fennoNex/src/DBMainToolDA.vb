@@ -8,8 +8,7 @@ Public Class DBMainToolDA
 			DB.ExecuteNonQuery(CommandType.Text, sSQL)
 	End Sub
 	Public Function ReadData(ByVal sSQL As String) As System.Data.Common.DbDataReader
-		Dim oReader As System.Data.Common.DbDataReader = DB.ExecuteReader(CommandType.Text, sSQL)
-		ReadData = oReader
+		ReadData = DB.ExecuteReader(CommandType.Text, sSQL)
 	End Function
 	''' <summary>
 	''' Factory takes 1 to 5, matching the Providers values.

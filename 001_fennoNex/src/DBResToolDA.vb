@@ -20,10 +20,7 @@ Public Class DBResToolDA
     ''' The caller must close the returned reader, since it holds the shared connection.
     ''' </summary>
     Public Function ReadData(ByVal sSQL As String) As Data.Common.DbDataReader
-        Dim aDataReader As Data.Common.DbDataReader
-        aDataReader = DB.ExecuteReader(CommandType.Text, sSQL)
-
-        Return aDataReader
+        Return DB.ExecuteReader(CommandType.Text, sSQL)
     End Function
 
     Public Sub New(ByVal Factory As Integer, ByVal sConn As String)
@@ -35,10 +32,7 @@ Public Class DBResToolDA
     End Sub
 
     Public Function FindADORecord(ByVal sSQL As String) As Data.Common.DbDataReader
-        Dim aDataReader As Data.Common.DbDataReader
-        aDataReader = ReadData(sSQL)
-
-        Return aDataReader
+        Return ReadData(sSQL)
     End Function
 
     Public Function ExecuteDataSet(ByVal sSQL As String) As DataSet

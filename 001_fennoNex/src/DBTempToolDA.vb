@@ -13,10 +13,8 @@ Public Class DBTempToolDA
 
     Public Function ReadData(ByVal sSQL As String) As DbDataReader
 
-        Dim oDR As DbDataReader
         ' The caller must close the returned reader.
-        oDR = DB.ExecuteReader(CommandType.Text, sSQL)
-        Return oDR
+        Return DB.ExecuteReader(CommandType.Text, sSQL)
 
     End Function
 

@@ -302,7 +302,6 @@ Public Class DbMainHelperDA
 		End If
 		Dim oCommand As DbCommand = Con.CreateCommand
 		Dim da As DbDataAdapter = oProviderFactory.CreateDataAdapter
-		Dim row As DataRow = Nothing
 		Dim dtResult As New DataTable
 		Try
 			Call PrepareCommand(oCommand, Con, cmdType, cmdText, cmdParms)
@@ -314,8 +313,7 @@ Public Class DbMainHelperDA
 			If dtResult.Rows.Count = 0 Then
 				Return Nothing
 			End If
-			row = dtResult.Rows(0)
-			Return row
+			Return dtResult.Rows(0)
 		Catch odbcDbEx As DbException
 			Throw New Exception("DB Exception ", odbcDbEx)
 		Catch ex As Exception

@@ -365,8 +365,7 @@ Public Class DbResHelperDA
             If dt.Rows.Count = 0 Then
                 Return Nothing
             Else
-                Dim temp As DataRow = dt.Rows(0)
-                Return temp
+                Return dt.Rows(0)
             End If
 
         Catch ex As DbException

@@ -338,10 +338,9 @@ Public Class DbTempHelperDA
             ' A query with no rows gives Nothing rather than an exception. Only the first row is
             ' returned and any further rows are dropped.
             If dt.Rows.Count() = 0 Then Return Nothing
-            Dim retr As DataRow = dt.Rows(0)
             ' The returned row still belongs to dt through its Table property, so the table
             ' remains reachable after dt is set to Nothing.
-            Return retr
+            Return dt.Rows(0)
         Catch emp As DbException
             Throw New Exception("DB Exception ", emp)
         Catch ex As Exception

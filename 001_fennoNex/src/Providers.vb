@@ -397,8 +397,7 @@ Public Class DbCompanyHelperDA
             cmd.Parameters.Clear()
 
             If dTable.Rows.Count = 0 Then Return Nothing
-            Dim dr As DataRow = dTable.Rows(0)
-            Return dr
+            Return dTable.Rows(0)
 
 
         Catch ex As DbException
@@ -582,9 +581,7 @@ Public Class DBCompanyToolDA
         DB.ExecuteNonQueryParam(CommandType.Text, sSQL, cmdParms)
     End Sub
     Public Function ReadData(ByVal sSQL As String) As DbDataReader
-        Dim dr As DbDataReader
-        dr = DB.ExecuteReader(CommandType.Text, sSQL)
-        Return dr
+        Return DB.ExecuteReader(CommandType.Text, sSQL)
     End Function
 
     Sub New(ByVal Factory As Integer, ByVal sConn As String)
