@@ -185,9 +185,9 @@ Public Class frmTextRTF
         For i = 0 To selLength - 1
             rtf0.Select(selStart + i, 1)
             If bOn Then
-                rtf0.SelectionFont = New Font(rtf0.SelectionFont, CType(rtf0.SelectionFont.Style Or flag, FontStyle))
+                rtf0.SelectionFont = New Font(rtf0.SelectionFont, rtf0.SelectionFont.Style Or flag)
             Else
-                rtf0.SelectionFont = New Font(rtf0.SelectionFont, CType(rtf0.SelectionFont.Style And Not flag, FontStyle))
+                rtf0.SelectionFont = New Font(rtf0.SelectionFont, rtf0.SelectionFont.Style And Not flag)
             End If
         Next
         rtf0.Select(selStart, selLength)
