@@ -26,9 +26,9 @@ Public Class frmLedger
 	''' cmd1 searches, cmd2 and cnd3 show the previous and the next page; they keep the dialog open.
 	''' </summary>
 	Private Sub cmd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd1.Click, cmd2.Click, cnd3.Click
-		Dim n As Integer = globalvars.g_PageCounterGL
+		Dim nPageSize As Integer = globalvars.g_PageCounterGL
 		If sender Is cmd1 Then
-			Dim p As New List(Of System.Data.Common.DbParameter) From {fennoNex.DbCompanyHelperDA.CreateParameter("Acct", DbType.String, Trim(txt0.Text), ParameterDirection.Input)}
+			Dim lstParams As New List(Of System.Data.Common.DbParameter) From {fennoNex.DbCompanyHelperDA.CreateParameter("Acct", DbType.String, Trim(txt0.Text), ParameterDirection.Input)}
 			Dim sSQL As String = "SELECT BkgacctnumOpp AS [Account Opposite], Bkgentrydate AS [Booking Date], Bkgvoucher AS Voucher, Bkgvouchergr AS [Voucher Group], " &
 				"Bkgvoudate AS [Voucher Date], Bkgtext AS [Text], BkgamountDebit AS [Debit Amount], BkgamountCredit AS [Credit Amount] FROM "
 			If chk0.Checked Then CreateTableMLG005wT()
@@ -36,27 +36,27 @@ Public Class frmLedger
 			For Each m As MaskedTextBox In {msk0, msk1}
 				If IsDate(m.Text) Then
 					sSQL &= If(m Is msk0, " AND Bkgentrydate >= ?", " AND Bkgentrydate <= ?")
-					p.Add(fennoNex.DbCompanyHelperDA.CreateParameter(m.Name, DbType.Date, CDate(m.Text), ParameterDirection.Input))
+					lstParams.Add(fennoNex.DbCompanyHelperDA.CreateParameter(m.Name, DbType.Date, CDate(m.Text), ParameterDirection.Input))
 				End If
 			Next
-			dt = fennoNex.DbCompanyHelperDA.ExecuteTable(CommandType.Text, sSQL & " ORDER BY Bkgentrydate, Bkgvoucher, BkgTranNr", p.ToArray)
+			dt = fennoNex.DbCompanyHelperDA.ExecuteTable(CommandType.Text, sSQL & " ORDER BY Bkgentrydate, Bkgvoucher, BkgTranNr", lstParams.ToArray)
 			nPage = 0
 			lblCount.Text = dt.Rows.Count
 			lblBalance.Text = Format(dt.Rows.Cast(Of DataRow).Sum(Function(r) F.GVal(r(6)) - F.GVal(r(7))), "Standard")
 		ElseIf dt IsNot Nothing Then
-			nPage = Math.Max(0, Math.Min(nPage + If(sender Is cnd3, 1, -1), (dt.Rows.Count - 1) \ n))
+			nPage = Math.Max(0, Math.Min(nPage + If(sender Is cnd3, 1, -1), (dt.Rows.Count - 1) \ nPageSize))
 		Else
 			Exit Sub
 		End If
 		Dim pg As DataTable = dt.Clone
-		For Each r As DataRow In dt.Rows.Cast(Of DataRow).Skip(nPage * n).Take(n)
+		For Each r As DataRow In dt.Rows.Cast(Of DataRow).Skip(nPage * nPageSize).Take(nPageSize)
 			pg.ImportRow(r)
 		Next
 		grd.DataSource = pg
 		For Each i As Integer In {1, 4, 6, 7}
 			grd.Columns(i).DefaultCellStyle.Format = If(i < 6, globalvars.g_sDateFormat, "N2")
 		Next
-		lblPage.Text = nPage + 1 & " / " & Math.Max(1, (dt.Rows.Count + n - 1) \ n)
+		lblPage.Text = nPage + 1 & " / " & Math.Max(1, (dt.Rows.Count + nPageSize - 1) \ nPageSize)
 	End Sub
 
 	''' <summary>
