@@ -20,8 +20,8 @@ Public Class frmReports
     ''' cmd2 cancels the edit; these keep the dialog open.
     ''' </summary>
     Private Sub cmd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd1.Click, cmd2.Click, cmd3.Click, lst.DoubleClick
-        Dim n As Integer = lst.SelectedIndex
-        If n < 0 Then Exit Sub
+        Dim nSelected As Integer = lst.SelectedIndex
+        If nSelected < 0 Then Exit Sub
         If sender Is cmd3 Then
             Dim fld As New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
             fld.SetSQLFields("Label 1", txt0.Text, 1)
@@ -29,15 +29,15 @@ Public Class frmReports
             fld.SetSQLFields("Label 3", txt3.Text, 1)
             ReDim arrWhere(0)
             arrWhere(0).Name = "Nr"
-            arrWhere(0).Value = " = " & dv(n)("Nr").ToString
+            arrWhere(0).Value = " = " & dv(nSelected)("Nr").ToString
             BLLDF.UpdateData(1, fld.GetSQLFields(), "Reports", arrWhere)
             dv = BLLDF.ExecuteDataTable(1, "SELECT * FROM Reports ORDER BY Variable").DefaultView
         End If
         Panel1.Enabled = (sender Is cmd1 Or sender Is lst)
-        lbl1.Text = Split(lbl1.Text, ":")(0) & ": " & dv(n)("Variable").ToString
-        lbl2.Text = Split(lbl2.Text, ":")(0) & ": " & dv(n)("Label 0").ToString
-        txt0.Text = dv(n)("Label 1").ToString
-        txt1.Text = dv(n)("Label 2").ToString
-        txt3.Text = dv(n)("Label 3").ToString
+        lbl1.Text = Split(lbl1.Text, ":")(0) & ": " & dv(nSelected)("Variable").ToString
+        lbl2.Text = Split(lbl2.Text, ":")(0) & ": " & dv(nSelected)("Label 0").ToString
+        txt0.Text = dv(nSelected)("Label 1").ToString
+        txt1.Text = dv(nSelected)("Label 2").ToString
+        txt3.Text = dv(nSelected)("Label 3").ToString
     End Sub
 End Class
