@@ -45,7 +45,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim a As String
+        Dim sNavWidth As String
         Try
             Cursor = Cursors.WaitCursor
 
@@ -57,30 +57,30 @@ Partial Public Class frmMain
 
             Me.Text = modDeclares.globalvars.g_sAppTitle & " - [" & modDeclares.globalvars.g_sCompanyName & "]"
 
-            a = modDeclares.profile.ReadProfileString("frmMainMango", "Nav", "")
+            sNavWidth = modDeclares.profile.ReadProfileString("frmMainMango", "Nav", "")
 
             ' On first run the default width of 231 is applied and written back, so later sessions
             ' always find a stored value.
-            If a = "" Then
+            If sNavWidth = "" Then
                 nav.Width = CInt("231")
                 modDeclares.profile.SaveProfileString("frmMainMango", "Nav", "231", "")
-                a = "231"
+                sNavWidth = "231"
             End If
             ' Stored widths over 800 fall back to 231 in both branches: "950" gives 231, while
             ' "300" gives 300.
-            If modDeclares.F.GVal(a) <> nav.Width Then
-                If modDeclares.F.GVal(a) > 800 Then
+            If modDeclares.F.GVal(sNavWidth) <> nav.Width Then
+                If modDeclares.F.GVal(sNavWidth) > 800 Then
                     nav.Width = 231
                 Else
-                    nav.Width = modDeclares.F.GVal(a)
+                    nav.Width = modDeclares.F.GVal(sNavWidth)
                 End If
             Else
-                If modDeclares.F.GVal(a) > 800 Then
+                If modDeclares.F.GVal(sNavWidth) > 800 Then
                     nav.Width = 231
                 Else
                     ' This branch is reached only when the stored value already matches the
                     ' current width.
-                    nav.Width = CInt(a)
+                    nav.Width = CInt(sNavWidth)
                 End If
             End If
         Catch ex As Exception
