@@ -329,9 +329,9 @@ Partial Public Class frmMain
         Try
             ' Only items whose names begin with "mnu" are translated. The window items that a
             ' maximized child adds to the strip have no name.
-            For i = 0 To CType(mnu, MenuStrip).Items.Count - 1
-                If CType(mnu, MenuStrip).Items.Item(i).Name.StartsWith("mnu") Then
-                    fMenuCtrl = CType(mnu, MenuStrip).Items.Item(i)
+            For i = 0 To mnu.Items.Count - 1
+                If mnu.Items.Item(i).Name.StartsWith("mnu") Then
+                    fMenuCtrl = mnu.Items.Item(i)
                     sMessage = profile.ReadProfileString(Me.Name, fMenuCtrl.name, globalvars.g_sFrmLngFile)
                     If sMessage = "" Then
                         sMessage = fMenuCtrl.Text
