@@ -129,7 +129,7 @@ Partial Module modGLFunctions1
         Dim dEndDate As Date
         Dim nTotNumRecs As Integer
         Dim dsNumRecs As DataView = Nothing
-        Dim DsMLG010 As New DataView
+        Dim dvMLG005 As New DataView
         Dim dsFound As DataView
         Dim nOrigNumRecs As Integer
         Dim nMaxNumRecsOrig As Integer
@@ -299,8 +299,8 @@ Partial Module modGLFunctions1
             If dsFound.Count <> 0 Then
                 ' MLG005 row count before the insert, compared afterwards to tell whether anything
                 ' was added.
-                b_ExistTable = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, DsMLG010, "MLG005", "Chanum", "", "", False)
-                nOrigNumRecs = DsMLG010.Count
+                b_ExistTable = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, dvMLG005, "MLG005", "Chanum", "", "", False)
+                nOrigNumRecs = dvMLG005.Count
 
                 Try
                     Dim sColumn As String = String.Empty
@@ -351,8 +351,8 @@ Partial Module modGLFunctions1
 
                 End Try
 
-                b_ExistTable = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, DsMLG010, "MLG005", "Chanum", "", "", False)
-                nTotNumRecs = DsMLG010.Count
+                b_ExistTable = FindADORecord(0, DatabaseFunctionBL.DB_COMPANY, dvMLG005, "MLG005", "Chanum", "", "", False)
+                nTotNumRecs = dvMLG005.Count
                 ' A failed or empty insert leaves the count unchanged, which counts as no
                 ' transfer.
                 If nOrigNumRecs = nTotNumRecs Then ' no transfer
@@ -504,7 +504,7 @@ Partial Module modGLFunctions1
         Dim nDate As Integer
         Dim nMonths As Integer
         Dim nDays As Integer
-        Dim iMostUsed As String
+        Dim sFirstEntryDate As String
         Dim sSelectSQL As String = String.Empty
         Dim nCurrentYear As Integer
         Try
@@ -559,7 +559,7 @@ Partial Module modGLFunctions1
 
             End Try
 
-            Dim nN As Integer
+            Dim nYear As Integer
             dStartingDate = dEndDate.AddMonths(-11)
             dirSearchEntry = Nothing
             Dim sSearchEntry As String = String.Empty
@@ -576,31 +576,31 @@ Partial Module modGLFunctions1
                 ' The earliest entry in MLG005 sets the first year rebuilt. Example: an earliest
                 ' entry in May 2019 and an end date in March 2023 rebuild 2019 through 2023, each
                 ' from 1 Jan to 31 Dec. An empty MLG005 rebuilds nothing.
-                iMostUsed = dirSearchEntry(0).Item("Bkgentrydate").ToString
+                sFirstEntryDate = dirSearchEntry(0).Item("Bkgentrydate").ToString
 
-                nN = CDate(iMostUsed).Year
+                nYear = CDate(sFirstEntryDate).Year
                 nMonths = 1
                 nDays = 1
-                dStartingDate = CDate(g_DateFunctions.ShowShortDate(DateSerial(nN, nMonths, nDays), globalvars.g_sDateFormat))
+                dStartingDate = CDate(g_DateFunctions.ShowShortDate(DateSerial(nYear, nMonths, nDays), globalvars.g_sDateFormat))
                 nMonths = 12
                 nDays = 31
-                dEndDate = DateSerial(nN, nMonths, nDays)
+                dEndDate = DateSerial(nYear, nMonths, nDays)
                 Dim bRecalcalyear As Boolean
-                While nN <= nCurrentYear
+                While nYear <= nCurrentYear
 
-                    If nN = 1996 Then
-                        nN = 1996
+                    If nYear = 1996 Then
+                        nYear = 1996
                     End If
                     ' A False result stops the loop, and later years are left as they were.
                     bRecalcalyear = RecalcMLG010(dStartingDate, dEndDate, True)
                     If bRecalcalyear = True Then
-                        nN += 1
+                        nYear += 1
                         nMonths = 1
                         nDays = 1
-                        dStartingDate = CDate(g_DateFunctions.ShowShortDate(DateSerial(nN, nMonths, nDays), globalvars.g_sDateFormat))
+                        dStartingDate = CDate(g_DateFunctions.ShowShortDate(DateSerial(nYear, nMonths, nDays), globalvars.g_sDateFormat))
                         nMonths = 12
                         nDays = 31
-                        dEndDate = DateSerial(nN, nMonths, nDays)
+                        dEndDate = DateSerial(nYear, nMonths, nDays)
 
                     Else
                         GoTo nNext
