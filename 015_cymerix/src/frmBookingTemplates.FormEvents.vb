@@ -187,7 +187,7 @@ Partial Public Class frmBookingTemplates
         Try
             If bBusy Then Exit Sub
             bBusy = True
-            Dim Red, Answer As Short
+            Dim MsgStyle, Answer As Short
             Dim sAccess As String
             Dim b_Ans As Boolean
 
@@ -229,9 +229,9 @@ Partial Public Class frmBookingTemplates
                     If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sAccess, 0, 0) Then
                         ' DefaultButton2 makes No the default answer, so pressing Enter never
                         ' deletes.
-                        Red = MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2
+                        MsgStyle = MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2
                         Beep()
-                        Answer = MsgBox(g_Messages.ShowMessage(6), Red, globalvars.g_sAppTitle)
+                        Answer = MsgBox(g_Messages.ShowMessage(6), MsgStyle, globalvars.g_sAppTitle)
                         If Answer = MsgBoxResult.Yes Then DelData()
                     Else
                         Me.Close()
