@@ -513,17 +513,17 @@ Partial Public Class OrderDataFunctionsDB
             Dim data As DataView = Nothing
             If FindADORecord(1, 1, data, "MLO002_Orhnumkey", "Orhnum", F.GVal(sWhatNr), "", False) Then
                 If g_OrderDataFunctions.GetDate(Format(data(0).Item("Orhdatedoc").ToString, "{0}")) <> "" Then
-                    Dim DateTime_Renamed As Date
-                    DateTime_Renamed = DateTime.Parse(Format(data(0).Item("Orhdatedoc").ToString, "{0}"))
-                    GetOrderDate = DateTime_Renamed.ToOADate
+                    Dim dOrderDate As Date
+                    dOrderDate = DateTime.Parse(Format(data(0).Item("Orhdatedoc").ToString, "{0}"))
+                    GetOrderDate = dOrderDate.ToOADate
                 ElseIf Not g_OrderDataFunctions.GetBoolean(Format(data(0).Item("Orhdelflag").ToString, "{0}")) And g_OrderDataFunctions.GetDate(Format(data(0).Item("Orhdeldate").ToString, "{0}")) <> "" Then
-                    Dim DateTime_Renamed As Date
-                    DateTime_Renamed = DateTime.Parse(Format(data(0).Item("Orhdeldate").ToString, "{0}"))
-                    GetOrderDate = DateTime_Renamed.ToOADate
+                    Dim dOrderDate As Date
+                    dOrderDate = DateTime.Parse(Format(data(0).Item("Orhdeldate").ToString, "{0}"))
+                    GetOrderDate = dOrderDate.ToOADate
                 Else
-                    Dim DateTime_Renamed As Date
-                    DateTime_Renamed = DateTime.Parse(Format(data(0).Item("Orhdateor").ToString, "{0}"))
-                    GetOrderDate = DateTime_Renamed.ToOADate
+                    Dim dOrderDate As Date
+                    dOrderDate = DateTime.Parse(Format(data(0).Item("Orhdateor").ToString, "{0}"))
+                    GetOrderDate = dOrderDate.ToOADate
                 End If
             End If
         Catch exc As Exception

@@ -226,7 +226,7 @@ Partial Public Class frmFinancialOptions
     End Sub
 
     Private Sub SaveCounters()
-        Dim Error_Renamed As ErrorStruct
+        Dim ErrInfo As ErrorStruct
         Dim strSQL As String
         Dim nIndex As Integer
         Dim sCode As String
@@ -273,11 +273,11 @@ Partial Public Class frmFinancialOptions
             Next
 
         Catch ex As Exception
-            Error_Renamed.nErrorCode = Err.Number
-            Error_Renamed.sErrorMess = Err.Description
+            ErrInfo.nErrorCode = Err.Number
+            ErrInfo.sErrorMess = Err.Description
             ' If ShowErrors returns 1, nothing more is shown. Any other result beeps and shows
             ' message 340.
-            Select Case ShowErrors(Error_Renamed)
+            Select Case ShowErrors(ErrInfo)
                 Case 1
             Case Else
                 Call VB.Beep()
