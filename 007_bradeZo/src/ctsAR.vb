@@ -287,41 +287,25 @@ Public Class ctsAR
 
     ''' <summary>
     ''' Runs one check by name and returns its result, or True when nothing ran. Most checks run
-    ''' only when the old version's third part is below the current one; Check8, Check9 and Check32
+    ''' only when the old version is below the current one; Check8, Check9 and Check32
     ''' follow their own conditions below.
     ''' </summary>
     Public Function RunTableStructure(ByVal sName As String) As Boolean
         Dim bCheckStructure As Boolean
         Dim CheckStr As Boolean
-        Dim vCurVer As String()
-        Dim vOldVer As String()
-        Dim nOldVer As Integer
-        Dim nCurVer As Integer
+        Dim bOldVersionLower As Boolean
 
         Try
-            Try
-                ' The first three dot-separated elements are compared in order, and the first
-                ' that differs decides. Old "4.1.17" against current "4.1.20" gives 17 < 20, and
-                ' old "4.1.20" against current "5.0.1" gives 4 < 5, so the version checks run.
-                vCurVer = Split(CurVer1, ".")
-                vOldVer = Split(OldVer1, ".")
-                For i As Integer = 0 To 2
-                    nCurVer = Val(vCurVer(i).ToString)
-                    nOldVer = Val(vOldVer(i).ToString)
-                    If nOldVer <> nCurVer Then Exit For
-                Next
-            Catch ex As Exception
-                ' A version string with fewer than three parts makes the indexing throw. A
-                ' missing part of the old version counts as 0.
-                nOldVer = 0
-            End Try
+            ' Old "4.1.17" against current "4.1.20" gives 17 < 20, and old "4.1.20" against
+            ' current "5.0.1" gives 4 < 5, so the version checks run.
+            bOldVersionLower = OldVersionIsLower(OldVer1, CurVer1)
 
 
             ' Starts as True. A name that matches no case, or a check whose result goes to
             ' CheckStr, therefore reports success.
             bCheckStructure = True
 
-            If nOldVer < nCurVer Then
+            If bOldVersionLower Then
                 Select Case sName
                     Case "Check11"
                         bCheckStructure = Check11()
@@ -431,7 +415,7 @@ Public Class ctsAR
                 End If
             End If
 
-            If nOldVer < nCurVer Then
+            If bOldVersionLower Then
                 ' These Tables will be added
                 If sName = "Check31" Then
                     ' Check31 is version-gated like the checks above, but its result goes to

@@ -408,30 +408,14 @@ Partial Public Class ctsSalary
     ''' and the function keeps the value it had, True or the check's result.
     ''' </summary>
     Public Function RunTableStructure(ByVal sName As String) As Boolean
-        Dim sVersion(), sVersion1() As String
-        Dim nVersionNo As Integer, nOldVersion As Integer
-
         Try
             RunTableStructure = True
-            Try
-                sVersion = Split(CurVer1, ".")
-                sVersion1 = Split(OldVer1, ".")
-                ' The first three dot-separated parts are compared in order, and the first
-                ' part that differs decides. For CurVer "2.1.45" and OldVer "2.1.44", 44 < 45
-                ' and the update runs. For CurVer "3.0.1" and OldVer "2.9.50", 2 < 3 and it
-                ' runs as well. A missing part of OldVer counts as 0.
-                For i As Integer = 0 To 2
-                    nVersionNo = Val(sVersion(i).ToString)
-                    nOldVersion = Val(sVersion1(i).ToString)
-                    If nOldVersion <> nVersionNo Then Exit For
-                Next
-            Catch ex As Exception
-                nOldVersion = 0
-            End Try
 
-            ' When the installed version is not newer, or sName matches no Case, the function
-            ' still returns True from the assignment above.
-            If nOldVersion < nVersionNo Then
+            ' For CurVer "2.1.45" and OldVer "2.1.44", 44 < 45 and the update runs. For CurVer
+            ' "3.0.1" and OldVer "2.9.50", 2 < 3 and it runs as well. When the installed version is
+            ' not newer, or sName matches no Case, the function still returns True from the
+            ' assignment above.
+            If OldVersionIsLower(OldVer1, CurVer1) Then
                 Select Case sName
                     Case "CheckTblStruc5"
                         RunTableStructure = CheckTblStruc5()

@@ -95,8 +95,6 @@ Partial Public Class ctsService
 	
 	Public Function RunTableStructure(ByVal sName As String) As Boolean
 		' will perform alterations regardless of version changes
-		Dim oldVersion1 As Integer
-		Dim newversion1 As Integer
 		Dim sLogString As String
         Dim EditMode1 As String = String.Empty
         sLogString = String.Empty
@@ -107,29 +105,10 @@ Partial Public Class ctsService
 			' Defaults to True, so an unknown name, an equal or lower version, or a check that
 			' throws before returning all report True.
 			RunTableStructure = True
-			Try
-				Dim sSplit() As String
-                Dim sSplit1() As String
-
-                sSplit = Split(CurVer1, ".")
-                sSplit1 = Split(OldVer1, ".")
-
-
-                ' The first three dot-separated segments are compared in order, and the first
-                ' that differs decides: "5.2.17" against an old "5.2.9" gives 17 > 9, and "6.0.3"
-                ' against "5.9.8" gives 6 > 5, so the check runs. A missing old segment counts as 0.
-                For i As Integer = 0 To 2
-                    newversion1 = Val(sSplit(i).ToString)
-                    oldVersion1 = Val(sSplit1(i).ToString)
-                    If oldVersion1 <> newversion1 Then Exit For
-                Next
-            Catch ex1 As Exception
-                oldVersion1 = 0
-				
-			End Try
 			
-			' Strict less-than, so equal versions skip the check.
-			If oldVersion1 < newversion1 Then
+			' "5.2.17" against an old "5.2.9" gives 17 > 9, and "6.0.3" against "5.9.8" gives
+			' 6 > 5, so the check runs. Equal versions skip the check.
+			If OldVersionIsLower(OldVer1, CurVer1) Then
 				' Each name must match a string from GetStructureName exactly. A name with no Case
 				' here does nothing and returns True.
 				Select Case sName

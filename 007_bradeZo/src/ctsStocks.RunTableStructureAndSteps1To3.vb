@@ -14,11 +14,6 @@ Partial Public Class ctsStocks
 
         RunTableStructure = False
 
-        Dim versions() As String
-        Dim versions2() As String
-        Dim nVersion As Integer
-        Dim nOldVersion As Integer
-
         Dim sMessage As String = String.Empty
         Dim sTable As String = String.Empty
         Dim sSQL As String = String.Empty
@@ -30,24 +25,10 @@ Partial Public Class ctsStocks
             ' failure.
             RunTableStructure = True
 
-            Try
-                versions = Split(CurVer1, ".")
-                versions2 = Split(OldVer1, ".")
-                ' The first three dot-separated segments are compared in order, and the first
-                ' that differs decides. For example, CurVer1 "2.1.45" and OldVer1 "2.1.40" give
-                ' 45 > 40, and "3.0.1" against "2.9.50" gives 3 > 2, so the check runs. A missing
-                ' old segment counts as 0.
-                For i As Integer = 0 To 2
-                    nVersion = Val(versions(i).ToString)
-                    nOldVersion = Val(versions2(i).ToString)
-                    If nOldVersion <> nVersion Then Exit For
-                Next
-            Catch ex As Exception
-                nOldVersion = 0
-            End Try
-
-            ' Equal or older versions skip every check and return True.
-            If nOldVersion < nVersion Then
+            ' For example, CurVer1 "2.1.45" and OldVer1 "2.1.40" give 45 > 40, and "3.0.1" against
+            ' "2.9.50" gives 3 > 2, so the check runs. Equal or older versions skip every check and
+            ' return True.
+            If OldVersionIsLower(OldVer1, CurVer1) Then
                 Select Case sName
 
                     Case "Check1"

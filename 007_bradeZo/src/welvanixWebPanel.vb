@@ -98,30 +98,12 @@ Public Class welvanixWebPanel
         'if no, will not run, because it is already updated
         RunTableStructure = True
         Try
-            Dim CurVerArr() As String
-            Dim OldVerArr() As String
-            Dim CurVerInt As Integer
-            Dim OldVerInt As Integer
             Dim DoWhat As String = String.Empty
             Dim SaveOnly As String = String.Empty
             Dim sNull As String = String.Empty
-            Try
-                CurVerArr = Split(CurVer1, ".")
-                OldVerArr = Split(OldVer1, ".")
-                ' The first three dot-separated parts are compared in order, and the first that
-                ' differs decides. Val reads leading digits, so old "1.2.9" and current "1.2.15"
-                ' give 9 < 15 and the upgrade runs, and so does old "1.9.8" against current "2.0.3".
-                For i As Integer = 0 To 2
-                    CurVerInt = Val(CurVerArr(i).ToString)
-                    OldVerInt = Val(OldVerArr(i).ToString)
-                    If OldVerInt <> CurVerInt Then Exit For
-                Next
-            Catch ex As Exception
-                ' If either version has fewer than three parts, the old version counts as 0, so
-                ' any current value above 0 runs the upgrade.
-                OldVerInt = 0
-            End Try
-            If OldVerInt < CurVerInt Then
+            ' Old "1.2.9" and current "1.2.15" give 9 < 15 and the upgrade runs, and so does old
+            ' "1.9.8" against current "2.0.3".
+            If OldVersionIsLower(OldVer1, CurVer1) Then
                 Select Case sName
                     Case "Check1"
                         RunTableStructure = Check1()
