@@ -333,7 +333,6 @@ Partial Public Class ctsGL
                     ' and to the debit column otherwise.
                     nVatPercent = nVatPercent + nDifference
 
-                    sFind = "Bkgvouchseq=" & nSeq
                     oLocalDataView.Sort = "Bkgvouchseq"
                     lLoop1 = oLocalDataView.Find(nSeq)
 
@@ -379,7 +378,6 @@ Partial Public Class ctsGL
                                     sNestedWhereSQL)
                             End If
                         Else
-                            sFind = "Bkgvouseqvat=" & nSeq
                             oLocalDataView.Sort = "Bkgvouseqvat"
                             lLoop1 = oLocalDataView.Find(nSeq)
                             If lLoop1 >= 0 Then
@@ -488,7 +486,6 @@ Partial Public Class ctsGL
         Dim nFormat As Long
         Dim nDecimal As Integer
         Dim sSignificant As String
-        Dim bRetry As Boolean
 
 
         Try
@@ -511,13 +508,9 @@ Partial Public Class ctsGL
             sSQL = sSQL & "FROM " & sUnbal1A & " "
             sSQL = sSQL & "WHERE (((Abs([SumOfBkgamountDebit]-[SumOfBkgamountCredit]))>="
             sSQL = sSQL & sSignificant & "));"
-            Try
-                BLLDF.ExecuteSQL(innEnums.Databases.Company, sSQL)
-            Catch ex As Exception
-                bRetry = True
-            End Try
+            BLLDF.ExecuteSQL(innEnums.Databases.Company, sSQL)
             ' The retry uses the fixed threshold 0.000009 instead of the currency-based one.
-            If bRetry Or Err.Number <> 0 Then
+            If Err.Number <> 0 Then
                 sSQL = "SELECT DISTINCTROW " & sUnbal1A & ".Bkgvoucher, " & sUnbal1A & ".BkgTranNr, " &
                        sUnbal1A & ".CountOfBkgamountDebit, " & sUnbal1A &
                        ".CountOfBkgamountCredit INTO " & sUnbal2A &
