@@ -275,25 +275,23 @@ Partial Public Class ctsOrder
                 sScript = "DROP INDEX PrimaryKey ON [Conditions];"
                 BLLDF.ExecuteSQL(1, sScript)
 
-                Try
-                    If g_nDatabaseType = 0 Then
-                        sScript = "ALTER TABLE [Conditions] ALTER COLUMN [Code] TEXT(4);"
-                    Else
-                        sScript = "ALTER TABLE [dbo].[Conditions] ALTER COLUMN [Code] [NVARCHAR](4);"
-                    End If
-                    BLLDF.ExecuteSQL(1, sScript)
-                Finally
-                    If g_nDatabaseType = 0 Then
-                        sScript = "CREATE UNIQUE INDEX PrimaryKey ON Conditions (Code) WITH PRIMARY"
-                    Else
-                        ' In SQL Server, ON [PRIMARY] names the filegroup. This creates a unique
-                        ' nonclustered index called PrimaryKey, not a primary key constraint. The
-                        ' Access branch above uses WITH PRIMARY, which does make the index the table's
-                        ' primary key.
-                        sScript = "CREATE UNIQUE NONCLUSTERED INDEX PrimaryKey ON Conditions (Code) ON [PRIMARY]"
-                    End If
-                    BLLDF.ExecuteSQL(1, sScript)
-                End Try
+                If g_nDatabaseType = 0 Then
+                    sScript = "ALTER TABLE [Conditions] ALTER COLUMN [Code] TEXT(4);"
+                Else
+                    sScript = "ALTER TABLE [dbo].[Conditions] ALTER COLUMN [Code] [NVARCHAR](4);"
+                End If
+                BLLDF.ExecuteSQL(1, sScript)
+
+                If g_nDatabaseType = 0 Then
+                    sScript = "CREATE UNIQUE INDEX PrimaryKey ON Conditions (Code) WITH PRIMARY"
+                Else
+                    ' In SQL Server, ON [PRIMARY] names the filegroup. This creates a unique
+                    ' nonclustered index called PrimaryKey, not a primary key constraint. The
+                    ' Access branch above uses WITH PRIMARY, which does make the index the table's
+                    ' primary key.
+                    sScript = "CREATE UNIQUE NONCLUSTERED INDEX PrimaryKey ON Conditions (Code) ON [PRIMARY]"
+                End If
+                BLLDF.ExecuteSQL(1, sScript)
 
             End If
 
