@@ -1411,7 +1411,7 @@ Public Class ctsUpdateGL
 		
 		Dim nDigits As Integer
 		
-		Dim sLine, sSQL, sSQL1 As String
+		Dim sSQL, sSQL1 As String
 		
 		Dim mvarField As CreateutField
 		
@@ -1464,7 +1464,6 @@ Public Class ctsUpdateGL
 				
 				If dDiff <> 0 Then
 					dMax = dMax + dDiff
-					sLine = "Bkgvouchseq=" & lMaxLine
 					dvTemp.Sort = "Bkgvouchseq"
 					nLine = dvTemp.Find(lMaxLine)
 					If nLine >= 0 Then
@@ -1482,7 +1481,6 @@ Public Class ctsUpdateGL
 						End If
 						Err.Number = 0
 						If nLinevat <> 0 Then
-							sLine = "Bkgvouchseq=" & nLinevat
 							If dvTemp.Find(nLinevat) >= 0 Then
 								mvarField.SetSQLFields("BkgVATBase", CStr(dValue + dMax), 0)
 								arrField = Nothing
@@ -1500,7 +1498,6 @@ Public Class ctsUpdateGL
 								Call BLLDF.UpdateDataWithValidation(1, arrField, "MLG005T", arrWhere, sSQL1)
 							End If
 						Else
-							sLine = "Bkgvouseqvat=" & lMaxLine
 							dvTemp.Sort = "Bkgvouseqvat"
 							nLine = dvTemp.Find(lMaxLine)
 							If nLine >= 0 Then
