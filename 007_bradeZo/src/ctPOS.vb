@@ -553,26 +553,7 @@ Public Class ctPOS
         On Error Resume Next
 
         'load table structures!
-
-        LoadTableDefinition()
-
-        Salesmen_Extension()
-        Stocks_Extension()
-        POS_MoneyCount()
-        CreatePOSFavorites()
-        CreatePOSTableplan()
-        CreatePOSGuest()
-        CreatePOSDrawer()
-        CreatePOSGastroStyle()
-        CreatePOSDiscount()
-        CreatePOSTemplate()
-        CreatePOSLinkItems()
-        CreatePOSGenText()
-        CreatePOSLstItemsLink()
-        CreatePOSLstLink()
-
-        CreatePOSGiftVoucherH()
-        CreatePOSGiftVoucherD()
+        LoadAllTableLayouts()
 
         CheckPOSTables = True
 
@@ -663,25 +644,7 @@ Public Class ctPOS
         On Error Resume Next
 
         'load table structures!
-        LoadTableDefinition()
-
-        Salesmen_Extension()
-        Stocks_Extension()
-        POS_MoneyCount()
-        CreatePOSFavorites()
-        CreatePOSTableplan()
-        CreatePOSGuest()
-        CreatePOSDrawer()
-        CreatePOSGastroStyle()
-        CreatePOSDiscount()
-        CreatePOSTemplate()
-        CreatePOSLinkItems()
-        CreatePOSGenText()
-        CreatePOSLstItemsLink()
-        CreatePOSLstLink()
-
-        CreatePOSGiftVoucherH()
-        CreatePOSGiftVoucherD()
+        LoadAllTableLayouts()
 
         CheckNewPOSTables = True
 
@@ -754,6 +717,34 @@ Public Class ctPOS
         Return CheckNewPOSTables
 
     End Function
+
+    ''' <summary>
+    ''' Fills the layouts of every table for CheckPOSTables and CheckNewPOSTables. A call that
+    ''' throws is skipped, and the calls after it still run.
+    ''' </summary>
+    Private Sub LoadAllTableLayouts()
+        On Error Resume Next
+
+        LoadTableDefinition()
+
+        Salesmen_Extension()
+        Stocks_Extension()
+        POS_MoneyCount()
+        CreatePOSFavorites()
+        CreatePOSTableplan()
+        CreatePOSGuest()
+        CreatePOSDrawer()
+        CreatePOSGastroStyle()
+        CreatePOSDiscount()
+        CreatePOSTemplate()
+        CreatePOSLinkItems()
+        CreatePOSGenText()
+        CreatePOSLstItemsLink()
+        CreatePOSLstLink()
+
+        CreatePOSGiftVoucherH()
+        CreatePOSGiftVoucherD()
+    End Sub
 
     ''' <summary>
     ''' The case numbers define the numbering that CreateTable and both check loops rely on. A
