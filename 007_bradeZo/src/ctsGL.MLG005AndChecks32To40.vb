@@ -162,7 +162,6 @@ Partial Public Class ctsGL
               ' Brackets are needed because the backup names contain a space.
               sSQL = "DELETE [" & sFrom & "].* FROM [" & sFrom & "];"
               BLLDF.ExecuteSQL(1, sSQL)
-              bInUse = True
             End If
           End If
 
