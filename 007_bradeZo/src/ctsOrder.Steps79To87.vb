@@ -47,7 +47,7 @@ Partial Public Class ctsOrder
                     ' The order of the statements matters only for failure. Each ALTER is run on
                     ' its own, so a throw at any point leaves the columns before it added and
                     ' those after it missing.
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC2"
                     If g_nDatabaseType = 0 Then
@@ -55,7 +55,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC3"
                     If g_nDatabaseType = 0 Then
@@ -63,7 +63,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC4"
                     If g_nDatabaseType = 0 Then
@@ -71,7 +71,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO1"
                     If g_nDatabaseType = 0 Then
@@ -79,7 +79,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO2"
                     If g_nDatabaseType = 0 Then
@@ -87,7 +87,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO3"
                     If g_nDatabaseType = 0 Then
@@ -95,7 +95,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO4"
                     If g_nDatabaseType = 0 Then
@@ -103,7 +103,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     ' The details table gets the same eight columns with the same width, so they
                     ' line up with the header columns of the same names.
@@ -114,7 +114,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC2"
                     If g_nDatabaseType = 0 Then
@@ -122,7 +122,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC3"
                     If g_nDatabaseType = 0 Then
@@ -130,7 +130,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CC4"
                     If g_nDatabaseType = 0 Then
@@ -138,7 +138,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO1"
                     If g_nDatabaseType = 0 Then
@@ -146,7 +146,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO2"
                     If g_nDatabaseType = 0 Then
@@ -154,7 +154,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO3"
                     If g_nDatabaseType = 0 Then
@@ -162,7 +162,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     sColumnName = "CO4"
                     If g_nDatabaseType = 0 Then
@@ -170,7 +170,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [NVARCHAR](10)"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
                 End If
             End If
             ' This is reached only when every statement ran or nothing was needed. Any exception
@@ -301,7 +301,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [int];"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     TabName = "MLO002A"
                     sColumnName = "Orhdelcontact"
@@ -364,7 +364,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [datetime];"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     TabName = "MLO003"
                     sColumnName = "OrdDQDateEntered"
@@ -400,7 +400,7 @@ Partial Public Class ctsOrder
                     ElseIf g_nDatabaseType = 1 Then
                         SqlCommand = "ALTER TABLE dbo.[" & TabName & "] ADD [" & sColumnName & "] [datetime];"
                     End If
-                    If dtColumn.Select("TABLE_NAME = '" & TabName & "' AND COLUMN_NAME = '" & sColumnName & "'").Length <= 0 Then BLLDF.ExecuteSQL(1, SqlCommand)
+                    If ColumnMissing(TabName, sColumnName) Then BLLDF.ExecuteSQL(1, SqlCommand)
 
                     TabName = "MLO003"
                     sColumnName = "Schedule Should"
@@ -568,6 +568,13 @@ Partial Public Class ctsOrder
             Check87 = True
         Catch ex As Exception
         End Try
+    End Function
+
+    ''' <summary>
+    ''' True when the column snapshot dtColumn holds no row for this column of this table.
+    ''' </summary>
+    Private Function ColumnMissing(ByVal sTable As String, ByVal sColumn As String) As Boolean
+        Return dtColumn.Select("TABLE_NAME = '" & sTable & "' AND COLUMN_NAME = '" & sColumn & "'").Length <= 0
     End Function
 
 #End Region

@@ -454,7 +454,7 @@ Partial Public Class ctsStocks
 
                     ' Each ADD runs on its own. If one throws, the Catch skips all later columns
                     ' and the Artnum step.
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC2Price2"
                     If g_nDatabaseType = 0 Then
@@ -463,7 +463,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC3Price2"
                     If g_nDatabaseType = 0 Then
@@ -472,7 +472,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC1Price3"
                     If g_nDatabaseType = 0 Then
@@ -481,7 +481,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC2Price3"
                     If g_nDatabaseType = 0 Then
@@ -490,7 +490,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC3Price3"
                     If g_nDatabaseType = 0 Then
@@ -499,7 +499,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC1Price4"
                     If g_nDatabaseType = 0 Then
@@ -508,7 +508,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC2Price4"
                     If g_nDatabaseType = 0 Then
@@ -517,7 +517,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtFC3Price4"
                     If g_nDatabaseType = 0 Then
@@ -526,7 +526,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice2FC1"
                     If g_nDatabaseType = 0 Then
@@ -535,7 +535,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice2FC2"
                     If g_nDatabaseType = 0 Then
@@ -544,7 +544,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     ' ArtPrice2FC3 is added here. If an earlier ADD throws, the next run adds only
                     ' the columns still missing.
@@ -555,7 +555,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice3FC1"
                     If g_nDatabaseType = 0 Then
@@ -564,7 +564,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice3FC2"
                     If g_nDatabaseType = 0 Then
@@ -573,7 +573,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice3FC3"
                     If g_nDatabaseType = 0 Then
@@ -582,7 +582,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice4FC1"
                     If g_nDatabaseType = 0 Then
@@ -591,7 +591,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice4FC2"
                     If g_nDatabaseType = 0 Then
@@ -600,7 +600,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
 
                     sColumnName = "ArtPrice4FC3"
                     If g_nDatabaseType = 0 Then
@@ -609,7 +609,7 @@ Partial Public Class ctsStocks
                         sSQLCommand = "ALTER TABLE [" & sTableName & "] " & "ADD [" & sColumnName & "] [FLOAT];"
                     End If
 
-                    If SchemaTableT.Select("TABLE_NAME = 'MLI015' AND COLUMN_NAME = '" & sColumnName & "'").Length = 0 Then BLLDF.ExecuteSQL(1, sSQLCommand)
+                    If ColumnMissing("MLI015", sColumnName) Then BLLDF.ExecuteSQL(1, sSQLCommand)
                 End If
 
                 ' Runs whether or not columns were added above. It reuses bSuccess and nMaxLength,
@@ -752,6 +752,13 @@ Partial Public Class ctsStocks
         Dim rowArray() As DataRow = SchemaTableT.Select("TABLE_NAME = '" & sTable & "' AND COLUMN_NAME = '" & sColumn & "'")
         If rowArray.Length > 0 Then Return CInt(rowArray(0)("CHARACTER_MAXIMUM_LENGTH"))
         Return 0
+    End Function
+
+    ''' <summary>
+    ''' True when the column snapshot SchemaTableT holds no row for this column of this table.
+    ''' </summary>
+    Private Function ColumnMissing(ByVal sTable As String, ByVal sColumn As String) As Boolean
+        Return SchemaTableT.Select("TABLE_NAME = '" & sTable & "' AND COLUMN_NAME = '" & sColumn & "'").Length = 0
     End Function
 
 #End Region
