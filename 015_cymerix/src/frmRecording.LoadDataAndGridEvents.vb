@@ -199,10 +199,6 @@ Partial Public Class frmRecording
 
             End If
             SetRecordButtonsA()
-            btn5.Enabled = False
-            btn8.Enabled = True
-            btn12.Enabled = True
-            btn19.Enabled = True
 
         Catch ex As Exception
             MsgBox(ex.Message)
