@@ -361,13 +361,10 @@ Partial Public Class frmRecording
 
                             Dim ufSaveBooking As New CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                             lTransNum = lTransNumStart + 2
-                            ' On the second pass with a changed voucher number, the lookup uses
-                            ' the new number from txt2.
-                            If Not sVoucher = Trim(Me.txt2.Text) And i > 1 Then
-                                sSql = "1;" & lTNr & ";1;" & Trim(txt2.Text) & ";1;" & lTransNum
-                            Else
-                                sSql = "1;" & lTNr & ";1;" & sVoucher & ";1;" & lTransNum
-                            End If
+                            ' On the second pass with a changed voucher number, the VAT row is
+                            ' looked up and updated under the new number from txt2.
+                            Dim sVatVoucher As String = If(Not sVoucher = Trim(Me.txt2.Text) And i > 1, Trim(Me.txt2.Text), sVoucher)
+                            sSql = "1;" & lTNr & ";1;" & sVatVoucher & ";1;" & lTransNum
 
                             ' The three key names pair in order with the three values in sSql.
                             sVoucherKeys = "BkgTranNr;Bkgvoucher;Bkgvouchseq"
@@ -457,7 +454,7 @@ Partial Public Class frmRecording
                                 arrWhere(0).Name = "BkgTranNr" : arrWhere(0).Value = " = " & lTNr
 
                                 ReDim Preserve arrWhere(1)
-                                arrWhere(1).Name = "Bkgvoucher" : arrWhere(1).Value = " = " & IIf(Not sVoucher = Trim(Me.txt2.Text) And i > 1, Trim(Me.txt2.Text), sVoucher)
+                                arrWhere(1).Name = "Bkgvoucher" : arrWhere(1).Value = " = " & sVatVoucher
 
                                 ReDim Preserve arrWhere(2)
                                 arrWhere(2).Name = "Bkgvouchseq" : arrWhere(2).Value = " = " & lTransNum
@@ -465,7 +462,7 @@ Partial Public Class frmRecording
                                 arrField = Nothing
                                 arrField = ufSaveBooking.GetSQLFields()
 
-                                sSql = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & IIf(Not sVoucher = Trim(Me.txt2.Text) And i > 1, Trim(Me.txt2.Text), sVoucher) & " AND Bkgvouchseq = " & lTransNum & " "
+                                sSql = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & sVatVoucher & " AND Bkgvouchseq = " & lTransNum & " "
                                 If BLLDF.UpdateDataWithValidation(1, arrField, "MLG005T", arrWhere, sSql) Then
                                 End If
                             End If
