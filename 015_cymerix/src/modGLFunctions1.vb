@@ -37,14 +37,10 @@ Partial Module modGLFunctions1
                     Call TransferTrial_Access(sGroupFrom, sGroupUntil, dBkgDateUntil)
             End Select
 
-            Dim sCompareDate As String = String.Empty
             Dim sCompareBkgDateUntil As String = String.Empty
             Try
                 If g_nDatabaseType = 0 Then
-                    ' Example: a dBkgDateUntil of 15 Mar 2023 gives #1/1/2023# here and
-                    ' #03/15/2023# below. On SQL Server sCompareDate stays empty; it is only used
-                    ' on the Access path.
-                    sCompareDate = "#" & Format(dBkgDateUntil, "1\/1\/yyyy") & "#"
+                    ' Example: a dBkgDateUntil of 15 Mar 2023 gives #03/15/2023#.
                     sCompareBkgDateUntil = "#" & Format(dBkgDateUntil, "MM\/dd\/yyyy") & "#"
 
                 Else
