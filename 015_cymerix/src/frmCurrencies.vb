@@ -956,11 +956,7 @@ Public Class frmCurrencies
             If grd.CurrentRow IsNot Nothing Then nInd = grd.CurrentRow.Index
 
             'Check if such record, still exists.
-            If bMode Then
-                sCode = Trim(txt0.Text) 'Get the code as a flag.
-            Else
-                sCode = Trim(txt0.Text) 'Get the code as a flag.
-            End If
+            sCode = Trim(txt0.Text) 'Get the code as a flag.
             dv = New DataView
             ' Re-reads the stored row so the grid shows the values as saved rather than as typed.
             bPresent = FindADORecord(0, 0, dv, "Currencies", "Currency", "::" & sCode, "", False)
