@@ -218,7 +218,6 @@ Public Class frmExcelImport
                                             ' that is found in the VAT table. When both have one,
                                             ' the debit account's category is used.
                                             If F.Length(Trim(sAcctVATCode1)) > 0 Or F.Length(Trim(sAcctVATCode2)) > 0 Then
-                                                bVATFlag = True
                                                 If sAcctVATCode1 <> "" Then
                                                     bVATFlag = CheckAccountVAT_import(sDebit, dEntryDate)
                                                 ElseIf sAcctVATCode2 <> "" Then
