@@ -8,7 +8,7 @@ Partial Public Class frmCostStatementMatrix
     ''' load silently.
     ''' </summary>
     Private Sub LoadGridTable_Changed(ByVal nWhatList As Short, ByVal nWhatType As Short)
-        Dim dPercent, dDivision, dSubCCCalculate, dSubCCGross As Double
+        Dim dPercent, dDivision, dSubCCCalculate As Double
         Dim bCalcMethod As Boolean
         Dim nRow As Short = 0
         Dim gridViewKonto As New DataView
@@ -114,7 +114,6 @@ Partial Public Class frmCostStatementMatrix
                                 ' Exactly one grd1 row is added per account before its cells are
                                 ' filled, so row nRow belongs to this account.
                                 .Rows.Add(New Object() {""})
-                                dSubCCGross = 0
                                 For nCountLink = 0 To datViewLink.Count - 1
                                     lCC = CInt(Format(datViewLink(nCountLink)("CodeNr").ToString, "{0}"))
                                     ' Only cost centres for which ReturnCode(..., 2) gives "4"
@@ -141,17 +140,15 @@ Partial Public Class frmCostStatementMatrix
                                                 For nCount = 0 To datView1.Count - 1
                                                     'Sammeln von Summen pro Konto (summen auf der Innenseite der Tabelle)
 
-                                                    If nCount >= 0 Then
-                                                        lSubNr = CInt(Trim(Format(datView1(nCount)("Nr").ToString, "{0}")))
+                                                    lSubNr = CInt(Trim(Format(datView1(nCount)("Nr").ToString, "{0}")))
 
-                                                        FindADORecord(0, 1, datView, "Chart of Accounts", "LinkKA", lSubNr, "", False)
-                                                        If datView.Count > 0 Then
-                                                            For nCount1 = 0 To datView.Count - 1
-                                                                sSngl = Trim(Format(datView(nCount1)("Code").ToString, "{0}"))
-                                                                dSumCC1 = dSumCC1 + GetTurnOverTOC(sSngl, sTransaction1)
-                                                                dSumTotal1 = dSumTotal1 + GetTurnOverTOC(sSngl, sKontoText)
-                                                            Next
-                                                        End If
+                                                    FindADORecord(0, 1, datView, "Chart of Accounts", "LinkKA", lSubNr, "", False)
+                                                    If datView.Count > 0 Then
+                                                        For nCount1 = 0 To datView.Count - 1
+                                                            sSngl = Trim(Format(datView(nCount1)("Code").ToString, "{0}"))
+                                                            dSumCC1 = dSumCC1 + GetTurnOverTOC(sSngl, sTransaction1)
+                                                            dSumTotal1 = dSumTotal1 + GetTurnOverTOC(sSngl, sKontoText)
+                                                        Next
                                                     End If
                                                 Next
                                             End If
