@@ -41,9 +41,6 @@ Partial Public Class frmMain
             Next i
             If Not CType(mnu2_13.DropDownItems.Item("mnu2_13_" & sLangNumber), ToolStripMenuItem).Checked Then
                 For i = 0 To 5
-                    If CType(mnu2_13.DropDownItems.Item("mnu2_13_" & i), ToolStripMenuItem).Checked Then
-                        iLangIndx = i
-                    End If
                     CType(mnu2_13.DropDownItems.Item("mnu2_13_" & i), ToolStripMenuItem).Checked = False
                 Next i
                 CType(mnu2_13.DropDownItems.Item("mnu2_13_" & sLangNumber), ToolStripMenuItem).Checked = True
