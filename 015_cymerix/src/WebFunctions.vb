@@ -463,11 +463,7 @@ Module WebFunctions
                     xmlDoc.LoadXml(sTemp)
                 Catch e As XmlException
 
-                    If e.LineNumber <> 1 Then
-                        lFileLength = GetCharOffset(sTemp, e.LineNumber, e.LinePosition)
-                    Else
-                        lFileLength = e.LinePosition
-                    End If
+                    lFileLength = GetCharOffset(sTemp, e.LineNumber, e.LinePosition)
                     If lFileLength = lnum1 Then
                         nCounter = nCounter + 1
                         If nCounter = 10 Then
