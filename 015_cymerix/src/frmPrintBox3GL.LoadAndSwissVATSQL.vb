@@ -13,101 +13,92 @@ Partial Public Class frmPrintBox3GL
         Dim sSQLMain As String = String.Empty
         Dim sMLTable As String
         Dim sTblVAT3 As String
-        Dim bBuilt As Boolean = False
         Const sDateQualfr As String = "'"
 
-        Try
-            ' Calendar dates
-            sFromDate = Format(dtFrom, "MM\/dd\/yyyy")
-            sToDate = Format(dtTo, "MM\/dd\/yyyy")
-            ' Temporary Table name
-            If Not bTrial Then
-                sMLTable = "dbo.MLG005"
-            Else
-                modGLShowFunctions.CreateTableMLG005wT()
-                sMLTable = "dbo.vw_GL_MLG005wT"
-            End If
-            ' The name starts with ## (a SQL Server global temporary table). "A" is appended until
-            ' no table by that name exists, so concurrent runs get distinct tables. The final name
-            ' is kept in m_tblVAT3 so the report can read the summary.
-            sTblVAT3 = "##Temp tblVAT3"
-            Do While BLLDF.TableExists(1, sTblVAT3)
-                sTblVAT3 &= "A"
-            Loop
-            m_tblVAT3 = sTblVAT3
-            sSQLMain = "DROP TABLE [" & sTblVAT3 & "]"
-            BLLDF.ExecuteSQL(1, sSQLMain)
-            sSQLMain = "CREATE TABLE [" & sTblVAT3 & "] (BkgVATCode nvarchar(255), BkgVATIncl BIT, Vattext nvarchar(30), BkgamountDebit FLOAT, BkgamountCredit FLOAT, BkgVATBase FLOAT, Vatnumvat nvarchar(10), Vattype nvarchar(1), VATKZ nvarchar(10), Bkgvoucher INT, Bkgvouchseq INT, BkgText nvarchar(255), Bkgvoudate DATETIME, Bkgvatpercent FLOAT, BkgOrigin INT, [Entered By] nvarchar(255), BkgVatpUsed FLOAT);"
-            BLLDF.ExecuteSQL(1, sSQLMain)
+        ' Calendar dates
+        sFromDate = Format(dtFrom, "MM\/dd\/yyyy")
+        sToDate = Format(dtTo, "MM\/dd\/yyyy")
+        ' Temporary Table name
+        If Not bTrial Then
+            sMLTable = "dbo.MLG005"
+        Else
+            modGLShowFunctions.CreateTableMLG005wT()
+            sMLTable = "dbo.vw_GL_MLG005wT"
+        End If
+        ' The name starts with ## (a SQL Server global temporary table). "A" is appended until
+        ' no table by that name exists, so concurrent runs get distinct tables. The final name
+        ' is kept in m_tblVAT3 so the report can read the summary.
+        sTblVAT3 = "##Temp tblVAT3"
+        Do While BLLDF.TableExists(1, sTblVAT3)
+            sTblVAT3 &= "A"
+        Loop
+        m_tblVAT3 = sTblVAT3
+        sSQLMain = "DROP TABLE [" & sTblVAT3 & "]"
+        BLLDF.ExecuteSQL(1, sSQLMain)
+        sSQLMain = "CREATE TABLE [" & sTblVAT3 & "] (BkgVATCode nvarchar(255), BkgVATIncl BIT, Vattext nvarchar(30), BkgamountDebit FLOAT, BkgamountCredit FLOAT, BkgVATBase FLOAT, Vatnumvat nvarchar(10), Vattype nvarchar(1), VATKZ nvarchar(10), Bkgvoucher INT, Bkgvouchseq INT, BkgText nvarchar(255), Bkgvoudate DATETIME, Bkgvatpercent FLOAT, BkgOrigin INT, [Entered By] nvarchar(255), BkgVatpUsed FLOAT);"
+        BLLDF.ExecuteSQL(1, sSQLMain)
 
-            ' SQL statement of journal entries
-            sSQLMain = "INSERT INTO [" & sTblVAT3 & "]("
-            sSQLMain &= "BkgVATCode, "
-            sSQLMain &= "BkgVATIncl, "
-            sSQLMain &= "Vattext, "
-            sSQLMain &= "BkgamountDebit, "
-            sSQLMain &= "BkgamountCredit, "
-            sSQLMain &= "BkgVATBase, "
-            sSQLMain &= "Vatnumvat, "
-            sSQLMain &= "Vattype, "
-            sSQLMain &= "VATKZ, "
-            sSQLMain &= "Bkgvoucher, "
-            sSQLMain &= "Bkgvouchseq, "
-            sSQLMain &= "BkgText, "
-            sSQLMain &= "Bkgvoudate, "
-            sSQLMain &= "Bkgvatpercent, "
-            sSQLMain &= "BkgOrigin, "
-            sSQLMain &= "[Entered By], "
-            sSQLMain &= "BkgVatpUsed "
-            sSQLMain &= ") "
-            sSQLMain &= "SELECT "
-            sSQLMain &= "BkgVATCode, BkgVATIncl, MLG004.Vattext, BkgamountDebit, BkgamountCredit, BkgVATBase, MLG004.Vatnumvat, MLG004.Vattype, MLG004.VATKZ, Bkgvoucher, Bkgvouchseq, BkgText, Bkgvoudate, BkgVATPercent , BkgOrigin, " & sMLTable & ".[Entered By], BkgVatpUsed FROM " & sMLTable & " INNER JOIN MLG004 ON BkgVATCode = MLG004.Vatcat WHERE ("
-            ' With VAT on payment, the period is matched against the paid date; otherwise against
-            ' the entry date.
-            If globalVarsGL.g_bVATonPaymentFlag Then
-                ' Paid date (no VATIncl. and no amount check)
-                sSQLMain &= "((BkgVATPaidDate) Between CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101) AND CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101)) AND "
-            Else
-                ' Invoice date
-                sSQLMain &= "((Bkgentrydate) Between CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101) AND CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101)) AND "
-            End If
-            ' Unless bFixed is set, entries already marked as settled are left out of the summary.
-            If Not bFixed Then
-                sSQLMain &= "(BkgVATFixed = 0) AND "
-            End If
+        ' SQL statement of journal entries
+        sSQLMain = "INSERT INTO [" & sTblVAT3 & "]("
+        sSQLMain &= "BkgVATCode, "
+        sSQLMain &= "BkgVATIncl, "
+        sSQLMain &= "Vattext, "
+        sSQLMain &= "BkgamountDebit, "
+        sSQLMain &= "BkgamountCredit, "
+        sSQLMain &= "BkgVATBase, "
+        sSQLMain &= "Vatnumvat, "
+        sSQLMain &= "Vattype, "
+        sSQLMain &= "VATKZ, "
+        sSQLMain &= "Bkgvoucher, "
+        sSQLMain &= "Bkgvouchseq, "
+        sSQLMain &= "BkgText, "
+        sSQLMain &= "Bkgvoudate, "
+        sSQLMain &= "Bkgvatpercent, "
+        sSQLMain &= "BkgOrigin, "
+        sSQLMain &= "[Entered By], "
+        sSQLMain &= "BkgVatpUsed "
+        sSQLMain &= ") "
+        sSQLMain &= "SELECT "
+        sSQLMain &= "BkgVATCode, BkgVATIncl, MLG004.Vattext, BkgamountDebit, BkgamountCredit, BkgVATBase, MLG004.Vatnumvat, MLG004.Vattype, MLG004.VATKZ, Bkgvoucher, Bkgvouchseq, BkgText, Bkgvoudate, BkgVATPercent , BkgOrigin, " & sMLTable & ".[Entered By], BkgVatpUsed FROM " & sMLTable & " INNER JOIN MLG004 ON BkgVATCode = MLG004.Vatcat WHERE ("
+        ' With VAT on payment, the period is matched against the paid date; otherwise against
+        ' the entry date.
+        If globalVarsGL.g_bVATonPaymentFlag Then
+            ' Paid date (no VATIncl. and no amount check)
+            sSQLMain &= "((BkgVATPaidDate) Between CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101) AND CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101)) AND "
+        Else
+            ' Invoice date
+            sSQLMain &= "((Bkgentrydate) Between CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101) AND CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101)) AND "
+        End If
+        ' Unless bFixed is set, entries already marked as settled are left out of the summary.
+        If Not bFixed Then
+            sSQLMain &= "(BkgVATFixed = 0) AND "
+        End If
 
-            ' Only lines with a VAT sequence above zero carry VAT.
-            sSQLMain &= "((Bkgvouseqvat)>0));"
-            BLLDF.ExecuteSQL(1, sSQLMain)
-            bBuilt = True
+        ' Only lines with a VAT sequence above zero carry VAT.
+        sSQLMain &= "((Bkgvouseqvat)>0));"
+        BLLDF.ExecuteSQL(1, sSQLMain)
 
-        Catch exc As Exception
-            Throw
+        ' A failed step above is passed on to the caller as an exception, and then no entry is
+        ' marked. The UPDATE statements below never become the return value.
+        GetMWStSQLswiss = sSQLMain
 
-        Finally
-            ' Assigned in Finally; a failed step is passed on to the caller as an exception.
-            ' The UPDATE statements below never become the return value.
-            GetMWStSQLswiss = sSQLMain
-
-            ' Entries are marked only when chk2 is ticked and the summary was built. The period
-            ' test uses the same date as the summary, following g_bVATonPaymentFlag.
-            If chk2.Checked AndAlso bBuilt Then    ' Check whether VAT transactions should be marked as fixed
-                ' Pass 0 always marks MLG005. Pass 1 marks MLG005T only for trial runs, otherwise
-                ' the loop ends.
-                For i = 0 To 1
-                    If i = 0 Then
-                        sMLTable = "MLG005"
-                    ElseIf bTrial Then
-                        sMLTable = "MLG005T"
-                    Else
-                        Exit For
-                    End If
-                    sSQLMain = "UPDATE " & sMLTable & " SET BkgVATFixed = 1, BkgVATFixedDateF = CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101), BkgVATFixedDateT = CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101) WHERE ((" & If(globalVarsGL.g_bVATonPaymentFlag, "BkgVATPaidDate", "Bkgentrydate") & " Between CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101) AND CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101))) AND ((Bkgvouseqvat>0))"
-                    BLLDF.ExecuteSQL(1, sSQLMain)
-                Next i
-            End If
-
-        End Try
+        ' Entries are marked only when chk2 is ticked and the summary was built. The period
+        ' test uses the same date as the summary, following g_bVATonPaymentFlag.
+        If chk2.Checked Then    ' Check whether VAT transactions should be marked as fixed
+            ' Pass 0 always marks MLG005. Pass 1 marks MLG005T only for trial runs, otherwise
+            ' the loop ends.
+            For i = 0 To 1
+                If i = 0 Then
+                    sMLTable = "MLG005"
+                ElseIf bTrial Then
+                    sMLTable = "MLG005T"
+                Else
+                    Exit For
+                End If
+                sSQLMain = "UPDATE " & sMLTable & " SET BkgVATFixed = 1, BkgVATFixedDateF = CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101), BkgVATFixedDateT = CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101) WHERE ((" & If(globalVarsGL.g_bVATonPaymentFlag, "BkgVATPaidDate", "Bkgentrydate") & " Between CONVERT(DATETIME," & sDateQualfr & sFromDate & sDateQualfr & ",101) AND CONVERT(DATETIME," & sDateQualfr & sToDate & sDateQualfr & ",101))) AND ((Bkgvouseqvat>0))"
+                BLLDF.ExecuteSQL(1, sSQLMain)
+            Next i
+        End If
 
     End Function
 
