@@ -19,7 +19,6 @@ Public Class frmATCDetails
     Private bBusy As Boolean            ' True when the Form or a background thread is updating the Form controls...
     Private sRecord As String           ' Hook to a specific record using TAG
     Private bFlag As Boolean
-    Private bSaveFailed As Boolean      ' True when the last SaveData1 call did not store the record
     Public sNr As String
     Public nRow As Integer
     Private bBackKey As Boolean
@@ -218,9 +217,7 @@ Public Class frmATCDetails
     Private Sub SaveData()
         Try
             If ValidateText() = True Then
-                bSaveFailed = False
-                SaveData1()
-                If Not bSaveFailed Then
+                If SaveData1() Then
                     Set2Grid()
                     ClearData()
                 End If
@@ -269,7 +266,10 @@ Public Class frmATCDetails
         End Try
     End Sub
 
-    Private Sub SaveData1()
+    ''' <summary>
+    ''' Returns False when the record was not stored; the error has then been shown.
+    ''' </summary>
+    Private Function SaveData1() As Boolean
 
         Dim ErrRecord As ErrorStruct
         Dim dv As DataView = Nothing
@@ -351,7 +351,6 @@ Public Class frmATCDetails
                 End If
             End If
         Catch ex As Exception
-            bSaveFailed = True
             ErrRecord.nErrorCode = Err.Number
             ErrRecord.sErrorMess = Err.Description
             ' For any result other than 1, the general message is shown as well.
@@ -361,10 +360,11 @@ Public Class frmATCDetails
                     sMess = g_Messages.ShowMessage(1)
                     MsgBox(sMess, MsgBoxStyle.Information, "")
             End Select
-            Return
+            Return False
         End Try
+        Return True
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Required fields are txt0, txt2 and txt3 for "cmd741", and txt6 and txt7 for "cmd742". The
