@@ -348,7 +348,6 @@ Public Class frmBookStanding
     ''' and VAT. SaveDataRecur then writes the voucher, and the standing order is marked inactive.
     ''' </summary>
     Private Sub ShowBookOrders()
-        Dim bFCFlag As Boolean
         Dim bOK As Boolean
         Dim rsRecurBooking As New DataView
         Dim rsBookingFrom As New DataView
@@ -460,7 +459,6 @@ Public Class frmBookStanding
                     ' same code on both sides, fills cbo1 and locks it. Two different codes end
                     ' the whole run at message 367, leaving later rows unbooked and
                     ' RecurForBooking not cleared. No code on either side leaves cbo1 open.
-                    bFCFlag = False
                     If bAcctAllowFC1 = True And bAcctAllowFC2 = True Then
                         If Len(sAcctFCCode1) > 0 Or Len(sAcctFCCode2) > 0 Then
                             If (Len(sAcctFCCode1) > 0 And Len(sAcctFCCode2) = 0) Or sAcctFCCode1 = sAcctFCCode2 Then
@@ -470,7 +468,6 @@ Public Class frmBookStanding
                             Else
                                 Call Beep()
                                 MsgBox(g_Messages.ShowMessage(367), MsgBoxStyle.Exclamation)
-                                bFCFlag = False
                                 Exit Sub
                             End If
 
@@ -478,9 +475,8 @@ Public Class frmBookStanding
                         Else
                             cbo1.Enabled = True
                         End If
-                        bFCFlag = True
                     End If
-                    globalVarsGL.bFCFlag = bFCFlag
+                    globalVarsGL.bFCFlag = bAcctAllowFC1 And bAcctAllowFC2
 
                     ' VAT applies when either account has a VAT category. EnableVATFields then
                     ' shows txt6, and SaveMotherBookings uses txt6 being visible as its signal to
