@@ -355,22 +355,22 @@ Partial Public Class frmFinancialOptions
                             sTmp = LookUpAccounts(sFilter, "1234", Trim(lblCurrency.Text), 2)
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt129, info15, sTmp, True, "", Trim(lblCurrency.Text), 2)
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                ' The typed filter and ";" are put before whatever txt129 holds
-                                ' after the lookup; for example, "80" and "8000" give "80;8000".
-                                ' Setting Text fires txtMRR_TextChanged, which recomputes info15
-                                ' from the combined text.
-                                txt129.Text = sFilter & ";" & txt129.Text
+                                If sFilter <> "" Then
+                                    ' The typed filter and ";" are put before whatever txt129 holds
+                                    ' after the lookup; for example, "80" and "8000" give "80;8000".
+                                    ' Setting Text fires txtMRR_TextChanged, which recomputes info15
+                                    ' from the combined text.
+                                    txt129.Text = sFilter & ";" & txt129.Text
+                                End If
                             End If
                         Case 31 'Af: Af te dragen omzetbelasting
                             sFilter = Trim(txt130.Text)
                             sTmp = LookUpAccounts(sFilter, "1234", Trim(lblCurrency.Text), 2)
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt130, info16A, sTmp, True, "", Trim(lblCurrency.Text), 2)
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt130.Text = sFilter & ";" & txt130.Text
+                                If sFilter <> "" Then
+                                    txt130.Text = sFilter & ";" & txt130.Text
+                                End If
                             End If
                         Case 32 'Af: Af te dragen omzetbelasting BR 
                             sFilter = Trim(txt131.Text)
@@ -378,27 +378,27 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt131, info16B, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt131.Text = sFilter & ";" & txt131.Text
+                                If sFilter <> "" Then
+                                    txt131.Text = sFilter & ";" & txt131.Text
+                                End If
                             End If
                         Case 33 'Af: Af
                             sFilter = Trim(txt132.Text)
                             sTmp = LookUpAccounts(sFilter, "1234", Trim(lblCurrency.Text), 2)
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt132, info16C, sTmp, True, "", Trim(lblCurrency.Text), 2)
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt132.Text = sFilter & ";" & txt132.Text
+                                If sFilter <> "" Then
+                                    txt132.Text = sFilter & ";" & txt132.Text
+                                End If
                             End If
                         Case 34 'Outstanding VAT on sales during this period whose invoice was not issued/paid within 253 days after supply
                             sFilter = Trim(txt133.Text)
                             sTmp = LookUpAccounts(sFilter, "1234", Trim(lblCurrency.Text), 2)
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt133, info18, sTmp, True, "", Trim(lblCurrency.Text), 2)
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt133.Text = sFilter & ";" & txt133.Text
+                                If sFilter <> "" Then
+                                    txt133.Text = sFilter & ";" & txt133.Text
+                                End If
                             End If
                         Case 35 'Outstanding VAT on purchases during previous periods whose payment was now made within 253 days after Receipt
                             sFilter = Trim(txt134.Text)
@@ -406,18 +406,18 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt134, info19, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt134.Text = sFilter & ";" & txt134.Text
+                                If sFilter <> "" Then
+                                    txt134.Text = sFilter & ";" & txt134.Text
+                                End If
                             End If
                         Case 36 'Managerial remuneration
                             sFilter = Trim(txt135.Text)
                             sTmp = LookUpAccounts(sFilter, "1234", Trim(lblCurrency.Text), 2)
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt135, info21A, sTmp, True, "", Trim(lblCurrency.Text), 2)
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt135.Text = sFilter & ";" & txt135.Text
+                                If sFilter <> "" Then
+                                    txt135.Text = sFilter & ";" & txt135.Text
+                                End If
                             End If
                         Case 37 'Managerial remuneration
                             sFilter = Trim(txt136.Text)
@@ -425,9 +425,9 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt136, info21B, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt136.Text = sFilter & ";" & txt136.Text
+                                If sFilter <> "" Then
+                                    txt136.Text = sFilter & ";" & txt136.Text
+                                End If
                             End If
                         Case 38 'Payments to contractors/ PAWEs etc in which tax on payments must be retained.
                             sFilter = Trim(txt137.Text)
@@ -435,9 +435,9 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt137, info24A, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt137.Text = sFilter & ";" & txt137.Text
+                                If sFilter <> "" Then
+                                    txt137.Text = sFilter & ";" & txt137.Text
+                                End If
                             End If
                         Case 39 'Payments to contractors/ PAWEs etc in which tax on payments must be retained.
                             sFilter = Trim(txt138.Text)
@@ -445,9 +445,9 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt138, info24B, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt138.Text = sFilter & ";" & txt138.Text
+                                If sFilter <> "" Then
+                                    txt138.Text = sFilter & ";" & txt138.Text
+                                End If
                             End If
                         Case 40 'Payments to contractors/ PAWEs etc in which tax on payments must be retained.
                             sFilter = Trim(txt139.Text)
@@ -455,9 +455,9 @@ Partial Public Class frmFinancialOptions
                             If sTmp <> "" Then
                                 bOK = ShowAccountNr(txt139, info24C, sTmp, True, "", Trim(lblCurrency.Text), 2)
 
-                            End If
-                            If sFilter <> "" AndAlso sTmp <> "" Then
-                                txt139.Text = sFilter & ";" & txt139.Text
+                                If sFilter <> "" Then
+                                    txt139.Text = sFilter & ";" & txt139.Text
+                                End If
                             End If
                     End Select
             End Select
