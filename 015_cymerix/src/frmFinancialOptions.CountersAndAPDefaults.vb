@@ -243,11 +243,9 @@ Partial Public Class frmFinancialOptions
                 ' otherwise the row whose Code matches is updated.
                 m_dvClone.RowFilter = strSQL
 
+                oCreateField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                 If m_dvClone.Count <= 0 And (Err.Number = 0 Or Err.Number = 3021) Then
-                    oCreateField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                     oCreateField.SetSQLFields("Code", sCode, 1)
-                Else
-                    oCreateField = New quanoNex.CreateutField(g_nDatabaseType, globalvars.g_sDateFormat)
                 End If
 
                 sField = F.GVal(tbp9.Controls("txt" & nIndex).Text)
