@@ -10,7 +10,6 @@ Partial Public Class frmRecurringDetails
         Dim sSQLString As String
         Dim sRecValue As String
         Dim sKey As String
-        Dim bFound As Boolean
 
         Try
             nArraySize = grd.CurrentRow.Index
@@ -36,7 +35,7 @@ Partial Public Class frmRecurringDetails
                         sSQLString = sSQLString + " AND ((RecurBookStanding.BkgInactive <> 0)) "
                     End If
                     BLLDF.ExecuteSQL(1, sSQLString)
-                    bFound = FindADORecord(0, 1, DeleteView, "RecurBookStanding", "Nr", CStr(CLng(Val(sKey))), "", False)
+                    FindADORecord(0, 1, DeleteView, "RecurBookStanding", "Nr", CStr(CLng(Val(sKey))), "", False)
                     If DeleteView.Count = 0 Then
 
                     ' The neighbouring row is selected before the removal. The removal then uses
