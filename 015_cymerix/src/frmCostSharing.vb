@@ -331,25 +331,16 @@ Public Class frmCostSharing
                 sCode = F.GVal(nodeWhat.Name)
                 sKey = "a" & sCode
                 sCode = GetAccountText(sCode)
+                dTemp = 0
+                For nCount = 0 To Temp.Count - 1
+                    dTemp = dTemp + Format(Temp.Item(nCount).Item("Percent").ToString(), "{0}")
+                Next
                 If bFlag Then
-                    sWhat = nodeWhat.Text
-                    dTemp = GetPercent(sWhat)
                     ' The " // m%" part is summed from the rows. GetPercentMore later reads it
                     ' back in the Close and drop checks.
-                    sCode = sCode & " - " & dTemp & "% // "
-                    dTemp = 0
-                    For nCount = 0 To Temp.Count - 1
-                        dTemp = dTemp + Format(Temp.Item(nCount).Item("Percent").ToString(), "{0}")
-                    Next
-                    sCode = sCode & dTemp & "%"
+                    sCode = sCode & " - " & GetPercent(nodeWhat.Text) & "% // " & dTemp & "%"
                 Else
-                    dTemp = 0
-                    For nCount = 0 To Temp.Count - 1
-                        dTemp = dTemp + Format(Temp.Item(nCount).Item("Percent").ToString(), "{0}")
-                    Next
-
                     sCode = sCode & " - " & dTemp & "%"
-
                 End If
                 nodeWhat.Text = sCode
 
