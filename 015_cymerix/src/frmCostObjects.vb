@@ -207,8 +207,8 @@ Public Class frmCostObjects
                 grd0.CurrentCell = grd0.Rows(nIndexFound).Cells(1)
                 grd0.Rows(nIndexFound).Selected = True
                 grd0.Rows(nIndexFound).Cells(1).Selected = True
+                cmd1.Enabled = True
             End If
-            If Me.grd0.RowCount > 0 Then cmd1.Enabled = True
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
