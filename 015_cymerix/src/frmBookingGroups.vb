@@ -336,13 +336,11 @@ Public Class frmBookingGroups
             setError.nErrorCode = Err.Number
             setError.sErrorMess = Err.Description
             ret = ShowErrors(setError)
-            If ret = 1 Then
-                Throw
-            Else
+            If ret <> 1 Then
                 Beep()
                 MsgBox(g_Messages.ShowMessage(326), MsgBoxStyle.Exclamation, "")
-                Throw
             End If
+            Throw
 
         End Try
 
