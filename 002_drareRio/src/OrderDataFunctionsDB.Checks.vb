@@ -290,28 +290,22 @@ Partial Public Class OrderDataFunctionsDB
         Dim rsADOWH As DataView
         Dim sSQLADO As String
 
-        Try
-            If g_nDatabaseType = 2 Then
-                sSQLADO = "SELECT Count(MLO002A.Orhnum) AS Total FROM MIVELOR.MLO002A MLO002A "
-            Else
-                sSQLADO = "SELECT Count(MLO002A.Orhnum) AS Total From MLO002A "
-            End If
+        If g_nDatabaseType = 2 Then
+            sSQLADO = "SELECT Count(MLO002A.Orhnum) AS Total FROM MIVELOR.MLO002A MLO002A "
+        Else
+            sSQLADO = "SELECT Count(MLO002A.Orhnum) AS Total From MLO002A "
+        End If
 
-            sSQLADO = sSQLADO & "WHERE ((MLO002A.Orhnum=" & lWhatNr & ")) "
-            ' 'B' in Orhbookok marks a booked entry. The count is taken over the order number.
-            sSQLADO = sSQLADO & "AND ((MLO002A.Orhbookok='B'));"
+        sSQLADO = sSQLADO & "WHERE ((MLO002A.Orhnum=" & lWhatNr & ")) "
+        ' 'B' in Orhbookok marks a booked entry. The count is taken over the order number.
+        sSQLADO = sSQLADO & "AND ((MLO002A.Orhbookok='B'));"
 
-            rsADOWH = New DataView
-            rsADOWH = BLLDF.ExecuteDataTable(1, sSQLADO).DefaultView
+        rsADOWH = New DataView
+        rsADOWH = BLLDF.ExecuteDataTable(1, sSQLADO).DefaultView
 
-            If rsADOWH.Count > 0 Then
-                CheckIfBooked = F.GVal(Format(rsADOWH(0).Item("Total").ToString, "{0}")) > 0
-            End If
-
-        Catch e As Exception
-            Throw
-
-        End Try
+        If rsADOWH.Count > 0 Then
+            CheckIfBooked = F.GVal(Format(rsADOWH(0).Item("Total").ToString, "{0}")) > 0
+        End If
 
     End Function
 
@@ -320,31 +314,25 @@ Partial Public Class OrderDataFunctionsDB
         Dim rsADOWH As DataView
         Dim sSQLADO As String
 
-        Try
-            If g_nDatabaseType = 2 Then
-                sSQLADO = "SELECT Count(MLO002A.Orhnum) AS Total "
-                sSQLADO = sSQLADO & "FROM MIVELOR.MLO002A MLO002A "
-            Else
-                sSQLADO = "SELECT Count(MLO002A.Orhnum) AS Total "
-                sSQLADO = sSQLADO & "FROM MLO002A "
-            End If
+        If g_nDatabaseType = 2 Then
+            sSQLADO = "SELECT Count(MLO002A.Orhnum) AS Total "
+            sSQLADO = sSQLADO & "FROM MIVELOR.MLO002A MLO002A "
+        Else
+            sSQLADO = "SELECT Count(MLO002A.Orhnum) AS Total "
+            sSQLADO = sSQLADO & "FROM MLO002A "
+        End If
 
-            ' This matches on the invoice number Orhnuminv, not the order number as CheckIfBooked
-            ' does.
-            sSQLADO = sSQLADO & "WHERE (((MLO002A.Orhnuminv)=" & lWhatPI & ") "
-            sSQLADO = sSQLADO & "AND ((MLO002A.Orhbookok)='B'));"
+        ' This matches on the invoice number Orhnuminv, not the order number as CheckIfBooked
+        ' does.
+        sSQLADO = sSQLADO & "WHERE (((MLO002A.Orhnuminv)=" & lWhatPI & ") "
+        sSQLADO = sSQLADO & "AND ((MLO002A.Orhbookok)='B'));"
 
-            rsADOWH = New DataView
-            rsADOWH = BLLDF.ExecuteDataTable(1, sSQLADO).DefaultView
+        rsADOWH = New DataView
+        rsADOWH = BLLDF.ExecuteDataTable(1, sSQLADO).DefaultView
 
-            If rsADOWH.Count > 0 Then
-                CheckIfBookedPI = F.GVal(Format(rsADOWH(0).Item("Total").ToString, "{0}")) > 0
-            End If
-
-        Catch e As Exception
-            Throw
-
-        End Try
+        If rsADOWH.Count > 0 Then
+            CheckIfBookedPI = F.GVal(Format(rsADOWH(0).Item("Total").ToString, "{0}")) > 0
+        End If
 
     End Function
 
@@ -544,42 +532,36 @@ Partial Public Class OrderDataFunctionsDB
         Dim sSQLADO As String
         Dim rsADOwh As DataView
 
-        Try
-            ' An order with no lines gets key 1. An exception goes to the caller.
-            GetNextKeyMLI003 = 1
+        ' An order with no lines gets key 1. An exception goes to the caller.
+        GetNextKeyMLI003 = 1
 
-            If g_nDatabaseType = 2 Then
-                sSQLADO = "SELECT MLI003.PodKey,MLI003.PodPos FROM MIVELOR.MLI003 MLI003 "
-            Else
-                sSQLADO = "SELECT MLI003.PodKey,MLI003.PodPos FROM MLI003 "
-            End If
+        If g_nDatabaseType = 2 Then
+            sSQLADO = "SELECT MLI003.PodKey,MLI003.PodPos FROM MIVELOR.MLI003 MLI003 "
+        Else
+            sSQLADO = "SELECT MLI003.PodKey,MLI003.PodPos FROM MLI003 "
+        End If
 
-            sSQLADO = sSQLADO & "WHERE ((MLI003.Podnum =" & CStr(lOrderNum) & ")) "
+        sSQLADO = sSQLADO & "WHERE ((MLI003.Podnum =" & CStr(lOrderNum) & ")) "
 
-            ' bKey selects which column supplies the maximum. The first row of the descending sort
-            ' holds the largest value, so a highest PodKey of 7 returns 8.
+        ' bKey selects which column supplies the maximum. The first row of the descending sort
+        ' holds the largest value, so a highest PodKey of 7 returns 8.
+        If bKey Then
+            sSQLADO = sSQLADO & "ORDER BY MLI003.PodKey DESC"
+        Else
+            sSQLADO = sSQLADO & "ORDER BY MLI003.PodPos DESC"
+        End If
+
+        rsADOwh = New DataView
+        rsADOwh = BLLDF.ExecuteDataTable(1, sSQLADO).DefaultView
+
+        If rsADOwh.Count > 0 Then
             If bKey Then
-                sSQLADO = sSQLADO & "ORDER BY MLI003.PodKey DESC"
+                GetNextKeyMLI003 = CInt(rsADOwh(0).Item("PodKey"))
             Else
-                sSQLADO = sSQLADO & "ORDER BY MLI003.PodPos DESC"
+                GetNextKeyMLI003 = CInt(rsADOwh(0).Item("PodPos"))
             End If
-
-            rsADOwh = New DataView
-            rsADOwh = BLLDF.ExecuteDataTable(1, sSQLADO).DefaultView
-
-            If rsADOwh.Count > 0 Then
-                If bKey Then
-                    GetNextKeyMLI003 = CInt(rsADOwh(0).Item("PodKey"))
-                Else
-                    GetNextKeyMLI003 = CInt(rsADOwh(0).Item("PodPos"))
-                End If
-                GetNextKeyMLI003 = GetNextKeyMLI003 + 1
-            End If
-
-        Catch e As Exception
-            Throw
-
-        End Try
+            GetNextKeyMLI003 = GetNextKeyMLI003 + 1
+        End If
 
     End Function
 
@@ -590,32 +572,26 @@ Partial Public Class OrderDataFunctionsDB
         Dim sSQLADO As String
         Dim rsADOwh As DataView
 
-        Try
-            GetNextKeyMLO003 = 1
+        GetNextKeyMLO003 = 1
 
-            If g_nDatabaseType = 2 Then
-                sSQLADO = "SELECT MLO003.Ordkey FROM MIVELOR.MLO003 MLO003 "
-            Else
-                sSQLADO = "SELECT MLO003.Ordkey FROM MLO003 "
-            End If
+        If g_nDatabaseType = 2 Then
+            sSQLADO = "SELECT MLO003.Ordkey FROM MIVELOR.MLO003 MLO003 "
+        Else
+            sSQLADO = "SELECT MLO003.Ordkey FROM MLO003 "
+        End If
 
-            sSQLADO = sSQLADO & "WHERE ((MLO003.Ordnum =" & CStr(lOrderNum) & ")) "
-            sSQLADO = sSQLADO & "ORDER BY MLO003.Ordkey DESC"
+        sSQLADO = sSQLADO & "WHERE ((MLO003.Ordnum =" & CStr(lOrderNum) & ")) "
+        sSQLADO = sSQLADO & "ORDER BY MLO003.Ordkey DESC"
 
-            rsADOwh = New DataView
-            rsADOwh = BLLDF.ExecuteDataTable(1, sSQLADO).DefaultView
+        rsADOwh = New DataView
+        rsADOwh = BLLDF.ExecuteDataTable(1, sSQLADO).DefaultView
 
-            If rsADOwh.Count > 0 Then
-                ' The first row of the descending sort holds the highest Ordkey. For example, a
-                ' highest key of 14 returns 15.
-                GetNextKeyMLO003 = CInt(rsADOwh(0).Item("OrdKey"))
-                GetNextKeyMLO003 = GetNextKeyMLO003 + 1
-            End If
-
-        Catch e As Exception
-            Throw
-
-        End Try
+        If rsADOwh.Count > 0 Then
+            ' The first row of the descending sort holds the highest Ordkey. For example, a
+            ' highest key of 14 returns 15.
+            GetNextKeyMLO003 = CInt(rsADOwh(0).Item("OrdKey"))
+            GetNextKeyMLO003 = GetNextKeyMLO003 + 1
+        End If
 
     End Function
 

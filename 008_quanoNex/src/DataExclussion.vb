@@ -310,52 +310,46 @@ Public Class DataExclussion
         SearchForEntry = False
         bResult = False
 
-        Try
-            Select Case nWhatOp
-                Case 0
-                    sqlCom = "SELECT [Open Forms].* FROM [Open Forms] WHERE (([ID Nr]='" & SqlText(sWhatID) & "')) "
-                    sqlCom = sqlCom & "AND (([Record Nr]='" & SqlText(sWhatRecord) & "')) "
-                    DV = BLLDF.ExecuteDataTable(1, sqlCom).DefaultView
+        Select Case nWhatOp
+            Case 0
+                sqlCom = "SELECT [Open Forms].* FROM [Open Forms] WHERE (([ID Nr]='" & SqlText(sWhatID) & "')) "
+                sqlCom = sqlCom & "AND (([Record Nr]='" & SqlText(sWhatRecord) & "')) "
+                DV = BLLDF.ExecuteDataTable(1, sqlCom).DefaultView
 
-                    If IsNothing(DV) = False Then
-                        If DV.Count > 0 Then
-                            bResult = True
-                            Try
-                                For i = 0 To DV.Count - 1
-                                    If sUser <> "" Then
-                                        sUser = sUser & "; "
-                                    End If
-                                    sUser = sUser & DV(i)("UserName").ToString
-                                Next
-                            Catch ex As Exception
-                            End Try
-                        End If
-                    Else
-                        bResult = False
+                If IsNothing(DV) = False Then
+                    If DV.Count > 0 Then
+                        bResult = True
+                        Try
+                            For i = 0 To DV.Count - 1
+                                If sUser <> "" Then
+                                    sUser = sUser & "; "
+                                End If
+                                sUser = sUser & DV(i)("UserName").ToString
+                            Next
+                        Catch ex As Exception
+                        End Try
                     End If
+                Else
+                    bResult = False
+                End If
 
-                Case 1
-                    sqlCom = "SELECT [Open Forms].* FROM [Open Forms] WHERE (([ID Nr]='" & SqlText(sWhatID) & "')) "
-                    sqlCom = sqlCom & "AND (([Record Nr]='-3')) "
-                    DV = BLLDF.ExecuteDataTable(1, sqlCom).DefaultView
+            Case 1
+                sqlCom = "SELECT [Open Forms].* FROM [Open Forms] WHERE (([ID Nr]='" & SqlText(sWhatID) & "')) "
+                sqlCom = sqlCom & "AND (([Record Nr]='-3')) "
+                DV = BLLDF.ExecuteDataTable(1, sqlCom).DefaultView
 
-                    If IsNothing(DV) = False Then
-                        If DV.Count > 0 Then
-                            bResult = True
-                        End If
-                    Else
-                        bResult = False
+                If IsNothing(DV) = False Then
+                    If DV.Count > 0 Then
+                        bResult = True
                     End If
-            End Select
+                Else
+                    bResult = False
+                End If
+        End Select
 
-            If bResult = True Then
-                bResult = (DV(0)("ID Nr").ToString = sWhatID) ' ARE THEY EQUAL??????????
-            End If
-
-        Catch ex As Exception
-            Throw
-
-        End Try
+        If bResult = True Then
+            bResult = (DV(0)("ID Nr").ToString = sWhatID) ' ARE THEY EQUAL??????????
+        End If
 
         SearchForEntry = bResult
     End Function

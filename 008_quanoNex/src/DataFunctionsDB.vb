@@ -1602,41 +1602,37 @@ Public Class DataFunctionsDB
         Dim nCount As Integer
         Dim bReturn As Boolean = False
 
-        Try
-            Select Case nWhatOp
-                Case 0  ' if any other form is trying to open the new Form for the same ID
-                    sSQL = "SELECT [Open Forms].* FROM [Open Forms] WHERE (([ID Nr]='" & F.CheckForQuote(sWhatID) & "')) "
-                    sSQL = sSQL & "AND (([Record Nr]='" & F.CheckForQuote(sWhatRecord) & "')) "
-                    dDataView = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
-                    If IsNothing(dDataView) = False Then
-                        If dDataView.Count > 0 Then
-                            bReturn = True
-                        End If
-                    Else
-                        bReturn = False
+        Select Case nWhatOp
+            Case 0  ' if any other form is trying to open the new Form for the same ID
+                sSQL = "SELECT [Open Forms].* FROM [Open Forms] WHERE (([ID Nr]='" & F.CheckForQuote(sWhatID) & "')) "
+                sSQL = sSQL & "AND (([Record Nr]='" & F.CheckForQuote(sWhatRecord) & "')) "
+                dDataView = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
+                If IsNothing(dDataView) = False Then
+                    If dDataView.Count > 0 Then
+                        bReturn = True
                     End If
+                Else
+                    bReturn = False
+                End If
 
-                Case 1
-                    sSQL = "SELECT [Open Forms].* FROM [Open Forms] WHERE (([ID Nr]='" & F.CheckForQuote(sWhatID) & "')) "
-                    sSQL = sSQL & "AND (([Record Nr]='-3')) "
-                    dDataView = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
-                    If IsNothing(dDataView) = False Then
-                        If dDataView.Count > 0 Then
-                            bReturn = True
-                        End If
-                    Else
-                        bReturn = False
+            Case 1
+                sSQL = "SELECT [Open Forms].* FROM [Open Forms] WHERE (([ID Nr]='" & F.CheckForQuote(sWhatID) & "')) "
+                sSQL = sSQL & "AND (([Record Nr]='-3')) "
+                dDataView = BLLDF.ExecuteDataTable(DatabaseFunctionBL.DB_COMPANY, sSQL).DefaultView
+                If IsNothing(dDataView) = False Then
+                    If dDataView.Count > 0 Then
+                        bReturn = True
                     End If
-            End Select
+                Else
+                    bReturn = False
+                End If
+        End Select
 
-            If bReturn = True Then
-                ' Rechecks the first row's ID with VB's own string comparison, because the
-                ' database match can depend on its collation, for example on letter case.
-                bReturn = dDataView(0)("ID Nr").ToString = sWhatID
-            End If
-        Catch ex As Exception
-            Throw
-        End Try
+        If bReturn = True Then
+            ' Rechecks the first row's ID with VB's own string comparison, because the
+            ' database match can depend on its collation, for example on letter case.
+            bReturn = dDataView(0)("ID Nr").ToString = sWhatID
+        End If
 
         SearchForEntry = bReturn
     End Function

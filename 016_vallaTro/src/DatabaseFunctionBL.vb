@@ -208,15 +208,9 @@ Public Class DatabaseFunctionBL
         '++++++++++++++++++++++++++++++++++
         Dim dsData As New DataSet
 
-        Try
+        dsData = New DataSet
 
-            dsData = New DataSet
-
-            dsData = DAD.ExecuteDataSet(nWhat, sWhatSQL)
-
-        Catch ex As Exception
-            Throw
-        End Try
+        dsData = DAD.ExecuteDataSet(nWhat, sWhatSQL)
 
         Return dsData.Tables(0)
 
@@ -229,17 +223,11 @@ Public Class DatabaseFunctionBL
         '++++++++++++++++++++++++++++++++++
         Dim dsData As New DataSet
 
-        Try
+        ' Callers pass the bare name, so "GetItems" becomes "dbo.inn_GetItems".
+        sWhatSQL = "dbo.inn_" & sWhatSQL
+        dsData = New DataSet
 
-            ' Callers pass the bare name, so "GetItems" becomes "dbo.inn_GetItems".
-            sWhatSQL = "dbo.inn_" & sWhatSQL
-            dsData = New DataSet
-
-            dsData = DAD.ExecuteDataSetSP(nWhat, sWhatSQL, cmdParms)
-
-        Catch ex As Exception
-            Throw
-        End Try
+        dsData = DAD.ExecuteDataSetSP(nWhat, sWhatSQL, cmdParms)
 
         Return dsData.Tables(0)
 
@@ -291,14 +279,8 @@ Public Class DatabaseFunctionBL
         '+++++++++++++++++++++++++++++++++++++++
         Dim dsData As New DataSet
 
-        Try
-
-            dsData = New DataSet
-            dsData = DAD.SelectDataSet(nWhat, arrFields, sTable, arrWhere, arrOrder)
-
-        Catch ex As Exception
-            Throw
-        End Try
+        dsData = New DataSet
+        dsData = DAD.SelectDataSet(nWhat, arrFields, sTable, arrWhere, arrOrder)
 
         Return dsData.Tables(0)
 
@@ -320,14 +302,8 @@ Public Class DatabaseFunctionBL
         '+++++++++++++++++++++++++++++++++++++++
         Dim dsData As New DataSet
 
-        Try
-
-            dsData = New DataSet
-            dsData = DAD.SelectDataSet(nWhat, arrFields, sFrom, arrWhere, arrOrder)
-
-        Catch ex As Exception
-            Throw
-        End Try
+        dsData = New DataSet
+        dsData = DAD.SelectDataSet(nWhat, arrFields, sFrom, arrWhere, arrOrder)
 
         Return dsData.Tables(0)
 
