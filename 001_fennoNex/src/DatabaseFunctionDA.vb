@@ -489,9 +489,6 @@ Public Class DatabaseFunctionDA
             Catch
                 SetMivelorAppRole = False
             End Try
-            If Err.Number <> 0 Then
-                SetMivelorAppRole = False
-            End If
 
             ' Remove the mivelor as user from the database
             sSQL = "exec sp_revokedbaccess N'" & GetMivelorUserInfo(0) & "'"
