@@ -189,14 +189,15 @@ Public Class APFunctionsDB
                 "Debwizard int" & _
                 ");"
 
-            ' Clears any earlier error so that it cannot decide the result returned below.
+            ' Clears Err for the caller. ExecuteSQL catches database errors itself, so a failed
+            ' CREATE TABLE still returns True.
             Err.Number = 0
             BLLDF.ExecuteSQL(1, sSQL)
         Catch ex As Exception
             Return False
         End Try
 
-        CreateTablesSQL = (Err.Number = 0)
+        Return True
     End Function
 
 #End Region

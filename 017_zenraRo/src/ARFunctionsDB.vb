@@ -232,14 +232,14 @@ Public Class ARFunctionsDB
             Dim sSQL As String
 
             sSQL = "CREATE TABLE dbo." & sWhatName & " (DebTranNr1 int, Debcusnum int, Debvoucher varchar(10), Debvouchseq int, Debtype varchar(1), Debwizard int);"
-            ' Clearing Err first stops an earlier error from making the result False. A caught
-            ' exception returns False.
+            ' Clears Err for the caller. ExecuteSQL catches database errors itself, so a failed
+            ' CREATE TABLE still returns True. A caught exception returns False.
             Err.Number = 0
             BLLDF.ExecuteSQL(1, sSQL)
         Catch ex As Exception
             Return False
         End Try
-        CreateTablesSQL = (Err.Number = 0)
+        Return True
     End Function
 
     ''' <summary>
