@@ -254,7 +254,7 @@ Public Class GLProcessingTests
         Modal(New A From {{"frmNewYear", Sub(f)
             With CType(f, frmNewYear)
                 .msk0.Text = "04.2027" : .txt1.Text = "6"
-                GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(.txt1, {EventArgs.Empty})
+                Raise(.txt1, "OnLostFocus")
                 s = .msk1.Text
                 .cmd0.PerformClick()
             End With

@@ -65,7 +65,7 @@ Public Class MenuTests
             Dim d = CType(f, frmDatabaseInfo)
             ' A table that the main catalog lacks is reported in a message box while the form
             ' loads; the form is read once that is closed.
-            If Not d.Enabled Then CType(GetType(StartFixture).GetField("handled", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), HashSet(Of Form)).Remove(f) : Return
+            If Not d.Enabled Then Again(f) : Return
             s = d.info0.Text & "|" & d.info2.Text & "|" & count(d.grd0, "MLG000") & "|" & count(d.grd1, "MLB001") & "|" & count(d.grd1, "Currencies")
             d.cmd0.PerformClick()
         End Sub}}, Sub()

@@ -201,18 +201,12 @@ Public Class ReportTests
         Assert.Equal({"Please enter a valid date."}, Msgs)
     End Sub
 
-    ' The dialog's Activated, as a desktop raises it when the dialog opens (Xvfb has no window
-    ' manager).
-    Private Shared Sub Activated(ByVal f As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
-    End Sub
-
     ' A balance sheet to a date outside the year is refused with message 323.
     <Fact>
     Public Sub BalanceSheetToDateOutsideTheYear()
         Prepare()
         Answers("frmPrintBox2GL") = Sub(f)
-                                        Activated(f)
+                                        Raise(f, "OnActivated")
                                         Fill(f, {"msk1=12/31/2030", "cmd1!"})
                                         f.BeginInvoke(New Action(AddressOf f.Close))
                                     End Sub
@@ -230,9 +224,9 @@ Public Class ReportTests
     Public Sub IncomeBalanceListKeepsThePreviousYear()
         Prepare()
         Answers("frmPrintBox2GL") = Sub(f)
-                                        Activated(f)
+                                        Raise(f, "OnActivated")
                                         For Each c In {"chk1", "chk6"}
-                                            GetType(CheckBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Controls.Find(c, True)(0), {EventArgs.Empty})
+                                            Raise(f.Controls.Find(c, True)(0), "OnClick")
                                         Next
                                         Fill(f, {"msk0=01/01/2026", "msk1=12/31/2026", "cmd1!"})
                                         f.BeginInvoke(New Action(AddressOf f.Close))

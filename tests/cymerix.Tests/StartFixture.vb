@@ -72,6 +72,23 @@ Public Module StartFixture
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
+    ''' <summary>
+    ''' Lets the fixture answer f again: it answers each dialog instance once, so a default instance
+    ''' shown again, or a dialog still disabled by one it opened in its Load, is answered later.
+    ''' </summary>
+    Public Sub Again(ByVal f As Form)
+        handled.Remove(f)
+    End Sub
+
+    ''' <summary>
+    ''' Calls c's protected handler sOn ("OnClick", "OnLostFocus", "OnActivated" ...) with
+    ''' EventArgs.Empty, as a click, a focus change or the desktop raises it (Xvfb has no window
+    ''' manager, so no dialog is activated when it opens).
+    ''' </summary>
+    Public Sub Raise(ByVal c As Control, ByVal sOn As String)
+        c.GetType().GetMethod(sOn, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     ' Each modal window is answered once, from the message loop, so its answer may open the next one.
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()

@@ -28,16 +28,11 @@ Public Class TablesTests
         CType(m.GetType().GetProperty(sName, NP).GetValue(m), ToolStripItem).PerformClick()
     End Sub
     Private Shared Sub Pick(ByVal cbo As ComboBox, ByVal sStart As String)
-        GetType(ComboBox).GetMethod("OnClick", NP).Invoke(cbo, {EventArgs.Empty})
+        Raise(cbo, "OnClick")
         cbo.SelectedIndex = cbo.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith(sStart))
     End Sub
     Private Shared Sub Leave(ByVal c As Control)
-        GetType(Control).GetMethod("OnLostFocus", NP).Invoke(c, {EventArgs.Empty})
-    End Sub
-    ' The fixture answers each dialog instance once; a default instance shown again, or a dialog
-    ' still disabled by one it opened in its Load, is answered (again) later.
-    Private Shared Sub Again(ByVal f As Form)
-        CType(GetType(StartFixture).GetField("handled", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), HashSet(Of Form)).Remove(f)
+        Raise(c, "OnLostFocus")
     End Sub
     Private Shared Sub Answer(Of T As Form)(ByVal a As Action(Of T))
         StartFixture.Answers(GetType(T).Name) = Sub(f) If f.Enabled Then a(CType(f, T)) Else Again(f)
@@ -456,7 +451,7 @@ Public Class TablesTests
                Answer(Of frmVATIDDetails)(Sub(d)
                    d.lst1.SelectedIndex = d.lst1.Items.IndexOf("R2" & vbTab & "R2_VATAmount")
                    d.cmd2.PerformClick()
-                   GetType(Form).GetMethod("OnActivated", NP).Invoke(d, {EventArgs.Empty})
+                   Raise(d, "OnActivated")
                    d.cmd0.PerformClick()
                End Sub)
                t.EditMenu()
