@@ -29,13 +29,8 @@ Public Class DrareRioTests
 
     <Fact>
     Public Sub CustomerNameFollowsAddress()
-        Dim BL As New DatabaseFunctionBL(0)
-        BL.InitDB(1, 2, "", IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb"), "", "", False)
-        For Each s As String In {"CREATE TABLE MLC001 (Cusnum LONG, Cusadnum LONG)", "CREATE TABLE MLA001 (Adrnum LONG, Adrname TEXT(50))",
-                                 "INSERT INTO MLC001 VALUES (7, 70)", "INSERT INTO MLC001 VALUES (8, 80)", "INSERT INTO MLA001 VALUES (70, 'Meier AG')"}
-            BL.ExecuteSQL(1, s)
-        Next
-        Dim db As New drareRio.OrderDataFunctionsDB(BL)
+        Dim db = OrderDB("CREATE TABLE MLC001 (Cusnum LONG, Cusadnum LONG)", "CREATE TABLE MLA001 (Adrnum LONG, Adrname TEXT(50))",
+                         "INSERT INTO MLC001 VALUES (7, 70)", "INSERT INTO MLC001 VALUES (8, 80)", "INSERT INTO MLA001 VALUES (70, 'Meier AG')")
         Assert.Equal("Meier AG", db.GetCustomerName(7))
         Assert.Equal("", db.GetCustomerName(8))
         Assert.Equal("", db.GetCustomerName(9))
