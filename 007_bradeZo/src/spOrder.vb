@@ -4,8 +4,6 @@ Public Class spOrder
 
     'user declarations 
     Private BLLDF As DatabaseFunctionBL = Nothing
-    'operation that ProcExists looks in
-    Private iProcExistsOp As Integer = 1
 
     Sub New(ByVal blldf1 As DatabaseFunctionBL)
         BLLDF = blldf1
@@ -16,7 +14,7 @@ Public Class spOrder
     ''' procedure. If the query throws, the Catch passes the exception on to the caller, which
     ''' then attempts no CREATE.
     ''' </summary>
-    Public Function ProcExists(ByVal sWhatProc As String) As Boolean
+    Public Function ProcExists(ByVal sWhatProc As String, Optional ByVal iOperation As Integer = 1) As Boolean
         Dim Dv As DataView = Nothing
         Try
             Dim sSql As String = "SELECT * FROM dbo.sysobjects "
@@ -31,7 +29,7 @@ Public Class spOrder
             'the value 1 above is set because of a tested fact found from 
             'Microsoft support center... it is meant to make sure the object identified
             'is a stored procedure and not a table, view , or some other object.
-            Dv = BLLDF.ExecuteDataTable(iProcExistsOp, sSql).DefaultView
+            Dv = BLLDF.ExecuteDataTable(iOperation, sSql).DefaultView
             ' Object ids are unique, so the view holds zero or one row and a count above zero is
             ' enough.
             Return Dv.Count > 0
@@ -55,8 +53,7 @@ Public Class spOrder
             'Operation 1 = ml operations
 
             'this below is database specific on the databases that are connected to main database
-            iProcExistsOp = 0
-            If ProcExists("inn_Currencies_PrimaryKey") = False Then
+            If ProcExists("inn_Currencies_PrimaryKey", 0) = False Then
                 ' CREATE PROCEDURE must be the only statement in its batch. That is why each
                 ' procedure goes out in its own ExecuteSQL call rather than as one joined script.
                 ' The trailing space after AS and the leading space before SELECT keep the two
@@ -70,19 +67,19 @@ Public Class spOrder
                 sSql &= " SELECT [Currencies].* FROM [Currencies] WHERE [Currency]=@Currency "
                 BLLDF.ExecuteSQL(0, sSql)
             End If
-            If ProcExists("inn_CurrencyFormats_PrimaryKey") = False Then
+            If ProcExists("inn_CurrencyFormats_PrimaryKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_CurrencyFormats_PrimaryKey] " & _
                            "@Nr int AS "
                 sSql &= " SELECT [Currency Formats].* FROM [Currency Formats] WHERE [Nr]=@Nr "
                 BLLDF.ExecuteSQL(0, sSql)
             End If
-            If ProcExists("inn_MLB001_CpynumKey") = False Then
+            If ProcExists("inn_MLB001_CpynumKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_MLB001_CpynumKey] " & _
                            "@Cpynum int AS "
                 sSql &= " SELECT [MLB001].* FROM [MLB001] WHERE [Cpynum]=@Cpynum "
                 BLLDF.ExecuteSQL(0, sSql)
             End If
-            If ProcExists("inn_ESRInfo_PrimaryKey") = False Then
+            If ProcExists("inn_ESRInfo_PrimaryKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_ESRInfo_PrimaryKey] " & _
                            "@Nr int AS "
                 sSql &= " SELECT [ESRInfo].* FROM [ESRInfo] WHERE [Nr]=@Nr "
@@ -90,19 +87,19 @@ Public Class spOrder
             End If
             ' Every key column must match. A NULL argument matches no row while ANSI_NULLS is on,
             ' as it is by default, so passing NULL never acts as a wildcard.
-            If ProcExists("inn_ESRInfo_SecondaryKey") = False Then
+            If ProcExists("inn_ESRInfo_SecondaryKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_ESRInfo_SecondaryKey] " & _
                            "@Company int, @Description varchar(50) AS "
                 sSql &= " SELECT [ESRInfo].* FROM [ESRInfo] WHERE [Company]=@Company AND [Description]=@Description "
                 BLLDF.ExecuteSQL(0, sSql)
             End If
-            If ProcExists("inn_Labels_PrimaryKey") = False Then
+            If ProcExists("inn_Labels_PrimaryKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_Labels_PrimaryKey] " & _
                            "@CompanyNr int, @Type varchar(25), @Code varchar(6) AS "
                 sSql &= " SELECT [Labels].* FROM [Labels] WHERE [CompanyNr]=@CompanyNr AND [Type]=@Type AND [Code]=@Code "
                 BLLDF.ExecuteSQL(0, sSql)
             End If
-            If ProcExists("inn_Country_CodeKey") = False Then
+            If ProcExists("inn_Country_CodeKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_Country_CodeKey] " & _
                            "@Code varchar(3) AS "
                 sSql &= " SELECT [Country].* FROM [Country] WHERE [Code]=@Code "
@@ -110,7 +107,7 @@ Public Class spOrder
             End If
             ' The same procedure name and body are created again in CreateMLSearchStoredProcedure
             ' through operation 1. A change made here does not reach that copy.
-            If ProcExists("inn_MLB002_UserNameKey") = False Then
+            If ProcExists("inn_MLB002_UserNameKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_MLB002_UserNameKey] " & _
                           "@UserName varchar(20) AS "
                 sSql &= " SELECT [MLB002].* FROM [MLB002] WHERE [UserName]=@UserName "
@@ -118,20 +115,20 @@ Public Class spOrder
 
             End If
 
-            If ProcExists("inn_CTF_PrimaryKey") = False Then
+            If ProcExists("inn_CTF_PrimaryKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_CTF_PrimaryKey] " & _
                            "@Code varchar(6) AS "
                 sSql &= " SELECT [CTF].* FROM [CTF] WHERE [Code]=@Code "
                 BLLDF.ExecuteSQL(0, sSql)
             End If
-            If ProcExists("inn_BankNr_PrimaryKey") = False Then
+            If ProcExists("inn_BankNr_PrimaryKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_BankNr_PrimaryKey] " & _
                             "@BnkBCNr int,@BnkBranchID int AS "
                 sSql &= " SELECT [BankNr].* FROM [BankNr] WHERE [BnkBCNr]=@BnkBCNr AND [BnkBranchID]=@BnkBranchID "
                 BLLDF.ExecuteSQL(0, sSql)
             End If
 
-            If ProcExists("inn_MLB005_AcrProCodeKey") = False Then
+            If ProcExists("inn_MLB005_AcrProCodeKey", 0) = False Then
                 sSql = "CREATE PROCEDURE dbo.[inn_MLB005_AcrProCodeKey] " & _
                             "@AcrProCode varchar(20) AS "
                 sSql &= " SELECT [MLB005].* FROM [MLB005] WHERE [AcrProCode]=@AcrProCode  "
@@ -142,7 +139,6 @@ Public Class spOrder
         Catch Ex As Exception
             Throw
         Finally
-            iProcExistsOp = 1
         End Try
     End Sub
 
