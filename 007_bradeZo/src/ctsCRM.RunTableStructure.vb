@@ -447,6 +447,8 @@ Partial Public Class ctsCRM
                         RunTableStructure = CheckTblStruc36
                     Case "CheckTblStruc37"
                         RunTableStructure = CheckTblStruc37
+                    Case "CheckTblStruc40"
+                        RunTableStructure = CheckTblStruc40
                     Case "CheckTblStruc42"
                         RunTableStructure = CheckTblStruc42
                     Case "CheckTblStruc43"
