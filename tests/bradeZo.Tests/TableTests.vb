@@ -281,6 +281,16 @@ Public Class TableTests
         Assert.Contains("Text1", Columns(1, "MLCTF"))
     End Sub
 
+    <Fact>
+    Public Sub CrmStep40AddsEntryID()
+        CheckCompanyTables(New ctCRM(0, BL), 121)
+        BL.ExecuteSQL(1, "ALTER TABLE MLA001 DROP COLUMN EntryID")
+        Dim crm As New ctsCRM(0, BL) With {.OldVersion = "0006.0002.0014", .CurVersion = "0006.0002.0015"}
+        crm.dtColumn1 = New fennoNex.DbCompanyHelperDA().ReturnCon.GetSchema("Columns")
+        Assert.True(crm.RunTableStructure(crm.GetStructureName(31)))
+        Assert.Contains("EntryID", Columns(1, "MLA001"))
+    End Sub
+
     ' The stock update on a risen version.
     Private Function UpdateStocks() As ctsStocks
         Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
