@@ -262,6 +262,9 @@ Public Class ctObject
                     ' Objtype takes its name from sTable, which is always "MLOBJ02" in this
                     ' branch.
                     Return BLLDF.CreateTable(1, Objtype)
+                Case "MLODiscountGroup"
+                    ' Number 37 names the order module's discount groups, built with its layout.
+                    Return New ctOrder(g_nDatabaseType, BLLDF).CreateCompanyTable(sTable)
 
             End Select
         Catch ex As Exception
