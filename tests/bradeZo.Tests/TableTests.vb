@@ -236,6 +236,13 @@ Public Class TableTests
         Assert.True(New ctPOS(0, BL).CheckPOSTables(25))
     End Sub
 
+    <Fact>
+    Public Sub ObjectTable37IsCreated()
+        Dim ob As New ctObject(0, BL)
+        Assert.True(ob.CreateCompanyTable(ob.GetTableNames(1, 37)))
+        Assert.True(BL.TableExists(1, "MLODiscountGroup"))
+    End Sub
+
     ' The order update as the library example runs it (every step, then RunTableStructureAlways), on
     ' a file that lacks what the updates add or convert.
     <Fact>
