@@ -845,8 +845,8 @@ Public Class spStocks
                 BLLDF.ExecuteSQL(1, sSQL)
             End If
 
-            If BLLDF.StoredProExists(1, "inn_UserDoc_SecondaryKey") = False Then
-                sSQL = "CREATE PROCEDURE dbo.[inn_UserDoc_SecondaryKey] @Nr int AS "
+            If BLLDF.StoredProExists(1, "inn_UserDoc_NrKey") = False Then
+                sSQL = "CREATE PROCEDURE dbo.[inn_UserDoc_NrKey] @Nr int AS "
                 sSQL = sSQL & "SELECT [UserDoc].* FROM [UserDoc] WHERE [Nr]=@Nr "
 
                 BLLDF.ExecuteSQL(1, sSQL)
