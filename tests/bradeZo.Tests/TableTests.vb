@@ -275,6 +275,18 @@ Public Class TableTests
     End Sub
 
     <Fact>
+    Public Sub OrderUpdateRunsOnNewMinorVersion()
+        ' From 6.1.20 to 6.2.15 the third part falls, yet the version rose: the order step runs.
+        Assert.True(New ctOrder(0, BL).CreateCompanyTable("Deliveries"))
+        BL.ExecuteSQL(1, "ALTER TABLE Deliveries ALTER COLUMN bLastInv SMALLINT")
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Dim cts As New ctsOrder(0, BL) With {.OldVersion = "0006.0001.0020", .CurVersion = "0006.0002.0015"}
+        cts.dtColumn1 = con.GetSchema("Columns")
+        Assert.True(cts.RunTableStructure("Check32"))
+        Assert.Single(con.GetSchema("Columns").Select("TABLE_NAME = 'Deliveries' AND COLUMN_NAME = 'bLastInv' AND DATA_TYPE = 11"))
+    End Sub
+
+    <Fact>
     Public Sub StructureUpdateRunsOnNewMinorVersion()
         ' From 6.1.20 to 6.2.15 the third part falls, yet the version rose: the AP and CRM steps run.
         CheckCompanyTables(New ctAP(0, BL), New priveNor.APGlobalVars().AP_NUM_TABLES_ML)
