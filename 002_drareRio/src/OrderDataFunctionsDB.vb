@@ -141,9 +141,10 @@ Partial Public Class OrderDataFunctionsDB
             arrWhere(ntel).Name = "Ordkey"
             arrWhere(ntel).Value = " = " & F.CheckForQuote((sOrdKey)) & ""
             BLLDF.DeleteData(1, "MLO003", arrWhere)
+            Return True
 
         Catch ex As Exception
-
+            Return False
         End Try
 
     End Function
