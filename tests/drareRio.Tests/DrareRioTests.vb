@@ -62,4 +62,11 @@ Public Class DrareRioTests
         Assert.True(db.CheckIfEndGFroup(5, 2, False, sGroup))
         Assert.Equal("", sGroup)
     End Sub
+
+    <Fact>
+    Public Sub DeleteMLO003ReportsSuccess()
+        Dim db = OrderDB("CREATE TABLE MLO003 (Ordnum LONG, Ordkey LONG)", "INSERT INTO MLO003 VALUES (5, 2)")
+        Assert.True(db.DeleteMLO003("5", "2"))
+        Assert.Equal("", db.FindADORecordString(1, "MLO003", "Ordkey", "Ordnum", "5", "", True))
+    End Sub
 End Class
