@@ -175,7 +175,7 @@ Public Class ARFunctionsDB
                 If lESR = 0 Then
                     GetContractNr = F.GVal(sESR)
                 Else
-                    GetContractNr = 0
+                    GetContractNr = lESR
                 End If
             End If
         Catch ex As Exception
