@@ -11,7 +11,7 @@ Public Class ZenraRoTests
         For Each s As String In sql
             BL.ExecuteSQL(1, s)
         Next
-        Return New zenraRo.ARFunctionsDB(0, BL, Nothing, Nothing)
+        Return New zenraRo.ARFunctionsDB(0, BL, Nothing, New quanoNex.DataFunctionsDB(False, "", 0, BL))
     End Function
 
     <Fact>
@@ -51,5 +51,11 @@ Public Class ZenraRoTests
         Assert.True(db.ValidateChart("1100"))
         Assert.False(db.ValidateChart("3000"))
         Assert.False(db.ValidateChart("O'Brien"))
+    End Sub
+
+    <Fact>
+    Public Sub ContractNrIsReadFromTheReference()
+        Dim db = NewDB("CREATE TABLE MLCTF (Code TEXT(10), [Text] TEXT(50))", "CREATE TABLE L ([Key] LONG, [Reference Nr] TEXT(30))", "INSERT INTO L VALUES (1, '000001234500000')")
+        Assert.Equal(12345L, db.GetContractNr(1, "L"))
     End Sub
 End Class
