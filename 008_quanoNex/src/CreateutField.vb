@@ -36,9 +36,10 @@ Public Class CreateutField
 
         Try
             ' Grows the array by one slot per call; a call that fails before nCount advances
-            ' has its slot removed again.
+            ' has its slot removed again and passes its error on to the caller.
             ReDim Preserve arrField(nCount)
             arrField(nCount).Name = sField
+            If sValue Is Nothing Then sValue = "NULL" ' Nothing is written as NULL.
 
             Select Case nDType
                 Case 0 'nDType = 0: Value is numeric.
@@ -87,8 +88,8 @@ Public Class CreateutField
 
                 Case 3 'nDType = 3: Value is Boolean.
                     If sValue.ToString.Length > 0 Then
-                        ' A true value becomes -1. Text that CBool cannot read throws and the
-                        ' field is dropped.
+                        ' A true value becomes -1. Text that CBool cannot read throws to the
+                        ' caller.
                         If CBool(sValue) Then
                             arrField(nCount).Value = CStr(-1)
                         Else
@@ -108,6 +109,8 @@ Public Class CreateutField
             Else
                 arrField = Nothing
             End If
+            ' A date without a date format is only dropped: the upgrade steps pass none.
+            If Not TypeOf ex Is InvalidOperationException Then Throw
         End Try
     End Sub
 

@@ -17,7 +17,7 @@ Public Class UtilityTests
         df.SetSQLFields("Paid", "True", 3)
         df.SetSQLFields("Open", "False", 3)
         df.SetSQLFields("Amount", "12.5", 0)
-        df.SetSQLFields("Bad", "12x", 0)
+        Assert.Throws(Of FormatException)(Sub() df.SetSQLFields("Bad", "12x", 0))
         df.SetSQLFields("Qty", "", 0)
         Dim a As innGlobal.utField() = df.GetSQLFields()
         Assert.Equal({"Name", "Due", "Empty", "Paid", "Open", "Amount", "Qty"}, a.Select(Function(f) f.Name))
