@@ -19,9 +19,10 @@ Public Class UtilityTests
         df.SetSQLFields("Amount", "12.5", 0)
         Assert.Throws(Of FormatException)(Sub() df.SetSQLFields("Bad", "12x", 0))
         df.SetSQLFields("Qty", "", 0)
+        df.SetSQLFields("Memo", Nothing)
         Dim a As innGlobal.utField() = df.GetSQLFields()
-        Assert.Equal({"Name", "Due", "Empty", "Paid", "Open", "Amount", "Qty"}, a.Select(Function(f) f.Name))
-        Assert.Equal({"'O''Brien'", "#03/05/2024#", "NULL", "-1", "0", "12.5", "0"}, a.Select(Function(f) CStr(f.Value)))
+        Assert.Equal({"Name", "Due", "Empty", "Paid", "Open", "Amount", "Qty", "Memo"}, a.Select(Function(f) f.Name))
+        Assert.Equal({"'O''Brien'", "#03/05/2024#", "NULL", "-1", "0", "12.5", "0", "NULL"}, a.Select(Function(f) CStr(f.Value)))
     End Sub
 
     <Fact>
