@@ -32,8 +32,8 @@ Public Class innConstants
     ReadOnly Property NULLDATE1 As Date = #1/1/1900#
 
     ''' <summary>
-    ''' The login name of the supervisor, and the CTF code in the main catalog that holds the
-    ''' supervisor's password.
+    ''' The login name of the supervisor; SupervisorCode is the CTF code in the main catalog that
+    ''' holds the supervisor's password.
     ''' </summary>
     ReadOnly Property SupervisorName As String = "SUPERVISOR"
 

@@ -30,12 +30,12 @@ Public Class frmUserLogIn
             ' Other users are looked up in database nWhat by UserName, with the password in
             ' UserPaswr.
             If sUserCode = globalvars.SupervisorName.ToString Then
+                sUserCode = globalvars.SupervisorCode.ToString
                 sSQL = "SELECT * FROM [CTF] "
                 ' Doubling single quotes keeps a quote in the name inside the SQL literal.
                 sSQL = sSQL + "WHERE (([CTF].[Code]='" & Replace(sUserCode, "'", "''") & "'))"
 
                 rsItems = BLLDF.ExecuteDataTable(0, sSQL).DefaultView
-                sUserCode = globalvars.SupervisorCode.ToString
                 bIsSupervisor = True
             Else
 
