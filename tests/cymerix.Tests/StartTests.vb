@@ -67,6 +67,24 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    ' The supervisor logs in as SUPERVISOR with the password of the main catalog's CTF row SUPERV.
+    <Fact>
+    Public Sub SupervisorLogsIn()
+        Start()
+        OnUi(Sub()
+                 Dim db = modDeclares.BLLDF, f As New frmUserLogIn With {.nWhat = 1}
+                 db.ExecuteSQL(0, "INSERT INTO CTF (Code, [Text]) VALUES ('SUPERV', '" & modDeclares.F.GetPassChars("BOSS", True) & "')")
+                 Try
+                     f.txt0.Text = "SUPERVISOR" : f.txt1.Text = "boss"
+                     Assert.True(CBool(f.GetType().GetMethod("CheckUserPass", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)))
+                     Assert.Equal(-1L, modDeclares.globalvars.g_lTempUserNr)
+                 Finally
+                     db.ExecuteSQL(0, "DELETE FROM CTF WHERE Code = 'SUPERV'")
+                     f.Dispose()
+                 End Try
+             End Sub)
+    End Sub
+
     ' At each company start CreateReportCard empties the Path of report 1 (VAT statement) of
     ' module 77; other reports of module 77 keep theirs.
     <Fact>
