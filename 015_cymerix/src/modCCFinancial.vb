@@ -136,55 +136,34 @@ Module modCCFinancial
 
                     iLogin = 7
 
-                    ' The old company number is saved here because SelectCompany changes the
-                    ' selected company. The comparison below depends on that.
+                    ' The selected company is cleared too, so that SelectCompany opens even the same
+                    ' company again and asks for its login. A cancelled choice keeps the open one.
                     iOldCompany = globalvars.g_lSelectedCompanyNr
+                    globalvars.g_lSelectedCompanyNr = 0
                     bResult = SelectCompany(False, iLogin)
+                    If globalvars.g_lSelectedCompanyNr = 0 Then globalvars.g_lSelectedCompanyNr = iOldCompany
                     If bResult Then
                         InitializeSF(True)
                         DisposeChildControls()
                         frmMain.SetButtonState()
                         frmMain.Text = globalvars.g_sAppTitle & " - [" & globalvars.g_sCompanyName & "]"
-                        ' On this path the ledger login only runs when the company actually
-                        ' changed. The toolbar log off logs into the ledger whether or not the
-                        ' company changed.
-                        If iOldCompany <> globalvars.g_lSelectedCompanyNr Then
-                            If globalvars.g_sDBUserGL = "" Then
-                                ' From here on iOldCompany holds the user number returned by the
-                                ' login, not a company. A value of 0 means no login, and then the
-                                ' globals are left as they were.
-                                iOldCompany = CheckLogin1(globalvars.g_lSelectedCompanyNr, globalvars.g_sCompanyName, 7)
-                                If iOldCompany <> 0 Then
-                                    globalvars.g_lUserNr = iOldCompany
-                                    ' The user from the login is stored both as the active user
-                                    ' and in the ledger slot. Later ledger clicks then switch to
-                                    ' it without asking again.
-                                    globalvars.g_sDBUser = globalvars.g_sTempDBUser
-                                    globalvars.g_sDBUserGL = globalvars.g_sDBUser
-                                    globalvars.g_lUserNrGL = iOldCompany
-                                    ' The new-year dialog is shown only once. The flag is cleared
-                                    ' only after the dialog ran with the access right. If the
-                                    ' right is missing, the flag stays set and the ledger menu bar
-                                    ' is not activated on this pass.
-                                    If g_bAccountInfo Then
-                                        sFunctionality = "7.10.01.000"
-                                        If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sFunctionality, -1, 0) Then
-                                            frmNewYear.lblNr.Text = globalvars.g_lCompanyNr
-                                            frmNewYear.chkOption.Checked = True 'initial load
-                                            frmNewYear.ShowDialog()
-                                            frmNewYear.Dispose()
-                                            GLNavigationButtons("cmd70", False) 'Activate General Ledgers Menu Bar
-                                            g_bAccountInfo = False
-                                        End If
-                                    Else
-                                        GLNavigationButtons("cmd70", False) 'Activate General Ledgers Menu Bar
-                                    End If
-                                End If
-                            Else
-                                ' A ledger user is already stored, so it becomes the active user
-                                ' again without a prompt.
-                                globalvars.g_sDBUser = globalvars.g_sDBUserGL
-                                globalvars.g_lUserNr = globalvars.g_lUserNrGL
+                        If globalvars.g_sDBUserGL = "" Then
+                            ' From here on iOldCompany holds the user number returned by the
+                            ' login, not a company. A value of 0 means no login, and then the
+                            ' globals are left as they were.
+                            iOldCompany = CheckLogin1(globalvars.g_lSelectedCompanyNr, globalvars.g_sCompanyName, 7)
+                            If iOldCompany <> 0 Then
+                                globalvars.g_lUserNr = iOldCompany
+                                ' The user from the login is stored both as the active user
+                                ' and in the ledger slot. Later ledger clicks then switch to
+                                ' it without asking again.
+                                globalvars.g_sDBUser = globalvars.g_sTempDBUser
+                                globalvars.g_sDBUserGL = globalvars.g_sDBUser
+                                globalvars.g_lUserNrGL = iOldCompany
+                                ' The new-year dialog is shown only once. The flag is cleared
+                                ' only after the dialog ran with the access right. If the
+                                ' right is missing, the flag stays set and the ledger menu bar
+                                ' is not activated on this pass.
                                 If g_bAccountInfo Then
                                     sFunctionality = "7.10.01.000"
                                     If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sFunctionality, -1, 0) Then
@@ -198,6 +177,24 @@ Module modCCFinancial
                                 Else
                                     GLNavigationButtons("cmd70", False) 'Activate General Ledgers Menu Bar
                                 End If
+                            End If
+                        Else
+                            ' A ledger user is already stored, so it becomes the active user
+                            ' again without a prompt.
+                            globalvars.g_sDBUser = globalvars.g_sDBUserGL
+                            globalvars.g_lUserNr = globalvars.g_lUserNrGL
+                            If g_bAccountInfo Then
+                                sFunctionality = "7.10.01.000"
+                                If g_DataEx.AccessRight(F.GVal(globalvars.g_lUserNr.ToString), sFunctionality, -1, 0) Then
+                                    frmNewYear.lblNr.Text = globalvars.g_lCompanyNr
+                                    frmNewYear.chkOption.Checked = True 'initial load
+                                    frmNewYear.ShowDialog()
+                                    frmNewYear.Dispose()
+                                    GLNavigationButtons("cmd70", False) 'Activate General Ledgers Menu Bar
+                                    g_bAccountInfo = False
+                                End If
+                            Else
+                                GLNavigationButtons("cmd70", False) 'Activate General Ledgers Menu Bar
                             End If
                         End If
                     End If
@@ -308,8 +305,11 @@ Module modCCFinancial
 
                     iLogin = 7
 
+                    ' As on the File menu, the same company is opened again with a login.
                     iOldCompany = globalvars.g_lSelectedCompanyNr
+                    globalvars.g_lSelectedCompanyNr = 0
                     bResult = SelectCompany(False, iLogin)
+                    If globalvars.g_lSelectedCompanyNr = 0 Then globalvars.g_lSelectedCompanyNr = iOldCompany
                     If bResult Then
                         ' This passes False, while the File-menu log off passes True.
                         InitializeSF(False)
