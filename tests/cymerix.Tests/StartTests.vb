@@ -67,6 +67,38 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    ' File > Log off, with the same company picked again, asks for a login: the user who logs in
+    ' replaces the one logged off.
+    <Fact>
+    Public Sub LogOffAsksForANewLogin()
+        Start()
+        OnUi(Sub()
+                 Dim g = modDeclares.globalvars, db = modDeclares.BLLDF, nUser As Long = g.g_lUserNr, keep = Answers("frmCompanies")
+                 Try
+                     Assert.True(New bradeZo.ctAdmin(0, db).CreateTable(1, 3, 0))
+                     db.ExecuteSQL(0, "INSERT INTO MLB005 (AcrProCode, AcrModNr, AcrRead, AcrWrite) VALUES ('7.11.00.000', 7, 1, 1)")
+                     db.ExecuteSQL(1, "INSERT INTO MLB002 (UserNr, UserName, UserPaswr) VALUES (6, 'BEN', '" & modDeclares.F.GetPassChars("PW", True) & "')")
+                     db.ExecuteSQL(1, "INSERT INTO MLB003 (UserPNr, UserPModNr, UserPAccess) VALUES (6, 7, 9)")
+                     Answers("frmCompanies") = Sub(f) CType(f, frmCompanies).cmd1.PerformClick()
+                     Answers("frmUserLogIn") = Sub(f)
+                                                   CType(f, frmUserLogIn).txt0.Text = "BEN"
+                                                   CType(f, frmUserLogIn).txt1.Text = "pw"
+                                                   CType(f, frmUserLogIn).cmd1.PerformClick()
+                                               End Sub
+                     g.g_lUserNr = 5
+                     Global.cymerix.My.MyProject.Forms.frmMain.mnu0_2.PerformClick()
+                     Assert.Equal(6L, g.g_lUserNr)
+                 Finally
+                     Answers("frmCompanies") = keep
+                     Answers.Remove("frmUserLogIn")
+                     g.g_lUserNr = nUser
+                     db.ExecuteSQL(0, "DROP TABLE MLB005")
+                     db.ExecuteSQL(1, "DELETE FROM MLB003")
+                     db.ExecuteSQL(1, "DELETE FROM MLB002")
+                 End Try
+             End Sub)
+    End Sub
+
     ' The supervisor logs in as SUPERVISOR with the password of the main catalog's CTF row SUPERV.
     <Fact>
     Public Sub SupervisorLogsIn()
