@@ -660,9 +660,10 @@ NextName:
 
 NewCatalog:
                 ' not exist - create
+                sSourcePath = sCpyMdb
                 sCpyMdb = sSourcePath & ".MDB"
-                ' sSourcePath holds only "N" or "NT" plus digits, so the database name needs no
-                ' brackets.
+                ' sSourcePath holds only "N" or "NT" plus digits and the loop's counter, so the
+                ' database name needs no brackets.
                 sSQL = "CREATE DATABASE " & sSourcePath
                 BLLDF.ExecuteSQL(2, sSQL)
                 If Err().Number <> 0 Then
