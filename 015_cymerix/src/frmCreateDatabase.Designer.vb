@@ -182,7 +182,7 @@ Partial Class frmCreateDatabase
         Me.opt2.Name = "opt2"
         Me.opt2.Size = New System.Drawing.Size(40, 17)
         Me.opt2.TabIndex = 939
-        Me.opt2.Text = "PH"
+        Me.opt2.Text = "None"
         Me.opt2.UseVisualStyleBackColor = True
         '
         'frmCreateDatabase
