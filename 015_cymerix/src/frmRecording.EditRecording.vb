@@ -144,8 +144,8 @@ Partial Public Class frmRecording
                     bFound2 = FindADORecord(0, 1, dvShowUpdate, m_sTable, sFlds2, sSlct2, "Bkgvouchseq", False)
                 End If
 
-                With dvShowUpdate.Item(0)
-                    If dvShowUpdate.Count > 0 Then
+                If dvShowUpdate.Count > 0 Then
+                    With dvShowUpdate.Item(0)
 
                         dAmount2 = g_DataFunctions.GetValue(.Item("BkgAmountDebit").ToString, False)
                         dAmount = g_DataFunctions.GetValue(.Item("BkgAmountCredit").ToString, False)
@@ -440,8 +440,8 @@ Skip:
                             ClearGrid()
                         End If
 
-                    End If
-                End With
+                    End With
+                End If
 
                 ' The MLG005 check is repeated, and dvShowUpdate is reloaded with the real voucher
                 ' sequence instead of 1.
