@@ -243,9 +243,9 @@ Partial Public Class frmRecording
                     End If
 
 
-                    ' Unlike modes 0 and 1, the side here is chosen only by the debit amount, so a
-                    ' VAT-only line booked on "S" is taken off the credit totals.
-                    If dDebit <> 0 Then
+                    ' As in modes 0 and 1, a VAT-only line booked on "S" is taken off the debit
+                    ' totals.
+                    If dDebit <> 0 Or m_sSide = "S" Then
                         m_uvSBook.Debit = m_uvSBook.Debit - dDebit
                         m_uvSBook.DebitFC = m_uvSBook.DebitFC - dDb4
 
