@@ -192,6 +192,22 @@ Public Class RecordingTests
             End Sub)
     End Sub
 
+    ' Opening a journal row whose booking is gone from the table (deleted elsewhere) leaves the
+    ' pending VAT calculation (chkVATCalc, ticked by typing an amount) as it was.
+    <Fact>
+    Public Sub RowWhoseBookingIsGone()
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "100", "J13 gone")
+                Assert.Empty(Save(r))
+                Execute("DELETE FROM MLG005T WHERE Bkgtext = 'J13 gone'")
+                r.chkVATCalc.Checked = True
+                Pick(r, "J13 gone")
+                Assert.True(r.chkVATCalc.Checked)
+            End Sub)
+    End Sub
+
     ' Refused with the code's messages: unknown account, empty amount, an account that allows no
     ' entries, a date outside the year, an account locked until a date (set in the account dialog)
     ' booked on that date; booked the day after, it is taken.
