@@ -365,6 +365,33 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
+    ' A VAT-only split line on the debit side (frmVATSide's default) adds its VAT to the debit total;
+    ' deleting it (toolbar btn2) takes it off that total again.
+    <Fact>
+    Public Sub DeleteAVATOnlyDebitLine()
+        Journal(
+            Sub(r)
+                Accounts("", "1113", "3113")
+                Accounts("V13", "3813")
+                Enter(r, "", "3113", "100", "J13 vdel")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "LookUpDate_Click", r.lkp14)
+                For Each ln In {"1113|100||", "3813|||8"}
+                    Dim v = ln.Split("|"c)
+                    r.txtSB0.Text = v(0) : Click(r, "txtSB_LostFocus", r.txtSB0)
+                    r.txtSB1.Text = "J13 vdel" : r.txtSB2.Text = v(1) : r.txtSB3.Text = v(2)
+                    Click(r, "txtSB_LostFocus", r.txtSB2) : Click(r, "txtSB_LostFocus", r.txtSB3)
+                    If v(3) <> "" Then r.txtSB6.Text = v(3)
+                    Boxes(Sub() Click(r, "cmdSB_Click", r.cmd4))
+                Next
+                Assert.Equal({"108.00", "0.00"}, {r.SB_Label10.Text, r.SB_Label11.Text})
+                r.grd2.CurrentCell = Row(r.grd2, 0, "3813").Cells(0)
+                Boxes(Sub() Click(r, "btn_Click", r.btn2))
+                Assert.Equal({"100.00", "0.00"}, {r.SB_Label10.Text, r.SB_Label11.Text})
+            End Sub,
+            "frmVATSide", New Action(Of Form)(Sub(f) CType(f, frmVATSide).cmd0.PerformClick()))
+    End Sub
+
     ' Collective booking in the dialog frmSingleBooking (toolbar Single Booking, btn16): its lines
     ' come back to the entry as DIV, the main window open for input again, and are saved under one
     ' transaction on the entry's date.
