@@ -532,9 +532,9 @@ Partial Public Class frmRecording
                         sAcctNum2 = txtSB0.Text
                         bAcctValid2 = True
                         bAcctAllowFC2 = CBool(rowView("ChaAllowFC"))
-                        ' The second account takes the first one's currency code only while its
-                        ' own stored code is still empty and both accounts allow foreign currency.
-                        If bAcctAllowFC1 And bAcctAllowFC2 And F.Length(sAcctFCCode2) = 0 And F.Length(sAcctFCCode1) > 0 Then
+                        ' The second account takes the first one's currency code only when the
+                        ' chart holds none for it and both accounts allow foreign currency.
+                        If bAcctAllowFC1 And bAcctAllowFC2 And F.Length(Trim(Format(rowView("ChaFCCode").ToString, "{0}"))) = 0 And F.Length(sAcctFCCode1) > 0 Then
                             sAcctFCCode2 = sAcctFCCode1
                         Else
                             sAcctFCCode2 = Trim(Format(rowView("ChaFCCode").ToString, "{0}"))
