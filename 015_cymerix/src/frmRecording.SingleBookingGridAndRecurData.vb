@@ -531,34 +531,35 @@ Partial Public Class frmRecording
                 sDateFrom = Format(DateTime.Parse(globalVarsGL.g_dActCalStart), globalvars.g_sDateFormat)
                 sDateTo = Format(DateTime.Parse(globalVarsGL.g_dActCalEnd), globalvars.g_sDateFormat)
                 mdate = globalVarsGL.g_dActCalStart
-                ' Month number is cbo6.SelectedIndex + 1, so item 0 is January, and the year
-                ' always comes from the period start. With no selection the index is -1, month 0,
-                ' and DateSerial rolls back to December of the year before the start year.
-                sYearFromTo = DateSerial(mdate.Year, cbo6.SelectedIndex + 1, "01")
+                ' Month number is cbo6.SelectedIndex + 1, so item 0 is January. The year is the
+                ' period start's, or the next one for a month before the start month. With no
+                ' selection the index is -1, month 0, and DateSerial rolls back to December of
+                ' the start year; DaysInMonth below then throws, so "" is returned.
+                sYearFromTo = DateSerial(mdate.Year + If(cbo6.SelectedIndex + 1 < mdate.Month, 1, 0), cbo6.SelectedIndex + 1, "01")
             Else
                 sDateFrom = Format(DateTime.Parse(globalVarsGL.g_dPrevCalStart), globalvars.g_sDateFormat)
                 sDateTo = Format(DateTime.Parse(globalVarsGL.g_dPrevCalEnd), globalvars.g_sDateFormat)
                 mdate = globalVarsGL.g_dPrevCalStart
-                sYearFromTo = DateSerial(mdate.Year, cbo6.SelectedIndex + 1, "01")
+                sYearFromTo = DateSerial(mdate.Year + If(cbo6.SelectedIndex + 1 < mdate.Month, 1, 0), cbo6.SelectedIndex + 1, "01")
             End If
 
             ' Both the first and last day of the chosen month must lie inside the period,
             ' otherwise "" is returned. For a period starting in month 7, choosing month 3 gives
-            ' day 1 of month 3 of the start year, which is before the start, so nothing is loaded.
+            ' day 1 of month 3 of the year after the start year.
             If CDate(sDateFrom) > CDate(sYearFromTo) Or CDate(sYearFromTo) > CDate(sDateTo) Then
                 Return ""
             End If
 
             If globalVarsGL.g_nActYearCurrent = True Then
                 mdate = globalVarsGL.g_dActCalStart
-                sTo = Date.DaysInMonth(mdate.Year, cbo6.SelectedIndex + 1)
+                sTo = Date.DaysInMonth(CDate(sYearFromTo).Year, cbo6.SelectedIndex + 1)
                 mdate = globalVarsGL.g_dActCalStart
-                PostToRevenue = DateSerial(mdate.Year, cbo6.SelectedIndex + 1, CInt(sTo))
+                PostToRevenue = DateSerial(CDate(sYearFromTo).Year, cbo6.SelectedIndex + 1, CInt(sTo))
             Else
                 mdate = globalVarsGL.g_dPrevCalStart
-                sTo = Date.DaysInMonth(mdate.Year, cbo6.SelectedIndex + 1)
+                sTo = Date.DaysInMonth(CDate(sYearFromTo).Year, cbo6.SelectedIndex + 1)
                 mdate = globalVarsGL.g_dPrevCalStart
-                PostToRevenue = DateSerial(mdate.Year, cbo6.SelectedIndex + 1, CInt(sTo))
+                PostToRevenue = DateSerial(CDate(sYearFromTo).Year, cbo6.SelectedIndex + 1, CInt(sTo))
             End If
 
             If CDate(sDateFrom) > CDate(PostToRevenue) Or CDate(PostToRevenue) > CDate(sDateTo) Then
