@@ -827,4 +827,30 @@ Public Class RecordingTests
                     f.Close()
                 End Sub))
     End Sub
+
+    ' Split lines on an EUR account and then a USD one, both allowing foreign currency: the
+    ' second is refused with message 367.
+    <Fact>
+    Public Sub SplitLinesInTwoCurrencies()
+        Journal(
+            Sub(r)
+                Accounts("", "1113", "3113")
+                Execute("UPDATE MLG001 SET ChaAllowFC = True, ChaFCCode = 'EUR' WHERE Chanum = '1113'", "UPDATE MLG001 SET ChaAllowFC = True, ChaFCCode = 'USD' WHERE Chanum = '3113'")
+                For Each c In {"EUR", "USD"}
+                    modDeclares.BLLDF.ExecuteSQL(0, "INSERT INTO Currencies (Currency, Unit, [Text]) VALUES ('" & c & "', 1, 'J13')")
+                Next
+                Enter(r, "", "3113", "100", "J13 fc split")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "LookUpDate_Click", r.lkp14)
+                r.txtSB0.Text = "1113" : Boxes(Sub() Click(r, "txtSB_LostFocus", r.txtSB0))
+                r.txtSB1.Text = "J13 fc line" : r.txtSB2.Text = "100"
+                Boxes(Sub() Click(r, "cmdSB_Click", r.cmd4))
+                r.txtSB0.Text = "3113"
+                Dim m As List(Of String) = Boxes(Sub() Click(r, "txtSB_LostFocus", r.txtSB0))
+                Boxes(Sub() Click(r, "cmdSB_Click", r.cmd11), "Yes")
+                modDeclares.BLLDF.ExecuteSQL(0, "DELETE FROM Currencies WHERE [Text] = 'J13'")
+                Assert.Contains(modDeclares.g_Messages.ShowMessage(367), m)
+            End Sub)
+    End Sub
+
 End Class
