@@ -853,4 +853,27 @@ Public Class RecordingTests
             End Sub)
     End Sub
 
+    ' In a year from July to June, March on the recurring page lists the order due in March of
+    ' the second calendar year.
+    <Fact>
+    Public Sub RecurringMonthInTheYearsSecondCalendarYear()
+        Journal(
+            Sub(r)
+                Accounts("", "4013", "2013")
+                r.tabc1.SelectedIndex = 2
+                r.txtR0.Text = "4013" : Click(r, "txtR_LostFocus", r.txtR0)
+                r.txtR1.Text = "2013" : Click(r, "txtR_LostFocus", r.txtR1)
+                r.txtR3.Text = "J13 march" : r.txtR5.Text = "100" : r.msk2.Text = "03/01/2026"
+                r.cbo3.SelectedIndex = 1 : r.opt0.Checked = True : r.txtR6.Text = "1"
+                Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
+                Dim sListed() As String, d() As Date = {modGLDeclares.globalVarsGL.g_dActCalStart, modGLDeclares.globalVarsGL.g_dActCalEnd}
+                modGLDeclares.globalVarsGL.g_dActCalStart = #7/1/2025# : modGLDeclares.globalVarsGL.g_dActCalEnd = #6/30/2026#
+                r.cbo6.SelectedIndex = -1 : r.cbo6.SelectedIndex = 2
+                sListed = Grid(r.grd0, 0, 3)
+                modGLDeclares.globalVarsGL.g_dActCalStart = d(0) : modGLDeclares.globalVarsGL.g_dActCalEnd = d(1)
+                Execute("DELETE FROM RecurBookStanding WHERE BkgText LIKE 'J13 %'", "DELETE FROM RecurBooking WHERE RecText LIKE 'J13 %'", "DELETE FROM RecurForBooking")
+                r.tabc1.SelectedIndex = 0
+                Assert.Equal({"03/01/2026|J13 march"}, sListed)
+            End Sub)
+    End Sub
 End Class
