@@ -42,10 +42,9 @@ Partial Public Class frmSingleBooking
                         bAcctValid2 = True
                         bAcctAllowFC2 = CBool(myRow("ChaAllowFC"))
                         ' The second account inherits the first account's currency code only when
-                        ' both accept foreign currency and the second has no code from an earlier
-                        ' read. This keeps both sides of a foreign-currency booking in one
-                        ' currency.
-                        If bAcctAllowFC1 And bAcctAllowFC2 And (F.Length(sAcctFCCode2) = 0) And (F.Length(sAcctFCCode1) > 0) Then
+                        ' both accept foreign currency and the chart holds no code for the second.
+                        ' This keeps both sides of a foreign-currency booking in one currency.
+                        If bAcctAllowFC1 And bAcctAllowFC2 And (F.Length(Trim(Format(myRow("ChaFCCode").ToString, "{0}"))) = 0) And (F.Length(sAcctFCCode1) > 0) Then
                             sAcctFCCode2 = sAcctFCCode1
                         Else
                             sAcctFCCode2 = Trim(Format(myRow("ChaFCCode").ToString, "{0}"))
