@@ -37,7 +37,7 @@ Partial Public Class frmSingleBookingTemp
                         ' The second account takes over the first account's foreign currency when
                         ' both allow FC and only the first has a code. Otherwise it uses its own
                         ' code.
-                        If bAcctAllowFC1 And bAcctAllowFC2 And F.Length(sAcctFCCode2) = 0 And F.Length(sAcctFCCode1) > 0 Then
+                        If bAcctAllowFC1 And bAcctAllowFC2 And F.Length(Trim(Format(rsCoA2.Item("ChaFCCode").ToString, "{0}"))) = 0 And F.Length(sAcctFCCode1) > 0 Then
                             sAcctFCCode2 = sAcctFCCode1
                         Else
                             sAcctFCCode2 = Trim(Format(rsCoA2.Item("ChaFCCode").ToString, "{0}"))
