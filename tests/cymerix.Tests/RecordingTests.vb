@@ -828,10 +828,22 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
-    ' Split lines on an EUR account and then a USD one, both allowing foreign currency: the
-    ' second is refused with message 367.
+    ' Split lines on an EUR account and then a USD one, both allowing foreign currency, on the
+    ' split page, in the dialog frmSingleBooking and in a booking template's frmSingleBookingTemp:
+    ' the second is refused with message 367 in each.
     <Fact>
     Public Sub SplitLinesInTwoCurrencies()
+        Dim m As New List(Of String)
+        Dim d As Action(Of Form) =
+            Sub(f)
+                Dim c = Function(s As String) f.Controls.Find(s, True)(0)
+                For Each a In {"1113", "3113"}
+                    c("txt0").Text = a : m.AddRange(Boxes(Sub() StartFixture.Raise(c("txt0"), "OnLostFocus")))
+                    c("txt1").Text = "J13 fc" : c("txt2").Text = "100"
+                    If a = "1113" Then Boxes(Sub() CType(c("cmd2"), Button).PerformClick())
+                Next
+                Boxes(Sub() CType(c("cmd0"), Button).PerformClick(), "Yes")
+            End Sub
         Journal(
             Sub(r)
                 Accounts("", "1113", "3113")
@@ -846,11 +858,22 @@ Public Class RecordingTests
                 r.txtSB1.Text = "J13 fc line" : r.txtSB2.Text = "100"
                 Boxes(Sub() Click(r, "cmdSB_Click", r.cmd4))
                 r.txtSB0.Text = "3113"
-                Dim m As List(Of String) = Boxes(Sub() Click(r, "txtSB_LostFocus", r.txtSB0))
+                m.AddRange(Boxes(Sub() Click(r, "txtSB_LostFocus", r.txtSB0)))
                 Boxes(Sub() Click(r, "cmdSB_Click", r.cmd11), "Yes")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "btn_Click", r.btn16)
+                modCCGL.GLNavigationButtons("cmd720")
+                Global.cymerix.My.MyProject.Forms.frmTablesList.AddNewLine()
+                Global.cymerix.My.MyProject.Forms.frmTablesList.Close()
                 modDeclares.BLLDF.ExecuteSQL(0, "DELETE FROM Currencies WHERE [Text] = 'J13'")
-                Assert.Contains(modDeclares.g_Messages.ShowMessage(367), m)
-            End Sub)
+                Assert.Equal(Enumerable.Repeat(modDeclares.g_Messages.ShowMessage(367), 3), m)
+            End Sub,
+            "frmSingleBooking", d, "frmSingleBookingTemp", d,
+            "frmBookingTemplates", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmBookingTemplates).txt0.Text = "DIV" : StartFixture.Raise(CType(f, frmBookingTemplates).txt0, "OnLostFocus")
+                    CType(f, frmBookingTemplates).cmd5.PerformClick()
+                End Sub))
     End Sub
 
     ' In a year from July to June, March on the recurring page lists the order due in March of
