@@ -154,7 +154,7 @@ Partial Public Class frmSingleBookingTemp
         Dim s_VATBase As String
         Dim sBuffer As String
         Dim dvRest As DataView = Nothing
-        Dim dvDebit As DataView = Nothing
+        Dim dvDebit As DataView = dvTempShow
         Dim sSide As String
         Dim bSide As Boolean
         Dim nFormNo1 As Integer
@@ -175,8 +175,8 @@ Partial Public Class frmSingleBookingTemp
                         nFormNo1 = nFormNo
                     End If
                     ' A line with no debit or credit but with a VAT base takes its amount and side
-                    ' from the first debit row. Side is "S" when that debit is non-zero, otherwise
-                    ' "H". Its FC amount becomes the rest shown under "FC VAT".
+                    ' from the template's first line. Side is "S" when that line's debit is
+                    ' non-zero, otherwise "H". Its FC amount becomes the rest shown under "FC VAT".
                     If dAmount = 0 And dAmount2 = 0 And dVATBase <> 0 Then
                         dAmount = g_DataFunctions.GetValue(dvDebit(0).Item("BkgAmountDebit"), False)
                         bSide = (dAmount <> 0)
