@@ -189,6 +189,8 @@ Partial Module modGLReportFunctions
                 End If
                 sStart = Format(dPrevDate, globalvars.g_sDateFormat)
                 sEnd = Format(dCurrentDate, globalvars.g_sDateFormat)
+                ' All cost objects' total, the divisor of a share by calculation method.
+                dTotalCO = GetTotalCOTotal(True)
 
                 Dim SqlC As String
                 If g_nDatabaseType = 1 Then
