@@ -341,6 +341,33 @@ Public Class ReportTests
         End Try
     End Sub
 
+    ' Cost centre matrix, Direct (cmd737 → frmPrintBox9GL → ShowCCCOStatementMatrixDirect): a cost
+    ' centre shared by calculation method gives its object the object's part of all objects'
+    ' turnover (via the third cost type, KA473), here the whole 600.
+    <Fact>
+    Public Sub CostMatrixDirectSharesByCalculationMethod()
+        Prepare()
+        OnUi(Sub()
+                 For Each v As String In {"KA471', 5, 1", "KA472', 5, 1", "KA473', 5, 1", "CC47', 3, 4", "CO47', 4, 4", "K47', 5, 4"}
+                     Execute("INSERT INTO [Chart of Accounts] (Code, Category, Kind, preCC, Locked, CalcMethod) VALUES ('" & v & ", False, True, True)")
+                 Next
+                 Execute("UPDATE [Chart of Accounts] SET LinkKA = (SELECT Nr FROM [Chart of Accounts] WHERE Code = 'KA473') WHERE Code = 'K47'")
+                 Execute("INSERT INTO [Chart of Accounts] (Code, Category, Kind, Class) VALUES ('4747', 1, 4, 'K47')")
+                 Execute("INSERT INTO CostSharing (CodeNr, CodeNrLink, [Percent]) SELECT o.Nr, c.Nr, 0 FROM [Chart of Accounts] o, [Chart of Accounts] c WHERE o.Code = 'CO47' AND c.Code = 'CC47'")
+                 Line("MLG005", 9147, 1, "04/10/2026", "4747", "1091", 600, 0, "'CC47'")
+             End Sub)
+        Try
+            Dim s As String = Run("cmd737", "frmPrintBox9GL", "cmd0", "opt2=True", "msk0=01/01/2026", "msk1=12/31/2026")
+            Assert.Contains("CC47 600 -600", Rows(s, "MLGMatrix3", False, "CCCode", "CCAmount", "PercentAmount1"))
+        Finally
+            OnUi(Sub()
+                     Execute("DELETE FROM CostSharing WHERE CodeNrLink IN (SELECT Nr FROM [Chart of Accounts] WHERE Code = 'CC47')")
+                     Execute("DELETE FROM [Chart of Accounts] WHERE Code IN ('KA471', 'KA472', 'KA473', 'CC47', 'CO47', 'K47', '4747')")
+                     Execute("DELETE FROM MLG005 WHERE BkgTranNr = 9147")
+                 End Sub)
+        End Try
+    End Sub
+
     ' Unbalanced transactions (cmd710 → frmPrintBox5GL → ShowUnbalanced): a voucher with one
     ' line only is listed; the balanced ones are not.
     <Fact>
