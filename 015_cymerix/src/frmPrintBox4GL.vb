@@ -652,7 +652,7 @@ Public Class frmPrintBox4GL
             sSQL = "INSERT INTO " & sTempCusSupName & " ( Bkgacctnum, Bkgentrydate, Bkgvoudate, BkgamountDebit, BkgamountCredit, Bkgvoucher, Bkgvouchergr, "
             sSQL &= "BkgacctnumOpp, Bkgtext, BkgFCCode, BkgFCAmount, "
             If chk7.Checked Then sSQL = sSQL & "BkgCC, BkgCO, "
-            sSQL &= "BkgExchRate, BkgVATCode, BkgTranNr, Bkgtext1 ) "
+            sSQL &= "BkgExchRate, BkgVATCode, BkgTranNr, Bkgtext1, Bkgvouchseq ) "
             sSQL &= "SELECT Bkgacctnum, "
             sSQL = sSQL & sTblName & ".Bkgentrydate, Bkgvoudate, "
             sSQL = sSQL & sTblName & ".BkgamountDebit, BkgamountCredit, "
@@ -662,7 +662,8 @@ Public Class frmPrintBox4GL
             If chk7.Checked Then sSQL = sSQL & sTblName & ".BkgCC, BkgCO, "
             sSQL = sSQL & sTblName & ".BkgExchRate, BkgVATCode, "
             sSQL = sSQL & sTblName & ".BkgTranNr, "
-            sSQL = sSQL & sTblName & ".Bkgtext1 "
+            sSQL = sSQL & sTblName & ".Bkgtext1, "
+            sSQL = sSQL & sTblName & ".Bkgvouchseq "
             sSQL = sSQL & "FROM " & sTblName & " "
 
 

@@ -143,7 +143,7 @@ Partial Friend Module modGLReportFunctions
                 ' The CC and CO columns exist only when chk7 is checked, so the table's column set
                 ' differs with that setting.
                 If frmPrintBox4GL.chk7.Checked = True Then sSqlString &= "BkgCC VARCHAR(10), BkgCO VARCHAR(10), "
-                sSqlString &= "BkgExchRate VARCHAR(50), BkgVATCode VARCHAR(4), BkgTranNr INT, Bkgtext1 VARCHAR(50))"
+                sSqlString &= "BkgExchRate VARCHAR(50), BkgVATCode VARCHAR(4), BkgTranNr INT, Bkgtext1 VARCHAR(50), Bkgvouchseq INT)"
                 BLLDF.ExecuteSQL(1, sSqlString)
 
                 sSQLTmpLedger = frmPrintBox4GL.CreateTempLedgerSQL(sNameTable) 'CREATE AUXILIARRY TABLE 
