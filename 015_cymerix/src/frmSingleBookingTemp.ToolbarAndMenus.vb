@@ -246,7 +246,6 @@ Partial Public Class frmSingleBookingTemp
                         frmBookStanding.lblForm.Text = "1"
                         frmBookStanding.ShowDialog()
                         frmBookStanding.Dispose()
-                        Me.Close()
 
                         ' Show recurring Bookings in grid
                         bSuccess = FindADORecord(0, 1, dView, "RecurSingle", "", "", "", False)
