@@ -78,6 +78,7 @@ Partial Public Class ctsGL
             BLLDF = blldf1
             g_DatafunctionsDB = g_DatafunctionsDB1
             g_DataFunctions = g_Datafunctions1
+            globalvars.g_sDateFormat = New fenmeTia.InitVars().GetDateFormat
         Catch ex As Exception
 
         End Try

@@ -157,6 +157,7 @@ Partial Public Class ctsStocks
             g_DatafunctionsDB = g_DatafunctionsDB1
             g_DataFunctions = g_Datafunctions1
             BLLDFMDM = blldfMDM1
+            globalvars.g_sDateFormat = New fenmeTia.InitVars().GetDateFormat
         Catch ex As Exception
 
         End Try
