@@ -31,7 +31,7 @@ Module LibraryExample
             con.ConnectionString = sConn : con.Open()
             dtIndex = con.GetSchema("Indexes") : dtColumn = con.GetSchema("Columns")
         End Using
-        Dim gv As New ixleNia.innFormats
+        Dim gv As New ixleNia.innFormats With {.g_sDateFormat = New fenmeTia.InitVars().GetDateFormat}
         Dim DF As New quanoNex.DataFunctions(False, "", 0, BL)
         Dim DFDB As New quanoNex.DataFunctionsDB(False, "", 0, BL)
         Console.WriteLine(Update(New ctsCRM(0, BL) With {.GlobalVariables = gv, .g_DatafunctionsDB1 = DFDB, .g_Datafunctions1 = DF}, dtIndex, dtColumn))
