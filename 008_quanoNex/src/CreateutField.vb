@@ -109,8 +109,7 @@ Public Class CreateutField
             Else
                 arrField = Nothing
             End If
-            ' A date without a date format is only dropped: the upgrade steps pass none.
-            If Not TypeOf ex Is InvalidOperationException Then Throw
+            Throw
         End Try
     End Sub
 
