@@ -371,4 +371,17 @@ Public Class TableTests
         Assert.True(upd.SetNewMLG003())
         Assert.Equal(New Object() {"1", "Assets", "10", "Current assets", "100", "Cash"}, BL.ExecuteDataTable(1, "SELECT ChgCode, Chgtext FROM MLG003 ORDER BY ChgCode").Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray))
     End Sub
+
+    <Fact>
+    Public Sub MLG003ConversionKeepsEntryDate()
+        ' ctsUpdateGL gives its field builders a date format, so the converted rows keep their dates.
+        CheckCompanyTables(New ctGL(0, BL), 35)
+        BL.ExecuteSQL(1, "DROP TABLE MLG003")
+        BL.ExecuteSQL(1, "CREATE TABLE MLG003 (ChgCode TEXT(10), Chgtype TEXT(1), Chgclass TEXT(10), Chggroup TEXT(10), Chgsubgroup TEXT(10), Chgtext TEXT(30), Chgvat BIT, Chgdepr BIT, [Date Entered] DATETIME, [Entered By] TEXT(10), [Date Updated] DATETIME, [Updated By] TEXT(10))")
+        BL.ExecuteSQL(1, "INSERT INTO MLG003 (ChgCode, Chgtype, Chggroup, Chgtext, Chgvat, Chgdepr, [Date Entered]) VALUES ('', '1', '1', 'Assets', 0, 0, #03/15/2010#)")
+        Dim upd As New ctsUpdateGL(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))
+        upd.OLEDBConn = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Assert.True(upd.SetNewMLG003())
+        Assert.Equal(Of Object)(#3/15/2010#, BL.ExecuteDataTable(1, "SELECT [Date Entered] FROM MLG003").Rows(0)(0))
+    End Sub
 End Class
