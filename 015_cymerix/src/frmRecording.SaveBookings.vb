@@ -415,9 +415,9 @@ Partial Public Class frmRecording
 
                                 'change arrWhere again
                                 ReDim Preserve arrWhere(0) : arrWhere(0).Name = "BkgTranNr" : arrWhere(0).Value = " = " & lTNr
-                                ReDim Preserve arrWhere(1) : arrWhere(1).Name = "Bkgvoucher" : arrWhere(1).Value = " = " & IIf(Not (lVoucher = VB.Trim(txt2.Text)) And cCount > 1, VB.Trim(txt2.Text), lVoucher)
+                                ReDim Preserve arrWhere(1) : arrWhere(1).Name = "Bkgvoucher" : arrWhere(1).Value = " = " & dvShow(0).Item("Bkgvoucher").ToString
                                 ReDim Preserve arrWhere(2) : arrWhere(2).Name = "Bkgvouchseq" : arrWhere(2).Value = " = " & seq
-                                sUtValue = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & IIf(Not (lVoucher = VB.Trim(txt2.Text)) And cCount > 1, VB.Trim(txt2.Text), lVoucher) & " AND Bkgvouchseq = " & seq & " "
+                                sUtValue = "SELECT * FROM MLG005T Where BkgTranNr= " & lTNr & " AND Bkgvoucher = " & dvShow(0).Item("Bkgvoucher").ToString & " AND Bkgvouchseq = " & seq & " "
                                 arrField = Nothing
                                 arrField = results1.GetSQLFields()
                                 If BLLDF.UpdateDataWithValidation(1, arrField, "MLG005T", arrWhere, sUtValue) Then
