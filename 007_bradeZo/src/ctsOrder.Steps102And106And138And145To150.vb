@@ -213,8 +213,8 @@ Partial Public Class ctsOrder
 
     ''' <summary>
     ''' Fills Deliveries from Delivery Details, only while Deliveries is still empty, and links each
-    ''' delivery to its order's invoice. Type 1 databases are skipped. Always returns True, even
-    ''' when a step throws.
+    ''' delivery to its order's invoice. Type 1 databases are skipped. Returns False when a step
+    ''' throws.
     ''' </summary>
     Private Function Check106() As Boolean
 
@@ -439,10 +439,10 @@ Partial Public Class ctsOrder
 
             DT106 = Nothing
 
+            Check106 = True
         Catch ex As Exception
         End Try
 
-        Check106 = True
     End Function
 
     ''' <summary>
