@@ -104,7 +104,7 @@ Partial Public Class ctsStocks
 
     ''' <summary>
     ''' Rebuilds TranBalance and TranLocBalance on every MLI004 row of the selected items. Any error
-    ''' is swallowed and stops the rest of the run.
+    ''' stops the rest of the run and is passed on to the caller.
     ''' </summary>
     Private Sub RecalculateTran(ByVal sItem As String, Optional ByVal sABC As String = "")
         Dim bGiven As Boolean
@@ -188,9 +188,8 @@ Partial Public Class ctsStocks
                     If GetStockTranDV.Count > 0 Then
 
                         ' A location below 1, including a blank value, is booked to location 1.
-                        ' Only 1 to 10 can index nLoc; a higher location throws, and the catch
-                        ' then ends the run for this item and all remaining items without
-                        ' reporting an error.
+                        ' Only 1 to 10 can index nLoc; a higher location throws, which ends the
+                        ' run for this item and all remaining items and reaches the caller.
                         nFrom = g_DataFunctions.GetValue(GetStockTranDV(nTranRow)("Tranlocation").ToString, False)
                         If nFrom < 1 Then
                             nFrom = 1
@@ -285,7 +284,7 @@ Partial Public Class ctsStocks
 
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
