@@ -599,8 +599,8 @@ LoadedMoved2:
     ''' <summary>
     ''' Rebuilds the running TranBalance and TranLocBalance of one item's transactions in TranNumber
     ''' order. It then writes the final balance to Artqtyonhand and each seen location's total to
-    ''' Alternate Location. An empty item does nothing. Errors are swallowed, so updates made before
-    ''' a failure stay in place. A location above MAXLOCATION throws and stops the rest.
+    ''' Alternate Location. An empty item does nothing. Errors are passed on to the caller, and updates
+    ''' made before a failure stay in place. A location above MAXLOCATION throws and stops the rest.
     ''' </summary>
     Public Sub RecalculateTran(ByVal sItem As String)
         Const MAXLOCATION As Integer = 10
@@ -737,7 +737,7 @@ LoadedMoved2:
             dvwQuantity = Nothing
             dvwLocation = Nothing
         Catch ex As Exception
-            ' ignore errors for now
+            Throw
         End Try
 
     End Sub
