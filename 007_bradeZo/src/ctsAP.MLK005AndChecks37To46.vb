@@ -512,27 +512,19 @@ Partial Public Class ctsAP
                                 sUpdatedTable = "Dummy"
                                 sSQL = "ALTER TABLE [Supplier Pay Centers] DROP COLUMN Dummy;"
                             Case 8
+                                ' Step 3 dropped both indexes, and SchemaTable still lists them
+                                ' as it was read before, so both are made again here. The first
+                                ' CREATE runs here and the second through the shared execute below.
                                 sFieldData = "Adding Index"
                                 sUpdatedTable = "SupplierTypeKey"
-                                Try
-                                    rscheck = SchemaTable.Select("INDEX_NAME = '" + sUpdatedTable + "'")
-                                Catch exp As Exception
-                                End Try
-                                bCheckBit = False
-                                If rscheck.Length > 0 Then
-                                    bCheckBit = True
+                                If g_nDatabaseType = 0 Then
+                                    sSQL = "CREATE INDEX SupplierTypeKey ON [Supplier Pay Centers] (Supplier, Type, Description)"
+                                Else
+                                    sSQL = "CREATE NONCLUSTERED INDEX SupplierTypeKey ON [Supplier Pay Centers] (Supplier, Type, Description) ON [PRIMARY];"
                                 End If
-                                If Not bCheckBit Then
-                                    If g_nDatabaseType = 0 Then
-                                        sSQL = "CREATE INDEX SupplierTypeKey ON [Supplier Pay Centers] (Supplier, Type, Description)"
-                                    Else
-                                        sSQL = "CREATE NONCLUSTERED INDEX SupplierTypeKey ON [Supplier Pay Centers] (Supplier, Type, Description) ON [PRIMARY];"
-                                    End If
-                                    BLLDF.ExecuteSQL(1, sSQL)
-                                End If
-                                ' Cleared so the shared execute below does not run the CREATE a
-                                ' second time.
-                                sSQL = ""
+                                BLLDF.ExecuteSQL(1, sSQL)
+                                sUpdatedTable = "SupplierKey"
+                                sSQL = "CREATE INDEX SupplierKey ON [Supplier Pay Centers] (Supplier, Description)"
                             Case Else
                                 sSQL = ""
                                 Exit For
