@@ -344,7 +344,7 @@ Public Class TableTests
         ' Check75: order 500 (with a credit note) books 5 out, 5 back and 5 out again for item A; the
         ' repeated last row, the last of the scan, is deleted and the check finishes.
         Dim st As New ctStocks(0, BL), ord As New ctOrder(0, BL)
-        Assert.True(st.CreateCompanyTable("MLI001") And st.CreateCompanyTable("MLI004") And st.CreateCompanyTable("MLI012"))
+        Assert.True(st.CreateCompanyTable("MLI001") And st.CreateCompanyTable("MLI004") And st.CreateCompanyTable("MLI012") And st.CreateCompanyTable("Alternate Location"))
         Assert.True(ord.CreateCompanyTable("MLO002") And ord.CreateCompanyTable("MLO003"))
         BL.ExecuteSQL(1, "INSERT INTO MLO002 (Orhnum, Orhnumcrn) VALUES (500, 1)")
         BL.ExecuteSQL(1, "INSERT INTO MLO003 (Ordnum, Ordartnum, Ordartnumok) VALUES (500, 'A', -1)")
