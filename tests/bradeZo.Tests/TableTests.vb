@@ -384,4 +384,22 @@ Public Class TableTests
         Assert.True(upd.SetNewMLG003())
         Assert.Equal(Of Object)(#3/15/2010#, BL.ExecuteDataTable(1, "SELECT [Date Entered] FROM MLG003").Rows(0)(0))
     End Sub
+
+    <Fact>
+    Public Sub DeliveriesFillReportsFailure()
+        ' Check106: order 500 is invoiced in part, and its invoice has one line more than its one
+        ' delivery; the matching fails part way and the step says so.
+        Dim ord As New ctOrder(0, BL)
+        For Each t As String In {"Deliveries", "Delivery Details", "MLO002", "MLO002A", "MLO003A"}
+            Assert.True(ord.CreateCompanyTable(t), t)
+        Next
+        BL.ExecuteSQL(1, "INSERT INTO MLO002 (Orhnum, Orhpartialinv) VALUES (500, -1)")
+        BL.ExecuteSQL(1, "INSERT INTO MLO002A (Orhnum, Orhnuminv) VALUES (500, 9)")
+        BL.ExecuteSQL(1, "INSERT INTO MLO003A (Ordnum, Ordinvoice, Ordkey, Ordqtyord) VALUES (500, 9, 1, 5)")
+        BL.ExecuteSQL(1, "INSERT INTO MLO003A (Ordnum, Ordinvoice, Ordkey, Ordqtyord) VALUES (500, 9, 2, 3)")
+        BL.ExecuteSQL(1, "INSERT INTO [Delivery Details] (Delivery, [Key], [Order], [Order Key], Quantity) VALUES (1, 1, 500, 1, 5)")
+        Dim cts As New ctsOrder(0, BL) With {.GlobalVariables = New ixleNia.innFormats With {.g_sDateFormat = "yyyy-MM-dd"}, .DataFunctionsDB = New quanoNex.DataFunctionsDB(False, "", 0, BL), .DataFunctions = New quanoNex.DataFunctions(False, "", 0, BL)}
+        cts.OldVersion = "0006.0002.0014" : cts.CurVersion = "0006.0002.0015"
+        Assert.False(cts.RunTableStructure("Check106"))
+    End Sub
 End Class
