@@ -402,4 +402,20 @@ Public Class TableTests
         cts.OldVersion = "0006.0002.0014" : cts.CurVersion = "0006.0002.0015"
         Assert.False(cts.RunTableStructure("Check106"))
     End Sub
+
+    <Fact>
+    Public Sub StockRecalculationFailureReported()
+        ' Check75 as in CreditNoteCleanupDeletingLastRow, with the rows booked to location 11: the
+        ' recalculation fails and the step says so.
+        Dim st As New ctStocks(0, BL), ord As New ctOrder(0, BL)
+        Assert.True(st.CreateCompanyTable("MLI001") And st.CreateCompanyTable("MLI004") And st.CreateCompanyTable("MLI012") And st.CreateCompanyTable("Alternate Location"))
+        Assert.True(ord.CreateCompanyTable("MLO002") And ord.CreateCompanyTable("MLO003"))
+        BL.ExecuteSQL(1, "INSERT INTO MLO002 (Orhnum, Orhnumcrn) VALUES (500, 1)")
+        BL.ExecuteSQL(1, "INSERT INTO MLO003 (Ordnum, Ordartnum, Ordartnumok) VALUES (500, 'A', -1)")
+        BL.ExecuteSQL(1, "INSERT INTO MLI001 (Artnum, Artqtyonhand) VALUES ('A', 10)")
+        For Each r As String In {"1, 5", "2, -5", "3, 5"}
+            BL.ExecuteSQL(1, "INSERT INTO MLI004 (TranNumber, TranOutwards, TranItemNumber, TranOrderNumber, TranInwards, TranLocation) VALUES (" & r & ", 'A', 500, 0, 11)")
+        Next
+        Assert.False(UpdateStocks().Check75())
+    End Sub
 End Class
