@@ -418,4 +418,18 @@ Public Class TableTests
         Next
         Assert.False(UpdateStocks().Check75())
     End Sub
+
+    <Fact>
+    Public Sub PayCenterIndexesKeptByWidening()
+        ' Check44 widens a 40-character Description; both indexes it drops on the way come back.
+        CheckCompanyTables(New ctAP(0, BL), New priveNor.APGlobalVars().AP_NUM_TABLES_ML)
+        BL.ExecuteSQL(1, "ALTER TABLE [Supplier Pay Centers] ALTER COLUMN [Description] TEXT(40)")
+        BL.ExecuteSQL(1, "CREATE INDEX SupplierKey ON [Supplier Pay Centers] (Supplier, Description)")
+        BL.ExecuteSQL(1, "INSERT INTO [Supplier Pay Centers] (Supplier, Description, Type) VALUES (1, 'Main', 1)")
+        Assert.True(UpdateAP("Check44", "0006.0002.0014"))
+        Dim con As Common.DbConnection = New fennoNex.DbCompanyHelperDA().ReturnCon
+        Assert.Equal(50, CInt(con.GetSchema("Columns", {Nothing, Nothing, "Supplier Pay Centers", "Description"}).Rows(0)("CHARACTER_MAXIMUM_LENGTH")))
+        Assert.Equal("Main", BL.ExecuteDataTable(1, "SELECT Description FROM [Supplier Pay Centers]").Rows(0)(0))
+        Assert.Equal({"SupplierKey", "SupplierTypeKey"}, con.GetSchema("Indexes").Select("TABLE_NAME = 'Supplier Pay Centers' AND COLUMN_NAME = 'Description'").Select(Function(r) r("INDEX_NAME").ToString).OrderBy(Function(s) s))
+    End Sub
 End Class
