@@ -624,8 +624,8 @@ Public Class frmBudget
                 sSQL = "DELETE FROM Budget " & _
                             "WHERE (BudgetAcctNum = '" & _
                             Trim$(txt0.Text).Replace("'", "''") & "') AND " & _
-                                "((BudgetPeriod >= CONVERT(DATETIME, '" & sPeriodFirst & "',102)) AND " & _
-                                "(BudgetPeriod <= CONVERT(DATETIME, '" & sPeriodLast & "',102)))"
+                                "((BudgetPeriod >= CONVERT(DATETIME, '" & sPeriodFirst & "',101)) AND " & _
+                                "(BudgetPeriod <= CONVERT(DATETIME, '" & sPeriodLast & "',101)))"
             Else
                 sPeriodFirst = g_GLDataFunctions.ReturnBudgetPeriodFromPeriod(cbo0.Text & "/" & "01")
                 sPeriodLast = g_GLDataFunctions.ReturnBudgetPeriodFromPeriod(cbo0.Text & "/" & 12)
@@ -732,7 +732,7 @@ Public Class frmBudget
                     ReDim Preserve arrWhere(nWhere)
                     arrWhere(nWhere).Name = "BudgetPeriod"
                     If g_nDatabaseType = 1 Then
-                        arrWhere(nWhere).Value = " = CONVERT(DATETIME, '" & Format(dDate, "MM\/dd\/yyyy") & "', 102)"
+                        arrWhere(nWhere).Value = " = CONVERT(DATETIME, '" & Format(dDate, "MM\/dd\/yyyy") & "', 101)"
                     Else
                         arrWhere(nWhere).Value = " = #" & Format(dDate, "MM\/dd\/yyyy") & "#"
                     End If
