@@ -767,9 +767,10 @@ Module modJet_Errors
                 ' read from the file.
                 For n_Ret = 1 To 3
                     sSection = Format((utErrorStruct.nErrorCode)) & "L" & Format(n_Ret)
-                    ' The return value is used as a character count taken from the left of sMess.
-                    ' A count of 0 means the key gave nothing and that line is skipped.
-                    nErrorLine = modDeclares.profile.ReadProfileString("Errors", sSection, modDeclares.globalvars.g_sErrFileName)
+                    ' The text read goes into sMess and its length into nErrorLine. A length of 0
+                    ' means the key gave nothing and that line is skipped.
+                    sMess = modDeclares.profile.ReadProfileString("Errors", sSection, modDeclares.globalvars.g_sErrFileName)
+                    nErrorLine = modDeclares.F.Length(sMess)
 
                     If nErrorLine > 0 Then
                         ' Lines after the first are joined with a blank line between them, so
@@ -789,7 +790,8 @@ Module modJet_Errors
                 Else
                     For n_Ret = 1 To 3
                         sSection = "0L" & Format(n_Ret)
-                        nErrorLine = modDeclares.profile.ReadProfileString("Errors", sSection, modDeclares.globalvars.g_sErrFileName)
+                        sMess = modDeclares.profile.ReadProfileString("Errors", sSection, modDeclares.globalvars.g_sErrFileName)
+                        nErrorLine = modDeclares.F.Length(sMess)
 
                         If nErrorLine > 0 Then
                             If modDeclares.F.Length(sSave) > 0 Then
@@ -816,7 +818,8 @@ Module modJet_Errors
 
                 sSection = Format(utErrorStruct.nErrorCode) & "T"
 
-                nErrorLine = modDeclares.profile.ReadProfileString("Errors", sSection, modDeclares.globalvars.g_sErrFileName)
+                sMess = modDeclares.profile.ReadProfileString("Errors", sSection, modDeclares.globalvars.g_sErrFileName)
+                nErrorLine = modDeclares.F.Length(sMess)
 
                 If nErrorLine > 0 Then
                     ' Val reads the leading number of the returned text.
