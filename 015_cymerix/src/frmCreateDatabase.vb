@@ -841,7 +841,16 @@ NewCatalog:
             srvTarget.Connect(sSource, globalvars.g_sLoginName, globalvars.g_sPassword)
             If Err().Number <> 0 Then Exit Sub
 
-            dbSource = srvTarget.Databases.Item(sSourceFile)
+            ' set the catalog for company
+            sSQL = "SELECT * FROM MLB001 WHERE Cpyname = '" & Replace(sSourceFile, "'", "''") & "' ORDER BY Cpynum "
+            dvCompany = BLLDF.ExecuteDataTable(0, sSQL).DefaultView
+            sCatalog = dvCompany(0)("Cpymdb").ToString()
+            ' Strips the ".MDB" suffix stored in Cpymdb, so "NT000012.MDB" gives the server
+            ' database "NT000012".
+            If F.Right$(sCatalog, 3).ToUpper = "MDB" Then
+                sCatalog = sCatalog.Replace(".MDB", "")
+            End If
+            dbSource = srvTarget.Databases.Item(sCatalog)
             nCount = dbSource.Tables.Count - 1
 
             With copyTrans
@@ -868,15 +877,6 @@ NewCatalog:
 
             dbSource.Transfer(copyTrans)
 
-            ' set the catalog for company
-            sSQL = "SELECT * FROM MLB001 WHERE Cpyname = '" & Replace(sSourceFile, "'", "''") & "' ORDER BY Cpynum "
-            dvCompany = BLLDF.ExecuteDataTable(0, sSQL).DefaultView
-            sCatalog = dvCompany(0)("Cpymdb").ToString()
-            ' Strips the ".MDB" suffix stored in Cpymdb, so "NT000012.MDB" gives the server
-            ' database "NT000012".
-            If F.Right$(sCatalog, 3).ToUpper = "MDB" Then
-                sCatalog = sCatalog.Replace(".MDB", "")
-            End If
             BLLDF.InitDB(1, Factory, globalvars.g_sServer, sCatalog, globalvars.g_sLoginName, globalvars.g_sPassword, globalvars.g_bWindowsAuthentication)
 
             Dim dcType As DbCompanyHelperDA
@@ -952,7 +952,7 @@ NewCatalog:
                 ' Single quotes in the table name are doubled for the DataTable.Select filter
                 ' expression.
                 Dim sColumns As String = GetColumns(dt.Select("TABLE_NAME = '" & Replace(curTable.Name, "'", "''") & "'"))
-                sSQL = "INSERT INTO [" & sWhatCatalog & "].dbo.[" & curTable.Name & "](" & sColumns & ") SELECT " & sColumns & " FROM [" & sSourceFile & "].dbo.[" & curTable.Name & "]"
+                sSQL = "INSERT INTO [" & sWhatCatalog & "].dbo.[" & curTable.Name & "](" & sColumns & ") SELECT " & sColumns & " FROM [" & sCatalog & "].dbo.[" & curTable.Name & "]"
                 BLLDF.ExecuteSQL(2, sSQL)
                 BLLDF.ExecuteSQL(2, "SET IDENTITY_INSERT [" & sWhatCatalog & "].dbo.[" & curTable.Name & "] OFF")
             Next
