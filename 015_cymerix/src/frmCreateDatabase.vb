@@ -962,6 +962,9 @@ NewCatalog:
             srvTarget = Nothing
 
         Catch e As Exception
+            ' Shown here and passed on, so the caller does not report the copy as done.
+            MsgBox(Err().Description, MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
+            Throw
         Finally
             Timer1.Enabled = False
         End Try
