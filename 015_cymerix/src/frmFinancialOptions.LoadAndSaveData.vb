@@ -51,7 +51,8 @@ Partial Public Class frmFinancialOptions
         '           1) Tax on Purchases
         '           2) Tax on Sales
         '   RETURNS
-        '       True if the category is found with the given tax type
+        '       True if the category is found with the given tax type and, when the ledger
+        '       module is active, has a ledger account or a zero rate
         '-----------------------------------------------------------------------------------------
         Try
             Dim bAns, bFound As Boolean
@@ -65,6 +66,7 @@ Partial Public Class frmFinancialOptions
                     ' other tax type is treated like one that does not exist.
                     If Trim(dvVat.Item(0)("Vattype").ToString) = sType Then
                         Dim sTemp As String = Trim(dvVat.Item(0)("Vatnumvat").ToString)
+                        dVatCat = g_DataFunctions.GetValue(dvVat.Item(0)("Vatpercent").ToString, False)
 
                         If dVatCat = 0 Then bAns = True Else bAns = (globalvars.g_bGL1ModOK And sTemp <> "") Or Not globalvars.g_bGL1ModOK
                         If bAns Then
