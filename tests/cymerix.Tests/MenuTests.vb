@@ -376,4 +376,30 @@ Public Class MenuTests
         Assert.Equal("True|True", s)
     End Sub
 
+    ' Tools > Options takes a supplier default VAT category with a rate only where it names its
+    ' ledger account, as the ledger module is active: the label of the one without stays empty.
+    <Fact>
+    Public Sub OptionsTakeARatedVATCategoryOnlyWithItsAccount()
+        Start()
+        Dim s As String = ""
+        Modal(New A From {{"", Box(DialogResult.No)}, {"frmFinancialOptions", Sub(f)
+            Dim o = CType(f, frmFinancialOptions)
+            For Each c In {"P49", "Q49"}
+                o.txt49.Text = c
+                o.GetType().GetMethod("txt46_LostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(o, {o.txt49, EventArgs.Empty})
+                s &= o.lkpInfo7.Text & "|"
+            Next
+            o.cmd1.PerformClick()
+        End Sub}}, Sub()
+            BLLDF.ExecuteSQL(1, "INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, Vatpercent2, Vattype, Vatnumvat, Vatinclu) VALUES ('P49', 'No account', 0.08, 0, '2', '', False)")
+            BLLDF.ExecuteSQL(1, "INSERT INTO MLG004 (Vatcat, Vattext, Vatpercent, Vatpercent2, Vattype, Vatnumvat, Vatinclu) VALUES ('Q49', 'With account', 0.08, 0, '2', '2213', False)")
+            Try
+                MainForm.mnu2_5.PerformClick()
+            Finally
+                BLLDF.ExecuteSQL(1, "DELETE FROM MLG004 WHERE Vatcat IN ('P49', 'Q49')")
+            End Try
+        End Sub)
+        Assert.Equal("|With account|", s)
+    End Sub
+
 End Class
