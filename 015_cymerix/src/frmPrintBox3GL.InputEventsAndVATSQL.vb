@@ -506,10 +506,10 @@ Partial Public Class frmPrintBox3GL
             ' The summed base amounts are returned negated, e.g. bases of 100 and 50 give -150.
             dCurrAmount = dCurrAmount * (-1)
 
-            ' An exception anywhere leaves the function returning 0.
+            ' An exception anywhere is thrown on to the caller.
             GetVATBase1 = dCurrAmount
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 

@@ -10,7 +10,8 @@ Partial Public Class frmPrintBox3GL
 #Region "Functions"
     ''' <summary>
     ''' Sums BkgVATBase over the rows of m_tblVAT3 with this VAT code. Credit rows add and debit
-    ''' rows subtract, so a credit base of 100 and a debit base of 40 give 60. Any error returns 0.
+    ''' rows subtract, so a credit base of 100 and a debit base of 40 give 60. Any error is thrown
+    ''' on to the caller.
     ''' </summary>
     Private Function GetVATBase(ByVal sCode As String) As Double
         Dim sSQL As String
@@ -84,13 +85,15 @@ Partial Public Class frmPrintBox3GL
             End If
             GetVATBase = dTotal
         Catch ex As Exception
+            Throw
         End Try
     End Function
 #End Region
 #Region "Function"
     ''' <summary>
     ''' Reads the stored BkgVATBaseTotal instead of summing rows. Because i is never assigned, only
-    ''' the first matching row is read. It returns 0 when nothing matches or on error.
+    ''' the first matching row is read. It returns 0 when nothing matches; an error is thrown on to
+    ''' the caller.
     ''' </summary>
     Private Function GetVATBaseNew(ByVal sCode As String, ByVal sMLGTempVAT3 As String) As Double
         Dim sSQL As String
@@ -123,6 +126,7 @@ Partial Public Class frmPrintBox3GL
             End If
             GetVATBaseNew = dTotal
         Catch ex As Exception
+            Throw
         End Try
     End Function
 #End Region
