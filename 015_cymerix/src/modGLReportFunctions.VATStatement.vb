@@ -270,9 +270,11 @@ Partial Module modGLReportFunctions
                     dtGLReport.TableName = "Temp_tblVAT3"
                     dsReport.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.APP_NET_TITLE)
+                    g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr & "7")
+                    crReportDocument.Dispose()
+                    Exit Sub
                 Finally
-                    ' If the query fails, the report still runs, only without VAT rows.
                     dtGLReport = Nothing
                 End Try
 
@@ -284,7 +286,10 @@ Partial Module modGLReportFunctions
 
                     dsReport.Merge(dtGLReport, True, MissingSchemaAction.Ignore)
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.APP_NET_TITLE)
+                    g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr & "7")
+                    crReportDocument.Dispose()
+                    Exit Sub
                 Finally
                     dtGLReport = Nothing
                 End Try
