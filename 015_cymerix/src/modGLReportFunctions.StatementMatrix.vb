@@ -343,11 +343,13 @@ Partial Module modGLReportFunctions
 
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, globalvars.APP_NET_TITLE)
+                report.Close()
+                report.Dispose()
+                Exit Sub
             End Try
 
 
-            ' The report is loaded even if building the tables failed, because errors in that step
-            ' are caught without a message.
             report.FileName = vFilename
             Try
 
