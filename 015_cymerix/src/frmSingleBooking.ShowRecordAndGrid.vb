@@ -114,7 +114,7 @@ Partial Public Class frmSingleBooking
 
     ''' <summary>
     ''' Adds row nCount of dvTempShow to grd. The bUpdate parameter hides the field of the same name
-    ''' inside this method. Any exception is swallowed and the row is then not added.
+    ''' inside this method. Any exception is shown in a message box and the row is then not added.
     ''' </summary>
     Private Sub ShowRecord(ByVal dvTempShow As DataView, ByVal nCount As Short, ByVal nWhatMode As Short, ByVal bUpdate As Boolean)
         Dim sText() As String
@@ -317,7 +317,7 @@ Partial Public Class frmSingleBooking
             drvTemp = Nothing
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Text)
         End Try
     End Sub
 
