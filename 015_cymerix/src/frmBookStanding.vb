@@ -457,8 +457,8 @@ Public Class frmBookStanding
 
                     ' Foreign currency applies only when both accounts allow it. One code, or the
                     ' same code on both sides, fills cbo1 and locks it. Two different codes end
-                    ' the whole run at message 367, leaving later rows unbooked and
-                    ' RecurForBooking not cleared. No code on either side leaves cbo1 open.
+                    ' the loop at message 367, leaving later rows unbooked; RecurForBooking is
+                    ' still cleared below. No code on either side leaves cbo1 open.
                     If bAcctAllowFC1 = True And bAcctAllowFC2 = True Then
                         If Len(sAcctFCCode1) > 0 Or Len(sAcctFCCode2) > 0 Then
                             If (Len(sAcctFCCode1) > 0 And Len(sAcctFCCode2) = 0) Or sAcctFCCode1 = sAcctFCCode2 Then
@@ -468,7 +468,7 @@ Public Class frmBookStanding
                             Else
                                 Call Beep()
                                 MsgBox(g_Messages.ShowMessage(367), MsgBoxStyle.Exclamation)
-                                Exit Sub
+                                Exit For
                             End If
 
                             cbo1.Enabled = False

@@ -147,12 +147,13 @@ Partial Public Class frmRecording
                                 cbo1.Text = sAcctFCCode2
 
                             Else
-                                ' Conflicting currencies also leave the routine. Later rows stay
-                                ' pending and the clean-up below is skipped.
+                                ' Conflicting currencies end the loop. Later rows are not
+                                ' posted, but the clean-up below still runs, so the rows saved
+                                ' before are not posted again.
                                 Beep()
                                 MsgBox(g_Messages.ShowMessage(367), MsgBoxStyle.Exclamation, "")
                                 bShowOK = False
-                                Exit Sub
+                                Exit For
                             End If
                             cbo1.Enabled = False
                         Else
@@ -223,7 +224,7 @@ Partial Public Class frmRecording
                     RecurForBooking = Nothing
                 Next
             End If
-            ' Reached only when every row went through without an early exit.
+            ' Reached after the last row or a currency conflict; the DIV hand-over skips it.
             R_DeleteForBooking()
             ShowData()
         Catch ex As Exception
