@@ -421,6 +421,11 @@ Partial Public Class frmRecording
             End If
             ValidateBookDate = bResult
         Catch ex As Exception
+            ' A booking date that does not parse, such as the blank mask, is refused as an
+            ' invalid date.
+            Beep()
+            MsgBox(g_Messages.ShowMessage(5), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "")
+            msk0.Focus()
         End Try
     End Function
     'ImplDoc:	Validates the dates
