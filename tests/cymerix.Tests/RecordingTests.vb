@@ -242,6 +242,18 @@ Public Class RecordingTests
             End Sub)
     End Sub
 
+    ' A booking date left at the empty mask is refused with the invalid-date message.
+    <Fact>
+    Public Sub EmptyBookingDateIsRefused()
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "100", "J13 no date", r.lblBlankMask.Text)
+                Assert.Equal({modDeclares.g_Messages.ShowMessage(5)}, Save(r))
+                Assert.Empty(Lines("J13 no date"))
+            End Sub)
+    End Sub
+
     ' The demo limit (DEMOfunction, run by every journal command): past 100 lines in MLG005T the
     ' journal is locked; under it, open again.
     <Fact>
