@@ -572,6 +572,40 @@ Public Class RecordingTests
             End Sub)
     End Sub
 
+    ' Standing orders booked in frmBookStanding (toolbar 13): an order between an EUR and a USD
+    ' account, listed after one that books, stops Book at message 367; Book again does not book
+    ' the first one twice.
+    <Fact>
+    Public Sub StandingOrderBookStoppedByTwoCurrencies()
+        Dim m As New List(Of String)
+        Journal(
+            Sub(r)
+                Accounts("", "4013", "2013", "1113", "3113")
+                r.tabc1.SelectedIndex = 2
+                For Each o As String() In {({"4013", "2013", "J13 first", "01/10/2026"}), ({"1113", "3113", "J13 second", "01/20/2026"})}
+                    r.txtR0.Text = o(0) : Click(r, "txtR_LostFocus", r.txtR0)
+                    r.txtR1.Text = o(1) : Click(r, "txtR_LostFocus", r.txtR1)
+                    r.txtR3.Text = o(2) : r.txtR5.Text = "100" : r.msk2.Text = o(3)
+                    r.cbo3.SelectedIndex = 1 : r.opt0.Checked = True : r.txtR6.Text = "1"
+                    Assert.Empty(Boxes(Sub() Click(r, "cmdR_Click", r.cmd6)))
+                Next
+                Execute("UPDATE MLG001 SET ChaAllowFC = True, ChaFCCode = 'EUR' WHERE Chanum = '1113'", "UPDATE MLG001 SET ChaAllowFC = True, ChaFCCode = 'USD' WHERE Chanum = '3113'")
+                r.tabc1.SelectedIndex = 0
+                Click(r, "btn_Click", r.btn13)
+                Assert.Equal(Enumerable.Repeat(modDeclares.g_Messages.ShowMessage(367), 2), m)
+                Assert.Equal(2, Lines("J13 first").Length)
+                Assert.Empty(Lines("J13 second"))
+                Execute("DELETE FROM RecurBookStanding WHERE BkgText LIKE 'J13 %'", "DELETE FROM RecurBooking WHERE RecText LIKE 'J13 %'", "DELETE FROM RecurForBooking")
+            End Sub,
+            "frmBookStanding", New Action(Of Form)(
+                Sub(f)
+                    CType(f, frmBookStanding).msk0.Text = "02/01/2026"
+                    For Each b In {"cmd2", "cmd1", "cmd1", "cmd0"}
+                        m.AddRange(Boxes(Sub() Click(f, "cmd_Click", f.Controls.Find(b, True)(0))))
+                    Next
+                End Sub))
+    End Sub
+
     ' The table lists of frmMain's navigation (exchange rates, standard texts, booking templates)
     ' hide their Nr column, as the recurring page's list does.
     <Fact>
