@@ -134,7 +134,7 @@ Partial Public Class frmRecording
                                 If iOrigin = 2 Then
                                     resultsUt.SetSQLFields("BkgVATPaidDate", CDate(Format(CStr(msk0.Text.ToString), "{0}")), 2)
                                 Else
-                                    If IsNothing(Format(CStr(dr("BkgVATPaidDate").ToString), "{0}")) Then
+                                    If F.Length(dr("BkgVATPaidDate").ToString) = 0 Then
                                         resultsUt.SetSQLFields("BkgVATPaidDate", CDate(Format(CStr(msk0.Text.ToString), "{0}")), 2)
                                     End If
                                 End If
