@@ -517,7 +517,7 @@ Partial Public Class frmRecording
                                                         clsCreateUtField.SetSQLFields("BkgTranNr", l_nVoucherNumber, 0)
                                                         clsCreateUtField.SetSQLFields("Bkgentrydate", CDate(Format(frmTranscientBooking.msk2.Text.ToString, "{0}")), 2)
                                                         clsCreateUtField.SetSQLFields("Bkgtext", l_sBkgDate, 1)
-                                                        clsCreateUtField.SetSQLFields("[Date Entered]", Now.ToShortDateString, 2)
+                                                        clsCreateUtField.SetSQLFields("Date Entered", Now.ToShortDateString, 2)
                                                         If globalvars.g_sTempDBUser <> "" Then
                                                             clsCreateUtField.SetSQLFields("Entered By", globalVarsGL.APP_SIGN & " / " & globalvars.g_sTempDBUser, 1)
                                                         Else
@@ -545,9 +545,9 @@ Partial Public Class frmRecording
                                                         clsCreateUtField.SetSQLFields("Bkgvouchergr", a_dvRecords(l_nVouchSeq)("Bkgvouchergr").ToString(), 1)
                                                         clsCreateUtField.SetSQLFields("Bkgvoudate", a_dvRecords(l_nVouchSeq)("Bkgvoudate").ToString(), 2)
                                                         clsCreateUtField.SetSQLFields("Bkgvouseqvat", a_dvRecords(l_nVouchSeq)("Bkgvouseqvat").ToString(), 0)
-                                                        clsCreateUtField.SetSQLFields("[Date Updated]", "NULL", 2)
+                                                        clsCreateUtField.SetSQLFields("Date Updated", "NULL", 2)
                                                         clsCreateUtField.SetSQLFields("ICCode", a_dvRecords(l_nVouchSeq)("ICCode").ToString(), 1)
-                                                        clsCreateUtField.SetSQLFields("[Updated By]", "NULL", 1)
+                                                        clsCreateUtField.SetSQLFields("Updated By", "NULL", 1)
                                                         clsCreateUtField.SetSQLFields("TFlag", "NULL", 0)
                                                         clsCreateUtField.SetSQLFields("BkgSupVoucherNr", a_dvRecords(l_nVouchSeq)("BkgSupVoucherNr").ToString(), 1)
                                                         arrField = Nothing
