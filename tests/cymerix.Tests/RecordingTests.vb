@@ -676,6 +676,45 @@ Public Class RecordingTests
                 End Sub))
     End Sub
 
+    ' A split booking on the clearing account, posted (MLG005), booked back through toolbar 18: its
+    ' lines come back reversed on the date given.
+    <Fact>
+    Public Sub TransientClearingOfAPostedSplitBooking()
+        Account("1913", True)
+        Journal(
+            Sub(r)
+                Accounts("", "1213", "3113")
+                Enter(r, "", "3113", "300", "J13 posted")
+                Click(r, "txt_GotFocus", r.txt0)
+                Click(r, "LookUpDate_Click", r.lkp14)
+                r.msk4.Text = "03/20/2026"
+                For Each ln In {"1913|200|", "1213|100|", "3113||300"}
+                    Dim v = ln.Split("|"c)
+                    r.txtSB0.Text = v(0) : Click(r, "txtSB_LostFocus", r.txtSB0)
+                    r.txtSB1.Text = "J13 posted " & v(0) : r.txtSB2.Text = v(1) : r.txtSB3.Text = v(2)
+                    Boxes(Sub() Click(r, "cmdSB_Click", r.cmd4))
+                Next
+                Boxes(Sub() Click(r, "cmdSB_Click", r.cmd10))
+                Execute("INSERT INTO MLG005 SELECT * FROM MLG005T WHERE Bkgtext LIKE 'J13 posted%'", "DELETE FROM MLG005T WHERE Bkgtext LIKE 'J13 posted%'")
+                Try
+                    Click(r, "btn_Click", r.btn18)
+                    Assert.Equal({"04/30/2026 00:00:00|1213||100", "04/30/2026 00:00:00|1913||200", "04/30/2026 00:00:00|3113|300|"},
+                                 Rows("SELECT Bkgentrydate, Bkgacctnum, BkgamountDebit, BkgamountCredit FROM MLG005T WHERE Bkgtext = 'RB J13 posted 1913' ORDER BY Bkgacctnum"))
+                Finally
+                    Execute("DELETE FROM MLG005 WHERE Bkgtext LIKE 'J13 posted%'")
+                End Try
+            End Sub,
+            "frmTranscientBooking", New Action(Of Form)(
+                Sub(f)
+                    Dim d = CType(f, frmTranscientBooking)
+                    For Each rw As DataGridViewRow In d.grd0.Rows
+                        If Not CStr(rw.Cells("BkgText").Value).Contains("J13 posted") Then Tick(rw.Cells("Include"))
+                    Next
+                    d.msk2.Text = "04/30/2026"
+                    Click(d, "cmd_Click", d.cmd2)
+                End Sub))
+    End Sub
+
     ' Filter and sort lists (toolbar 9 and 10) define a filter on the debit account and a sort by
     ' amount, descending; chosen in frmApplyFilter (from the ledger dialog) they narrow and order
     ' the journal's search.
