@@ -429,8 +429,9 @@ Partial Public Class frmRecording
                                                 dBkgAmntCrd = g_DataFunctions.GetValue(a_dvRecords(l_nVouchSeq)("BkgAmountCredit").ToString(), False)
                                                 ' Each line is inserted in its own Try. A line that
                                                 ' fails, for example when msk2 holds nothing CDate
-                                                ' accepts, is skipped and the loop goes on with the
-                                                ' next one.
+                                                ' accepts, removes the lines of this copy written so
+                                                ' far and ends the job with message 442, before the
+                                                ' transient booking is marked as booked back.
                                                 Try
                                                     ' Amounts switch sides. A line with debit 0 and
                                                     ' credit 150 is inserted with debit 150 and credit
@@ -489,7 +490,9 @@ Partial Public Class frmRecording
                                                     arrField = clsCreateUtField.GetSQLFields
                                                     BLLDF.AddData(1, arrField, "MLG005T")
                                                 Catch ex As Exception
-
+                                                    DeleteTrans(l_nVoucherNumber, Val(l_sVoucher))
+                                                    MsgBox(g_Messages.ShowMessage(442), MsgBoxStyle.Exclamation, "")
+                                                    Throw
                                                 End Try
                                             Next
                                         Else    'IF THERE IS NO RECORD WITH THIS ID ,GET RECORD FROM OTHER TABLE 
@@ -554,7 +557,9 @@ Partial Public Class frmRecording
                                                         arrField = clsCreateUtField.GetSQLFields
                                                         BLLDF.AddData(1, arrField, "MLG005T")
                                                     Catch ex As Exception
-
+                                                        DeleteTrans(l_nVoucherNumber, Val(l_sVoucher))
+                                                        MsgBox(g_Messages.ShowMessage(442), MsgBoxStyle.Exclamation, "")
+                                                        Throw
                                                     End Try
                                                 Next
                                             End If
