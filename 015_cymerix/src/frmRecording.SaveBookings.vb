@@ -32,7 +32,8 @@ Partial Public Class frmRecording
         Dim dvOrigin As DataView
         Dim lvouchSeq As Integer
 
-        ' Any exception lands in the empty Catch at the end and the function returns False.
+        ' Any exception lands in the Catch at the end, which shows message 442, and the function
+        ' returns False.
         Try
             lTNr = F.GVal(lblTNr.Text)
             lvouchSeq = F.GVal(CStr(lblTNr.Tag))    'lvouchseq = highest number for current lTNr
@@ -439,6 +440,7 @@ Partial Public Class frmRecording
             End If
 
         Catch ex As Exception
+            MsgBox(g_Messages.ShowMessage(442), MsgBoxStyle.Exclamation, "")
         End Try
 
     End Function

@@ -476,10 +476,11 @@ Partial Public Class frmRecording
 
                 sVoucher = Controls("lblVoucher").Text
                 ' True only when at least one booking row was found. Returns False when no row
-                ' exists or when any exception ends the function.
+                ' exists, and after message 442 when any exception ends the function.
                 SaveBookings2 = True
             End If
         Catch ex As Exception
+            MsgBox(g_Messages.ShowMessage(442), MsgBoxStyle.Exclamation, "")
         End Try
     End Function
 
