@@ -1616,7 +1616,8 @@ Friend Module modGLFunctions3
                             CF.SetSQLFields("Bkgvouchseq", Trim(Format(dr.Item("Bkgvouchseq").ToString(), "{0}")), 0)
                             ' These two dates are converted without an IsDate check. A row with an
                             ' unreadable date throws, and because the Catch sits outside the loop,
-                            ' the import stops with the earlier rows already written.
+                            ' the import stops with the earlier rows already written and message
+                            ' 386 is shown.
                             CF.SetSQLFields("Bkgentrydate", CDate(Format(dr.Item("Bkgentrydate").ToString(), "{0}")), 2)
                             CF.SetSQLFields("Bkgvoudate", CDate(Format(dr.Item("Bkgvoudate").ToString(), "{0}")), 2)
                             CF.SetSQLFields("Bkgacctnum", Trim(Format(dr.Item("Bkgacctnum").ToString(), "{0}")), 1)
@@ -1726,6 +1727,7 @@ Friend Module modGLFunctions3
             End If
 
         Catch ex As Exception
+            MsgBox(g_Messages.ShowMessage(386), MsgBoxStyle.Exclamation, globalvars.g_sAppTitle)
         End Try
     End Sub
     ''' <summary>
