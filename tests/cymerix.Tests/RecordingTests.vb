@@ -882,6 +882,38 @@ Public Class RecordingTests
             "frmImportData", New Action(Of Form)(Sub(f) m = Boxes(Sub() CType(f, frmImportData).cmd1.PerformClick())))
     End Sub
 
+    ' A linked company's booking saved with the voucher date left empty can't be copied: the import
+    ' stops and says so (message 386) instead of ending without a word.
+    <Fact>
+    Public Sub LinkedCompanyImportOfABookingWithoutVoucherDate()
+        Dim m As New List(Of String)
+        Journal(
+            Sub(r)
+                Accounts("", "1013", "3013")
+                Enter(r, "1013", "3013", "75", "J13 linked undated")
+                r.msk1.Text = r.lblBlankMask.Text
+                Save(r)
+                Assert.Equal({"|1013"}, Rows("SELECT Bkgvoudate, Bkgacctnum FROM MLG005T WHERE Bkgtext = 'J13 linked undated' AND Bkgvouchseq = 1"))
+                Dim sLinked As String = IO.Path.Combine(StartFixture.Folder, "data", "Linked13b.MDB")
+                IO.File.Copy(modDeclares.globalvars.g_sCompanyCatalog, sLinked, True)
+                Execute("DELETE FROM MLG005T WHERE Bkgtext = 'J13 linked undated'")
+                modDeclares.BLLDF.ExecuteSQL(0, "INSERT INTO MLB001 (Cpynum, Cpyname, Cpymdb) VALUES (1314, 'Linked 13b', '" & sLinked & "')")
+                modDeclares.g_DataFunctionsDB.SaveCTF("dblNr", "1314")
+                Try
+                    Click(r, "btn_Click", r.btn17)
+                Finally
+                    modDeclares.BLLDF.ExecuteSQL(0, "DELETE FROM MLB001 WHERE Cpynum = 1314")
+                    modDeclares.g_DataFunctionsDB.SaveCTF("dblNr", "0")
+                End Try
+                Assert.Equal({modDeclares.g_Messages.ShowMessage(386)}, m)
+            End Sub,
+            "frmImportData", New Action(Of Form)(
+                Sub(f)
+                    m = Boxes(Sub() CType(f, frmImportData).cmd1.PerformClick())
+                    If f.Visible Then CType(f, frmImportData).cmd0.PerformClick()
+                End Sub))
+    End Sub
+
     ' Ledger of the account picked in the journal (toolbar 5, frmPrintBox4GL) handed to the preview.
     <Fact>
     Public Sub LedgerFromTheJournal()
