@@ -192,8 +192,7 @@ Friend Class frmCreateDatabase
 
         Try
             If e.KeyCode = Keys.F4 Then
-                folder.ShowDialog()
-                txt0.Text = folder.SelectedPath
+                If folder.ShowDialog() = DialogResult.OK Then txt0.Text = folder.SelectedPath & "\"
                 folder.Dispose()
             End If
         Catch ex As Exception
