@@ -934,10 +934,10 @@ NewCatalog:
                         If F.Length(arrSyntax(i).ToString().Trim) > 0 Then
                             sScript = arrSyntax(i).ToString().Trim
                             ' This local nCount hides the form field of the same name. The schema
-                            ' prefix is inserted two characters after the first "ON" that InStr
-                            ' finds.
-                            Dim nCount As Short = InStr(sScript, "ON")
-                            sScript = sScript.Insert(nCount + 2, " dbo.")
+                            ' prefix is inserted right after the first " ON " that InStr finds, so
+                            ' an "ON" inside NONCLUSTERED or the index name is passed over.
+                            Dim nCount As Short = InStr(sScript, " ON ")
+                            sScript = sScript.Insert(nCount + 3, " dbo.")
                             BLLDF.ExecuteSQL(1, sScript)
                         End If
                     Next i
