@@ -633,14 +633,18 @@ Public Class frmApplyFilter
             nStartPos1 = 1
             nEndPos1 = 1
             ' Any mode other than 0 to 2 leaves the table name empty. Unlike CreateCurrSQLFilter,
-            ' these names carry no dbo prefix and do not vary with the database type.
+            ' modes 0 and 1 carry no dbo prefix. Mode 2 names the view that type 1 reads.
             Select Case globalVarsGL.g_nFilterMode
                 Case 0
                     sSQLTableName = "MLG005T"
                 Case 1
                     sSQLTableName = "MLG005"
                 Case 2
-                    sSQLTableName = "QMLG005wT"
+                    If g_nDatabaseType = 1 Then
+                        sSQLTableName = "dbo.vw_GL_MLG005wT"
+                    Else
+                        sSQLTableName = "QMLG005wT"
+                    End If
             End Select
             Do While nStartPos1 < Len(sTempFilter)
                 If nCount > 0 Then sSQLFilter = sSQLFilter & "OR "
