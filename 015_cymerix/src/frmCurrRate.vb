@@ -122,8 +122,8 @@ Public Class frmCurrRate
                 For i = 0 To oADataView.Count - 1
                     nrcd = CInt(oADataView(i)("Nr"))
                     StrMsg = Format(oADataView(i)("CurExchCode").ToString, "{0}")
-                    ' The date is written as yyyy-MM-dd so DelData can read it back with CDate.
-                    ' Keep the field order in step with the parsing in DelData.
+                    ' The date is written as yyyy-MM-dd so DelData and EditData can read it back
+                    ' with CDate. Keep the field order in step with their parsing.
                     StrMsg &= vbTab & Format(oADataView(i)("CurExchDate"), "yyyy\-MM\-dd")
                     StrMsg &= vbTab & Format(oADataView(i)("CurExchGrp").ToString, "{0}")
                     StrMsg &= vbTab & Format(oADataView(i)("CurExchRate").ToString, "{0}")
@@ -558,19 +558,26 @@ Public Class frmCurrRate
         End Try
     End Sub
     ''' <summary>
-    ''' This edits the record given by sNr, not the list selection. The fields are cleared before
-    ''' the lock is tried, so a refused lock leaves them empty.
+    ''' This edits the row selected in the list, or the record given by sNr while nothing is
+    ''' selected (as when the form loads). The fields are cleared before the lock is tried, so a
+    ''' refused lock leaves them empty.
     ''' </summary>
     Private Sub EditData()
         Dim sSQL As String, nrcd As Short
         Dim oADataView As DataView = Nothing
         Dim i As Short, bSuccess As Boolean
-        Dim sKey As String
+        Dim sKey As String, sPart() As String
         Try
             nrcd = CShort(frmTablesList.grd.RowCount)
             ClearForm2()
             If nrcd >= 0 Then
                 sKey = sNr
+                ' The selected line is found by code, group and date, split as in DelData.
+                If lst.SelectedIndex >= 0 Then
+                    sPart = Split(lst.Text, vbTab)
+                    oADataView = BLLDF.ExecuteDataTable(1, CreateMLF010(sPart(0), sPart(2), CDate(sPart(1)))).DefaultView
+                    If oADataView.Count > 0 Then sKey = CStr(oADataView(0)("Nr"))
+                End If
                 bSuccess = FindADORecord(0, 1, oADataView, "MLF010", "Nr", sKey, "", False)
                 If oADataView.Count > 0 Then
                     sRecord = sKey
