@@ -492,6 +492,30 @@ Public Class TablesTests
            End Sub)
     End Sub
 
+    ' Exchange rates (cmd718): the rate picked in the table list is gone when Edit opens it (another
+    ' user deleted it); another line picked in the dialog's list and Edit clicked changes that line.
+    <Fact>
+    Public Sub ExchangeRateEditTakesListSelection()
+        Ui(Sub()
+               Const W As String = " FROM MLF010 WHERE CurExchCode = 'NOK'"
+               For Each s As String In {"#01/15/2026#, 0.95", "#01/16/2026#, 0.96"}
+                   Execute("INSERT INTO MLF010 (CurExchCode, CurExchGrp, CurExchDate, CurExchRate, CurExchActive) VALUES ('NOK', '', " & s & ", True)")
+               Next
+               Dim t As frmTablesList = List("cmd718")
+               Sel(t, "Nr", Col("SELECT Nr" & W & " AND CurExchRate = 0.95"))
+               Execute("DELETE" & W & " AND CurExchRate = 0.95")
+               Answer(Of frmCurrRate)(Sub(d)
+                   d.lst.SelectedIndex = d.lst.Items.IndexOf("NOK" & vbTab & "2026-01-16" & vbTab & vbTab & "0.96")
+                   Raise(d.lst, "OnClick") : d.cmd3.PerformClick()
+                   d.txt0.Text = "0.97" : d.cmd6.PerformClick()
+                   If d.Visible Then d.cmd0.PerformClick()
+               End Sub)
+               t.EditMenu()
+               Assert.Equal("0.97", Col("SELECT CurExchRate" & W))
+               Execute("DELETE" & W)
+           End Sub)
+    End Sub
+
     ' Standard texts (cmd716): two added (an empty one refused, 308), one changed, one deleted.
     <Fact>
     Public Sub StandardTexts()
