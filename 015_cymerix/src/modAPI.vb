@@ -62,7 +62,7 @@ Public Class modAPI
         End If
         Return res
     End Function
-    Public Function addNewLists(ByVal NameSettings As String, ByVal campaignSettings As String, ByVal ContactsSettings As String, ByVal PermissionSettings As String, ByVal AddNew As Boolean) As String
+    Public Function addNewLists(ByVal NameSettings As String, ByVal campaignSettings As String, ByVal ContactsSettings As String, ByVal PermissionSettings As String, ByVal ListID As String, ByVal AddNew As Boolean) As String
         Dim response As String = ""
         Dim urlAdd As String = ""
         Dim postJSON As String = ""
@@ -73,7 +73,7 @@ Public Class modAPI
         If AddNew Then
             res = urlPOST(urlAdd, postJSON, "", 20, "POST", "content-type: application/json", "Authorization", "apikey " & API)
         Else
-            res = urlPOST(urlAdd, postJSON, "", 20, "PATCH", "content-type: application/json", "Authorization", "apikey " & API)
+            res = urlPOST(urlAdd & "/" & ListID, postJSON, "", 20, "PATCH", "content-type: application/json", "Authorization", "apikey " & API)
         End If
         Return res
     End Function
