@@ -10,6 +10,7 @@ Partial Module modGLReportFunctions
     ''' nStart and nEnd are never read, and nPageNumber only feeds the C_PageNumber formula. nExport
     ''' and sExFile are read only when bPreview is 3. Almost every step sits in a Try with an empty
     ''' Catch, so a failed step shows up as missing or partial figures rather than as a message.
+    ''' Only a failure that ends the filling of the tables shows its message and ends without output.
     ''' </summary>
     Public Sub ShowCCCOStatementMatrix_backup(ByVal bPreview As Short, Optional ByVal nExport As Short = 0, Optional ByVal sExFile As String = "", Optional ByVal nStart As Integer = 0, Optional ByVal nEnd As Integer = 0, Optional ByVal bFlagTill As Boolean = False, Optional ByVal nPageNumber As Integer = 1)
         Dim PreCCData As Double
@@ -135,8 +136,8 @@ Partial Module modGLReportFunctions
             TooFirstofYear = Format(dtmUptoDate, globalvars.g_sDateFormat)
 
 
-            ' Any failure while filling the tables lands in the empty Catch below. The report is
-            ' still bound and output with whatever the tables hold at that moment.
+            ' A failure while filling the tables that no inner Catch takes lands in the Catch
+            ' below, which shows its message, deletes the temporary tables and ends without output.
             Try
 
 
@@ -421,8 +422,7 @@ Partial Module modGLReportFunctions
 
                                 ' This line is outside the per-row Try. An nEnd larger than the
                                 ' row count makes Item(N) throw here, and the outer Catch then
-                                ' ends all remaining filling. The report is still bound with
-                                ' whatever was written up to that point.
+                                ' shows the error and ends without output.
                                 MyCCascd = Trim(Format(MatrixiRsTable.Item(N).Item("Nr").ToString, "{0}"))
                                 ' A failing account row is skipped without any message, and the
                                 ' loop moves on to the next N.
@@ -1633,7 +1633,11 @@ Partial Module modGLReportFunctions
                 Next Myi
 
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Information, globalvars.APP_NET_TITLE)
+                g_DataFunctionsDB.DeleteTempTables(globalvars.g_lCompanyNr.ToString & "7")
+                crpObj.Close()
+                crpObj.Dispose()
+                Exit Sub
             End Try
             ' Loads the report layout. This line is outside the Try, so a bad file name raises to
             ' the caller.
