@@ -1154,14 +1154,14 @@ Public Class ctsAR
                         nValue5 = g_Datafunctions.GetValue1(rsD(0)("Debamount1").ToString)
 
                         ' Rates are held as fractions. With VAT included, VAT = rate × amount / (1
-                        ' + rate), and nValueV is set to that same VAT figure: 108.00 at 0.08
-                        ' gives 8.00 for both. Without VAT included, VAT = rate × amount and
-                        ' nValueV = amount − VAT: 100.00 at 0.08 gives VAT 8.00 and nValueV 92.00.
+                        ' + rate): 108.00 at 0.08 gives 8.00. Without VAT included, VAT = rate ×
+                        ' amount: 100.00 at 0.08 gives 8.00. Either way nValueV = amount − VAT,
+                        ' so 100.00 and 92.00.
                         ' Every result passes through ReturnRoundedNum with the transaction
                         ' currency.
                         If bVatIncl Then
                             nVatMark = g_DatafunctionsDB.ReturnRoundedNum(((nVatPerc1) * nValue4 / (1 + nVatPerc1)), sCurrency)
-                            nValueV = nVatMark
+                            nValueV = g_DatafunctionsDB.ReturnRoundedNum((nValue4 - nVatMark), sCurrency)
                         Else
                             nVatMark = g_DatafunctionsDB.ReturnRoundedNum(((nVatPerc1) * nValue4), sCurrency)
                             nValueV = g_DatafunctionsDB.ReturnRoundedNum((nValue4 - nVatMark), sCurrency)
