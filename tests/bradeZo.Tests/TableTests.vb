@@ -432,4 +432,21 @@ Public Class TableTests
         Assert.Equal("Main", BL.ExecuteDataTable(1, "SELECT Description FROM [Supplier Pay Centers]").Rows(0)(0))
         Assert.Equal({"SupplierKey", "SupplierTypeKey"}, con.GetSchema("Indexes").Select("TABLE_NAME = 'Supplier Pay Centers' AND COLUMN_NAME = 'Description'").Select(Function(r) r("INDEX_NAME").ToString).OrderBy(Function(s) s))
     End Sub
+
+    <Fact>
+    Public Sub VatCorrectionKeepsGoodsOfVatIncludedLine()
+        ' AutoCorrectPayVATA: a line of 108 with VAT included, entered after its category's new rate of
+        ' 8% took effect, still has 7%; it gets VAT 8 and goods 100 in both currencies.
+        CheckCompanyTables(New ctGL(0, BL), 35)
+        CheckCompanyTables(New ctAR(0, BL), New zenraRo.ARGlobalVars().AR_NUM_TABLES_ML)
+        BL.ExecuteSQL(0, "CREATE TABLE Currencies (Currency TEXT(10), Format LONG)") ' no rows: rounded to 2 digits
+        BL.ExecuteSQL(0, "CREATE TABLE [Currency Formats] (Nr LONG, Rounding LONG, [Decimal Digits] LONG)")
+        BL.ExecuteSQL(1, "INSERT INTO MLG004 (Vatcat, Vattype, Vatpercent, Vatpercent2, Vatdate2, Vatinclu) VALUES ('V8', '1', 0.07, 0.08, #2024-01-01#, -1)")
+        BL.ExecuteSQL(1, "INSERT INTO MLD005 (DebTranNr1, DebTranNr, Debcusnum, Debvoucher, Debvouchseq, Debtype, Debvatcat, Debvatp, Debentrydate, Debamount, Debamount1) VALUES (1, 0, 1, 'V1', 2, 'S', 'V8', 0.07, #2024-02-01#, 108, 108)")
+        BL.ExecuteSQL(1, "INSERT INTO MLD005 (DebTranNr1, DebTranNr, Debcusnum, Debvoucher, Debvouchseq, Debtype, Debvatseq) VALUES (1, 0, 1, 'V1', 3, 'Z', 2)")
+        Dim cts As New ctsAR(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))
+        cts.CompanyCurrency = "CHF" : cts.DecimalDigits = 2 : cts.OldVersion = "0006.0002.0014" : cts.CurVersion = "0006.0002.0015"
+        Assert.True(cts.RunTableStructure("AutoCorrectPayVATA"))
+        Assert.Equal(New Object() {8.0, 8.0, 100.0, 100.0}, BL.ExecuteDataTable(1, "SELECT Debvatamount, Debvatamount1, Debgoods, Debgoods1 FROM MLD005 WHERE Debvouchseq = 2").Rows(0).ItemArray)
+    End Sub
 End Class
