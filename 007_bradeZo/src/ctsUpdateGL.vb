@@ -379,7 +379,7 @@ Public Class ctsUpdateGL
 								sDateString = ReturnWhole(dPeriod) & "/" & Format(mvarPeriod \ 10, "00")
 								sMainLine = "SELECT * FROM Budget " _
 															& "Where BudgetAcctNum= '" & Replace(stemp, "'", "''") & "' " _
-															& " AND BudgetPeriod = " & CDate(sDateString) & " "
+															& " AND BudgetPeriod = " & SqlDateLiteral(CDate(sDateString)) & " "
 								dvtemp1 = BLLDF.ExecuteDataTable(1, sMainLine).DefaultView
 								If dvtemp1.Count = 0 Then
 									mvarField.SetSQLFields("Budgetperiod", CDate(sDateString), 2)
@@ -390,10 +390,10 @@ Public Class ctsUpdateGL
 									arrWhere(0).Value = " = " & stemp
 									ReDim Preserve arrWhere(1)
 									arrWhere(1).Name = "BudgetPeriod"
-									arrWhere(1).Value = " = " & CDate(sDateString)
+									arrWhere(1).Value = " = " & dPeriod.ToString("R", Globalization.CultureInfo.InvariantCulture)
 									sMainLine = "SELECT * FROM Budget " _
 																	& "Where BudgetAcctNum= '" & Replace(stemp, "'", "''") & "' " _
-																	& " AND BudgetPeriod = " & CDate(sDateString) & " "
+																	& " AND BudgetPeriod = " & dPeriod.ToString("R", Globalization.CultureInfo.InvariantCulture) & " "
 									BLLDF.UpdateDataWithValidation(1, arrField, "Budget", arrWhere, sMainLine)
 								End If
 						End Select
