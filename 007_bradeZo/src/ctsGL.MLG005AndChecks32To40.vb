@@ -435,7 +435,7 @@ Partial Public Class ctsGL
                   '++ Check for other fields
                   ReDim Preserve arrWhere(0)
                   arrWhere(0).Name = "BudgetAcctNum"
-                  arrWhere(0).Value = " = " & sAcctNum
+                  arrWhere(0).Value = " = '" & Replace(sAcctNum, "'", "''") & "'"
 
                   ReDim Preserve arrWhere(1)
                   arrWhere(1).Name = "BudgetPeriod"

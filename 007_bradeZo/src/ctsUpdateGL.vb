@@ -387,7 +387,7 @@ Public Class ctsUpdateGL
 									arrField = mvarField.GetSQLFields()
 									ReDim Preserve arrWhere(0)
 									arrWhere(0).Name = "BudgetAcctNum"
-									arrWhere(0).Value = " = " & stemp
+									arrWhere(0).Value = " = '" & Replace(stemp, "'", "''") & "'"
 									ReDim Preserve arrWhere(1)
 									arrWhere(1).Name = "BudgetPeriod"
 									arrWhere(1).Value = " = " & dPeriod.ToString("R", Globalization.CultureInfo.InvariantCulture)
