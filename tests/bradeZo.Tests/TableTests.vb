@@ -452,12 +452,15 @@ Public Class TableTests
 
     <Fact>
     Public Sub BudgetPeriodMovedToItsMonth()
-        ' ctsUpdateGL Check32: an old Budget row keeps its period as a number, 2015.3 for March 2015;
-        ' the row is moved to that month.
-        BL.ExecuteSQL(1, "CREATE TABLE Budget (BudgetAcctNum TEXT(10), BudgetPeriod DOUBLE, BudgetAmount DOUBLE, [Date Entered] DATETIME, [Entered By] TEXT(10), [Date Updated] DATETIME, [Updated By] TEXT(10))")
-        BL.ExecuteSQL(1, "INSERT INTO Budget (BudgetAcctNum, BudgetPeriod, BudgetAmount) VALUES ('1000', 2015.3, 500)")
-        Dim upd As New ctsUpdateGL(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))
-        Assert.True(CBool(GetType(ctsUpdateGL).GetMethod("Check32", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(upd, Nothing)))
-        Assert.Equal({1, 1}, {"", "WHERE BudgetPeriod = #2015-03-01#"}.Select(Function(w) CInt(BL.ExecuteDataTable(1, "SELECT Count(*) FROM Budget " & w).Rows(0)(0))))
+        ' Check32 of ctsUpdateGL and of ctsGL: an old Budget row keeps its period as a number, 2015.3
+        ' for March 2015; the row of account K1000 is moved to that month.
+        For Each cts As Object In {New ctsUpdateGL(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL)),
+                                   New ctsGL(0, BL, New quanoNex.DataFunctionsDB(False, "", 0, BL), New quanoNex.DataFunctions(False, "", 0, BL))}
+            Company(cts.GetType().Name)
+            BL.ExecuteSQL(1, "CREATE TABLE Budget (BudgetAcctNum TEXT(10), BudgetPeriod DOUBLE, BudgetAmount DOUBLE, [Date Entered] DATETIME, [Entered By] TEXT(10), [Date Updated] DATETIME, [Updated By] TEXT(10))")
+            BL.ExecuteSQL(1, "INSERT INTO Budget (BudgetAcctNum, BudgetPeriod, BudgetAmount) VALUES ('K1000', 2015.3, 500)")
+            Assert.True(CBool(cts.GetType().GetMethod("Check32", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cts, Nothing)))
+            Assert.Equal({1, 1}, {"", "WHERE BudgetPeriod = #2015-03-01#"}.Select(Function(w) CInt(BL.ExecuteDataTable(1, "SELECT Count(*) FROM Budget " & w).Rows(0)(0))))
+        Next
     End Sub
 End Class
